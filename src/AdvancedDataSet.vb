@@ -1,0 +1,6 @@
+Partial Class AdvancedDataSet
+    Partial Class RecordsDataTable
+
+    End Class
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class Analyze_New
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripButtonColors As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripDropDownButtonBarChannels As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItemBarAcoustic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemBarSeismic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemBarVS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButtonBarColors As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonBarParameters As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonBarList As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxWindowFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxWindowTo As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBoxRecords As System.Windows.Forms.GroupBox
+    Friend WithEvents NumericUpDownRecords As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LabelProperties As System.Windows.Forms.Label
+    Friend WithEvents TextBoxSeismicScale As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxAcousticScale As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLocator As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ButtonApply As System.Windows.Forms.Button
+    Friend WithEvents LabelPreview As System.Windows.Forms.Label
+    Friend WithEvents LabelPrint As System.Windows.Forms.Label
+    Friend WithEvents LabelSaveText As System.Windows.Forms.Label
+    Friend WithEvents LabelSaveImage As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxLocator As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxCals As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBoxWaveform As System.Windows.Forms.PictureBox
+    Friend WithEvents LabelRefreshView As System.Windows.Forms.Label
+    Friend WithEvents LabelResetView As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxLocatorData As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBoxLocatorData As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripContainerAnalysis As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents TabControlAnalysis As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageNone As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageFFT As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageCurves As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageFilter As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageCompare As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageAnimation As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageDisplacement As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageAcceleration As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageResponseSpectra As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageResponseWaveform As System.Windows.Forms.TabPage
+    Friend WithEvents TabPagePonderation As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBoxAnalysis As System.Windows.Forms.PictureBox
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolStripMenuItem3x3 As System.Windows.Forms.ToolStripMenuItem
+End Class

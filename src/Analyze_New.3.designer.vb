@@ -1,0 +1,67 @@
+Partial Class Analyze_New
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelHeadings As System.Windows.Forms.Label
+    Friend WithEvents Super2d3dGraphVR As Super2d3dGraphLibrary.Super2d3dGraph
+    Friend WithEvents Super2d3dGraphVV As Super2d3dGraphLibrary.Super2d3dGraph
+    Friend WithEvents Super2d3dGraphVT As Super2d3dGraphLibrary.Super2d3dGraph
+    Friend WithEvents Super2d3dGraphDRV As Super2d3dGraphLibrary.Super2d3dGraph
+    Friend WithEvents Super2d3dGraphDTV As Super2d3dGraphLibrary.Super2d3dGraph
+    Friend WithEvents Super2d3dGraphDRT As Super2d3dGraphLibrary.Super2d3dGraph
+    Public WithEvents ButtonAnimateStop As System.Windows.Forms.Button
+    Friend WithEvents RadioButtonFastest As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonMedium As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonSlowest As System.Windows.Forms.RadioButton
+    Friend WithEvents ButtonAnimateStart As System.Windows.Forms.Button
+    Friend WithEvents FFTTextBoxFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents FFTTextBoxTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonFFTFixed As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonFFTAuto As System.Windows.Forms.RadioButton
+    Friend WithEvents FFTTextBoxScale As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxFFTPower As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelSaveFFTText As System.Windows.Forms.Label
+    Friend WithEvents ButtonFFTApply As System.Windows.Forms.Button
+    Friend WithEvents ToolStripLabel6 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ButtonCurvesApply As System.Windows.Forms.Button
+    Friend WithEvents LabelSaveTextCurves As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents CurvesTextBoxTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents CurvesTextBoxFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents LabelCurvesListResults As System.Windows.Forms.Label
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ToolStripButtonGlobalImages As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonApplyFilter As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBandPassSeismicFrom As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBandPassSeismicTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBandPassAcousticFrom As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxBandPassAcousticTo As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonBandPass As System.Windows.Forms.RadioButton
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxHighPassSeismic As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxHighPassAcoustic As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButtonHighPass As System.Windows.Forms.RadioButton
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLowPassSeismic As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxLowPassAcoustic As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButtonLowPass As System.Windows.Forms.RadioButton
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class Analyze_New
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripGlobalWaveform As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripContainerMain As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripDropDownButtonChannels As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItemAcoustic As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemRadial As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemVertical As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemTransverse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemVS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButtonPageSetup As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonRecordsPerPage As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItem1x1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1x2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2x2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2x3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2x4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3x4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3x5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButtonFonts As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItemHeadingFont As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemSetupFont As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemGraphFont As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButtonGlobalPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButtonGlobalPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripDropDownButtonBasic As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItemStandard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemFFT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemCurves As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItemFilter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemCompare As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemAnimate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButtonAdvanced As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripMenuItemDisplacement As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemAcceleration As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItemResponseSpectra As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemResponseWaveform As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItemPonderation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel
+End Class

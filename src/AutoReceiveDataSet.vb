@@ -1,0 +1,6 @@
+Partial Class AutoReceiveDataSet
+
+    Partial Class RecordsDataTable
+    End Class
+
+End Class

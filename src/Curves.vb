@@ -1,0 +1,2 @@
+Partial Class Curves
+End Class

@@ -1,0 +1,51 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RRBAnalyzePrint As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBPreview As Telerik.WinControls.UI.ActionButtonElement
+    Friend WithEvents RRBPageSetup As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBRecordsPerPage As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RRBSaveImages As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RRBFonts As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RadMenuItem1x1 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem1x2 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem2x2 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem2x3 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem2x4 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem3x3 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem3x4 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItem3x5 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemBMP As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemEMF As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemEXIF As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemGIF As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemJPEG As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemPNG As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemTIFF As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemWMF As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemHeading As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemSetupData As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemGraph As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadRibbonBarChunk26 As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RadRibbonBarButtonGroup25 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBBasicAnalyses As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RadMenuItemStandard As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemFFT As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemCurves As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem4 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemFilter As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemCompare As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemAnimate As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RRBSpecialAnalyses As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RadMenuItemDisplacement As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemAcceleration As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem5 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemResponseSpectra As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemResponseWaveform As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem6 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemPonderation As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadRibbonBarChunk27 As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RRBBarColors As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RadRibbonBarButtonGroup26 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBBarSeismic As Telerik.WinControls.UI.RadCheckBoxElement
+End Class

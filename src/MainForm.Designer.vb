@@ -1,0 +1,49 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RRBSaveTerminal As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBPrintTerminal As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RadRibbonBarChunk22 As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RadRibbonBarButtonGroup18 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBAdvancedUploadSetup As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBUploadSN As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBModemString As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBSensorGain As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RadMenuItemX1 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemX2 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemX4 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemX8 As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadRibbonBarButtonGroup19 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBClearMemory As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBClearLog As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBViewCapture As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBClearCapture As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBReviewSummary As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RadRibbonBarChunkAutoReport As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RadRibbonBarButtonGroup20 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBAutoReporting As Telerik.WinControls.UI.RadDropDownButtonElement
+    Friend WithEvents RadMenuItemSetupDialUp As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem1 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemActivateDialUp As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemActivateDirect As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem2 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemDeactivateReporting As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuSeparatorItem3 As Telerik.WinControls.UI.RadMenuSeparatorItem
+    Friend WithEvents RadMenuItemIncrementCounter As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadMenuItemResetCounter As Telerik.WinControls.UI.RadMenuItem
+    Friend WithEvents RadRibbonBarChunk24 As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RadRibbonBarButtonGroup21 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBRefresh As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBReset As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RRBSetColors As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RadRibbonBarButtonGroup22 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBAcoustic As Telerik.WinControls.UI.RadCheckBoxElement
+    Friend WithEvents RRBRadial As Telerik.WinControls.UI.RadCheckBoxElement
+    Friend WithEvents RRBVertical As Telerik.WinControls.UI.RadCheckBoxElement
+    Friend WithEvents RadRibbonBarButtonGroup23 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+    Friend WithEvents RRBTransverse As Telerik.WinControls.UI.RadCheckBoxElement
+    Friend WithEvents RRBVectorSum As Telerik.WinControls.UI.RadCheckBoxElement
+    Friend WithEvents RRBApply As Telerik.WinControls.UI.RadButtonElement
+    Friend WithEvents RadRibbonBarChunk25 As Telerik.WinControls.UI.RadRibbonBarGroup
+    Friend WithEvents RadRibbonBarButtonGroup24 As Telerik.WinControls.UI.RadRibbonBarButtonGroup
+End Class

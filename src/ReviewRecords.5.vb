@@ -1,0 +1,210 @@
+Imports System.Globalization
+Partial Public Class ReviewRecords
+    Inherits System.Windows.Forms.Form
+
+#Region "Properties"
+
+    ''' <summary>
+    ''' Builds a text summary of the selected row's record and shows it in a message box.
+    ''' </summary>
+    Public Sub RecordProperties() 'RecordProperties()
+        Dim X As Integer
+        Dim ILen As Integer
+        Try
+            Dim TestString As String = ""
+            Dim Chan As Integer
+            Dim FullEventString As String
+            RecordHeadings = ""
+            JustInformation = True
+            UseStoredHeadings = True
+            Current_Waveform = CStr(Me.DataGridView1.CurrentRow.Cells(1).Value)
+            ' Names ending in "bar" or "mbr" are histogram records and are read by
+            ' Decompresssum_Bar. All other records are read by Decompression. Column 12 holds the
+            ' file reference.
+            If Strings.Right(Current_Waveform, 3) <> "bar" _
+            And Strings.Right(Current_Waveform, 3) <> "mbr" Then
+                Decompression(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value), True)
+                TestString = LCase(Current_Waveform) _
+                & " (Properties)" & vbLf & vbLf
+                TestString = TestString & "Record Number: " _
+                & EventNumber & vbLf
+                TestString = TestString & "Date: " & Format(RecordDate, "short date") & vbLf
+                TestString = TestString & "Time: " & Format(RecordDate, "HH:mm") & vbLf
+                TestString += GetAcousticValues("Wave") + Chr(10)
+                TestString = TestString & "Radial: " & _
+                    Format(MaxAmp(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
+                    Format(MaxHz(1), "0.0") & " Hz" & vbLf
+                TestString = TestString & "Vertical: " & _
+                    Format(MaxAmp(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
+                    Format(MaxHz(2), "0.0") & " Hz" & vbLf
+                TestString = TestString & "Transverse: " & _
+                    Format(MaxAmp(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
+                    Format(MaxHz(3), "0.0") & " Hz" & vbLf
+                TestString = TestString & "Vector Sum: " & _
+                    Format(MaxAmp(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
+                TestString = TestString & "Sample Rate: " & _
+                    Format(SampleRate, "0") & vbLf
+                ' A 50-sample record is too short for whole seconds. For example, 50 / 1024 shows
+                ' as "0.05s", but with format "0" it would show "0s".
+                If Duration = 50 Then
+                    TestString = TestString & "Duration: " & _
+                        Format(Duration / SampleRate, "0.00") & "s" & vbLf
+                Else
+                    TestString = TestString & "Duration " & _
+                        Format(Duration / SampleRate, "0") & "s" & vbLf
+                    TestString = TestString & "Pre-Trigger: " & _
+                        Format(PreTrigger / SampleRate, "0.00") & "s" & vbLf
+                End If
+                TestString = TestString & "Acoustic Trigger: " & _
+                    Format(AirTrig, "0") & " dBL" & vbLf
+                TestString = TestString & "Seismic Trigger: " & _
+                    Format(SeisTrig, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
+                TestString = TestString & "Voltage: " & _
+                    Format(Voltage, "0.0") & " Volts" & vbLf
+                TestString = TestString & "Serial Number: " & SN & vbLf
+                ' Gain is the reciprocal of SeisMult. For example, 0.125 gives "x8".
+                TestString = TestString & "Gain: x" & _
+                Format(1 / SeisMult, "0") & vbLf
+                If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+                End If
+            Else
+                Decompresssum_Bar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
+                TestString = LCase(Current_Waveform) & " (Properties)" & vbLf & vbLf
+                TestString = TestString & "Record Number: " & Job_Number & vbLf
+                TestString = TestString & "Range: " & JobStartDateTime & " - " & _
+                            JobEndDateTime & vbLf
+                TestString += GetAcousticValues("Wave") + Chr(10)
+                TestString = TestString & "Seismic (PPV): " & _
+                Format(Bar_Seis, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
+                TestString = TestString & "Seismic (Vector Sum): " & _
+                Format(Bar_VS, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
+                ' Bar_Interval counts 6-second steps, so 10 means 1 minute. Any value not listed
+                ' adds no interval line.
+                Select Case Bar_Interval
+                    Case 1
+                        TestString = TestString & "Sample Interval: " & _
+                        "6 Seconds" & vbLf
+                    Case 10
+                        TestString = TestString & "Sample Interval: " & _
+                        "1 Minute: " & vbLf
+                    Case 20
+                        TestString = TestString & "Sample Interval: " & _
+                        "2 Minutes: " & vbLf
+                    Case 30
+                        TestString = TestString & "Sample Interval: " & _
+                        "3 Minutes: " & vbLf
+                    Case 40
+                        TestString = TestString & "Sample Interval: " & _
+                        "4 Minutes: " & vbLf
+                    Case 50
+                        TestString = TestString & "Sample Interval: " & _
+                        "5 Minutes: " & vbLf
+                    Case 60
+                        TestString = TestString & "Sample Interval: " & _
+                        "6 Minutes: " & vbLf
+                End Select
+                ' The duration is whole minutes converted to hours. For example, 90 minutes gives
+                ' "1.50 Hours".
+                TestString = TestString & "Duration: " & Format(DateDiff("n", _
+                    BarStartDateTime, BarEndDateTime) / 60, "0.00") & " Hours" & vbLf
+                TestString = TestString & "Samples: " & Bar_Samples & vbLf
+                TestString = TestString & "Starting Voltage: " & Format(Bar_Battery_Start, "0.0") & vbLf
+                TestString = TestString & "Ending Voltage: " & Format(Bar_Battery_End, "0.0") & vbLf
+                TestString = TestString & "Serial Number: " & SN & vbLf
+                TestString = TestString & "Gain: x" & _
+                Format(1 / SeisMult, "0") & vbLf
+                If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+                End If
+            End If
+            Dim Units As String
+            Dim Data22 As String
+            ' The file is read again as raw text to find the calibration tag and the comment
+            ' block.
+            Data22 = My.Computer.FileSystem.ReadAllText( _
+            FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
+            ' "#CalDate" directly followed by CR means the tag is stored without a date. This test
+            ' must stay before the general match, or the CR and the text after it would be read as
+            ' a date.
+            If InStr(Data22, "#CalDate" & Chr(13)) > 0 Then
+                TestString = TestString & "Last Calibration Date: " & _
+                "Not Stored in Record" & vbLf
+                If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+                End If
+            ElseIf InStr(Data22, "#CalDate") > 0 Then
+                ' The date is the 10 characters after the 8-character "#CalDate" tag.
+                TestString = TestString & "Last Calibration Date: " & _
+                Format(Mid(Data22, InStr(Data22, "#CalDate") + 8, 10), "short date") _
+                    & vbLf
+                If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+                End If
+            Else
+                TestString = TestString & "Last Calibration Date: " & _
+                "Not Stored in Record" & vbLf
+                If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+                End If
+            End If
+            TestString = TestString & "Stored Comments: "
+            If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
+
+            End If
+            Found = False
+            Counter = 0
+            ReDim RecordComments(5)
+            ' Six 40-character comment slots are taken from just before the last "OK" followed by
+            ' CR. The > 240 guard keeps the first Mid start at 1 or more. For example, with "OK"
+            ' at position 1000 the slots start at 760, 800, 840, 880, 920 and 960.
+            If InStrRev(Data22, "OK" & Chr(13)) > 240 Then
+                RecordComments(0) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 240, 40))
+                RecordComments(1) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 200, 40))
+                RecordComments(2) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 160, 40))
+                RecordComments(3) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 120, 40))
+                RecordComments(4) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 80, 40))
+                RecordComments(5) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 40, 40))
+                Found = True
+                For X = 0 To 5
+                    ILen = Len(RecordComments(X))
+                    ' The check starts at the second character. Any character below 32, or at 122
+                    ' ("z") and above, rejects all six slots. ReDim then leaves every slot as
+                    ' Nothing.
+                    For Chan = 2 To ILen
+                        If AscW(Mid(RecordComments(X), Chan, 1)) < 32 _
+                        Or AscW(Mid(RecordComments(X), Chan, 1)) >= 122 Then
+                            Found = False
+                            ReDim RecordComments(5)
+                            GoTo NextTest
+                        End If
+                    Next
+NextTest:
+                    ' After one slot fails, the remaining slots are not checked and no comments
+                    ' are listed.
+                    If Found = False Then GoTo Finished
+                Next
+            End If
+Finished:
+            TestString = TestString & vbLf
+            For Chan = 0 To 5
+                ' Slots that are Nothing, empty or a single character after trimming are skipped.
+                If Len(RecordComments(Chan)) > 1 Then
+                    TestString = TestString & "   " & RecordComments(Chan) & vbLf
+                End If
+            Next
+            Units = "User Headings: " & vbLf
+            If RecordHeadings.Length > 0 Then Units = Units & RecordHeadings _
+            Else Units = Units & "   No User Headngs"
+            FullEventString = TestString & Units
+            MsgBox(FullEventString)
+        Catch EX As Exception
+            MsgBox(EX.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
+        End Try
+        ' The Catch handles every exception, so the flag is reset even when building the summary
+        ' fails.
+        JustInformation = False
+    End Sub 'RecordProperties()
+#End Region
+
+End Class

@@ -1,0 +1,67 @@
+Partial Class SetupSeismograph
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RadioButtonMMPS As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonIPS As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelUnits As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonRangeMedium As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonRangeLow As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelRange As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonRangeHigh As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonAirRangeHigh As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonAirRangeLow As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelAirRange As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDownHourOn As System.Windows.Forms.NumericUpDown
+    Friend WithEvents LabelHourOff As System.Windows.Forms.Label
+    Friend WithEvents LabelHourOn As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonTimerOn As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTimerOff As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelTimer As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDownHourOff As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents RadioButtondB As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonMb As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelAirUnits As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonWrapOff As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonWrapOn As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelWrap As System.Windows.Forms.Label
+    Friend WithEvents ButtonProgram As System.Windows.Forms.Button
+    Friend WithEvents ButtonDefaults As System.Windows.Forms.Button
+    Friend WithEvents ButtonClose As System.Windows.Forms.Button
+    Friend WithEvents RadioButtonBaud9600 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonBaud19200 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonBaud38400 As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelBaud As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonBaud1200 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonBaud2400 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonBaud4800 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonX2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonX1 As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelGain As System.Windows.Forms.Label
+    Friend WithEvents RadioButtonX8 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonX4 As System.Windows.Forms.RadioButton
+    Public WithEvents PanelUnits As System.Windows.Forms.Panel
+    Public WithEvents PanelRange As System.Windows.Forms.Panel
+    Public WithEvents PanelAirRange As System.Windows.Forms.Panel
+    Public WithEvents LabelTriggerSeis As System.Windows.Forms.Label
+    Public WithEvents NumericUpDownTriggerSeis As System.Windows.Forms.NumericUpDown
+    Public WithEvents LabelTriggerAir As System.Windows.Forms.Label
+    Public WithEvents NumericUpDownTriggerAir As System.Windows.Forms.NumericUpDown
+    Public WithEvents PanelTimer As System.Windows.Forms.Panel
+    Public WithEvents NumericUpDownSampleRate As System.Windows.Forms.NumericUpDown
+    Public WithEvents LabelSampleRate As System.Windows.Forms.Label
+    Public WithEvents NumericUpDownRecordTime As System.Windows.Forms.NumericUpDown
+    Public WithEvents LabelDuration As System.Windows.Forms.Label
+    Public WithEvents PanelAirUnits As System.Windows.Forms.Panel
+    Public WithEvents PanelWrap As System.Windows.Forms.Panel
+    Public WithEvents LabelDate As System.Windows.Forms.Label
+    Public WithEvents TextBoxDate As System.Windows.Forms.TextBox
+    Public WithEvents TextBoxTime As System.Windows.Forms.TextBox
+    Public WithEvents LabelTime As System.Windows.Forms.Label
+    Public WithEvents TextBoxComment6 As System.Windows.Forms.TextBox
+    Public WithEvents LabelComment6 As System.Windows.Forms.Label
+    Public WithEvents TextBoxComment5 As System.Windows.Forms.TextBox
+    Public WithEvents LabelComment5 As System.Windows.Forms.Label
+    Public WithEvents TextBoxComment4 As System.Windows.Forms.TextBox
+
+End Class

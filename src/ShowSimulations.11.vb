@@ -1,0 +1,282 @@
+Imports System.Drawing.Printing
+
+Partial Public Class ShowSimulations
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Draws the report cover starting at the current Ypoint and leaves Ypoint just below the last
+    ''' line drawn, so the caller continues from there. Flag True gives the full 12 pt cover with
+    ''' filter limits; False gives a compact 8 pt header.
+    ''' </summary>
+    Private Sub PrintReportCover(ByVal g As System.Drawing.Graphics, ByVal Flag As Boolean)
+        Dim Index As Integer
+        Dim br As New SolidBrush(Color.Black)
+        Dim sf As New StringFormat
+        Dim drow As DataGridViewRow
+        Dim face As Font
+        Dim sPrintParams As String = ""
+        Dim flagmode As Boolean = Flag
+
+        sf.Alignment = System.Drawing.StringAlignment.Center
+
+
+        If flagmode = True Then
+            face = New Font("MS Sans Serif", 12, FontStyle.Bold)
+
+            ' With centred alignment, each line is centred on this X, which is half the printable
+            ' width.
+            Xpoint = docToPrint.DefaultPageSettings.PrintableArea.Width / 2
+            sf.Alignment = StringAlignment.Center
+
+            ' Headings of zero or one character are skipped. A drawn heading is followed by one
+            ' blank line the height of "I".
+            If TextBoxHeading.TextLength > 1 Then
+                g.DrawString(TextBoxHeading.Text, face, br, Xpoint, Ypoint, sf)
+                Ypoint += g.MeasureString(TextBoxHeading.Text, face).Height
+                Ypoint += g.MeasureString("I", face).Height
+            End If
+
+            If SignatureHeading(SimulationIndex).Length > 1 Then
+                g.DrawString(SignatureHeading(SimulationIndex), face, br, Xpoint, Ypoint, sf)
+                Ypoint += g.MeasureString(SignatureHeading(SimulationIndex), face).Height
+                Ypoint += g.MeasureString("I", face).Height
+            End If
+            ' The sort column and direction are only added to the title in the full cover.
+            If Not DataGridViewValues.SortedColumn Is Nothing Then
+                sPrintParams = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
+            End If
+            g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) & sPrintParams, face, br, Xpoint, Ypoint, sf)
+            Ypoint += 2 * g.MeasureString("T", face).Height
+
+            Dim fString As String = ""
+            ' GetUpperBound(0) is the row count minus one, so a value above 0 means plural. For
+            ' example, an upper bound of 2 prints "3 Rows".
+            If SignatureHolesperRow.GetUpperBound(0) > 0 Then
+                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
+            Else
+                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
+            End If
+            For Index = 0 To SignatureHolesperRow.GetUpperBound(0)
+                fString = fString & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
+            Next
+            If My.Settings.SignatureDecks > 0 Then
+                fString = fString & "Decks: " & My.Settings.SignatureDecks
+            End If
+            g.DrawString(fString, face, br, Xpoint, Ypoint, sf)
+            Ypoint += 2 * g.MeasureString("T", face).Height
+
+            g.DrawString("Filter Parameters", face, br, Xpoint, Ypoint, sf)
+            Ypoint += g.MeasureString("T", face).Height
+            Index = 0
+            For Each drow In DataGridViewFilter.Rows
+                ' The first three filter rows are always printed, rounded to whole numbers by
+                ' CInt. The later rows keep their Single values.
+                If drow.Index <= 2 Then
+                    g.DrawString(drow.Cells(0).Value & " >= '" & CInt(drow.Cells(2).Value) & "' AND " & drow.Cells(0).Value & " <= '" & CInt(drow.Cells(3).Value) & "'", My.Settings.SignatureFont, br, Xpoint, Ypoint, sf)
+                    Ypoint += g.MeasureString("T", face).Height
+                Else
+                    ' Rows after the first three print only when their bit is set in
+                    ' ShowSimFields. Index counts only these rows, so the fourth row is bit 0. For
+                    ' example, ShowSimFields = 5 prints the fourth and sixth rows.
+                    If (2 ^ Index) And My.Settings.ShowSimFields Then
+                        g.DrawString(drow.Cells(0).Value & " >= '" & CSng(drow.Cells(2).Value) & "' AND " & drow.Cells(0).Value & " <= '" & CSng(drow.Cells(3).Value) & "'", My.Settings.SignatureFont, br, Xpoint, Ypoint, sf)
+                        Ypoint += g.MeasureString("T", face).Height
+                    End If
+                    Index += 1
+                End If
+            Next
+        Else
+            face = New Font("MS Sans Serif", 8, FontStyle.Bold)
+            Xpoint = docToPrint.DefaultPageSettings.PrintableArea.Width / 2
+            sf.Alignment = StringAlignment.Center
+
+
+            If TextBoxHeading.TextLength > 1 Then
+                g.DrawString(TextBoxHeading.Text, face, br, Xpoint, Ypoint, sf)
+
+                Ypoint += g.MeasureString(TextBoxHeading.Text, face).Height
+                Ypoint += g.MeasureString("I", face).Height
+            End If
+            If SignatureHeading(SimulationIndex).Length > 1 Then
+                g.DrawString(SignatureHeading(SimulationIndex), face, br, Xpoint, Ypoint, sf)
+                Ypoint += g.MeasureString(SignatureHeading(SimulationIndex), face).Height
+                Ypoint += g.MeasureString("I", face).Height
+            End If
+            g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), face, br, Xpoint, Ypoint, sf)
+            Ypoint += g.MeasureString("T", face).Height
+
+            Dim fString As String = ""
+            If SignatureHolesperRow.GetUpperBound(0) > 0 Then
+                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
+            Else
+                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
+            End If
+            For Index = 0 To SignatureHolesperRow.GetUpperBound(0)
+                fString = fString & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
+            Next
+            If My.Settings.SignatureDecks > 0 Then
+                fString = fString & "Decks: " & My.Settings.SignatureDecks
+            End If
+            g.DrawString(fString, face, br, Xpoint, Ypoint, sf)
+            ' Compact mode always adds the taller of the two heading heights, even when neither
+            ' heading was drawn.
+            Ypoint += System.Math.Max(g.MeasureString(TextBoxHeading.Text, face).Height, g.MeasureString(SignatureHeading(SimulationIndex), face).Height)
+            Ypoint += g.MeasureString("T", face).Height
+            ' Following content starts at the left edge.
+            Xpoint = 0
+        End If
+    End Sub
+
+    Private Sub Panel3d_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel3d.DoubleClick
+
+    End Sub
+
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonFFT.Click
+        Dim ISignature As Integer
+        Dim Index As Integer
+        Dim bmp_DisplayCV As Bitmap
+        Dim gDisplayCV As Graphics
+        Dim pn As Pen
+        Dim sf As New StringFormat
+
+
+        ' Modes 0, 1 and 2 each read the current row of their own grid. For any other mode
+        ' ISignature stays 0.
+        If My.Settings.SimulationResultsDisplay = 3 Then
+            MsgBox("This option cannot be used with the 3D Graphs annalysis.", MsgBoxStyle.Information)
+            Exit Sub
+        Else
+            Select Case My.Settings.SimulationResultsDisplay
+                Case 0
+                    If DataGridViewValues.CurrentRow Is Nothing Then
+                        MsgBox("Click on a row in the grid to use this analysis.", MsgBoxStyle.Information)
+                        Exit Sub
+                    End If
+                    ViewSimulationFFT.Text = "View Simulation FFT - Hole Delay: " & DataGridViewValues.CurrentRow.Cells(1).Value.ToString & ", Row Delay: " & DataGridViewValues.CurrentRow.Cells(2).Value.ToString & ", Deck Delay: " & DataGridViewValues.CurrentRow.Cells(3).Value.ToString
+
+                    ' The search runs to DataPoints inclusive, so the delay arrays need DataPoints
+                    ' + 1 entries. If nothing matches, ISignature stays 0 and the first data point
+                    ' is graphed.
+                    For Index = 0 To DataPoints ' Loop until record found
+                        If HoleDelays(Index) = DataGridViewValues.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewValues.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewValues.CurrentRow.Cells(3).Value Then
+                            ISignature = Index
+                            Exit For
+                        End If
+                    Next
+                Case 1
+                    If DataGridViewGraphs.CurrentRow Is Nothing Then
+                        MsgBox("Click on a row in the grid to use this analysis.", MsgBoxStyle.Information)
+                        Exit Sub
+                    End If
+                    ViewSimulationFFT.Text = "View Simulation FFT - Hole Delay: " & DataGridViewGraphs.CurrentRow.Cells(1).Value.ToString & ", Row Delay: " & DataGridViewGraphs.CurrentRow.Cells(2).Value.ToString & ", Deck Delay: " & DataGridViewGraphs.CurrentRow.Cells(3).Value.ToString
+
+                    For Index = 0 To DataPoints ' Loop until record found
+                        If HoleDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(3).Value Then
+                            ISignature = Index
+                            Exit For
+                        End If
+                    Next
+                Case 2
+                    If DataGridViewColors.CurrentRow Is Nothing Then
+                        MsgBox("Click on a row in the grid to use this analysis.", MsgBoxStyle.Information)
+                        Exit Sub
+                    End If
+                    ViewSimulationFFT.Text = "View Simulation FFT - Hole Delay: " & DataGridViewColors.CurrentRow.Cells(1).Value.ToString & ", Row Delay: " & DataGridViewColors.CurrentRow.Cells(2).Value.ToString & ", Deck Delay: " & DataGridViewColors.CurrentRow.Cells(3).Value.ToString
+
+                    For Index = 0 To DataPoints ' Loop until record found
+                        If HoleDelays(Index) = DataGridViewColors.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewColors.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewColors.CurrentRow.Cells(3).Value Then
+                            ISignature = Index
+                            Exit For
+                        End If
+                    Next
+            End Select
+        End If
+
+
+        ' FFTAmplitude is the divisor when scaling the curve. When it is not positive, nothing is
+        ' drawn and the dialog is not shown.
+        If FFTAmplitude(SimulationIndex, ISignature) > 0 Then
+
+            Dim yEndPoint As Single ' pixels
+            Dim aEndPoint As Single ' amplitude
+            Dim LastyEndPoint As Single
+            Dim LastaEndPoint As Single
+            Dim intY As Object
+            Dim intO As Object
+            sf.Alignment = System.Drawing.StringAlignment.Center
+
+            ' Use dots to differentiate
+            pn = Pens.Black
+
+            ' One pass per component: 0 radial, 1 vertical, 2 transverse. This is also the third
+            ' index into Frequency. All three bitmaps take PictureBoxR's size.
+            For Index = 0 To 2
+                bmp_DisplayCV = New Bitmap(ViewSimulationFFT.PictureBoxR.Width, ViewSimulationFFT.PictureBoxR.Height)
+                gDisplayCV = Graphics.FromImage(bmp_DisplayCV)
+                gDisplayCV.Clear(Color.White)
+
+                ' The top margin is 20 px and the plot height is the bitmap height less 50. The
+                ' baseline at intO + intY therefore sits 30 px above the bottom, leaving room for
+                ' tick labels and the axis title.
+                intO = 20
+                intY = bmp_DisplayCV.Height - 50
+                If Index = 0 Then
+                    pn = New Pen(My.Settings.ColorRadial)
+                    gDisplayCV.DrawString("Radial", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                ElseIf Index = 1 Then
+                    pn = New Pen(My.Settings.ColorVertical)
+                    gDisplayCV.DrawString("Vertical", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                ElseIf Index = 2 Then
+                    pn = New Pen(My.Settings.ColorTransverse)
+                    gDisplayCV.DrawString("Transverse", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                End If
+                'Need to convert from pixels to amplitude.
+                Dim e1 As Single
+                ' Bins per Hz, taking the last bin to be ABWFilterEnd. For example, an upper bound
+                ' of 1000 with ABWFilterEnd 100 gives e1 = 10, so 25 Hz is bin 250.
+                e1 = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
+
+                LastyEndPoint = 0
+                aEndPoint = 0
+                ' LastyEndPoint and aEndPoint hold x, while LastaEndPoint and yEndPoint hold y.
+                ' The first segment therefore starts at the bottom-left corner.
+                LastaEndPoint = bmp_DisplayCV.Height
+                yEndPoint = intY
+                gDisplayCV.DrawString("Frequency (Hz)", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, bmp_DisplayCV.Height - (gDisplayCV.MeasureString("F", New Font("Arial", 8, FontStyle.Regular)).Height), sf)
+                gDisplayCV.DrawLine(pn, 0, intO + intY, bmp_DisplayCV.Width, intO + intY)
+                ' The axis line above is solid. Only the grid lines are dotted, and solid is
+                ' restored before the curve.
+                pn.DashStyle = Drawing2D.DashStyle.Dot
+                ' There is a grid line and label every tenth of ABWFilterEnd. For example, 100 Hz
+                ' gives lines at 0, 10, … 100.
+                For i As Integer = 0 To My.Settings.ABWFilterEnd Step CInt(My.Settings.ABWFilterEnd / 10)
+                    gDisplayCV.DrawLine(pn, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO + intY, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO)
+                    gDisplayCV.DrawString(Format(i, "0.0"), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd, intO + intY, sf)
+                Next
+                pn.DashStyle = Drawing2D.DashStyle.Solid
+                ' The x axis spreads the bins from ABWFilterStart to ABWFilterEnd across the full
+                ' width. The y value divides the amplitude by FFTAmplitude and multiplies by intY,
+                ' so an amplitude equal to FFTAmplitude reaches the top margin intO.
+                For i As Integer = My.Settings.ABWFilterStart * e1 To My.Settings.ABWFilterEnd * e1
+                    'convert to pixel in y coordinate
+                    aEndPoint = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
+                    ' Need to scale the frequencty data
+                    yEndPoint = intO + intY - (Frequency(SimulationIndex, ISignature, Index, i) / FFTAmplitude(SimulationIndex, ISignature)) * intY
+                    gDisplayCV.DrawLine(pn, LastyEndPoint, LastaEndPoint, aEndPoint, yEndPoint)
+
+                    ' The end point carries forward so consecutive segments join into one line.
+                    LastyEndPoint = aEndPoint
+                    LastaEndPoint = yEndPoint
+                Next
+                If Index = 0 Then ViewSimulationFFT.PictureBoxR.Image = bmp_DisplayCV
+                If Index = 1 Then ViewSimulationFFT.PictureBoxV.Image = bmp_DisplayCV
+                If Index = 2 Then ViewSimulationFFT.PictureBoxT.Image = bmp_DisplayCV
+            Next
+            ' ShowDialog throws if the form is already visible, so it is hidden first.
+            ViewSimulationFFT.Visible = False
+            ViewSimulationFFT.ShowDialog()
+        End If
+    End Sub
+
+
+End Class

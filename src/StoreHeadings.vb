@@ -1,0 +1,95 @@
+Public Class StoreHeadings
+    Dim dsHeadings As New DataSet1
+
+    Private Sub StoreHeadings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+
+        Try
+            dsHeadings.Clear()
+            dsHeadings.ReadXml(My.Settings.HeadingsPath)
+            HeadingsBindingSource.DataSource = dsHeadings
+            HeadingsBindingSource.Sort = "Code ASC"
+
+        Catch ex As Exception
+            Exit Sub
+        End Try
+
+        If My.Settings.LastUsedHeading.Length > 0 Then
+            HeadingsBindingSource.Position = HeadingsBindingSource.Find("Heading", My.Settings.LastUsedHeading)
+
+        End If
+
+    End Sub
+
+    Private Sub ButtonSelect_Click(sender As System.Object, e As System.EventArgs) Handles ButtonSelect.Click
+
+        Try
+            ' Saves any edits made in the grid before the chosen heading is taken.
+            Dim objWriter As New System.IO.StreamWriter(My.Settings.HeadingsPath)
+            objWriter.Write(dsHeadings.GetXml().ToString())
+            objWriter.Flush()
+            objWriter.Close()
+        Catch ex As Exception
+
+        End Try
+
+        ' Cells(1) is the Heading column.
+        My.Settings.LastUsedHeading = HeadingsDataGridView.CurrentRow.Cells(1).Value
+
+        RichTextBoxHeadings.Text = HeadingsDataGridView.CurrentRow.Cells(1).Value
+
+    End Sub
+
+    Private Sub ToolStripButtonStore_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonStore.Click
+
+        ' Cleared first so an earlier cancel does not stop this run at once.
+        StopProcess = False
+
+
+        With ProgressDialog
+            .TopMost = True
+            .Label1.Text = "Storing Headings"
+            .ProgressBar1.Style = ProgressBarStyle.Continuous
+            .ProgressBar1.Maximum = UBound(SelectedRecords)
+            .Show(Me)
+        End With
+
+        For i As Integer = 0 To UBound(SelectedRecords)
+            If StopProcess = True Then Exit For
+            Dim FileName As String = SelectedRecords(i)
+            Dim bytes1 As Byte()
+            Dim encoding1 As String
+
+            ProgressDialog.Label1.Text = "Storing Headings to " & FileName
+            ProgressDialog.ProgressBar1.PerformStep()
+            ' Lets the dialog repaint and handle a cancel click between files.
+            My.Application.DoEvents()
+
+            bytes1 = My.Computer.FileSystem.ReadAllBytes(FileName)
+            ' Code page 28591 (ISO-8859-1) maps every byte to one character and back, so bytes
+            ' outside the comment block are written back unchanged.
+            encoding1 = System.Text.Encoding.GetEncoding(28591).GetString(bytes1)
+            ' Everything from the first comment marker to the end of the file is dropped, so only
+            ' one heading line remains after each run.
+            If InStr(encoding1, "#Comments") > 0 Then
+                encoding1 = Microsoft.VisualBasic.Left(encoding1, InStr(encoding1, "#Comments") - 1)
+            ElseIf InStr(encoding1, "#V10Comments") > 0 Then
+                encoding1 = Microsoft.VisualBasic.Left(encoding1, InStr(encoding1, "#V10Comments") - 1)
+            End If
+            ' The line ends with a carriage return only, not CR LF.
+            encoding1 = encoding1 & "#V10Comments" & RichTextBoxHeadings.Text & vbCr
+            bytes1 = System.Text.Encoding.GetEncoding(28591).GetBytes(encoding1)
+            My.Computer.FileSystem.WriteAllBytes(FileName, bytes1, False)
+
+        Next
+
+        ProgressDialog.Close()
+
+        If StopProcess = True Then
+            MsgBox("The process was canceled.", MsgBoxStyle.Exclamation)
+            StopProcess = False
+        Else
+            If MsgBox("The headings have been saved with the records.  Close this form?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then Me.Close()
+        End If
+
+    End Sub
+End Class
