@@ -56,8 +56,6 @@ Partial Public Class AdvancedCommunication
             End Try
             'begin SerialPort addition
             SerialPort1.DtrEnable = My.Settings.EnableDTR
-            ' A threshold of one byte raises the receive event as soon as any byte arrives.
-            SerialPort1.ReceivedBytesThreshold = 1          'threshold of one byte before comport read is triggered
             stream = SerialPort1.BaseStream
             If SerialPort1.IsOpen = False Then
                 SerialPort1.Open()

@@ -29,7 +29,6 @@ Partial Public Class AdvancedCommunication
                 Me.SerialPort1.DtrEnable = True
                 Me.SerialPort1.RtsEnable = True
                 publicEvents.ReadPort = True
-                Me.SerialPort1.ReceivedBytesThreshold = 1
 
                 Me.stream = SerialPort1.BaseStream
                 Me.TextBox1.AppendText("When the CONNECT message appears, press " & "F3" _

@@ -190,7 +190,7 @@ Partial Public Class AdvancedCommunication
         ' more than 3 seconds have passed.
         Buffer = ""
         Incoming = ""
-        Start = Timer
+        Start = DateAndTime.Timer
         Do
             My.Application.DoEvents()
             If dataflag() Then
@@ -200,7 +200,7 @@ Partial Public Class AdvancedCommunication
                 Incoming = System.Text.Encoding.GetEncoding(28591).GetString(tempbyte, 0, k)
                 Buffer = Buffer & Incoming
             End If
-        Loop While Timer - Start <= 3
+        Loop While DateAndTime.Timer - Start <= 3
 
         CaptureBuffer = CaptureBuffer & Buffer
 
@@ -552,8 +552,9 @@ Partial Public Class AdvancedCommunication
             ' ends the tick with no message.
             If tcpClient.GetStream().DataAvailable Then
                 myReadBuffer = New Byte(1024) {}
-                stream.Read(myReadBuffer, 0, myReadBuffer.Length)
-                myCompleteMessage = System.Text.Encoding.GetEncoding(28591).GetString(myReadBuffer)
+                ' Only the bytes read are shown, not the rest of the buffer.
+                Dim BytesRead As Integer = stream.Read(myReadBuffer, 0, myReadBuffer.Length)
+                myCompleteMessage = System.Text.Encoding.GetEncoding(28591).GetString(myReadBuffer, 0, BytesRead)
                 If ReadPort Then
                     TextBox1.AppendText(myCompleteMessage)
                 End If

@@ -96,7 +96,7 @@ Partial Public Class AdvancedCommunication
         ByteGotten = 0
         ' Timer counts seconds, and each read resets Start, so the loop ends after more than 1
         ' second with no new data.
-        Start = Timer
+        Start = DateAndTime.Timer
         Do
             My.Application.DoEvents()
             ' Read errors are ignored, and the loop keeps running until the link goes quiet.
@@ -107,20 +107,20 @@ Partial Public Class AdvancedCommunication
                         ' Code page 28591 maps each byte to one character, so the capture keeps
                         ' the raw reply bytes unchanged.
                         CaptureBuffer = CaptureBuffer & Encoding.GetEncoding(28591).GetString(IndataBuffer, 0, ByteGotten)
-                        Start = Timer
+                        Start = DateAndTime.Timer
                     End If
                 Else
                     If PortForm.serialport1.bytestoread > 0 Then
                         ByteGotten = stream.Read(IndataBuffer, 0, IndataBuffer.Length)
                         CaptureBuffer = CaptureBuffer & Encoding.GetEncoding(28591).GetString(IndataBuffer, 0, ByteGotten)
-                        Start = Timer
+                        Start = DateAndTime.Timer
                     End If
                 End If
             Catch ex As Exception
 
             End Try
 
-        Loop Until (Timer - Start) > 1
+        Loop Until (DateAndTime.Timer - Start) > 1
         TextBox1.AppendText("The comments are programmed.  Please make sure that the seismograph's COMMENT field value is set to ON." & vbCrLf & vbCrLf)
         GetGo(stream)
         Me.Cursor = Cursors.Default
@@ -150,13 +150,13 @@ Partial Public Class AdvancedCommunication
         SendData(0) = 13
         stream.Write(SendData, 0, UBound(SendData) + 1) 'issue the command
         stream.Flush()
-        Start = Timer
+        Start = DateAndTime.Timer
         Do
             Do
                 If dataflag() Then
                     ' Has there been an event?
                     count = stream.Read(buf, 0, buf.Length)
-                    Start = Timer
+                    Start = DateAndTime.Timer
                     ' Only the first count bytes of buf are new, so they are copied into an
                     ' exact-size array.
                     ReDim [Byte](count - 1)
@@ -166,7 +166,7 @@ Partial Public Class AdvancedCommunication
                     ' Appends, so bytes already in the file count toward the size limit below.
                     My.Computer.FileSystem.WriteAllBytes("c:\temp\4245.dump", [Byte], True)
                 End If
-            Loop Until (Timer - Start) > 3 ' 3 seconds
+            Loop Until (DateAndTime.Timer - Start) > 3 ' 3 seconds
             If Not dataflag() Then
                 ' After 3 quiet seconds, another CR is sent until the file reaches 1,000,000
                 ' bytes.

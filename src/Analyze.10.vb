@@ -51,7 +51,7 @@ Partial Public Class Analyze
         Dim ColumnWidth As Integer = (PrintAreaWidth / Count)
         Dim p As New Pen(Color.Black, 1.0F)
         Dim PaneCount As Integer = 0
-        Dim FontTitle As New Font(My.Settings.ReportGraphFont.FontFamily, 7 / Fontscale, My.Settings.ReportGraphFont.Style)
+        Dim FontTitle As New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
         Dim TitleHeight As Integer = yUnitsMax + g.MeasureString("I", FontTitle).Height
 
         ' This keeps room for two "0.01"-wide margins in each column.

@@ -256,6 +256,13 @@ Partial Public Class Analyze
     Private Sub GroupBoxLocatorData_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBoxLocatorData.MouseLeave
         Me.Cursor = Cursors.Default
     End Sub
+    ' The grab point is kept so MouseMove/MouseUp move the box without it jumping.
+    Private Sub GroupBoxLocatorData_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBoxLocatorData.MouseDown
+        If e.Button = System.Windows.Forms.MouseButtons.Left Then
+            Me.GroupBoxOffSet = e.Location
+            Me.GroupBoxLocatorData.BringToFront()
+        End If
+    End Sub
     Private Sub GroupBoxLocatorData_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBoxLocatorData.MouseMove
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             ' e.X and e.Y are relative to the box. Moving by their difference from GroupBoxOffSet

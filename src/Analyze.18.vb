@@ -28,7 +28,7 @@ Partial Public Class Analyze
         ' Records whose names end in "bar" or "mbr" use AutoBarScale, and all others use
         ' AutoScale. The same test is repeated after the preview so that the setting switched off
         ' here is the one restored.
-        If Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
+        If Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
             tempauto = My.Settings.AutoScale
             My.Settings.AutoScale = False
         Else
@@ -65,7 +65,7 @@ Partial Public Class Analyze
             .Bottom = CInt(.Bottom + docToPrint.DefaultPageSettings.HardMarginY)
         End With
         SingleRecord = False
-        If Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
+        If Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
             My.Settings.AutoScale = tempauto
         Else
             My.Settings.AutoBarScale = tempauto

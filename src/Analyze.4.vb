@@ -116,7 +116,7 @@ Partial Public Class Analyze
 
         ' The up-down control counts from 1 and SelectedRecords from 0. This check is
         ' case-sensitive, unlike the LCase check in ShowRecordSummary.
-        If Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
+        If Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "bar" And Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) <> "mbr" Then
             If UseAdvancedSensors = False Then
                 SeisScale = Math.Max(MaxAmp(1), MaxAmp(2))
                 SeisScale = Math.Max(SeisScale, MaxAmp(3))

@@ -404,7 +404,7 @@ Partial Public Class Analyze
             Do
                 ' Marks fall at whole multiples of Minutes from BarTimeMarkStart. Marks before
                 ' BarStartDateTime are skipped but still advance Counter.
-                CompareTime = DateAdd(DateInterval.Minute, Counter * Minutes, BarTimeMarkStart)
+                CompareTime = DateAdd(DateInterval.Minute, Counter * Minutes, CDate(BarTimeMarkStart))
                 If CompareTime >= BarStartDateTime And CompareTime <= BarEndDateTime Then
                     ' Marks only increase, so the search for the first bar sample at or after the
                     ' mark resumes from the previous position. When none is found, BarIndex ends

@@ -58,7 +58,7 @@ Partial Public Class Analyze
             ' The locator x is the plot start plus the elapsed fraction of the graph. For example,
             ' with StartX 40, LocatorX 760, SDiff 30 s and GraphSeconds 120 s, x = 40 + 720·0.25 =
             ' 220.
-            MyRecord.DrawLine(Pens.Black, StartX + (LocatorX - StartX) * SDiff / GraphSeconds, 0, StartX + (LocatorX - StartX) * SDiff / GraphSeconds, PictureBoxWaveform.Height)
+            MyRecord.DrawLine(Pens.Black, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), 0, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), PictureBoxWaveform.Height)
             PictureBoxWaveform.Image = MyBarRecord
             MyRecord.Dispose()
         Catch ex As Exception

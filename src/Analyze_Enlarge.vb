@@ -267,7 +267,7 @@ Public Class Analyze_Enlarge
     ''' <summary>
     ''' Draws ticks and time labels along a baseline. Labels are in seconds from the trigger.
     ''' </summary>
-    Private Sub DoTimeScale(ByVal e, ByVal GraphBottom As Single, ByVal GraphStart As Single, ByVal GraphEnd As Single)
+    Private Sub DoTimeScale(ByVal e As Object, ByVal GraphBottom As Single, ByVal GraphStart As Single, ByVal GraphEnd As Single)
         Dim Loop1 As Single
         Dim ReportFont As Object
         ReportFont = New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
@@ -290,7 +290,7 @@ Public Class Analyze_Enlarge
     ''' Values are scaled so |Wave| / TraceScaleY = 1 reaches one ChannelSpacing from TraceZero.
     ''' Larger values are clipped to the band edge so a trace never enters its neighbour's band.
     ''' </summary>
-    Private Sub DoTrace(ByVal e, _
+    Private Sub DoTrace(ByVal e As Object, _
                         ByVal ArrayIndex As Integer, _
                         ByVal TraceColor As Color, _
                         ByVal GraphStart As Integer, _
@@ -401,7 +401,7 @@ Public Class Analyze_Enlarge
     End Sub
     Private Sub DoPrintFFT(ByVal GraphTop As Integer, _
                   ByVal GraphBottom As Integer, _
-                  ByVal g, _
+                  ByVal g As Object, _
                   ByVal Center As Integer, _
                   ByVal PrintAreaWidth As Integer, _
                   ByVal FontScale As Integer)
@@ -582,7 +582,7 @@ Public Class Analyze_Enlarge
     End Sub
     Private Sub DoPrintCurves(ByVal GraphTop As Integer, _
                               ByVal GraphBottom As Integer, _
-                              ByVal g, _
+                              ByVal g As Object, _
                               ByVal Center As Integer, _
                               ByVal PrintAreaWidth As Integer, _
                               ByVal Fontscale As Integer)
@@ -642,7 +642,7 @@ Public Class Analyze_Enlarge
         'now set the print area limits
         Dim Spacing As Integer = 0
 
-        ReportFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7 / Fontscale, My.Settings.ReportGraphFont.Style)
+        ReportFont = New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
 
 
         Dim TextTop As Integer = Beetle + g.MeasureString("I", ReportFont).Height

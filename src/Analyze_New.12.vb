@@ -64,7 +64,7 @@ Partial Public Class Analyze_New
         AxisPen = New Pen(Color.Black, 1)
 
         Dim   LeftX As Integer = 0
-        TextBoxFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7 / Fontscale, My.Settings.ReportGraphFont.Style)
+        TextBoxFont = New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
         Dim   CurveTopY As Integer = TopY + g.MeasureString("I", TextBoxFont).Height
         ' Leaves two widths of "0.01" of each slot outside the graph box.
         Dim   CenterTextBoxWidth As Integer = SpaceBetweenTitles - 2 * g.MeasureString("0.01", TextBoxFont).Width

@@ -101,7 +101,7 @@ Partial Public Class Analyze_New
             ' NumericUpDownRecords is 1-based, hence the -1 index into SelectedRecords. This
             ' bargraph test is case-sensitive and reads the selected record name, while the dialog
             ' setup above tests finf.Extension without case.
-            If Not (Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "bar") And Not (Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "mbr") Then
+            If Not (Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "bar") And Not (Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "mbr") Then
                 With ProgressDialog
                     .ProgressBar1.Style = ProgressBarStyle.Continuous
                     ' Non-bargraph saves use a fixed 0 to 100 scale.

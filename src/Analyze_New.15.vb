@@ -30,10 +30,10 @@ Partial Public Class Analyze_New
             ' columns, so the names come out in the same order as the values in each row. Change
             ' both together.
             For i As Long = 0 To 3
-                If My.Settings.ShowAcoustic = True And Left(Order(i), 1) = "A" Then TextFile += "   Acoustic" + vbCrLf
-                If My.Settings.ShowRadial = True And Left(Order(i), 1) = "R" Then TextFile += "   Radial" + vbCrLf
-                If My.Settings.ShowVertical = True And Left(Order(i), 1) = "V" Then TextFile += "   Vertical" + vbCrLf
-                If My.Settings.ShowTransverse = True And Left(Order(i), 1) = "T" Then TextFile += "   Transverse" + vbCrLf
+                If My.Settings.ShowAcoustic = True And Strings.Left(Order(i), 1) = "A" Then TextFile += "   Acoustic" + vbCrLf
+                If My.Settings.ShowRadial = True And Strings.Left(Order(i), 1) = "R" Then TextFile += "   Radial" + vbCrLf
+                If My.Settings.ShowVertical = True And Strings.Left(Order(i), 1) = "V" Then TextFile += "   Vertical" + vbCrLf
+                If My.Settings.ShowTransverse = True And Strings.Left(Order(i), 1) = "T" Then TextFile += "   Transverse" + vbCrLf
             Next
             Dim start As Long = CLng(My.Settings.StartFFTHz * PointsPerSecond)
             Dim finish As Long = CLng(My.Settings.EndFFTHz * PointsPerSecond)
@@ -49,22 +49,22 @@ Partial Public Class Analyze_New
                 For j = 0 To 3
                     ' FFTPower writes the squared amplitude, otherwise the amplitude as stored.
                     If My.Settings.FFTPower = True Then
-                        If My.Settings.ShowAcoustic = True And Left(Order(j), 1) = "A" Then _
+                        If My.Settings.ShowAcoustic = True And Strings.Left(Order(j), 1) = "A" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i) ^ 2, "0.00")
-                        If My.Settings.ShowRadial = True And Left(Order(j), 1) = "R" Then _
+                        If My.Settings.ShowRadial = True And Strings.Left(Order(j), 1) = "R" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i) ^ 2, "0.00")
-                        If My.Settings.ShowVertical = True And Left(Order(j), 1) = "V" Then _
+                        If My.Settings.ShowVertical = True And Strings.Left(Order(j), 1) = "V" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i) ^ 2, "0.00")
-                        If My.Settings.ShowTransverse = True And Left(Order(j), 1) = "T" Then _
+                        If My.Settings.ShowTransverse = True And Strings.Left(Order(j), 1) = "T" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i) ^ 2, "0.00")
                     Else
-                        If My.Settings.ShowAcoustic = True And Left(Order(j), 1) = "A" Then _
+                        If My.Settings.ShowAcoustic = True And Strings.Left(Order(j), 1) = "A" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i), "0.00")
-                        If My.Settings.ShowRadial = True And Left(Order(j), 1) = "R" Then _
+                        If My.Settings.ShowRadial = True And Strings.Left(Order(j), 1) = "R" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i), "0.00")
-                        If My.Settings.ShowVertical = True And Left(Order(j), 1) = "V" Then _
+                        If My.Settings.ShowVertical = True And Strings.Left(Order(j), 1) = "V" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i), "0.00")
-                        If My.Settings.ShowTransverse = True And Left(Order(j), 1) = "T" Then _
+                        If My.Settings.ShowTransverse = True And Strings.Left(Order(j), 1) = "T" Then _
                             TextFile += ", " + Format(FFTAnalysis(j, i), "0.00")
                     End If
                 Next
@@ -72,9 +72,9 @@ Partial Public Class Analyze_New
             Next
         Else
             For i As Long = 1 To 3
-                If My.Settings.ShowRadial = True And Left(Order(i), 1) = "R" Then TextFile += "   Radial" + vbCrLf
-                If My.Settings.ShowVertical = True And Left(Order(i), 1) = "V" Then TextFile += "   Vertical" + vbCrLf
-                If My.Settings.ShowTransverse = True And Left(Order(i), 1) = "T" Then TextFile += "   Transverse" + vbCrLf
+                If My.Settings.ShowRadial = True And Strings.Left(Order(i), 1) = "R" Then TextFile += "   Radial" + vbCrLf
+                If My.Settings.ShowVertical = True And Strings.Left(Order(i), 1) = "V" Then TextFile += "   Vertical" + vbCrLf
+                If My.Settings.ShowTransverse = True And Strings.Left(Order(i), 1) = "T" Then TextFile += "   Transverse" + vbCrLf
             Next
             Dim start As Long = CLng(My.Settings.StartFFTHz * PointsPerSecond)
             Dim finish As Long = CLng(My.Settings.EndFFTHz * PointsPerSecond)
@@ -85,18 +85,18 @@ Partial Public Class Analyze_New
                 TextFile += Format(i / PointsPerSecond, "0.00")
                 For j = 1 To 3
                     If My.Settings.FFTPower = True Then
-                        If My.Settings.ShowRadial = True And Left(Order(j), 1) = "R" Then _
+                        If My.Settings.ShowRadial = True And Strings.Left(Order(j), 1) = "R" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i) ^ 2, "0.00")
-                        If My.Settings.ShowVertical = True And Left(Order(j), 1) = "V" Then _
+                        If My.Settings.ShowVertical = True And Strings.Left(Order(j), 1) = "V" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i) ^ 2, "0.00")
-                        If My.Settings.ShowTransverse = True And Left(Order(j), 1) = "T" Then _
+                        If My.Settings.ShowTransverse = True And Strings.Left(Order(j), 1) = "T" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i) ^ 2, "0.00")
                     Else
-                        If My.Settings.ShowRadial = True And Left(Order(j), 1) = "R" Then _
+                        If My.Settings.ShowRadial = True And Strings.Left(Order(j), 1) = "R" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i), "0.00")
-                        If My.Settings.ShowVertical = True And Left(Order(j), 1) = "V" Then _
+                        If My.Settings.ShowVertical = True And Strings.Left(Order(j), 1) = "V" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i), "0.00")
-                        If My.Settings.ShowTransverse = True And Left(Order(j), 1) = "T" Then _
+                        If My.Settings.ShowTransverse = True And Strings.Left(Order(j), 1) = "T" Then _
                             TextFile += ", " + Format(XFFTAnalysis(j, i), "0.00")
                     End If
                 Next

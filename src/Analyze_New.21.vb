@@ -369,6 +369,14 @@ Partial Public Class Analyze_New
         Cursor = System.Windows.Forms.Cursors.Default
     End Sub
 
+    Private Sub GroupBoxRecordData_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBoxRecordData.MouseDown
+        ' The grab point is kept so MouseMove/MouseUp move the box without it jumping.
+        If e.Button = System.Windows.Forms.MouseButtons.Left Then
+            GroupBoxRecordOffSet = e.Location
+            GroupBoxRecordData.BringToFront()
+        End If
+    End Sub
+
     Private Sub GroupBoxRecordData_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GroupBoxRecordData.MouseMove
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             ' e is relative to the group box, so subtracting the grab offset keeps the same point

@@ -3,7 +3,6 @@ Imports System.IO
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Diagnostics
 Imports System.Math
-Imports Interop
 
 Partial Public Class Analyze_New
     Inherits System.Windows.Forms.Form
@@ -315,6 +314,15 @@ Partial Public Class Analyze_New
 
     Private Sub GroupBoxLocatorData_MouseLeave(sender As Object, e As System.EventArgs) Handles GroupBoxLocatorData.MouseLeave
         Me.Cursor = Cursors.Default
+
+    End Sub
+
+    Private Sub GroupBoxLocatorData_MouseDown(sender As Object, e As MouseEventArgs) Handles GroupBoxLocatorData.MouseDown
+        ' The grab point is kept so MouseMove/MouseUp move the box without it jumping.
+        If e.Button = System.Windows.Forms.MouseButtons.Left Then
+            Me.GroupBoxOffSet = e.Location
+            Me.GroupBoxLocatorData.BringToFront()
+        End If
 
     End Sub
 

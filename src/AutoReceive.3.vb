@@ -52,7 +52,7 @@ Partial Public Class AutoReceive
         ' File names are appended directly to this path, so it must end with a backslash. An empty
         ' or one-character path falls back to the program folder.
         If My.Settings.AutoReceiveDataPath.Length < 2 Then My.Settings.AutoReceiveDataPath = My.Application.Info.DirectoryPath & "\"
-        If Right(My.Settings.AutoReceiveDataPath, 1) <> "\" Then My.Settings.AutoReceiveDataPath &= "\"
+        If Strings.Right(My.Settings.AutoReceiveDataPath, 1) <> "\" Then My.Settings.AutoReceiveDataPath &= "\"
         TextBox1.Text = My.Settings.AutoReceiveDataPath
 
         Try
@@ -210,8 +210,6 @@ Partial Public Class AutoReceive
                     Exit Sub
                 End Try
                 SerialPort1.DtrEnable = False
-                ' DataReceived is raised as soon as one byte is buffered.
-                SerialPort1.ReceivedBytesThreshold = 1
                 If NOT SerialPort1.IsOpen Then SerialPort1.Open()
                 SerialStream = SerialPort1.BaseStream
             End If
@@ -263,24 +261,24 @@ Partial Public Class AutoReceive
             FromSerial = False
             ' VB array bounds are inclusive, so this buffer holds 2049 bytes.
             Dim DataIn As Byte() = New Byte(2048) {}
-            Dim TimerStart As Single = Timer
+            Dim TimerStart As Single = DateAndTime.Timer
             Dim i As Integer
             Do
                 i = networkStream.Read(DataIn, 0, DataIn.Length)
                 If i > 0 Then
-                    TimerStart = Timer
+                    TimerStart = DateAndTime.Timer
                     DataBuffer &= System.Text.Encoding.GetEncoding(28591).GetString(DataIn, 0, i)
                     ' A report counts as complete only when the buffer runs at least 15 characters
                     ' past "YX ". With "YX " at position 1 that needs 16 characters, one beyond
                     ' the three-digit field that ends at position 15.
                     If InStr(DataBuffer, "YX ") > 0 And Len(DataBuffer) >= InStr(DataBuffer, "YX ") + 15 Then
                         GetIncoming(DataBuffer, networkStream)
-                        TimerStart = Timer
+                        TimerStart = DateAndTime.Timer
                         DataBuffer = ""
                         Exit Do
                     End If
                 End If
-            Loop While Timer - TimerStart <= 3
+            Loop While DateAndTime.Timer - TimerStart <= 3
             networkStream.Close()
         Catch ex As Exception
             SetText(ex.Message & vbNewLine)
@@ -356,7 +354,7 @@ Partial Public Class AutoReceive
         ' This buffer holds 1025 bytes for the same reason.
         Dim DataIn As Byte() = New Byte(1024) {}
         Dim Downloading As Boolean = True
-        Dim TimerStart As Single = Timer
+        Dim TimerStart As Single = DateAndTime.Timer
         Dim i As Integer
         Do
             My.Application.DoEvents()
@@ -364,7 +362,7 @@ Partial Public Class AutoReceive
             ' checked only after a read returns.
             i = DataStream.Read(DataIn, 0, DataIn.Length)
             If i > 0 Then
-                TimerStart = Timer
+                TimerStart = DateAndTime.Timer
                 DataBuffer &= System.Text.Encoding.GetEncoding(28591).GetString(DataIn, 0, i)
                 ' The unit confirms download mode with this sequence, and the two writes below are
                 ' sent only after it appears.
@@ -383,7 +381,7 @@ Partial Public Class AutoReceive
                     Exit Do
                 End If
             End If
-        Loop While Timer - TimerStart <= 10
+        Loop While DateAndTime.Timer - TimerStart <= 10
         If Downloading Then
             SetText("Download Mode Failed. Process Stopped." & vbNewLine)
         Else

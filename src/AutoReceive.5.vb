@@ -571,8 +571,7 @@ Partial Public Class AutoReceive
                         ' SqlConnection accepts a new ConnectionString only while closed.
                         If conn.State = ConnectionState.Open Then conn.Close()
                         Dim strConnection As String
-                        ' Network Library=DBMSSOCN selects TCP/IP.
-                        strConnection = "Data Source=" & dr("DataServer") & ";Network Library=DBMSSOCN;Initial Catalog=ClientData;User ID=" + dr("DataUser") + ";Password=" + dr("DataPassword")
+                        strConnection = "Data Source=" & dr("DataServer") & ";Initial Catalog=ClientData;User ID=" + dr("DataUser") + ";Password=" + dr("DataPassword")
                         conn.ConnectionString = strConnection
                         Dim command As SqlCommand
                         ' With no column list, the twelve values must match the Data table's

@@ -32,10 +32,10 @@ Partial Public Class AutoReceive
             SerialPort1.Write(SendData, 0, 3)
             ' Timer counts seconds since midnight, so this waits about one second while still
             ' pumping window messages.
-            t2 = Timer
+            t2 = DateAndTime.Timer
             Do
                 My.Application.DoEvents()
-            Loop Until Timer - t2 > 1
+            Loop Until DateAndTime.Timer - t2 > 1
             SerialPort1.DiscardInBuffer()
             ' Send the hang-up command
             ReDim SendData(1)
@@ -43,7 +43,7 @@ Partial Public Class AutoReceive
             SendData(1) = Asc("H")
             SerialPort1.Write(SendData, 0, 2)
             SetText("Command Sent to Disconnect Modem" & vbCrLf)
-            t2 = Timer
+            t2 = DateAndTime.Timer
             tempRead = ""
             Do
                 My.Application.DoEvents()
@@ -51,10 +51,10 @@ Partial Public Class AutoReceive
                 ' Waits up to 120 seconds for the line to drop, and stops early as soon as NO
                 ' CARRIER appears anywhere in the collected text.
                 If InStr(tempRead, "NO CARRIER") > 0 Then Exit Do
-            Loop Until Timer - t2 > 120
+            Loop Until DateAndTime.Timer - t2 > 120
             ' Now go back to activate the SMS interface
             SetText("Modem Disconnected - Waiting for Command Mode to Send SMS" & vbCrLf)
-            t2 = Timer
+            t2 = DateAndTime.Timer
             SerialPort1.DiscardInBuffer()
             tempRead = ""
             Do
@@ -64,7 +64,7 @@ Partial Public Class AutoReceive
                 My.Application.DoEvents()
                 If SerialPort1.BytesToRead > 0 Then tempRead &= SerialPort1.ReadExisting()
                 Thread.Sleep(3000)
-            Loop Until InStr(tempRead, "OK") > 0 Or Timer - t2 > 120
+            Loop Until InStr(tempRead, "OK") > 0 Or DateAndTime.Timer - t2 > 120
             ' If the modem was disconnected we had to go back to command mode.
             SerialPort1.DiscardInBuffer()
             ' +++ is the standard modem escape into command mode, and the one-second sleep gives
@@ -79,9 +79,9 @@ Partial Public Class AutoReceive
             SendData(1) = Asc("O")
             SendData(2) = 13
             SerialPort1.Write(SendData, 0, 3)
-            Dim t2 As Single = Timer
+            Dim t2 As Single = DateAndTime.Timer
             Do
-            Loop Until Timer - t2 > 1
+            Loop Until DateAndTime.Timer - t2 > 1
             ReDim SendData(1)
             SendData(0) = Asc("*")
             SendData(1) = Asc("H")

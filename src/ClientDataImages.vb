@@ -14,7 +14,7 @@ Public Class ClientDataImages
     Private WithEvents docToPrint As New PrintDocument
     Private Sub ClientDataImages_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
-        conn.ConnectionString = "Data Source=203.0.113.20;Network Library=DBMSSOCN;Initial Catalog=ClientData;User ID=<db-user>;Password=<db-password>"
+        conn.ConnectionString = "Data Source=" & My.Settings.RemoteDataSource & ";Initial Catalog=ClientData;User ID=" & My.Settings.RemoteUser & ";Password=" & My.Settings.RemotePassword
         Dim selectSQL As String = "SELECT * FROM Stations"
         daStations = New SqlClient.SqlDataAdapter(selectSQL, conn)
         Try
@@ -83,9 +83,9 @@ Public Class ClientDataImages
             printSettings = Nothing  ''end of the print job
             g.DrawImage(GlobalImage, New Point(CInt(ps.Margins.Left * My.Settings.DPI), CInt(ps.Margins.Top * My.Settings.DPI)))
             b.Save(My.Application.Info.DirectoryPath & "\temp.jpeg", Imaging.ImageFormat.Jpeg)
-            Dim Request As FtpWebRequest = WebRequest.Create("ftp://203.0.113.10/" & RemoteFolder & RecordName)
+            Dim Request As FtpWebRequest = WebRequest.Create(My.Settings.FTPServer & "/" & RemoteFolder & RecordName)
 
-            Request.Credentials = New NetworkCredential("<ftp-user>", "<ftp-password>")
+            Request.Credentials = New NetworkCredential(My.Settings.FTPUser, My.Settings.FTPPassword)
             Request.UseBinary = True
             Request.Method = WebRequestMethods.Ftp.UploadFile
             Dim fInfo As New FileInfo(My.Application.Info.DirectoryPath & "\temp.jpeg")

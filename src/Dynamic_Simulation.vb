@@ -554,7 +554,7 @@ Public Class Dynamic_Simulation
                 .DefaultExt = "dtsx"
                 ' Assumes a three-character extension. The last three characters of the name are
                 ' swapped for "dtsx", so "S001.dts" becomes "S001.dtsx".
-                .FileName = Left(My.Computer.FileSystem.GetName(SignaturePath(i)), Len(My.Computer.FileSystem.GetName(SignaturePath(i))) - 3) & "dtsx"
+                .FileName = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(i)), Len(My.Computer.FileSystem.GetName(SignaturePath(i))) - 3) & "dtsx"
                 .Filter = "Alpha-Blast Simulations|*.dtsx"
                 .OverwritePrompt = True
                 .Title = "Save Simulation (Signature: " & My.Computer.FileSystem.GetName(SignaturePath(i))
@@ -686,11 +686,11 @@ Public Class Dynamic_Simulation
                     ' of (850 - 25) × 2 = 1650 pixels.
                     iHeight = (.PaperSize.Height - .HardMarginY) * My.Settings.DPI
                     iWidth = (.PaperSize.Width - .HardMarginX) * My.Settings.DPI
-                    NewImage = New Bitmap((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI, (.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI)
+                    NewImage = New Bitmap(CInt((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI), CInt((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI))
                 Else
                     iWidth = (.PaperSize.Height - .HardMarginY) * My.Settings.DPI
                     iHeight = (.PaperSize.Width - .HardMarginX) * My.Settings.DPI
-                    NewImage = New Bitmap((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI, (.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI)
+                    NewImage = New Bitmap(CInt((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI), CInt((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI))
                 End If
             End With
             NewImage.SetResolution(My.Settings.DPI * 96, My.Settings.DPI * 96)

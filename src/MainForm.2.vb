@@ -420,7 +420,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub RadMenuItemAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadMenuItemAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadMenuItemAbout.Click
         About.ShowDialog()
     End Sub
 
@@ -449,7 +449,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub RRBBarParameters_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub RRBBarParameters_Click(sender As System.Object, e As System.EventArgs) Handles RRBBarParameters.Click
 
         Dim X As DialogResult
 
@@ -462,13 +462,13 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub RRBBarList_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub RRBBarList_Click(sender As System.Object, e As System.EventArgs) Handles RRBBarList.Click
 
         BarDataList.ShowDialog()
 
     End Sub
 
-    Private Sub RRBBarAcoustic_ToggleStateChanged(sender As System.Object, args As Telerik.WinControls.UI.StateChangedEventArgs)
+    Private Sub RRBBarAcoustic_ToggleStateChanged(sender As System.Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBBarAcoustic.ToggleStateChanged
 
         ' The setting is saved before the FormLoaded check, so a change made while the form loads
         ' is still stored without drawing.
@@ -491,7 +491,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub RRBBarVS_ToggleStateChanged(sender As System.Object, args As Telerik.WinControls.UI.StateChangedEventArgs)
+    Private Sub RRBBarVS_ToggleStateChanged(sender As System.Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBBarVS.ToggleStateChanged
 
         ' Same order as the acoustic toggle: save first, draw only after load.
         My.Settings.ShowBarVS = RRBBarVS.IsChecked
@@ -502,11 +502,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub RadButtonElement1_Click(sender As System.Object, e As System.EventArgs)
-
-    End Sub
-
-    Private Sub RRBChart_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub RRBChart_Click(sender As System.Object, e As System.EventArgs) Handles RRBChart.Click
 
         ReviewRecords.GetGraphData()
 

@@ -9,7 +9,7 @@ Imports Microsoft.Win32
 Partial Public Class MainForm
 	Inherits System.Windows.Forms.Form
 
-    Private Sub RRBMemoryClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RRBMemoryClear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RRBMemoryClear.Click, RRBClearMemory.Click
 
         Dim bytes() As Byte
         Dim bytecount As Integer
@@ -52,7 +52,6 @@ Partial Public Class MainForm
         SerialPort1.PortName = "COM" & My.Settings.DefaultComPort
         SerialPort1.BaudRate = My.Settings.DefaultBaudRate
         SerialPort1.DtrEnable = My.Settings.EnableDTR
-        SerialPort1.ReceivedBytesThreshold = 1
         SerialPort1.Open()
         stream = SerialPort1.BaseStream
         Me.Refresh()

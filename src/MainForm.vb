@@ -166,4 +166,72 @@ Partial Public Class MainForm
     ''' </summary>
     Public stream As System.IO.Stream
 
+    ''' <summary>
+    ''' Start of the program: channel order, ribbon tabs for the current program mode, check boxes
+    ''' from the settings. The context tabs stay hidden until their forms show them.
+    ''' </summary>
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "\SDAV10.chm"
+        publicEvents.InitialSetup()
+        RadRibbonBarCommandTabSimple.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
+        RadRibbonBarCommandTabReview.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
+        RadRibbonBarCommandTabAnalyze.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
+        ' SetMode shows or collapses the Advanced and ABW tabs.
+        publicEvents.SetMode()
+        RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = RadRibbonBarCommandTabCommunication
+        RRBBarSeismic.IsChecked = My.Settings.ShowBarSeismic
+        RRBBarAcoustic.IsChecked = My.Settings.ShowBarAcoustic
+        RRBBarVS.IsChecked = My.Settings.ShowBarVS
+        RRBLoadGraphics.IsChecked = My.Settings.LoadGraphics
+        RRBThumbnails.IsChecked = My.Settings.ViewThumbnails
+        RRBGraphicsWindow.IsChecked = My.Settings.ViewGraph
+        FormLoaded = True
+    End Sub
+
+    Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        My.Settings.Save()
+    End Sub
+
+    ''' <summary>
+    ''' Looks for the seismograph on every serial port at 38400 down to 1200 baud, and stores the
+    ''' first port and baud rate that answer as the defaults. Same search as in AdvancedCommunication.
+    ''' </summary>
+    Public Sub FindComPort()
+        Me.Refresh()
+        Dim BaudRate As Long
+        Dim comPort As String
+        Dim Ports() As String
+        Ports = IO.Ports.SerialPort.GetPortNames
+        Found = False
+        For Each comPort In Ports
+            ' PortName cannot be changed while the port is open, so the port is closed first.
+            SerialPort1.Close()
+            SerialPort1.PortName = comPort
+            SerialPort1.Open()
+            ' The stream of the newly opened port is the one the callers go on using.
+            stream = SerialPort1.BaseStream
+            For Divider As Integer = 0 To 5
+                My.Application.DoEvents()
+                If CancelDownload = True Then Exit Sub
+                ' Tries 38400, 19200, 9600, 4800, 2400 and 1200 baud on each port, highest first.
+                BaudRate = CLng(38400 / 2 ^ Divider)
+                SerialPort1.BaudRate = CInt(BaudRate)
+                SerialPort1.DiscardInBuffer()
+                Buffer = ""
+                ToolStripStatusLabel1.Text = "Looking for seismograph on " & SerialPort1.PortName & " at " & CStr(BaudRate) & " baud."
+                Me.Refresh()
+                GetInstrument(0, stream)
+                My.Application.DoEvents()
+                If CancelFind = True Then Exit Sub
+                If Found = True Then
+                    ' The port is stored as a number only, for example "COM7" becomes "7".
+                    My.Settings.DefaultComPort = CStr(CInt(Mid(SerialPort1.PortName, InStr(SerialPort1.PortName, "COM") + 3)))
+                    My.Settings.DefaultBaudRate = SerialPort1.BaudRate
+                    Exit For
+                End If
+            Next Divider
+            If Found = True Then Exit Sub
+        Next comPort
+    End Sub
+
 End Class

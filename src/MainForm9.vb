@@ -9,7 +9,7 @@ Partial Public Class MainForm
 
 #Region " Communication "
 
-    Private Sub RRBUploadSetup_Click(sender As Object, e As EventArgs)
+    Private Sub RRBUploadSetup_Click(sender As Object, e As EventArgs) Handles RRBUploadSetup.Click, RadMenuItemUpload.Click
 
         ' With no default COM port saved, a search runs first, and the upload stops if it was
         ' cancelled or nothing was found.
@@ -161,13 +161,13 @@ Partial Public Class MainForm
         SerialPort1.Close()
     End Sub
 
-    Private Sub RRBCommunicationSetup_Click(sender As Object, e As EventArgs)
+    Private Sub RRBCommunicationSetup_Click(sender As Object, e As EventArgs) Handles RRBCommunicationSetup.Click, RRBComSetup.Click, RRBAdvancedSetup.Click, RadMenuItemComSetup.Click
         ' The tab key must match the TabPage name in Preferences.
         Preferences.PreferencesTab.SelectedTab = Preferences.PreferencesTab.TabPages("Communications")
         Preferences.ShowDialog()
     End Sub
 
-    Private Sub RRBRemoteContact_Click(sender As Object, e As EventArgs)
+    Private Sub RRBRemoteContact_Click(sender As Object, e As EventArgs) Handles RRBRemoteContact.Click, RadMenuItemCall.Click
         ' Both flags are cleared first. After OK, any choice other than TCP is treated as a modem
         ' call.
         publicEvents.UseTCP = False
@@ -179,11 +179,11 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub RRBSearch_Click(sender As Object, e As EventArgs)
+    Private Sub RRBSearch_Click(sender As Object, e As EventArgs) Handles RRBSearch.Click, RadMenuItemFind.Click
         FindRecords.ShowDialog()
     End Sub
 
-    Private Sub RadMenuItemClose_Click(sender As Object, e As EventArgs)
+    Private Sub RadMenuItemClose_Click(sender As Object, e As EventArgs) Handles RadMenuItemClose.Click
         Close()
     End Sub
 
@@ -202,13 +202,13 @@ Partial Public Class MainForm
 
 #Region " Tools "
 
-    Private Sub RRBDynamicSimulation_Click(sender As Object, e As EventArgs)
+    Private Sub RRBDynamicSimulation_Click(sender As Object, e As EventArgs) Handles RRBDynamicSimulation.Click
         publicEvents.msg = ""
         publicEvents.SimulationType = ""
         Dynamic_Simulation.Show()
     End Sub
 
-    Private Sub RRBImportTiming_Click(sender As Object, e As EventArgs)
+    Private Sub RRBImportTiming_Click(sender As Object, e As EventArgs) Handles RRBImportTiming.Click
         If ImportTiming.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' If the simulation window is already open, its timer is restarted instead of showing
             ' the form again.
@@ -220,7 +220,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub RRBImportABWFile_Click(sender As Object, e As EventArgs)
+    Private Sub RRBImportABWFile_Click(sender As Object, e As EventArgs) Handles RRBImportABWFile.Click
         With OpenFileDialog1
             .CheckFileExists = True
             .CheckPathExists = True
@@ -299,7 +299,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub RRBABWAdvanced_Click(sender As Object, e As EventArgs)
+    Private Sub RRBABWAdvanced_Click(sender As Object, e As EventArgs) Handles RRBABWAdvanced.Click
         ' The warning appears only when signatures are loaded and the AdvancedMessage setting has
         ' not suppressed it.
         If UBound(publicEvents.SignaturePath) > 0 And My.Settings.AdvancedMessage = False Then
@@ -325,7 +325,7 @@ Partial Public Class MainForm
         MsgBox("The Capture Buffer is cleared.")
     End Sub
 
-    Private Sub RRBAutoReceive_Click(sender As Object, e As EventArgs)
+    Private Sub RRBAutoReceive_Click(sender As Object, e As EventArgs) Handles RRBAutoReceive.Click
         AutoReceive.Show()
     End Sub
 
@@ -385,7 +385,7 @@ Partial Public Class MainForm
 
 #Region " Tools "
 
-    Private Sub RRBMode_Click(sender As Object, e As EventArgs)
+    Private Sub RRBMode_Click(sender As Object, e As EventArgs) Handles RRBMode.Click
         ProgramMode.ShowDialog()
     End Sub
 
@@ -487,6 +487,362 @@ Partial Public Class MainForm
         publicEvents.Process_Type = 0
         Analyze.DrawRecord()
         Analyze.DrawLocator()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Communication, Processing and application menu "
+
+    Private Sub RRBDirectContact_Click(sender As Object, e As EventArgs) Handles RRBDirectContact.Click, RadMenuItemConnect.Click
+        ' FindInstrument searches the default COM port when it is activated.
+        publicEvents.UseTCP = False
+        publicEvents.ByModem = False
+        FindInstrument.Show(Me)
+    End Sub
+
+    Private Sub RRBAdvancedTerminal_Click(sender As Object, e As EventArgs) Handles RRBAdvancedTerminal.Click, RadMenuItemAdvanced.Click
+        RadRibbonBarCommandTabAdvanced.Visibility = Telerik.WinControls.ElementVisibility.Visible
+        RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = RadRibbonBarCommandTabAdvanced
+        AdvancedCommunication.MdiParent = Me
+        AdvancedCommunication.Show()
+    End Sub
+
+    Private Sub RRBReview_Click(sender As Object, e As EventArgs) Handles RRBReview.Click, RadMenuItemReview.Click
+        ' The grid is filled from the DataPath folder, not from a search.
+        publicEvents.UsedFind = False
+        RadRibbonBarCommandTabReview.Visibility = Telerik.WinControls.ElementVisibility.Visible
+        RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = RadRibbonBarCommandTabReview
+        ReviewRecords.MdiParent = Me
+        ReviewRecords.Show()
+        ReviewRecords.BringToFront()
+    End Sub
+
+    Private Sub RadMenuItemPreferences_Click(sender As Object, e As EventArgs) Handles RadMenuItemPreferences.Click
+        Preferences.ShowDialog()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Preferences "
+
+    ''' <summary>
+    ''' Each Preferences button opens the dialog on its own tab (TabPage names of Preferences).
+    ''' </summary>
+    Private Sub PreferencesButton_Click(sender As Object, e As EventArgs) Handles RRBBasicSetup.Click, RRBColors.Click, RRBLogo.Click, RRBHeadings.Click, RRBCurves.Click, RRBRemoteAccess.Click, RRBSpecialGains.Click, RRBSummaryFields.Click, RRBAlphaBlast.Click
+        Dim page As String = "General"
+        If sender Is RRBColors Then page = "Colors"
+        If sender Is RRBLogo Then page = "Logo"
+        If sender Is RRBHeadings Then page = "Headings"
+        If sender Is RRBCurves Then page = "VFCurves"
+        If sender Is RRBRemoteAccess Then page = "RemoteAccess"
+        If sender Is RRBSpecialGains Then page = "Gains"
+        If sender Is RRBSummaryFields Then page = "Summary"
+        If sender Is RRBAlphaBlast Then page = "AlphaBlast"
+        Preferences.PreferencesTab.SelectedTab = Preferences.PreferencesTab.TabPages(page)
+        Preferences.ShowDialog()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Review "
+
+    Private Sub RRBSelectAll_Click(sender As Object, e As EventArgs) Handles RRBSelectAll.Click
+        ReviewRecords.SelectAll()
+    End Sub
+
+    Private Sub RRBSelectHighlighted_Click(sender As Object, e As EventArgs) Handles RRBSelectHighlighted.Click
+        ReviewRecords.SelectHighlighted()
+    End Sub
+
+    Private Sub RRBClearAll_Click(sender As Object, e As EventArgs) Handles RRBClearAll.Click
+        ReviewRecords.ClearAll()
+    End Sub
+
+    Private Sub RRBClearHighlighted_Click(sender As Object, e As EventArgs) Handles RRBClearHighlighted.Click
+        ReviewRecords.ClearHighlighted()
+    End Sub
+
+    Private Sub RRBPrintSetup_Click(sender As Object, e As EventArgs) Handles RRBPrintSetup.Click
+        ReviewRecords.GetSelectedRecords()
+        publicEvents.PrintSelectedRecords = publicEvents.SelectedRecords
+        PrintRecords.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the analysis form chosen in Preferences (AnalysisForm "New" or "Old") on the ticked
+    ''' records.
+    ''' </summary>
+    Private Sub RRBAnalyze_Click(sender As Object, e As EventArgs) Handles RRBAnalyze.Click
+        ReviewRecords.GetSelectedRecords()
+        If My.Settings.AnalysisForm = "New" Then
+            Analyze_New.MdiParent = Me
+            Analyze_New.Show()
+        Else
+            RadRibbonBarCommandTabAnalyze.Visibility = Telerik.WinControls.ElementVisibility.Visible
+            RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = RadRibbonBarCommandTabAnalyze
+            Analyze.MdiParent = Me
+            Analyze.Show()
+        End If
+    End Sub
+
+    Private Sub RRBSummarize_Click(sender As Object, e As EventArgs) Handles RRBSummarize.Click
+        ReviewRecords.GetSelectedRecords()
+        ReviewRecords.CreateSummary()
+    End Sub
+
+    Private Sub RRBExcel_Click(sender As Object, e As EventArgs) Handles RRBExcel.Click
+        ReviewRecords.GetSelectedRecords()
+        ReviewRecords.SendSummaryToExcel()
+    End Sub
+
+    Private Sub RRBStoreHeadings_Click(sender As Object, e As EventArgs) Handles RRBStoreHeadings.Click
+        ReviewRecords.GetSelectedRecords()
+        StoreHeadings.ShowDialog()
+    End Sub
+
+    Private Sub RRBSaveasText_Click(sender As Object, e As EventArgs) Handles RRBSaveasText.Click
+        ReviewRecords.GetSelectedRecords()
+        ReviewRecords.SaveAsText()
+    End Sub
+
+    Private Sub RRBProperties_Click(sender As Object, e As EventArgs) Handles RRBProperties.Click
+        ReviewRecords.RecordProperties()
+    End Sub
+
+    Private Sub RRBLoadGraphics_ToggleStateChanged(sender As Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBLoadGraphics.ToggleStateChanged
+        My.Settings.LoadGraphics = RRBLoadGraphics.IsChecked
+        ' The grid is reloaded so the graphs are read (or left out) at once.
+        If FormLoaded Then ReviewRecords.LoadFiles()
+    End Sub
+
+    Private Sub RRBThumbnails_ToggleStateChanged(sender As Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBThumbnails.ToggleStateChanged
+        My.Settings.ViewThumbnails = RRBThumbnails.IsChecked
+        If FormLoaded Then
+            ReviewRecords.SetupView()
+            ' Thumbnails are only made while the files load.
+            If RRBThumbnails.IsChecked Then ReviewRecords.LoadFiles()
+        End If
+    End Sub
+
+    Private Sub RRBGraphicsWindow_ToggleStateChanged(sender As Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBGraphicsWindow.ToggleStateChanged
+        My.Settings.ViewGraph = RRBGraphicsWindow.IsChecked
+        If FormLoaded Then ReviewRecords.SetupView()
+    End Sub
+
+    ''' <summary>
+    ''' ManageSelectedFiles tells delete, copy and move apart by the sender button.
+    ''' </summary>
+    Private Sub ManageFiles_Click(sender As Object, e As EventArgs) Handles RRBDelete.Click, RRBCopy.Click, RRBMove.Click
+        ReviewRecords.GetSelectedRecords()
+        ReviewRecords.ManageSelectedFiles(sender)
+        ReviewRecords.DataGridView1.Focus()
+    End Sub
+
+    Private Sub RRBEmailCurrent_Click(sender As Object, e As EventArgs) Handles RRBEmailCurrent.Click
+        ' "Current" makes SendEMail attach only the highlighted record.
+        publicEvents.msg = "Current"
+        ReviewRecords.EmailRecords(sender)
+    End Sub
+
+    Private Sub RRBEmailSelected_Click(sender As Object, e As EventArgs) Handles RRBEmailSelected.Click
+        publicEvents.msg = ""
+        ReviewRecords.EmailRecords(sender)
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Download (Communication form) "
+
+    Private Sub RRBDownloadAll_Click(sender As Object, e As EventArgs) Handles RRBDownloadAll.Click
+        Communication.DownloadAll()
+    End Sub
+
+    Private Sub RRBDownloadSelected_Click(sender As Object, e As EventArgs) Handles RRBDownloadSelected.Click
+        Communication.DownloadSelected()
+    End Sub
+
+    Private Sub RRBSimpleSelect_Click(sender As Object, e As EventArgs) Handles RRBSimpleSelect.Click
+        Communication.SelectHighlighted()
+    End Sub
+
+    Private Sub RRBClearSelections_Click(sender As Object, e As EventArgs) Handles RRBClearSelections.Click
+        Communication.ClearSelections()
+    End Sub
+
+    Private Sub RRBReviewRecord_Click(sender As Object, e As EventArgs) Handles RRBReviewRecord.Click
+        Communication.GetPreviewRecord()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Advanced (AdvancedCommunication form) "
+
+    Private Sub RRBAdvancedContact_Click(sender As Object, e As EventArgs) Handles RRBAdvancedContact.Click
+        AdvancedCommunication.DoContact()
+    End Sub
+
+    Private Sub RRBAdvancedRemote_Click(sender As Object, e As EventArgs) Handles RRBAdvancedRemote.Click
+        AdvancedCommunication.CallModem()
+    End Sub
+
+    Private Sub RRBHangUp_Click(sender As Object, e As EventArgs) Handles RRBHangUp.Click
+        AdvancedCommunication.HangUp()
+    End Sub
+
+    Private Sub RRBUploadComments_Click(sender As Object, e As EventArgs) Handles RRBUploadComments.Click
+        AdvancedCommunication.UploadComments()
+    End Sub
+
+    Private Sub RRBAdvancedUploadSetup_Click(sender As Object, e As EventArgs) Handles RRBAdvancedUploadSetup.Click
+        AdvancedCommunication.GetSetupSeismograph()
+    End Sub
+
+    Private Sub RRBViewCapture_Click(sender As Object, e As EventArgs) Handles RRBViewCapture.Click
+        AdvancedCommunication.ViewCaptureBuffer()
+    End Sub
+
+    ''' <summary>
+    ''' The program holds no seismograph command for these jobs (clear log, manual trigger, reset,
+    ''' serial number, sensor gain, time log, receive string upload), so none is sent.
+    ''' </summary>
+    Private Sub UnitCommandNotAvailable(sender As Object, e As EventArgs) Handles RRBClearLog.Click, RRBManualTrigger.Click, RRBResetSeismograph.Click, RRBUploadSN.Click, RadMenuItemX1.Click, RadMenuItemX2.Click, RadMenuItemX4.Click, RadMenuItemX8.Click
+        MsgBox("This seismograph command is not available in this program.", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub RRBTimeLog_Click(sender As Object, e As EventArgs) Handles RRBTimeLog.Click
+        If GetTimeLogOptions.ShowDialog() = Windows.Forms.DialogResult.OK Then UnitCommandNotAvailable(sender, e)
+    End Sub
+
+    Private Sub RRBModemString_Click(sender As Object, e As EventArgs) Handles RRBModemString.Click
+        ' The dialog keeps the string in publicEvents.ReceiveString.
+        If UploadReceiveString.ShowDialog() = Windows.Forms.DialogResult.OK Then UnitCommandNotAvailable(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Reads the unit's event summary over the terminal's link and shows it.
+    ''' </summary>
+    Private Sub RRBReviewSummary_Click(sender As Object, e As EventArgs) Handles RRBReviewSummary.Click
+        With AdvancedCommunication
+            If .stream Is Nothing Then
+                .DoContact()
+                If publicEvents.Found = False Or publicEvents.CancelFind = True Then Exit Sub
+            End If
+            ' The terminal's own reading stops while the summary is read.
+            If publicEvents.UseTCP Then .TCPTimer.Enabled = False
+            publicEvents.ReadPort = False
+            publicEvents.ActivateSeismograph(Val(.TextBoxSN.Text), .stream)
+            If publicEvents.Found And publicEvents.NeedMaintenanceMode Then publicEvents.GetMaintenanceMode(.stream)
+            If publicEvents.Found Then publicEvents.GetSummary(.stream)
+            Dim gotSummary As Boolean = publicEvents.Found
+            If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(.stream)
+            publicEvents.ReadPort = True
+            If publicEvents.UseTCP Then .TCPTimer.Enabled = True
+            If gotSummary Then
+                SummaryReview.ShowDialog()
+            Else
+                MsgBox("The summary download failed or there are no data to download.", MsgBoxStyle.Exclamation)
+            End If
+        End With
+    End Sub
+
+    Private Sub RRBSaveTerminal_Click(sender As Object, e As EventArgs) Handles RRBSaveTerminal.Click
+        AdvancedCommunication.SaveTerminal()
+    End Sub
+
+    Private Sub RRBPrintTerminal_Click(sender As Object, e As EventArgs) Handles RRBPrintTerminal.Click
+        AdvancedCommunication.PrintTerminal()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Analyze (Analyze form) "
+
+    Private Sub RRBRefresh_Click(sender As Object, e As EventArgs) Handles RRBRefresh.Click
+        Select Case LCase(IO.Path.GetExtension(publicEvents.Current_Waveform))
+            Case ".bar", ".mbr"
+                Analyze.DrawBarRecord()
+            Case Else
+                Analyze.DrawRecord()
+        End Select
+    End Sub
+
+    Private Sub RRBReset_Click(sender As Object, e As EventArgs) Handles RRBReset.Click
+        ' GetRecord reloads the record with the whole of it in view.
+        Analyze.GetRecord()
+    End Sub
+
+    Private Sub RRBSetColors_Click(sender As Object, e As EventArgs) Handles RRBSetColors.Click
+        Preferences.PreferencesTab.SelectedTab = Preferences.PreferencesTab.TabPages("Colors")
+        Preferences.ShowDialog()
+        Analyze.DrawRecord()
+    End Sub
+
+    ''' <summary>
+    ''' Only the setting of the toggled channel is stored; Apply redraws.
+    ''' </summary>
+    Private Sub Channel_ToggleStateChanged(sender As Object, args As Telerik.WinControls.UI.StateChangedEventArgs) Handles RRBAcoustic.ToggleStateChanged, RRBRadial.ToggleStateChanged, RRBVertical.ToggleStateChanged, RRBTransverse.ToggleStateChanged, RRBVectorSum.ToggleStateChanged
+        If sender Is RRBAcoustic Then My.Settings.ShowAcoustic = RRBAcoustic.IsChecked
+        If sender Is RRBRadial Then My.Settings.ShowRadial = RRBRadial.IsChecked
+        If sender Is RRBVertical Then My.Settings.ShowVertical = RRBVertical.IsChecked
+        If sender Is RRBTransverse Then My.Settings.ShowTransverse = RRBTransverse.IsChecked
+        If sender Is RRBVectorSum Then My.Settings.ShowVS = RRBVectorSum.IsChecked
+    End Sub
+
+    Private Sub RRBAnalyzePrint_Click(sender As Object, e As EventArgs) Handles RRBAnalyzePrint.Click
+        Analyze.PrintRecords()
+    End Sub
+
+    Private Sub RRBPreview_Click(sender As Object, e As EventArgs) Handles RRBPreview.Click
+        Analyze.PreviewRecords()
+    End Sub
+
+    Private Sub RRBPageSetup_Click(sender As Object, e As EventArgs) Handles RRBPageSetup.Click
+        Analyze.PageSetup()
+    End Sub
+
+    ''' <summary>
+    ''' The menu acts as a single choice; each item's text ("1x1" … "3x5") is the MultiRecord value.
+    ''' </summary>
+    Private Sub RecordsPerPage_Click(sender As Object, e As EventArgs) Handles RadMenuItem1x1.Click, RadMenuItem1x2.Click, RadMenuItem2x2.Click, RadMenuItem2x3.Click, RadMenuItem2x4.Click, RadMenuItem3x3.Click, RadMenuItem3x4.Click, RadMenuItem3x5.Click
+        For Each item As Telerik.WinControls.UI.RadMenuItem In RRBRecordsPerPage.Items
+            item.IsChecked = item Is sender
+        Next
+        My.Settings.MultiRecord = sender.Text
+        Analyze.SelectRecordsPerPage()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the Analyze image menu item of the same format ("BMP" … "WMF").
+    ''' </summary>
+    Private Sub SaveImage_Click(sender As Object, e As EventArgs) Handles RadMenuItemBMP.Click, RadMenuItemEMF.Click, RadMenuItemEXIF.Click, RadMenuItemGIF.Click, RadMenuItemJPEG.Click, RadMenuItemPNG.Click, RadMenuItemTIFF.Click, RadMenuItemWMF.Click
+        For Each item As ToolStripItem In Analyze.ToolStripMenuItemImage.DropDownItems
+            If item.Text = sender.Text Then
+                item.PerformClick()
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Sub RadMenuItemCurves_Click(sender As Object, e As EventArgs) Handles RadMenuItemCurves.Click
+        If publicEvents.Samples <= 50 Then
+            MsgBox("The curves analysis is not available for a dynamic cal test.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        ' DrawRecord draws the curves analysis for process type 2.
+        publicEvents.Process_Type = 2
+        Analyze.DrawRecord()
+    End Sub
+
+#End Region
+
+#Region " Ribbon: Alpha-Blast "
+
+    Private Sub RRBSelectSignatures_Click(sender As Object, e As EventArgs) Handles RRBSelectSignatures.Click
+        SelectSignatures.ShowDialog()
+    End Sub
+
+    Private Sub RRBEvaluateDelays_Click(sender As Object, e As EventArgs) Handles RRBEvaluateDelays.Click
+        EvaluateDelays.ShowDialog()
     End Sub
 
 #End Region

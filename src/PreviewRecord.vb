@@ -251,7 +251,7 @@ Public Class PreviewRecord
             ' Try to make the connection.
             Try
                 conn.Close()
-                conn.ConnectionString = "Data Source=" & TextBoxeBlastServer.Text & ";Network Library=DBMSSOCN;Initial Catalog=" & TextBoxeBlastDatabase.Text & ";User ID=blastapp;Password=YOUR_DB_PASSWORD;Pooling=False"
+                conn.ConnectionString = "Data Source=" & TextBoxeBlastServer.Text & ";Initial Catalog=" & TextBoxeBlastDatabase.Text & ";User ID=blastapp;Password=YOUR_DB_PASSWORD;Pooling=False"
                 Dim comm As New SqlCommand("SELECT * FROM BlastLogin WHERE ClientID=@ClientID AND UserName=@UserName AND Password=@Password", conn)
                 comm.Parameters.AddWithValue("@ClientID", TextBoxeBlastID.Text)
                 comm.Parameters.AddWithValue("@UserName", TextBoxeBlastUser.Text)

@@ -11,7 +11,7 @@ Imports System.Net.Mail
 ''' Counter and Start are shared by all threads. The other fields are ThreadStatic, so each thread
 ''' starts with its own empty copy.
 ''' </summary>
-Module publicEvents
+Partial Module publicEvents
 
 
 #Region "Variables"
@@ -28,7 +28,6 @@ Module publicEvents
     <ThreadStatic> Public NeedMaintenanceMode As Boolean
     <ThreadStatic> Public Found As Boolean
     <ThreadStatic> Public CaptureBuffer As String
-    <ThreadStatic> Public Wave(,) As Single
 
 #End Region
 
@@ -65,7 +64,7 @@ Module publicEvents
             End Try
             ' The log holds each sent command as Base64 and each reply as raw text.
             CaptureBuffer &= Convert.ToBase64String(SendData)
-            Start = Timer
+            Start = DateAndTime.Timer
             Buffer = ""
             Do   'Wait for all of the chars to show up.
                 If dataflag() = True Then
@@ -73,7 +72,7 @@ Module publicEvents
                     ' Code page 28591 (Latin-1) turns each byte into one character, so string
                     ' positions match byte positions.
                     Buffer &= Encoding.GetEncoding(28591).GetString(buf, 0, Size)
-                    Start = Timer
+                    Start = DateAndTime.Timer
                 End If
                 ' The single letters can match anywhere in the reply, not only as whole words. The
                 ' Wave checks run before the Bar check, so a reply that matches both gives Wave.
@@ -97,7 +96,7 @@ Module publicEvents
                 End If
                 My.Application.DoEvents()
                 If CancelFind = True Then Exit Sub
-            Loop Until Timer - Start > 3
+            Loop Until DateAndTime.Timer - Start > 3
             Counter += 1
             If Counter >= 3 Then Exit Do 'exits this sub
         Loop
@@ -130,14 +129,14 @@ Module publicEvents
             'We can't write
         End Try
         CaptureBuffer &= Convert.ToBase64String(SendData)
-        Start = Timer
+        Start = DateAndTime.Timer
         Buffer = ""
         Do   'Wait for all of the chars to show up.
             If dataflag() = True Then 'at least one byte
                 Try
                     Size = stream.Read(buf, 0, buf.Length)
                     Buffer &= Encoding.GetEncoding(28591).GetString(buf, 0, Size)
-                    Start = Timer
+                    Start = DateAndTime.Timer
                 Catch ex As Exception
 
                 End Try
@@ -145,10 +144,10 @@ Module publicEvents
             If InStr(Buffer, " B604") Then 'Check for B604 in the returned string.
                 Try
                     ' Two hex bytes after B604 make the number, high byte first. For example, "12"
-                    ' and "34" give 256*18+52 = 4660. The trigger needs a leading space, but the
-                    ' offsets count from the first B604 in the buffer. A parse error leaves
-                    ' SerialNumber at 0 and keeps waiting.
-                    SerialNumber = 256 * CLng("&H" & Trim(Mid(Buffer, InStr(Buffer, "B604") + 6, 2))) + CLng("&H" & Trim(Mid(Buffer, InStr(Buffer, "B604") + 9, 2)))
+                    ' and "34" give 256*18+52 = 4660. The offsets count from the last " B604", the
+                    ' dump line, not from the echoed command. A parse error leaves SerialNumber at
+                    ' 0 and keeps waiting.
+                    SerialNumber = 256 * CLng("&H" & Trim(Mid(Buffer, InStrRev(Buffer, " B604") + 7, 2))) + CLng("&H" & Trim(Mid(Buffer, InStrRev(Buffer, " B604") + 10, 2)))
                     CaptureBuffer &= Buffer
                     Exit Do
                 Catch ex As Exception
@@ -159,7 +158,7 @@ Module publicEvents
             End If
             My.Application.DoEvents()
             If CancelFind = True Then Exit Do
-        Loop Until Timer - Start > My.Settings.ResponseTimeout
+        Loop Until DateAndTime.Timer - Start > My.Settings.ResponseTimeout
     End Sub
 
     Public Sub GetCalibrationDate(ByVal stream)
@@ -192,7 +191,7 @@ Module publicEvents
             Exit Sub
         End Try
         CaptureBuffer &= Convert.ToBase64String(SendData)
-        Start = Timer
+        Start = DateAndTime.Timer
         Buffer = ""
         CalibrationDateSeis = ""
         ' Start is not reset on read, so this timeout counts total time, not silence.
@@ -220,7 +219,7 @@ Module publicEvents
                                 ' cleared in this method. A date after today keeps the loop
                                 ' running until timeout.
                                 Found = True
-                                If DateDiff(DateInterval.Second, CalibrationDateSeis, Format(Now, "short date")) >= 0 Then
+                                If DateDiff(DateInterval.Second, CDate(CalibrationDateSeis), CDate(Format(Now, "short date"))) >= 0 Then
                                     CaptureBuffer &= Buffer
                                     Exit Do
                                 End If
@@ -233,7 +232,7 @@ Module publicEvents
             End If
             My.Application.DoEvents()
             If CancelFind = True Then Exit Do
-        Loop Until Timer - Start > My.Settings.ResponseTimeout
+        Loop Until DateAndTime.Timer - Start > My.Settings.ResponseTimeout
     End Sub
 
     Public Sub GetDecimalMode(ByVal stream)
@@ -257,14 +256,14 @@ Module publicEvents
         stream.flush()
         CaptureBuffer &= Convert.ToBase64String(SendData)
         'send this command to see if it is in decimal mode or not....
-        Start = Timer
+        Start = DateAndTime.Timer
         Buffer = ""
         Do   'Wait for all of the chars to show up.
             If dataflag() = True Then
                 Size = stream.Read(buf, 0, buf.Length)
                 Buffer2 = Encoding.GetEncoding(28591).GetString(buf, 0, Size)
                 Buffer &= Buffer2
-                Start = Timer
+                Start = DateAndTime.Timer
             End If
             ' Any "DEC" substring counts as decimal mode.
             If InStr(Buffer, "DEC") > 0 Then
@@ -275,7 +274,7 @@ Module publicEvents
             End If
             My.Application.DoEvents()
             If CancelFind = True Then Exit Do
-        Loop Until Timer - Start > My.Settings.ResponseTimeout
+        Loop Until DateAndTime.Timer - Start > My.Settings.ResponseTimeout
     End Sub
 
     Public Sub GetChecksum(ByVal RecordNumber As String, ByVal stream As Object)
@@ -309,7 +308,7 @@ Module publicEvents
             stream.flush()
             CaptureBuffer &= Convert.ToBase64String(SendData)
             Buffer = ""
-            Start = Timer
+            Start = DateAndTime.Timer
             CheckSum = 0
             ' This loop has no DoEvents or CancelFind check, so only the total timeout ends it.
             Do   'Wait for all of the chars to show up.
@@ -329,7 +328,7 @@ Module publicEvents
                     Catch ex As Exception
                     End Try
                 End If
-            Loop Until Timer - Start > My.Settings.ResponseTimeout
+            Loop Until DateAndTime.Timer - Start > My.Settings.ResponseTimeout
         Catch ex As Exception
         End Try
     End Sub

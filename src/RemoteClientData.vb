@@ -112,7 +112,7 @@ Public Class RemoteClientData
 
     Private Sub LoadDataFromDB()
         ' Pooling=False opens a new physical connection on every Open.
-        Dim mystring As String = "Data Source=" & My.Settings.RemoteDataSource & ";Network Library=DBMSSOCN;Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";Password=" & My.Settings.RemotePassword & ";Pooling=False;MultipleActiveResultSets=False"
+        Dim mystring As String = "Data Source=" & My.Settings.RemoteDataSource & ";Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";Password=" & My.Settings.RemotePassword & ";Pooling=False;MultipleActiveResultSets=False"
         conn.ConnectionString = mystring
         Try
             conn.Open()
@@ -495,9 +495,9 @@ DoneSending:
         If docToPrint.DefaultPageSettings.Landscape = False Then
             ' Page size plus margins, scaled by DPI. Worked example, portrait: (850 + 100 + 100) ×
             ' 2 = 2100 pixels wide. Landscape swaps the two sums.
-            ReportImage = New Bitmap(((docToPrint.DefaultPageSettings.PaperSize.Width + docToPrint.DefaultPageSettings.Margins.Left + docToPrint.DefaultPageSettings.Margins.Right) * My.Settings.DPI), ((docToPrint.DefaultPageSettings.PaperSize.Height + docToPrint.DefaultPageSettings.Margins.Top + docToPrint.DefaultPageSettings.Margins.Bottom) * My.Settings.DPI))
+            ReportImage = New Bitmap(CInt((docToPrint.DefaultPageSettings.PaperSize.Width + docToPrint.DefaultPageSettings.Margins.Left + docToPrint.DefaultPageSettings.Margins.Right) * My.Settings.DPI), CInt((docToPrint.DefaultPageSettings.PaperSize.Height + docToPrint.DefaultPageSettings.Margins.Top + docToPrint.DefaultPageSettings.Margins.Bottom) * My.Settings.DPI))
         Else
-            ReportImage = New Bitmap(((docToPrint.DefaultPageSettings.PaperSize.Height + docToPrint.DefaultPageSettings.Margins.Top + docToPrint.DefaultPageSettings.Margins.Bottom) * My.Settings.DPI), ((docToPrint.DefaultPageSettings.PaperSize.Width + docToPrint.DefaultPageSettings.Margins.Left + docToPrint.DefaultPageSettings.Margins.Right) * My.Settings.DPI))
+            ReportImage = New Bitmap(CInt((docToPrint.DefaultPageSettings.PaperSize.Height + docToPrint.DefaultPageSettings.Margins.Top + docToPrint.DefaultPageSettings.Margins.Bottom) * My.Settings.DPI), CInt((docToPrint.DefaultPageSettings.PaperSize.Width + docToPrint.DefaultPageSettings.Margins.Left + docToPrint.DefaultPageSettings.Margins.Right) * My.Settings.DPI))
         End If
 
         ' Worked example: a DPI setting of 2 gives 192 dots per inch.

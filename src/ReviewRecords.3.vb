@@ -54,6 +54,7 @@ Partial Public Class ReviewRecords
         Dim ShowMessages As Boolean = True
         Dim Loop1 As Boolean = False
         Dim ShowMessagebox As Boolean = True
+        Dim AlertString As String = ""
         StatusStrip1.Items(0).Text = "Records Shown: 0"
         TextBoxNotes.Text = ""
         For I = 0 To LastMax

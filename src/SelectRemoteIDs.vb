@@ -56,9 +56,8 @@ Public Class SelectRemoteIDs
     ''' station queries still run.
     ''' </summary>
     Private Sub LoadDataFromDB()
-        ' DBMSSOCN selects the TCP/IP network library.
         Dim connectionStr As String = "Data Source=" & My.Settings.RemoteDataSource & ";" & _
-        "Network Library=DBMSSOCN;Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";" & _
+        "Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";" & _
         "Password=" & My.Settings.RemotePassword
 
         conn.ConnectionString = connectionStr

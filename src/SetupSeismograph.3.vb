@@ -70,7 +70,7 @@ Partial Public Class SetupSeismograph
                 Exit Do
             End If
 
-            DoEvents()
+            Application.DoEvents()
 
             If StopProcess = True Then
                 ProgressDialog.Close()
@@ -80,7 +80,7 @@ Partial Public Class SetupSeismograph
 
         Loop
 
-        DoEvents()
+        Application.DoEvents()
 
         ' Found is checked again because the loop also exits after the last failed try.
         If Found = False Then

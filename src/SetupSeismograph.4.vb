@@ -243,13 +243,13 @@ Partial Public Class SetupSeismograph
         End If
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
         'day
-        z = Day(TextBoxDate.Text)
+        z = DateAndTime.Day(TextBoxDate.Text)
         If z < 10 Then
             publicEvents.SendData(0) = Asc("0")
-            publicEvents.SendData(1) = Asc(Day(TextBoxDate.Text))
+            publicEvents.SendData(1) = Asc(DateAndTime.Day(TextBoxDate.Text))
         Else
-            publicEvents.SendData(0) = Asc(Mid(Day(TextBoxDate.Text), 1, 1))
-            publicEvents.SendData(1) = Asc(Mid(Day(TextBoxDate.Text), 2, 1))
+            publicEvents.SendData(0) = Asc(Mid(DateAndTime.Day(TextBoxDate.Text), 1, 1))
+            publicEvents.SendData(1) = Asc(Mid(DateAndTime.Day(TextBoxDate.Text), 2, 1))
         End If
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
         'year

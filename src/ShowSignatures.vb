@@ -509,12 +509,12 @@ Public Class ShowSignatures
                     PrintAreaHeight = (.PaperSize.Height() - .HardMarginY()) * My.Settings.DPI
                     PrintAreaWidth = (.PaperSize.Width() - .HardMarginX()) * My.Settings.DPI
 
-                    MyBitmap = New Bitmap(((.PaperSize.Width() + .Margins.Left + .Margins.Right) * My.Settings.DPI), ((.PaperSize.Height() + .Margins.Top + .Margins.Bottom) * My.Settings.DPI))
+                    MyBitmap = New Bitmap(CInt((.PaperSize.Width() + .Margins.Left + .Margins.Right) * My.Settings.DPI), CInt((.PaperSize.Height() + .Margins.Top + .Margins.Bottom) * My.Settings.DPI))
                 Else      'landscape
                     PrintAreaWidth = (.PaperSize.Height() - .HardMarginY()) * My.Settings.DPI
                     PrintAreaHeight = (.PaperSize.Width() - .HardMarginX()) * My.Settings.DPI
 
-                    MyBitmap = New Bitmap(((.PaperSize.Height() + .Margins.Top + .Margins.Bottom) * My.Settings.DPI), ((.PaperSize.Width() + .Margins.Left + .Margins.Right) * My.Settings.DPI))
+                    MyBitmap = New Bitmap(CInt((.PaperSize.Height() + .Margins.Top + .Margins.Bottom) * My.Settings.DPI), CInt((.PaperSize.Width() + .Margins.Left + .Margins.Right) * My.Settings.DPI))
                 End If
             End With
 

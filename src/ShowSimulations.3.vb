@@ -55,7 +55,7 @@ Partial Public Class ShowSimulations
         Next
         ' The tooltip loops above must use the same six range settings as AddPoints. Otherwise the
         ' tooltips no longer match the surface points.
-        sf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf Amplitude_y)
+        sf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DValues)
         With Super2d3dGraphRV
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE
@@ -108,7 +108,7 @@ Partial Public Class ShowSimulations
                 hotspots(Index).Add("Hole Delay = " & HoleIndex & ", Row Delay = " & RowIndex & ", Value = " & Format(Amplitude(SimulationIndex, PointIndex, 1), "0.00"))
             Next
         Next
-        sfv.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf Amplitude_y)
+        sfv.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DValues)
         With Super2d3dGraphVV
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE
@@ -151,7 +151,7 @@ Partial Public Class ShowSimulations
                 hotspots(Index).Add("Hole Delay = " & HoleIndex & ", Row Delay = " & RowIndex & ", Value = " & Format(Amplitude(SimulationIndex, PointIndex, 2), "0.00"))
             Next
         Next
-        sft.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf Amplitude_y)
+        sft.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DValues)
         With Super2d3dGraphTV
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE
@@ -196,7 +196,7 @@ Partial Public Class ShowSimulations
                 hotspots(Index).Add("Hole Delay = " & HoleIndex & ", Row Delay = " & RowIndex & ", Value = " & Format(FFTHz(SimulationIndex, PointIndex, 0), "0.0"))
             Next
         Next
-        sfrf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf FFTHz_y)
+        sfrf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DFValues)
         With Super2d3dGraphRF
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE
@@ -241,7 +241,7 @@ Partial Public Class ShowSimulations
                 hotspots(Index).Add("Hole Delay = " & HoleIndex & ", Row Delay = " & RowIndex & ", Value = " & Format(FFTHz(SimulationIndex, PointIndex, 1), "0.0"))
             Next
         Next
-        sfvf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf FFTHz_y)
+        sfvf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DFValues)
         With Super2d3dGraphVF
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE
@@ -283,7 +283,7 @@ Partial Public Class ShowSimulations
                 hotspots(Index).Add("Hole Delay = " & HoleIndex & ", Row Delay = " & RowIndex & ", Value = " & Format(FFTHz(SimulationIndex, PointIndex, 2), "0.0"))
             Next
         Next
-        sftf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf FFTHz_y)
+        sftf.AddPoints(My.Settings.SignatureHoleDelayStart, My.Settings.SignatureHoleDelayEnd, My.Settings.SignatureHoleDelayResolution, My.Settings.SignatureRowDelayStart, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayResolution, AddressOf _3DFValues)
         With Super2d3dGraphTF
             .LicenseeIdentifier = "YOUR-LICENSEE-ID"
             .Style = Super2d3dGraphLibrary.STYLE2D3D.SURFACE

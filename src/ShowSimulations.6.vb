@@ -3,7 +3,6 @@ Imports System.Drawing.Printing
 Imports System.Data.SqlClient
 
 Imports Microsoft.Office.Interop
-Imports DAO = Microsoft.Office.Interop.Excel
 
 Partial Public Class ShowSimulations
     Inherits System.Windows.Forms.Form

@@ -193,7 +193,7 @@ Partial Public Class ShowSimulations
                             ' The signature file name loses its last four characters (a dot and a
                             ' three-letter extension) before the suffix is added. For example,
                             ' "Run01.sig" becomes "Run013DImages.jpeg".
-                            Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "3DImages.jpeg"
+                            Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "3DImages.jpeg"
                             ' A file of the same name in the folder is replaced without asking.
                             MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                             msg &= ImageName & vbLf
@@ -208,42 +208,42 @@ Partial Public Class ShowSimulations
                                     ' The single graph fills the print-area width from the top
                                     ' margin down.
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "R3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "R3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg = ImageName & vbLf
                                 End With
                             Case "Super2d3dGraphVV"
                                 With Super2d3dGraphVV
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "V3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "V3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg = ImageName & vbLf
                                 End With
                             Case "Super2d3dGraphTV"
                                 With Super2d3dGraphTV
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "T3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "T3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg &= ImageName & vbLf
                                 End With
                             Case "Super2d3dGraphRF"
                                 With Super2d3dGraphRF
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "RF3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "RF3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg &= ImageName & vbLf
                                 End With
                             Case "Super2d3dGraphVF"
                                 With Super2d3dGraphVF
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "VF3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "VF3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg &= ImageName & vbLf
                                 End With
                             Case "Super2d3dGraphTF"
                                 With Super2d3dGraphTF
                                     g.DrawImage(.Image, New Rectangle(MarginLeft, Ypoint, PrintAreaWidth, PrintAreaHeight - MarginTop))
-                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath.Item(SimulationIndex)).Length - 4) & "TF3D.jpeg"
+                                    Dim ImageName As String = Strings.Left(My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)).Length - 4) & "TF3D.jpeg"
                                     MyImage.Save(FolderBrowserDialog1.SelectedPath & "\" & ImageName, System.Drawing.Imaging.ImageFormat.Jpeg)
                                     msg &= ImageName & vbLf
                                 End With

@@ -36,7 +36,7 @@ Partial Class ShowSimulations
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ToolStripMenuItem3D As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents GARNOVIKValues As Seismograph_Data_Analysis.GARNOVIKValues
+    Friend WithEvents GARNOVIKValues As Seismograph_Data_Analysis.ABWValues
     Friend WithEvents ValuesBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents ToolStripButtonPrint As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButtonPageSetup As System.Windows.Forms.ToolStripButton
@@ -51,7 +51,7 @@ Partial Class ShowSimulations
     Friend WithEvents Label3D As System.Windows.Forms.Label
     Friend WithEvents ToolStripButtonFilter As System.Windows.Forms.ToolStripButton
     Friend WithEvents GraphsBindingSource As System.Windows.Forms.BindingSource
-    Friend WithEvents GARNOVIKGraphs As Seismograph_Data_Analysis.GARNOVIKGraphs
+    Friend WithEvents GARNOVIKGraphs As Seismograph_Data_Analysis.ABWGraphs
     Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage9 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage8 As System.Windows.Forms.TabPage

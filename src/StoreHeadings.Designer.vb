@@ -95,10 +95,10 @@ Partial Class StoreHeadings
         'HeadingsDataGridView
         '
         Me.HeadingsDataGridView.AutoGenerateColumns = False
-        Me.HeadingsDataGridView.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.HeadingsDataGridView.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
         Me.HeadingsDataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.HeadingsDataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodeDataGridViewTextBoxColumn, Me.HeadingDataGridViewTextBoxColumn})
+        Me.HeadingsDataGridView.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.HeadingsDataGridView.DataSource = Me.HeadingsBindingSource
         Me.HeadingsDataGridView.Location = New System.Drawing.Point(9, 182)
         Me.HeadingsDataGridView.Name = "HeadingsDataGridView"

@@ -1,5 +1,5 @@
 Partial Module publicEvents
-    <ThreadStatic> Public Samples, SampleRate, PreTrigger As Integer
+    <ThreadStatic> Public Samples, SampleRate As Integer
 #Region "DrawingEvents"
     ''' <summary>
     ''' e is late-bound, so it must expose DrawLine and DrawString with these argument lists, as

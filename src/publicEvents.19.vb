@@ -1,5 +1,5 @@
 Imports System.Math
-Module publicEvents
+Partial Module publicEvents
     Public JustInformation As Boolean
     Public Status As String
     <ThreadStatic()> Public Current_Waveform As String
@@ -12,8 +12,6 @@ Module publicEvents
     Public JobStartDateTime As Date
     Public JobEndDateTime As Date
     Public Rows As Integer
-    Public StopProcess As Boolean
-    <ThreadStatic()> Public MaxAmp() As Single
     Public Sub LoadFolderFiles(ByVal MyForm)
         Status = "Communication"
         StopProcess = False

@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms.ComponentModel
 Imports Microsoft.Office.Interop
 
-Module publicEvents
+Partial Module publicEvents
     'Render Types
     '0 - Standard
     '1 - FFT
@@ -37,7 +37,6 @@ Module publicEvents
     ''' ThreadStatic gives each thread its own copy, starting at 0 or Nothing, so these must be
     ''' filled on the same thread that calls DrawFFT.
     ''' </summary>
-    <ThreadStatic()> Public SampleRate As Integer 'used to store current samplerate for use in the FFTInfoPop function
     <ThreadStatic()> Public FFTduration As Integer   'used to store the current fft duration
     <ThreadStatic()> Public FFTAirScale As Single 'used to store the current scale for air sensor fft graphs
     <ThreadStatic()> Public FFTSeisScale As Single ' as used to store the scale for seismic sensors.
@@ -45,12 +44,6 @@ Module publicEvents
     ''' The X fields are not ThreadStatic and are shared by every thread.
     ''' </summary>
     Public XFFTAnalysisScale As Single
-    <ThreadStatic()> Public FFTAnalysis(,) As Single
-    <ThreadStatic()> Public Hzamp() As Single
-    <ThreadStatic()> Public Hzmax() As Single 'stores the top hz of each channel for chart report use.
-    Public XFFTAnalysis(,) As Single
-    Public XHzamp() As Single
-    Public XHzmax() As Single
 
     ''' <summary>
     ''' ArrayIndex 0 is the air channel and 1 to 3 are the seismic channels of FFTAnalysis. Index 4

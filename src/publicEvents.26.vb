@@ -8,7 +8,6 @@ Partial Module publicEvents
     ''' Thread-static: each thread sees its own arrays, so they must be filled on the thread that
     ''' prints. Indexes 1 to 3 are radial, vertical and transverse, matching ArrayIndex.
     ''' </summary>
-    <ThreadStatic()> Public Hzamp(), Hzmax() As Single
 #Region "Custom Report Printing"
     Public Sub PrintResponseSpectra(ByVal GraphTop As Integer, ByVal GraphBottom As Integer, ByVal g As Object, ByVal Center As Integer, ByVal PrintAreaWidth As Integer)
         Dim PrintWidthSegments As Integer

@@ -1,32 +1,19 @@
 Imports Super2d3dGraphLibrary
-Module publicEvents
-    Public Counter As Integer
-    Public JustInformation As Boolean
+Partial Module publicEvents
     Public msg As String
     <ThreadStatic()> Public RecordHeadings As String
     Public UseStoredHeadings As Boolean
-    <ThreadStatic()> Public RecordDate As Date
-    <ThreadStatic()> Public SeisMult As Single
     <ThreadStatic()> Public SN As String
-    Public Bar_AirMb As Single
     Public Bar_Battery_Start As Single
     Public Bar_Battery_End As Single
     Public Bar_DateTime() As Date
     Public Bar_Interval As Integer
     Public Bar_Samples As Integer
-    Public Bar_Seis As Single
     Public Bar_VS As Single
-    Public Job_Number As String
-    Public JobStartDateTime As Date
-    Public JobEndDateTime As Date
     Public BarTimeMarkStart As String
     Public BarStartDateTime As Date
     Public BarEndDateTime As Date
     <ThreadStatic()> Public CalibrationDate As String
-    <ThreadStatic()> Public Found As Boolean
-    <ThreadStatic()> Public RecordComments() As String
-    Public Bar_Data(,) As Single
-    Public BarPeakPointer() As Date
 
     Public Sub Decompresssum_Bar(ByVal MyPath As String)
         Dim b As Integer

@@ -40,7 +40,7 @@ Partial Module publicEvents
 		stream.flush()
 		Buffer = ""
 		c = 0
-		Start = Timer
+		Start = DateAndTime.Timer
 
 		Do
 			If dataflag() = True Then
@@ -51,7 +51,7 @@ Partial Module publicEvents
 				Buffer = Buffer & strRec
 				' Resetting Start on every read makes the timeout count from the last data
 				' received, not from the request.
-				Start = Timer
+				Start = DateAndTime.Timer
 			End If
 
 			Thread.Sleep(1000)
@@ -127,7 +127,7 @@ Partial Module publicEvents
 			End If
 
 
-		Loop While (Timer - Start <= My.Settings.ResponseTimeout)
+		Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
 		' Every status except OK and Data Overwritten, including Conflict and Failed, is replaced
 		' here.
 		If Status <> "OK" And Status <> "Data Overwritten" Then Status = "Bad Download"
@@ -158,7 +158,7 @@ Partial Module publicEvents
 
 		End Try
 		CaptureBuffer = CaptureBuffer & Convert.ToBase64String(SendData)
-		Start = Timer
+		Start = DateAndTime.Timer
 		Buffer = ""
 		Do
 
@@ -168,7 +168,7 @@ Partial Module publicEvents
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
 					strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
 					Buffer = Buffer & strRec
-					Start = Timer
+					Start = DateAndTime.Timer
 				Catch ex As Exception
 
 				End Try
@@ -213,7 +213,7 @@ Partial Module publicEvents
 				Exit Do
 			End If
 
-		Loop While (Timer - Start <= My.Settings.ResponseTimeout)
+		Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
 	End Sub
 
 	Public Sub ActivateSeismograph(ByVal MySN As Integer, ByVal stream As Object)
@@ -251,7 +251,7 @@ Partial Module publicEvents
 			stream.Write(SendData, 0, UBound(SendData) + 1)
 			stream.flush()
 			' Start is not reset on reads here, so the timeout bounds the whole wait.
-			Start = Timer
+			Start = DateAndTime.Timer
 			Do
 				If dataflag() = True Then
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
@@ -278,7 +278,7 @@ Partial Module publicEvents
 					End If
 				End If
 
-			Loop While (Timer - Start <= My.Settings.ResponseTimeout)
+			Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
 		Catch ex As Exception
 
 		End Try
@@ -315,11 +315,11 @@ Partial Module publicEvents
 
 		Buffer = ""
 
-		Start = Timer
+		Start = DateAndTime.Timer
 		Do
 			If dataflag() = True Then
 				If StopProcess Or CancelFind Then Exit Sub
-				Start = Timer
+				Start = DateAndTime.Timer
 				Try
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
 					strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
@@ -344,7 +344,7 @@ Partial Module publicEvents
 				My.Application.DoEvents()
 
 			End If
-		Loop While (Timer - Start <= My.Settings.ResponseTimeout)
+		Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
 
 		CaptureBuffer = CaptureBuffer & Buffer
 		If NeedMaintenanceMode Then

@@ -6,7 +6,6 @@ Partial Module publicEvents
     ''' Buffer, OperatingMode, Wave and Found are per thread, but Counter and Summary are shared.
     ''' ParseSummary must run on the thread that set Buffer and OperatingMode.
     ''' </summary>
-    <ThreadStatic()> Public Buffer, OperatingMode As String
 
     ''' <summary>
     ''' Splits Buffer into 48-character records after the first "#" and fills one Summary row per
@@ -218,7 +217,7 @@ Partial Module publicEvents
                 If e Is Nothing Then
                     ' btemp only supplies the target size. Here the logo is drawn at its own pixel
                     ' size times DPI, not at LogoWidth and LogoHeight.
-                    Dim btemp As New Bitmap(b.Width * My.Settings.DPI, b.Height * My.Settings.DPI)
+                    Dim btemp As New Bitmap(CInt(b.Width * My.Settings.DPI), CInt(b.Height * My.Settings.DPI))
                     g.InterpolationMode = Drawing2D.InterpolationMode.High
                     With doctoprint.DefaultPageSettings
                         Select Case My.Settings.LogoPosition
