@@ -96,6 +96,11 @@ Namespace Telerik.WinControls
             RaiseEvent Click(Me, e)
         End Sub
 
+        ' Clicks the element from code, as a user's click does.
+        Public Sub PerformClick()
+            RaiseEvent Click(Me, EventArgs.Empty)
+        End Sub
+
         ' Shows the element's state on its control / item (if they exist yet).
         Friend Overridable Sub Apply()
             Dim shown As Boolean = _visibility = ElementVisibility.Visible
