@@ -45,7 +45,6 @@ Public Class FindInstrument
                 SerialPort1.BaudRate = CInt(My.Settings.DefaultBaudRate)
                 SerialPort1.DtrEnable = My.Settings.EnableDTR
                 ' A threshold of 1 raises DataReceived for every byte that arrives.
-                SerialPort1.ReceivedBytesThreshold = 1
                 SerialPort1.Open()
                 Stream = SerialPort1.BaseStream
                 ModemPort = CInt(My.Settings.DefaultComPort)

@@ -172,6 +172,9 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "\SDAV10.chm"
+        ' Mono ends the program on an exception left in an event handler; Windows shows it and goes on.
+        RemoveHandler Application.ThreadException, AddressOf ShowThreadException
+        AddHandler Application.ThreadException, AddressOf ShowThreadException
         publicEvents.InitialSetup()
         RadRibbonBarCommandTabSimple.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
         RadRibbonBarCommandTabReview.Visibility = Telerik.WinControls.ElementVisibility.Collapsed
@@ -186,6 +189,12 @@ Partial Public Class MainForm
         RRBThumbnails.IsChecked = My.Settings.ViewThumbnails
         RRBGraphicsWindow.IsChecked = My.Settings.ViewGraph
         FormLoaded = True
+    End Sub
+
+    Private Shared Sub ShowThreadException(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
+        Using dialog As New ThreadExceptionDialog(e.Exception)
+            If dialog.ShowDialog() = DialogResult.Abort Then Application.Exit()
+        End Using
     End Sub
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

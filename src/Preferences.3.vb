@@ -2,9 +2,6 @@ Partial Public Class Preferences
     Inherits System.Windows.Forms.Form
 
 #Region "Preferences"
-    Private Sub TextBoxComPort_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        IntegerValue(e.KeyCode)
-    End Sub
     ''' <summary>
     ''' The six fixed buttons write the rate straight into settings; Other only moves focus to the
     ''' text box.
@@ -29,7 +26,7 @@ Partial Public Class Preferences
     ''' <summary>
     ''' The custom rate box is editable only while Other is checked.
     ''' </summary>
-    Private Sub BaudOther_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BaudOther_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BaudOther.CheckedChanged
         If BaudOther.Checked Then
             TextBoxBaud.Enabled = True
         Else

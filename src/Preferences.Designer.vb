@@ -2499,7 +2499,6 @@ Partial Class Preferences
         '
         Me.RecordsBindingSource.DataMember = "Records"
         Me.RecordsBindingSource.DataSource = Me.AdvancedDataSet
-        Me.RecordsBindingSource.Sort = "SN"
         '
         'AdvancedDataSet
         '
@@ -2999,6 +2998,8 @@ Partial Class Preferences
         Me.GroupBox4.PerformLayout()
         CType(Me.RecordsBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.AdvancedDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        ' Mono's BindingSource binds its list (and can sort) only once its DataSet has ended init.
+        Me.RecordsBindingSource.Sort = "SN"
         Me.GroupBox3.ResumeLayout(False)
         Me.GroupBox3.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)

@@ -94,6 +94,9 @@ Partial Public Class ReviewRecords
             ' text.
             My.Settings.DataPath = ""
         End Try
+        ' Mono activates an MDI child before its Load, so the timer is started here too.
+        Timer1.Interval = 500
+        Timer1.Enabled = True
 
     End Sub
     Public Sub SetupView()
