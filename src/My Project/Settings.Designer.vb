@@ -748,7 +748,7 @@ Namespace My
         End Property
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("1")>  _
         Public Property DefaultComPort() As String
             Get
                 Return CType(Me("DefaultComPort"),String)
