@@ -16,14 +16,15 @@ Partial Public Class ABWValues
         Me.Tables.Add(ABWTable(False))
     End Sub
 
-    ''' Columns in the order ShowSimulations loads them; images only in the graphs table.
+    ''' Columns in the order ShowSimulations loads them, named as its filter rows name them (ResetFilter);
+    ''' images only in the graphs table.
     Friend Shared Function ABWTable(ByVal WithImages As Boolean) As Global.System.Data.DataTable
         Dim Table As New Global.System.Data.DataTable("Values")
         With Table.Columns
             .Add("Signature", GetType(String))
-            .Add("Hole Delay", GetType(Integer))
-            .Add("Row Delay", GetType(Integer))
-            .Add("Deck Delay", GetType(Integer))
+            .Add("Hole", GetType(Integer))
+            .Add("Row", GetType(Integer))
+            .Add("Deck", GetType(Integer))
             .Add("Holes/Delay", GetType(Integer))
             .Add("Peak", GetType(Single))
             For Each Component As String In New String() {"R", "V", "T"}

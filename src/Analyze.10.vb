@@ -17,7 +17,7 @@ Partial Public Class Analyze
         Dim Criteria_row As DataRow = Nothing
         ' This guards the font-size divisions below against division by zero.
         If Fontscale = 0 Then Fontscale = 1
-        CurvesDT.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+        CurvesDT.ReadXml("VFCurves.xml")
         ' When no title matches SelectedCurve, the loop ends holding the last row, so that
         ' criteria is used. When there are no titles, the row stays Nothing and reading Units
         ' fails.

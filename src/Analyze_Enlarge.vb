@@ -591,9 +591,9 @@ Public Class Analyze_Enlarge
         Dim mybrush As New SolidBrush(Color.Black)
         Dim CurvesSet As New Curves()
         Dim CurvesRow As DataRow = Nothing
-        ' The criteria file is read again on every redraw from the application folder. ReadXml
-        ' throws if the file is missing.
-        CurvesSet.ReadXml(My.Application.Info.DirectoryPath & "\" & "VFCurves.xml")
+        ' The criteria file is read again on every redraw from the working folder, where
+        ' Preferences writes it. ReadXml throws if the file is missing.
+        CurvesSet.ReadXml("VFCurves.xml")
         ' If no title matches SelectedCurve, the loop finishes with CurvesRow on the last row, and
         ' that curve is used. If Titles is empty, CurvesRow stays Nothing and the next line
         ' throws.

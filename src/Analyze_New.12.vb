@@ -21,7 +21,7 @@ Partial Public Class Analyze_New
 
         Dim aRow As DataRow = Nothing
 
-        CurveTitle.ReadXml(My.Application.Info.DirectoryPath & "\" & "VFCurves.xml")
+        CurveTitle.ReadXml("VFCurves.xml")
 
         ' Exit For leaves aRow on the row whose Criteria matches the selected curve; with no match
         ' it holds the last row read, and with no rows it stays Nothing.

@@ -52,7 +52,7 @@ Partial Public Class Analyze_New
     Dim newcurve As New Curves
     Try
       newcurve.Clear()
-      newcurve.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+      newcurve.ReadXml("VFCurves.xml")
       ' A null filter takes every current row, sorted by the Index column, so the menu follows
       ' Index rather than file order.
       Dim CurveRows() As DataRow = newcurve.Titles.Select(Nothing, "Index ASC", DataViewRowState.CurrentRows)

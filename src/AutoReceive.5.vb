@@ -27,6 +27,20 @@ Partial Public Class AutoReceive
             End If
         Next
 
+        publicEvents.JustInformation = False
+        ' MaxAmp index 0 is acoustic, 1 radial, 2 vertical, 3 transverse and 4 the vector sum.
+        ' MaxHz has no vector-sum entry. These per-thread fields start empty on this worker thread,
+        ' so they get the module's sizes and pre-trigger here, before the header is read; no value
+        ' from the previous event carries over.
+        ReDim publicEvents.MaxAmp(4)
+        ReDim publicEvents.MaxHz(3)
+        ReDim publicEvents.PeakPointer(4)
+        ReDim publicEvents.Wave(0, 0)
+        ReDim publicEvents.MaxAmpRange(4)
+        ReDim publicEvents.MaxHzRange(3)
+        ReDim publicEvents.PeakPointerRange(4)
+        publicEvents.PreTrigger = 512
+
         'Summary Information for Instantel Minimate Plus (and Blastmate)
         publicEvents.EventNumber = Chr(b(Pointer)) & Chr(b(Pointer + 1)) & Chr(b(Pointer + 2))
         ' The event number is the three bytes after "#". The header starts one byte past them.
@@ -84,20 +98,7 @@ Partial Public Class AutoReceive
             SetText("The file could not be created - " & ex.Message & vbCrLf)
         End Try
 
-        publicEvents.JustInformation = False
-        ' MaxAmp index 0 is acoustic, 1 radial, 2 vertical, 3 transverse and 4 the vector sum.
-        ' MaxHz has no vector-sum entry.
-        ReDim publicEvents.MaxAmp(4)
-        ReDim publicEvents.MaxHz(3)
-        ReDim publicEvents.PeakPointer(4)
-        ReDim publicEvents.Wave(0, 0)
-        ReDim publicEvents.MaxAmpRange(4)
-        ReDim publicEvents.MaxHzRange(3)
-        ReDim publicEvents.PeakPointerRange(4)
-
         ' Decompression reads the file just written at Path, so the write above must come first.
-        ' The arrays are re-dimensioned just before it so no value from the previous event carries
-        ' over.
         Decompression(Path, True)
 
         Dim Acoustic As String = "0"
@@ -498,6 +499,8 @@ Partial Public Class AutoReceive
                         Else
                             Path = dr("ImageFolder") + Image + Format(DownloadEvent, "000") + "." + dr("ImageType")
                         End If
+                        ' GDI+ writes the file itself, so it gets the path with the system's separators.
+                        Path = System.IO.Path.GetFullPath(Path)
                         SetText("Image created: " & Path & vbCrLf)
                         Select Case dr("ImageType")
                             Case "bmp"

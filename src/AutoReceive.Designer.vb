@@ -334,8 +334,10 @@ Partial Class AutoReceive
     ' A table filled row by row with the given controls; Nothing leaves a cell empty.
     Private Shared Function LayoutTable(ByVal columns As Integer, ByVal ParamArray cells() As Control) As TableLayoutPanel
         Dim Table As New TableLayoutPanel() With {.ColumnCount = columns, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
-        For Each Cell As Control In cells
-            Table.Controls.Add(If(Cell, New Label() With {.AutoSize = True}))
+        ' Each control gets its own cell, so a control added later (the error icon Mono's
+        ' ErrorProvider puts beside a box) goes below them and moves none.
+        For i As Integer = 0 To cells.Length - 1
+            Table.Controls.Add(If(cells(i), New Label() With {.AutoSize = True}), i Mod columns, i \ columns)
         Next
         Return Table
     End Function
@@ -355,10 +357,10 @@ Partial Class AutoReceive
     End Sub
 
     ' Binds each control's property to a column of the current Records row (pairs of control
-    ' and column name).
+    ' and column name); the row takes each change at once, so Save writes what the boxes show.
     Private Sub BindRecords(ByVal [property] As String, ByVal ParamArray pairs() As Object)
         For i As Integer = 0 To pairs.Length - 2 Step 2
-            CType(pairs(i), Control).DataBindings.Add([property], Me.RecordsBindingSource, CStr(pairs(i + 1)), True)
+            CType(pairs(i), Control).DataBindings.Add([property], Me.RecordsBindingSource, CStr(pairs(i + 1)), True, DataSourceUpdateMode.OnPropertyChanged)
         Next
     End Sub
 

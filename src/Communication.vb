@@ -118,7 +118,7 @@ Public Class Communication
                 ' and 21 and the end from columns 18 and 19. Only column 12 is used for the peak.
                 RecordTime = Format(TimeSerial(CInt(Summary(I, 20)), CInt(Summary(I, 21)), 0), "HH:mm") & " - " & Format(TimeSerial(CInt(Summary(I, 18)), CInt(Summary(I, 19)), 0), "HH:mm")
                 If My.Settings.Units = 0 Then
-                    PPV = Format(Summary(I, 12), My.Settings.UnitsFormat)       'PPV
+                    PPV = Format(CDbl(Summary(I, 12)), My.Settings.UnitsFormat)       'PPV
                 Else
                     PPV = Format(25.4 * CDbl(Summary(I, 12)), My.Settings.UnitsFormat)
                 End If
@@ -133,7 +133,7 @@ Public Class Communication
                     ' For example, a stored 0.002 gives 20 * Log10(10000) = 80.
                     Acoustic = Format(20 * Math.Log10(CDbl(Summary(I, 11)) / 0.0000002), "0")
                 ElseIf My.Settings.AirUnits = 1 Then 'BritishLinear
-                    Acoustic = Format(Summary(I, 11), "0.00")
+                    Acoustic = Format(CDbl(Summary(I, 11)), "0.00")
                 ElseIf My.Settings.AirUnits = 2 Then 'BritishMetric
                     ' For example, a stored 1 gives 0.0145 and a stored 0.5 gives 0.0073.
                     Acoustic = Format(CDbl(Summary(I, 11)) * 0.0145, "0.0000")

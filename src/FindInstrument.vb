@@ -363,11 +363,11 @@ Public Class FindInstrument
     End Sub
 
     ''' <summary>
-    ''' Activated fires every time the form gets focus. FormLoaded makes the search start only once
-    ''' per opening. For a modem link, nothing starts here; the search waits for the CONNECT reply
-    ''' in DataReceived.
+    ''' Activated fires every time the form gets focus (under Mono without a window manager it never
+    ''' fires, so Shown starts it too). FormLoaded makes the search start only once per opening. For
+    ''' a modem link, nothing starts here; the search waits for the CONNECT reply in DataReceived.
     ''' </summary>
-    Private Sub FindInstrument_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FindInstrument_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         PortForm = Me
         If Not FormLoaded Then
             FormLoaded = True

@@ -53,7 +53,9 @@ Public Class RemoteClientData
         If Failed = True Then Exit Sub
 
         PopulateDataGridViewClients()
-        CurrentID = Me.DataGridViewClients.CurrentRow.Cells(0).Value
+        ' Row 0 is the row binding makes current (Mono leaves no current row in a grid that holds only
+        ' its new row).
+        CurrentID = Me.DataGridViewClients.Rows(0).Cells(0).Value
 
         strL = "SELECT * FROM Login WHERE ClientID = @ClientID"
         daLogin = New SqlDataAdapter(strL, conn)
@@ -72,7 +74,7 @@ Public Class RemoteClientData
         daData.SelectCommand.Parameters.AddWithValue("@ClientID", CurrentID & "")
         ' Column 1 of the station grid is the station name. Column 0 holds the ClientID (see
         ' DataGridViewStations_RowEnter).
-        daData.SelectCommand.Parameters.AddWithValue("@StationName", Me.DataGridViewStations.CurrentRow.Cells(1).Value & "")
+        daData.SelectCommand.Parameters.AddWithValue("@StationName", Me.DataGridViewStations.Rows(0).Cells(1).Value & "")
         PopulateData()
 
         Me.RadioButtonCurves.Enabled = True
@@ -136,8 +138,11 @@ Public Class RemoteClientData
     End Sub
 
     Private Sub PopulateDataGridViewClients()
+        ' No new row while binding: Mono's grid fails sizing the columns binding adds to it.
+        Me.DataGridViewClients.AllowUserToAddRows = False
         bsClients.DataSource = dtClients
         Me.DataGridViewClients.DataSource = bsClients
+        Me.DataGridViewClients.AllowUserToAddRows = True
     End Sub
 
     Private Sub PopulateLogin()
@@ -156,10 +161,14 @@ Public Class RemoteClientData
     Private Sub PopulateStations()
         Try
             Dim cb As New SqlCommandBuilder(daStations)
+            ' No new row while refilled: Mono's grid then fails sizing new columns and loses rows.
+            Me.DataGridViewStations.AllowUserToAddRows = False
             dtStations.Clear()
             daStations.Fill(dtStations)
+            dtStations.Columns(0).DefaultValue = CurrentID
             bsStations.DataSource = dtStations
             Me.DataGridViewStations.DataSource = bsStations
+            Me.DataGridViewStations.AllowUserToAddRows = True
             ' Column 0 is read-only because DataGridViewStations_RowEnter fills it with CurrentID.
             Me.DataGridViewStations.Columns(0).ReadOnly = True
         Catch ex As Exception
@@ -169,10 +178,13 @@ Public Class RemoteClientData
     Private Sub PopulateData()
         Try
             Dim cb As New SqlCommandBuilder(daData)
+            ' No new row while refilled: Mono's grid then fails sizing new columns and loses rows.
+            Me.DataGridViewData.AllowUserToAddRows = False
             dtData.Clear()
             daData.Fill(dtData)
             bsData.DataSource = dtData
             Me.DataGridViewData.DataSource = bsData
+            Me.DataGridViewData.AllowUserToAddRows = True
         Catch ex As Exception
         End Try
     End Sub
@@ -186,7 +198,7 @@ Public Class RemoteClientData
     End Sub
 
     Private Sub DataGridViewClients_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewClients.RowEnter
-        CurrentID = Me.DataGridViewClients.Rows(e.RowIndex).Cells(0).Value
+        CurrentID = Me.DataGridViewClients.Rows(e.RowIndex).Cells(0).Value & "" ' the new row holds DBNull
         Try
             Dim strL As String = "SELECT * FROM Login WHERE ClientID = @ClientID"
             daLogin = New SqlDataAdapter(strL, conn)
@@ -418,10 +430,10 @@ DoneSending:
 
     Private Sub DataGridViewStations_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewStations.RowEnter
         ' Writing CurrentID into a new station row links it to the current client when the
-        ' stations are saved.
-        Me.DataGridViewStations.Rows(e.RowIndex).Cells(0).Value = CurrentID
-
+        ' stations are saved. Mono's new row has no data row yet (this throws); there the column's
+        ' default, set in PopulateStations, gives it the ID.
         Try
+            Me.DataGridViewStations.Rows(e.RowIndex).Cells(0).Value = CurrentID
             Dim strS As String = "SELECT * FROM Data WHERE ClientID = @ClientID AND StationName = @StationName ORDER BY DateTime DESC"
             daData = New SqlDataAdapter(strS, conn)
             daData.SelectCommand.Parameters.AddWithValue("@ClientID", CurrentID & "")

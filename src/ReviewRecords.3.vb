@@ -171,7 +171,7 @@ Partial Public Class ReviewRecords
                     ' RecordArray is not allocated here, so it must already hold at least 11
                     ' entries.
                     RecordArray(0) = "0"
-                    RecordArray(1) = LCase(Current_Waveform) & "  "
+                    RecordArray(1) = LCase(Current_Waveform)
                     RecordArray(2) = Longstring
                     Try
                         If LCase(Strings.Right(Current_Waveform, 3)) = "bar" Or LCase(Strings.Right(Current_Waveform, 3)) = "mbr" Then

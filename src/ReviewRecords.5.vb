@@ -74,7 +74,7 @@ Partial Public Class ReviewRecords
                 TestString = TestString & "Record Number: " & Job_Number & vbLf
                 TestString = TestString & "Range: " & JobStartDateTime & " - " & _
                             JobEndDateTime & vbLf
-                TestString += GetAcousticValues("Wave") + Chr(10)
+                TestString += GetAcousticValues("Bar") + Chr(10)
                 TestString = TestString & "Seismic (PPV): " & _
                 Format(Bar_Seis, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
                 TestString = TestString & "Seismic (Vector Sum): " & _

@@ -46,13 +46,11 @@ Partial Module publicEvents
         Dim RectArea As System.Drawing.RectangleF
         Dim PageSettingsLocal As System.Drawing.Printing.PageSettings
 
-        ' Portrait takes the printable area less the margins, adding back both hard margins.
-        ' Landscape swaps the paper height and width instead.
+        ' Portrait takes the paper (the printable area plus both hard margins; Mono leaves the
+        ' printable area empty) less the margins. Landscape swaps the paper height and width.
         If PageSetup.Landscape = False Then
-            RectArea = PageSetup.PrintableArea
-            BorderBottom = CInt(RectArea.Height - PageSetup.Margins.Top - PageSetup.Margins.Bottom + 2 * PageSetup.HardMarginY)
-            RectArea = PageSetup.PrintableArea
-            BorderRight = CInt(RectArea.Width - PageSetup.Margins.Left - PageSetup.Margins.Right + 2 * PageSetup.HardMarginX)
+            BorderBottom = CInt(PageSetup.PaperSize.Height - PageSetup.Margins.Top - PageSetup.Margins.Bottom)
+            BorderRight = CInt(PageSetup.PaperSize.Width - PageSetup.Margins.Left - PageSetup.Margins.Right)
             HorDivision = CInt(BorderRight / 2)
         Else
             BorderRight = PageSetup.PaperSize.Height - PageSetup.Margins.Left - PageSetup.Margins.Right

@@ -25,7 +25,7 @@ Partial Module publicEvents
         Dim dMetric As Curves
         dMetric = New Curves
         Dim Row As DataRow = Nothing
-        dMetric.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+        dMetric.ReadXml("VFCurves.xml")
 
         ' If no title matches the selected curve, the loop ends with Row on the last title row. An
         ' empty Titles table leaves Row as Nothing.

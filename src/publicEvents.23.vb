@@ -136,8 +136,9 @@ Partial Module publicEvents
         ReportDatabase = New Curves()
         Dr = Nothing
 
-        ' The curve file is read again on every call from the application folder.
-        ReportDatabase.ReadXml(My.Application.Info.DirectoryPath + "\VFCurves.xml")
+        ' The curve file is read again on every call from the working folder, where Preferences
+        ' writes it.
+        ReportDatabase.ReadXml("VFCurves.xml")
 
         For Octave = 0 To 2
 

@@ -120,17 +120,23 @@ Partial Module publicEvents
 
 						Exit Do
 					Else
+						' Bar graph: the record is complete; its date is read from its header.
+						My.Computer.FileSystem.WriteAllBytes("temp.bar", System.Text.Encoding.GetEncoding(28591).GetBytes(Buffer), False)
+						JustInformation = True
+						Decompresssum_Bar("temp.bar")
+						JustInformation = False
+						My.Computer.FileSystem.DeleteFile("temp.bar")
+						Status = "OK"
 						Found = True
-
+						Exit Do
 					End If
 				End If
 			End If
 
 
 		Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
-		' Every status except OK and Data Overwritten, including Conflict and Failed, is replaced
-		' here.
-		If Status <> "OK" And Status <> "Data Overwritten" Then Status = "Bad Download"
+		' A record that never came complete is a bad download; the statuses set above are kept.
+		If Status <> "OK" And Status <> "Data Overwritten" And Status <> "Conflict" And Status <> "Failed" Then Status = "Bad Download"
 	End Sub
 
 	Public Sub GetTransducerGain(ByVal stream As Object)

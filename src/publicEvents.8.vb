@@ -126,7 +126,7 @@ Partial Module publicEvents
                 Summary(Counter, 5) = tByte(6)
                 Summary(Counter, 6) = tByte(11) / 10
                 Summary(Counter, 7) = tByte(12) / 10
-                Summary(Counter, 11) = (256 * tByte(17) + tByte(18)) * 2
+                Summary(Counter, 11) = (256 * tByte(17) + tByte(18)) * 2 / 100
                 Dim unit As Integer
                 ' Bit 0 wins over bit 1 when both are set.
                 If (tByte(35) And 1) Then

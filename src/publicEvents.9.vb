@@ -76,12 +76,12 @@ Partial Module publicEvents
         Dim ACPrintbyTag As Boolean
         Dim RM, Rmp As Integer
 
-        ' PageSettings measures in hundredths of an inch. In portrait, the width is the printable
-        ' area minus both margins plus twice the hard margin. For example, 1060 - 100 - 100 + 2 *
-        ' 20 = 900.
+        ' PageSettings measures in hundredths of an inch. In portrait, the width is the paper
+        ' width (the printable area plus both hard margins; Mono leaves the printable area empty)
+        ' minus both margins. For example, 850 - 100 - 100 = 650.
         If Not pagesetupL.Landscape Then
-            PrintableAreaY = CInt(pagesetupL.PrintableArea.Height - pagesetupL.Margins.Top - pagesetupL.Margins.Bottom + pagesetupL.HardMarginY * 2)
-            PrintableAreaX = CInt(pagesetupL.PrintableArea.Width - pagesetupL.Margins.Left - pagesetupL.Margins.Right + pagesetupL.HardMarginX * 2)
+            PrintableAreaY = CInt(pagesetupL.PaperSize.Height - pagesetupL.Margins.Top - pagesetupL.Margins.Bottom)
+            PrintableAreaX = CInt(pagesetupL.PaperSize.Width - pagesetupL.Margins.Left - pagesetupL.Margins.Right)
             HalfX = CInt(PrintableAreaX / 2)
 
         Else

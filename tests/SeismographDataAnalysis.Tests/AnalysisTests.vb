@@ -1,0 +1,262 @@
+' A1-A21: analysing records (notes C §1), run as a user does: Review a folder of records made
+' here, tick some, Analyze, then the Analyze ribbon tab and the Analyze form's own tools.
+Public Class AnalysisTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "sda-analysis") & "/"
+    Private ReadOnly Main As Seismograph_Data_Analysis.MainForm = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
+
+    Private Shared ReadOnly Property Settings As Global.Seismograph_Data_Analysis.My.MySettings
+        Get
+            Return Global.Seismograph_Data_Analysis.My.MySettings.Default
+        End Get
+    End Property
+
+    Private Shared ReadOnly Property Analyze As Seismograph_Data_Analysis.Analyze
+        Get
+            Return Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze
+        End Get
+    End Property
+
+    ''' <summary>A 10 Hz sine of 0.50 in/s on the radial channel for the whole event.</summary>
+    Private Shared Function Sine10(ch As Integer, n As Integer) As Integer
+        If ch <> 1 Or n <= 512 Or n > 1536 Then Return 0
+        Return CInt(Math.Round(50 * Math.Sin(2 * Math.PI * 10 * (n - 512) / 1024)))
+    End Function
+
+    ''' <summary>
+    ''' Writes a waveform record as the seismograph stores it (notes E §C.2-C.4): 1024 samples/s,
+    ''' 512 pre-trigger samples, Duration after them, 50 calibration samples, serial 1234,
+    ''' 05/17/2024 14:30. counts(ch, n) is the raw value of channel ch (0 air at 0.02 mb, 1-3 radial,
+    ''' vertical, transverse at 0.01 in/s) at sample n; the header peaks are the largest of them.
+    ''' Values are 8-bit differences; a run of equal values is a repeat escape (0x80, count).
+    ''' </summary>
+    Private Shared Function MakeRecord(name As String, counts As Func(Of Integer, Integer, Integer), Optional duration As Integer = 1024, Optional number As String = "001") As String
+        Dim samples = duration + 562
+        Dim s(48) As Byte
+        s(7) = 1 : s(37) = 62 : s(38) = 5 : s(39) = 17 : s(40) = 24 : s(41) = 14 : s(42) = 30
+        s(45) = 1234 \ 256 : s(46) = 1234 Mod 256 : s(47) = duration \ 256 : s(48) = duration Mod 256
+        For ch = 0 To 3
+            Dim peak = 0
+            For n = 513 To samples - 50 : peak = Math.Max(peak, Math.Abs(counts(ch, n))) : Next
+            s(If(ch = 0, 9, 9 + 2 * ch)) = peak \ 256 : s(If(ch = 0, 10, 10 + 2 * ch)) = peak Mod 256
+        Next
+        Dim body As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("#" & number & " "))
+        body.AddRange(s) : body.Add(13) : body.Add(10)
+        Dim value = Function(ch As Integer, n As Integer) If(ch = 4, 0, counts(ch, n))
+        Dim prev(4), skip(4) As Integer
+        For n = 1 To samples - 1
+            For ch = 0 To 4
+                If skip(ch) > 0 Then skip(ch) -= 1 : Continue For
+                Dim v = value(ch, n)
+                If n > 1 AndAlso v = prev(ch) Then
+                    Dim run = 0
+                    While run < 127 AndAlso n + run + 1 < samples AndAlso value(ch, n + run + 1) = v : run += 1 : End While
+                    body.Add(&H80) : body.Add(CByte(run)) : skip(ch) = run
+                Else
+                    body.Add(CByte(If(n = 1, If(v = 0, 0, v + 128), (v - prev(ch)) And 255)))
+                End If
+                prev(ch) = v
+            Next
+        Next
+        body.AddRange(Text.Encoding.ASCII.GetBytes(New String(" "c, 240) & "OK" & vbCrLf & vbCrLf & "#CalDate05/01/2024" & vbCr))
+        IO.File.WriteAllBytes(Folder & name, body.ToArray())
+        Return Folder & name
+    End Function
+
+    Public Sub New()
+        If IO.Directory.Exists(Folder) Then IO.Directory.Delete(Folder, True)
+        IO.Directory.CreateDirectory(Folder)
+        Settings.DataPath = Folder
+        Settings.AnalysisForm = "Old"
+        Settings.MultiRecord = "1x1"
+        Settings.Units = 0
+        Main.Show()
+        Ui.Pump(100)
+    End Sub
+
+    ''' <summary>Reviews the folder, ticks the named records and clicks Analyze.</summary>
+    Private Sub OpenAnalyze(ParamArray names() As String)
+        Main.RRBReview.PerformClick()
+        Ui.Pump(800)
+        Dim review = Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords
+        If review.DataGridView1.Rows.Count = 0 Then review.LoadFiles()
+        For Each row As DataGridViewRow In review.DataGridView1.Rows
+            row.Cells(0).Value = If(names.Contains(CStr(row.Cells(1).Value)), 1, 0)
+        Next
+        Main.RRBAnalyze.PerformClick()
+        Ui.Pump(1000)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Answering(Sub()
+                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).ToList()
+                             f.Close()
+                         Next
+                         Ui.Pump(200)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub A1_AnalyzeOpensOnTheTickedRecordsAndStepsThroughThem()
+        MakeRecord("a.dtb", AddressOf Sine10, number:="007")
+        MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1536, 30, 0), number:="008")
+        MakeRecord("c.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb", "b.dtb")
+        Assert.True(Analyze.Visible)
+        Assert.Equal(2D, Analyze.NumericUpDownRecords.Maximum)
+        Assert.Equal("007", publicEvents.EventNumber)
+        Assert.Equal(0.5F, publicEvents.MaxAmp(1))
+        Analyze.NumericUpDownRecords.Value = 2
+        Ui.Pump(200)
+        Assert.Equal("008", publicEvents.EventNumber)
+        Assert.Equal(0.3F, publicEvents.MaxAmp(3))
+        Assert.Equal(0.3F, publicEvents.Wave(3, 600), 3)
+        Assert.Contains("Transverse: 0.30 in/sec", Analyze.RichTextBoxRecord.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A1_AnalyzeNewOpensWhenTheSettingSaysNew()
+        MakeRecord("a.dtb", AddressOf Sine10, number:="007")
+        MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1536, 30, 0), number:="008")
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb", "b.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Assert.True(form.Visible)
+        Assert.Equal("007", publicEvents.EventNumber)
+        form.NumericUpDownRecords.Value = 2
+        Ui.Pump(200)
+        Assert.Equal("008", publicEvents.EventNumber)
+        Assert.Equal(0.3F, publicEvents.MaxAmp(3))
+    End Sub
+
+    ''' <summary>Raises a mouse event on a control as a click or drag there would.</summary>
+    Private Shared Sub Mouse(c As Control, name As String, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left)
+        GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(c, {New MouseEventArgs(button, 1, x, y, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub A2_WindowZoomLocatorAndItsBox()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        ' Window 0 to 0.5 s after the trigger: samples 512 to 512 + 512.
+        Analyze.WaveformTextBoxWindowFrom.Text = "0"
+        Analyze.WaveformTextBoxWindowTo.Text = "0.5"
+        Analyze.WaveformTextBoxSeismicScale.Text = "0.80"
+        Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
+        Assert.Equal(512, publicEvents.DisplayedWindowLeft)
+        Assert.Equal(1024, publicEvents.DisplayedWindowRight)
+        Assert.Equal(0.8F, publicEvents.SeisScale)
+        ' A right click halves the zoom (1024 samples shown), a left click doubles it back (512).
+        Mouse(Analyze.PictureBoxWaveform, "MouseDown", 10, 10, MouseButtons.Right)
+        Assert.InRange(publicEvents.DisplayedWindowRight, 1535, 1537)
+        Mouse(Analyze.PictureBoxWaveform, "MouseDown", 10, 10)
+        Assert.InRange(publicEvents.DisplayedWindowRight, 1023, 1025)
+        ' The radial sine peaks a quarter period (25.6 samples) after the trigger: sample 538.
+        Analyze.HScrollLocator.Value = 538
+        Assert.Contains("Time = 0.0254 Seconds", Analyze.TextBoxLocatorData.Text)
+        Assert.Contains("Radial: 0.50", Analyze.TextBoxLocatorData.Text)
+        ' The box follows the mouse dragged from (10, 10) to (30, 25).
+        Dim box = Analyze.GroupBoxLocatorData, was = box.Location
+        Mouse(box, "MouseDown", 10, 10)
+        Mouse(box, "MouseMove", 30, 25)
+        Assert.Equal(New Point(was.X + 20, was.Y + 15), box.Location)
+    End Sub
+
+
+    ''' <summary>Radial 0.50 in/s at 10 Hz for the first half second, then 0.20 in/s at 20 Hz.</summary>
+    Private Shared Function TwoPart(ch As Integer, n As Integer) As Integer
+        If ch <> 1 Or n <= 512 Or n > 1536 Then Return 0
+        Dim t = (n - 512) / 1024
+        Return CInt(Math.Round(If(t <= 0.5, 50 * Math.Sin(2 * Math.PI * 10 * t), 20 * Math.Sin(2 * Math.PI * 20 * t))))
+    End Function
+
+    <Fact>
+    Public Sub A3_StandardDrawsTheVelocityTracesOfTheWindow()
+        MakeRecord("a.dtb", AddressOf TwoPart)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemFFT.PerformClick()
+        Analyze.WaveformTextBoxWindowFrom.Text = "0.6"
+        Analyze.WaveformTextBoxWindowTo.Text = "1.0"
+        Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
+        Main.RadMenuItemStandard.PerformClick()
+        Assert.Equal(0, publicEvents.Process_Type)
+        ' In 0.6-1.0 s only the 20 Hz part is shown: its peak, 0.20 in/s, is the window's.
+        Assert.Equal(0.2F, publicEvents.MaxAmpRange(1), 3)
+        Assert.Equal(0.5F, publicEvents.MaxAmp(1))
+        ' The radial trace is drawn in its colour.
+        Dim image = CType(Analyze.PictureBoxWaveform.Image, Bitmap), radial = Settings.ColorRadial.ToArgb()
+        Assert.True(Enumerable.Range(0, image.Width).Any(Function(x) Enumerable.Range(0, image.Height).Any(Function(y) image.GetPixel(x, y).ToArgb() = radial)))
+    End Sub
+
+    <Fact>
+    Public Sub A4_FFTFindsTheSineFrequency()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemFFT.PerformClick()
+        ' 1536 samples are transformed over 2048 points: 0.5 Hz per bin, the peak at 10 Hz.
+        Assert.Equal(1, publicEvents.Process_Type)
+        Assert.Equal(10.0F, publicEvents.Hzmax(1))
+        Assert.True(Analyze.ToolStripFFT.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub A5_CurvesPlotEachHalfCycleAgainstTheChosenCriterion()
+        publicEvents.PopulateCurvesDatabase(New Seismograph_Data_Analysis.Curves())
+        Settings.SelectedCurve = "OSM CFR 30"
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemCurves.PerformClick()
+        Assert.Equal(2, publicEvents.Process_Type)
+        Assert.Equal(1, publicEvents.Criteria_Index)
+        ' Every half cycle of the sine is 51.2 samples (about 10 Hz) with a peak of 0.50 in/s.
+        Dim points = Enumerable.Range(1, publicEvents.CurvesAmplitude.GetUpperBound(1)).Where(Function(i) publicEvents.CurvesAmplitude(1, i) > 0).ToList()
+        Assert.InRange(points.Count, 18, 20)
+        Assert.All(points, Sub(i) Assert.InRange(publicEvents.CurvesAnalysis(1, i), 9.8F, 10.1F))
+        Assert.All(points, Sub(i) Assert.Equal(0.5F, publicEvents.CurvesAmplitude(1, i), 3))
+    End Sub
+
+
+    ''' <summary>Answers a file dialog with path typed into its file name box.</summary>
+    Private Shared Function FileAnswer(path As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim box = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If box IsNot Nothing Then box.Text = path
+                   Return False
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub A6_LowPassFilterRemovesTheHighTone()
+        ' 0.50 in/s at 10 Hz plus 0.20 in/s at 100 Hz; a 30 Hz low pass leaves the 10 Hz sine.
+        MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Sin(2 * Math.PI * 10 * (n - 512) / 1024) + 20 * Math.Sin(2 * Math.PI * 100 * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb")
+        Assert.InRange(publicEvents.MaxAmp(1), 0.6F, 0.7F)
+        Ui.Answering(Sub() Main.RadMenuItemFilter.PerformClick(),
+                     Function(f)
+                         Dim filter = TryCast(f, Seismograph_Data_Analysis.Filter)
+                         If filter Is Nothing Then Return False
+                         filter.RadioButtonLowPass.Checked = True
+                         filter.TextBoxLowPassSeismic.Text = "30"
+                         filter.ButtonAccept.PerformClick()
+                         Return True
+                     End Function)
+        Assert.InRange(publicEvents.MaxAmp(1), 0.48F, 0.52F)
+        Assert.Contains("Seismic Low Pass: 30 Hz", Analyze.RichTextBoxInformation.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A7_CompareShowsTheSecondRecord()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1536, 30, 0), number:="008")
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemCompare.PerformClick(), FileAnswer(second))
+        Assert.Equal(60, publicEvents.Process_Type)
+        Assert.Equal("008", publicEvents.EventNumber2)
+        Assert.Equal(0.3F, publicEvents.Analysis(3, 600), 3)
+        Assert.Equal(0.5F, publicEvents.MaxAmp(1))
+        Assert.True(Analyze.RichTextBoxRecord2.Visible)
+    End Sub
+
+End Class

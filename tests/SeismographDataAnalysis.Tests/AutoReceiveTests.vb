@@ -1,0 +1,229 @@
+' AR1-AR4: AutoReceive, opened from MainForm's ribbon; the seismograph stand-in (stubs/Seismograph)
+' calls in over TCP; mail, FTP and the ClientData database are the servers of .ci/services.
+Public Class AutoReceiveTests
+    Implements IDisposable
+
+    Private ReadOnly Forms As Global.Seismograph_Data_Analysis.My.MyProject.MyForms = Global.Seismograph_Data_Analysis.My.MyProject.Forms
+    Private ReadOnly Settings As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
+    Private ReadOnly Root As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(AutoReceiveTests).Assembly.Location), "../../../../../"))
+    Private ReadOnly Id As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly Work As String = "/tmp/autoreceive" & Id & "/"
+    Private ReadOnly RunDir As String = "/tmp/sda-run"
+    Private Unit As Process
+
+    Sub New()
+        IO.Directory.CreateDirectory(Work & "data")
+        Settings.AutoReceiveDataPath = Work & "data\"
+        Settings.LogFilePath = Work
+        Settings.TCPListenPort = FreePort()
+        Settings.EmailSMTP = "127.0.0.1"
+        Settings.EmailPort = 2525
+        Settings.EmailSender = "sda@example.com"
+        Settings.UseAuthentication = False
+        Settings.AirUnits = 0
+        Settings.Units = 0
+        Settings.UnitsLabel = "in/sec"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            If f IsNot Forms.MainForm Then f.Close()
+        Next
+        Ui.Pump(100)
+        If Unit IsNot Nothing AndAlso Not Unit.HasExited Then Unit.Kill()
+        Sql("DELETE FROM Data WHERE ClientID = 'AR" & Id & "'; DELETE FROM Images WHERE ClientID = 'AR" & Id & "'; DELETE FROM Clients WHERE ClientID = 'AR" & Id & "'; DELETE FROM Stations WHERE ClientID = 'AR" & Id & "';")
+    End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ' Runs statements on the SQL Server stand-in's ClientData file; rows come back "|" between columns.
+    Private Function Sql(statements As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("sqlite3", "-cmd "".timeout 5000"" " & RunDir & "/sql/ClientData.db """ & statements & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Sql = p.StandardOutput.ReadToEnd().Trim()
+        p.WaitForExit()
+    End Function
+
+    ' The message the SMTP server kept for a recipient.
+    Private Function Mail(recipient As String) As String
+        For Each f In IO.Directory.GetFiles(RunDir & "/mail/box/new")
+            Dim text = IO.File.ReadAllText(f)
+            If text.Contains("To: " & recipient) Then Return text
+        Next
+        Return ""
+    End Function
+
+    Private Function Open() As AutoReceive
+        Dim main = Forms.MainForm
+        main.Show()
+        main.RRBAutoReceive.PerformClick()
+        Ui.Pump(300)
+        Return Forms.AutoReceive
+    End Function
+
+    ''' <summary>
+    ''' Clicks Activate; while listening, every 200 ms step runs until it returns True, then
+    ''' Deactivate is clicked (after 30 s at the latest).
+    ''' </summary>
+    Private Sub Listen(form As AutoReceive, [step] As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(30)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   If [step]() Or Date.Now > until Then
+                                       timer.Stop()
+                                       form.ButtonActivate.PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        form.TabControl1.SelectedTab = form.Communications
+        form.ButtonActivate.PerformClick()
+    End Sub
+
+    ''' <summary>Lets the stand-in, serving the given records of records/wave, call in once.</summary>
+    Private Sub CallIn(form As AutoReceive, ParamArray records() As String)
+        Dim recs = Work & "unit/"
+        IO.Directory.CreateDirectory(recs)
+        For Each r In records
+            IO.File.Copy(Root & "stubs/Seismograph/records/wave/" & r, recs & r)
+        Next
+        Listen(form, Function()
+                         If Unit Is Nothing Then Unit = Process.Start(New ProcessStartInfo("mono", """" & Root & "stubs/Seismograph/bin/Release/net48/SeismographStandIn.exe"" --records " & recs & " --call-in 127.0.0.1:" & Settings.TCPListenPort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                         Return form.TextBoxLog.Text.Contains("Process Finished.") Or form.TextBoxLog.Text.Contains("Stopped")
+                     End Function)
+    End Sub
+
+    ''' <summary>Plays a unit calling in with the given report; returns the bytes the program answers.</summary>
+    Private Function Report(form As AutoReceive, text As String) As String
+        Dim answer = ""
+        Dim client As Net.Sockets.TcpClient = Nothing
+        Listen(form, Function()
+                         If client Is Nothing Then
+                             client = New Net.Sockets.TcpClient("127.0.0.1", Settings.TCPListenPort)
+                             client.GetStream().Write(System.Text.Encoding.ASCII.GetBytes(text), 0, text.Length)
+                             client.ReceiveTimeout = 5000
+                             Dim b(15) As Byte
+                             Dim n = client.GetStream().Read(b, 0, b.Length)
+                             answer = System.Text.Encoding.ASCII.GetString(b, 0, n)
+                             client.Close()
+                         End If
+                         Return form.TextBoxLog.Text.Contains(text)
+                     End Function)
+        Return answer
+    End Function
+
+    ' AR1
+    <Fact>
+    Public Sub SettingsAreSavedAndListeningStartsAndStops()
+        Dim form = Open()
+        Assert.True(form.Visible)
+        form.TextBoxSN.Text = "1234"
+        form.TextBoxDescription.Text = "Quarry"
+        form.ToolStripButtonSave.PerformClick()
+        Dim saved As New AutoReceiveDataSet
+        saved.ReadXml(Work & "data/AutoReceive.xml")
+        Assert.Equal({"1234", "Quarry"}, {saved.Tables("Records").Rows(0)("SN").ToString(), saved.Tables("Records").Rows(0)("Description")})
+
+        Dim listening As New List(Of Boolean)
+        Dim active = Function() Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().GetActiveTcpListeners().Any(Function(p) p.Port = Settings.TCPListenPort)
+        Listen(form, Function()
+                         listening.Add(active())
+                         Return listening.Count = 3
+                     End Function)
+        Assert.Equal({True, True, True}, listening)
+        Assert.False(active())
+        Assert.StartsWith("AutoReceive is Inactive", form.ButtonActivate.Text)
+    End Sub
+
+    ' AR2
+    <Fact>
+    Public Sub CallInSavesEachNewEventNamedFromItsOwnDateAndLogsIt()
+        Dim form = Open()
+        CallIn(form, "1234202406031435001.dtb", "1234202406040912002.dtb", "1234202406051648003.dtb")
+        Dim names = {"1234202406031435001.dtb", "1234202406040912002.dtb", "1234202406051648003.dtb"}
+        Assert.Equal(names, IO.Directory.GetFiles(Work & "data", "*.dtb").Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
+        ' The file is the record as the unit sent it, up to its "OK" CR, and the calibration date (B608: 5 12 24).
+        Dim sent = IO.File.ReadAllText(Root & "stubs/Seismograph/records/wave/" & names(1), Text.Encoding.GetEncoding(28591))
+        Assert.Equal(Strings.Left(sent, sent.IndexOf("OK" & vbCrLf) + 3) & vbCrLf & "#CalDate" & Format(#5/12/2024#, "short date") & vbCr,
+                     IO.File.ReadAllText(Work & "data/" & names(1), Text.Encoding.GetEncoding(28591)))
+        ' Peaks from the headers: counts / 100 in/s; air 2 * counts / 100 mb as dB re 2E-7 mb.
+        Dim events As New AutoReceiveData
+        events.ReadXml(Work & "data/AutoReceiveEvents.xml")
+        Assert.Equal({"1 2024-06-03 14:35 0.25 0.3 0.2 120", "2 2024-06-04 09:12 0.4 0.22 0.31 123", "3 2024-06-05 16:48 0.12 0.18 0.09 116"},
+                     events.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Event") & " " & Format(r("Date/Time"), "yyyy-MM-dd HH:mm") & " " & r("Radial") & " " & r("Vertical") & " " & r("Transverse") & " " & r("Acoustic")).ToArray())
+        Assert.Equal(3, form.DataGridView1.Rows.Count)
+        Assert.Equal(3, form.DataGridViewEvents.Rows.Count)
+    End Sub
+
+    ' AR3
+    <Fact>
+    Public Sub CallInSendsTheUnitsNotifications()
+        Dim ftp = RunDir & "/ftp/ar" & Id
+        IO.Directory.CreateDirectory(ftp)
+        IO.Directory.CreateDirectory(Work & "images")
+        IO.File.WriteAllText(Work & "data/AutoReceive.xml", "<AutoReceiveDataSet xmlns=""http://tempuri.org/DataSet2.xsd""><Records><SN>1234</SN><DataFolder>" & Work & "data\</DataFolder><Description>Quarry</Description>" &
+            "<SendSMS>true</SendSMS><SMSAddresses>sms" & Id & "@example.com</SMSAddresses><SendEmail>true</SendEmail><EmailAddresses>ops" & Id & "@example.com</EmailAddresses>" &
+            "<CreateImage>true</CreateImage><ImageFolder>" & Work & "images\</ImageFolder><EmailImage>true</EmailImage><UploadImage>true</UploadImage><Server>ftp://127.0.0.1:2121</Server>" &
+            "<UserName>ftpuser</UserName><Password>ftppass</Password><RemoteFolder>ar" & Id & "</RemoteFolder><UploadData>true</UploadData><DataServer>127.0.0.1</DataServer><DataUser>sda</DataUser>" &
+            "<DataPassword>sda</DataPassword><ClientID>AR" & Id & "</ClientID><StationID>Gate</StationID><AppendEvent>true</AppendEvent><SaveHeading>false</SaveHeading>" &
+            "<None>true</None><FFT>false</FFT><Curve>false</Curve><ImageType>jpeg</ImageType><SaveSMS>false</SaveSMS></Records></AutoReceiveDataSet>")
+        CallIn(Open(), "1234202406031435001.dtb")
+        ' Header of the record: R/V/T counts 25/30/20 at 10/15/20 Hz, air 10 counts at 5 Hz, battery 62,
+        ' rate divisor 1, triggers 50/50, 06/03/24 14:35.
+        Dim day = Format(#6/3/2024#, "short date")
+        Assert.Contains("SN:1234 Quarry E:001 " & day & " 14:35 R:0.25 10.0 Hz V:0.30 15.0 Hz T:0.20 20.0 Hz VS:0.44 A:120 dB @ 5.0 Hz", Mail("sms" & Id & "@example.com"))
+        Dim message = Mail("ops" & Id & "@example.com")
+        For Each line In {"Subject: Seismograph Data S/N 1234 Quarry " & day & " 14:35", "1234202406031435001.DTB", "Event: 001", "Acoustic:120 dB @ 5.0 Hz", "Radial: 0.25 in/sec @ 10.0 Hz",
+                          "Vertical: 0.30 in/sec @ 15.0 Hz", "Transverse: 0.20 in/sec @ 20.0 Hz", "Sample Rate: 1024", "Pre-Trigger: 0.50s", "Acoustic Trigger: 134 dB",
+                          "Seismic Trigger: 0.50 in/sec", "Battery: 6.2 Volts", "filename=1234202406031435001.jpeg"}
+            Assert.Contains(line, message)
+        Next
+        Dim image = IO.File.ReadAllBytes(ftp & "/1234202406031435001.jpeg")
+        Assert.Equal({&HFF, &HD8}, image.Take(2).Select(Function(b) CInt(b)))
+        Assert.Equal(image, IO.File.ReadAllBytes(Work & "images/1234202406031435001.jpeg"))
+        Assert.Equal("AR" & Id & "|Gate|1|2024-06-03 14:35:00.000|0.25|10.0|0.3|15.0|0.2|20.0|120.0|5.0|" & image.Length,
+                     Sql("SELECT d.*, length(i.Image) FROM Data d JOIN Images i ON i.ClientID = d.ClientID WHERE d.ClientID = 'AR" & Id & "'"))
+    End Sub
+
+    ' AR4
+    <Fact>
+    Public Sub TestButtonsRemoteIDsAndSavingAndPrintingTheLogs()
+        Dim form = Open()
+        form.TabControl1.SelectedTab = form.SMS_Email
+        form.TextBoxEmailRecipient.Text = "test" & Id & "@example.com"
+        Dim said = Ui.Answering(Sub() form.ButtonTestEmail.PerformClick())
+        Assert.Contains("Subject: AutoReceive Test Email", Mail("test" & Id & "@example.com"))
+
+        IO.Directory.CreateDirectory(RunDir & "/ftp/ar" & Id & "/site")
+        form.TabControl1.SelectedTab = form.Setup
+        form.TabControl2.SelectedTab = form.TabPage5
+        form.TextBoxServer.Text = "ftp://127.0.0.1:2121"
+        form.TextBoxUserName.Text = "ftpuser"
+        form.TextBoxPassword.Text = "ftppass"
+        form.TextBoxRemoteFolder.Text = "ar" & Id
+        said.AddRange(Ui.Answering(Sub() form.ButtonTestRemote.PerformClick()))
+
+        Sql("INSERT INTO Clients (ClientID, Client) VALUES ('AR" & Id & "', 'AutoReceive test'); INSERT INTO Stations (ClientID, StationName) VALUES ('AR" & Id & "', 'Gate');")
+        form.TextBoxDataServer.Text = "127.0.0.1"
+        form.TextBoxDatabase.Text = "ClientData"
+        form.TextBoxDataUser.Text = "sda"
+        form.TextBoxDataPassword.Text = "sda"
+        Ui.Answering(Sub() form.ButtonOpenConnection.PerformClick(),
+                     Function(f)
+                         Dim pick = TryCast(f, SelectRemoteIDs)
+                         If pick Is Nothing Then Return False
+                         pick.DataGridViewClients.CurrentCell = pick.DataGridViewClients.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "AR" & Id).Cells(0)
+                         Return False
+                     End Function)
+        Assert.Equal({"AR" & Id, "Gate"}, {form.TextBoxClientID.Text, form.TextBoxStationID.Text})
+        Dim saved As New AutoReceiveDataSet
+        saved.ReadXml(Work & "data/AutoReceive.xml")
+        Assert.Equal("AR" & Id, saved.Tables("Records").Rows(0)("ClientID"))
+        Assert.Contains(said, Function(s) s.Contains("Sending email"))
+        Assert.Contains(said, Function(s) s.Contains("The Site Test was successful."))
+    End Sub
+
+End Class
