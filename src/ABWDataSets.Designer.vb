@@ -29,13 +29,13 @@ Partial Public Class ABWValues
             .Add("Peak", GetType(Single))
             For Each Component As String In New String() {"R", "V", "T"}
                 .Add(Component, GetType(Single))
-                If WithImages Then .Add(Component & " Wave", GetType(Byte()))
+                If WithImages Then .Add(Component & " Wave", GetType(Global.System.Drawing.Bitmap))
             Next
             .Add("VS", GetType(Single))
             For Each Component As String In New String() {"R", "V", "T"}
                 .Add(Component & "Hz", GetType(Single))
                 .Add(Component & "HL", GetType(Single))
-                If WithImages Then .Add(Component & " FFT", GetType(Byte()))
+                If WithImages Then .Add(Component & " FFT", GetType(Global.System.Drawing.Bitmap))
             Next
             .Add("VSHz", GetType(Single))
             .Add("VSHL", GetType(Single))

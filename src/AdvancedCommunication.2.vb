@@ -499,8 +499,8 @@ Partial Public Class AdvancedCommunication
         Else
             ' False overwrites any existing capture.txt in the current directory.
             My.Computer.FileSystem.WriteAllText("capture.txt", CaptureBuffer, False)
-            ' Shell is called with Wait set to False, so it returns without waiting for Notepad.
-            Dim ProcessId As Double = Shell("notepad.exe Capture.txt", AppWinStyle.NormalFocus, False, -1)
+            ' Notepad is given up to 3 seconds to read the file (or to close) before it is deleted.
+            Dim ProcessId As Double = Shell("notepad.exe Capture.txt", AppWinStyle.NormalFocus, True, 3000)
             Try
                 My.Computer.FileSystem.DeleteFile("capture.txt")
             Catch ex As Exception

@@ -59,7 +59,7 @@ Partial Public Class AdvancedCommunication
         ' same characters are appended to CaptureBuffer, which keeps a running transcript of
         ' everything sent and received.
         ReDim publicEvents.SendData(2)
-        For q = 1 To 2
+        For q = 1 To 3
             publicEvents.SendData(0) = &H54
             If q = 1 Then
                 SetupAutoCall.TextBoxNumber1.Text = ""

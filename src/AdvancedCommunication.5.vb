@@ -146,7 +146,7 @@ Partial Public Class AdvancedCommunication
         SendData(0) = 83 ' S
         SendData(1) = 78 ' N
         SendData(2) = 13
-        CaptureBuffer = CaptureBuffer & "RN" & Chr(13)
+        CaptureBuffer = CaptureBuffer & "SN" & Chr(13)
         stream.Write(SendData, 0, UBound(SendData) + 1)
         stream.Flush()
 

@@ -39,6 +39,8 @@ Partial Public Class AdvancedCommunication
         End If
         Me.TextBox1.AppendText("Programming comments - please wait" & vbCrLf & vbCrLf)
         My.Application.DoEvents()
+        ' The six lines are the comments entered in the seismograph set-up (kept as its defaults).
+        SeisComments = New String() {My.Settings.SetupComment1, My.Settings.SetupComment2, My.Settings.SetupComment3, My.Settings.SetupComment4, My.Settings.SetupComment5, My.Settings.SetupComment6}
 
         If NeedMaintenanceMode Then
             GetMaintenanceMode(stream)
@@ -126,6 +128,33 @@ Partial Public Class AdvancedCommunication
         Me.Cursor = Cursors.Default
         ReadPort = True
         TextBox1.Focus()
+        If UseTCP Then TCPTimer.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Programs the modem receive string kept by UploadReceiveString (publicEvents.ReceiveString)
+    ''' with the RN command, as ProgramAutoCall sends it.
+    ''' </summary>
+    Public Sub UploadModemString()
+        If Not ContactMade Then
+            DoContact()
+            If Found = False Or CancelFind = True Then Exit Sub
+        End If
+        If UseTCP Then TCPTimer.Enabled = False
+        ReadPort = False
+        ActivateSeismograph(Val(TextBoxSN.Text), stream)
+        If Found Then GetMaintenanceMode(stream)
+        If Found = False Then
+            TextBox1.AppendText("The seismograph did not respond.  The modem receive string was not programmed." & vbCrLf & vbCrLf)
+        Else
+            SendData = Encoding.GetEncoding(28591).GetBytes("RN" & vbCr & ReceiveString & vbCr)
+            stream.Write(SendData, 0, UBound(SendData) + 1)
+            stream.Flush()
+            CaptureBuffer = CaptureBuffer & "RN" & vbCr & ReceiveString & vbCr
+            GetGo(stream)
+            TextBox1.AppendText("The modem receive string is programmed." & vbCrLf & vbCrLf)
+        End If
+        ReadPort = True
         If UseTCP Then TCPTimer.Enabled = True
     End Sub
 

@@ -494,8 +494,8 @@ Partial Public Class Analyze
                 tcst = Math.Sin(trs * tca)
 
                 REM // the sq root is moved up here
-                tcz = tcz + (Math.Exp(DampConst * tca) * Math.Cos(trs * tca)) * wave(chan + 1, Kount)
-                tcw = tcw + (Math.Exp(DampConst * tca) * Math.Sin(trs * tca)) * wave(chan + 1, Kount)
+                tcz = tcz + (Math.Exp(DampConst * tca) * Math.Cos(trs * tca)) * wave(chan, Kount)
+                tcw = tcw + (Math.Exp(DampConst * tca) * Math.Sin(trs * tca)) * wave(chan, Kount)
 
                 REM Eq 4.97
                 tca11 = k * ((tcO - (My.Settings.Damping / 100) / tcs * tcst) * tcz + (tcst + (My.Settings.Damping / 100) / tcs * tcO) * tcw)
@@ -540,7 +540,8 @@ Partial Public Class Analyze
             My.Application.DoEvents()
 
             REM find upper and lower comparison limits
-            Peakpointer = publicEvents.XPeakPointer(chan)
+            ' The peak was kept relative to the trigger above.
+            Peakpointer = publicEvents.XPeakPointerRange(chan) + publicEvents.PreTrigger
             ' The search goes back from the peak to the nearest sign change. Stopping at 1 keeps
             ' LH - 1 at index 0 or above.
             For LH = Peakpointer To 1 Step -1

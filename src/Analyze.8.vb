@@ -355,7 +355,7 @@ Partial Public Class Analyze
                     Next
                 End If
             End With
-            If RecordCounter <= UBound(SelectedRecords) And Not e Is Nothing Then
+            If RecordCounter <= UBound(PrintSelectedRecords) And Not e Is Nothing Then
                 e.HasMorePages = True
                 ' A cancelled job resets the grid position and counter so the next run starts from
                 ' the first record.
@@ -364,7 +364,7 @@ Partial Public Class Analyze
                     MultiPageY = 0
                     RecordCounter = 0
                 End If
-            ElseIf RecordCounter <= UBound(SelectedRecords) And e Is Nothing Then
+            ElseIf RecordCounter <= UBound(PrintSelectedRecords) And e Is Nothing Then
             Else
                 ' All records are done. Reset so that a further pass, such as a preview repaint,
                 ' starts again from record 0.

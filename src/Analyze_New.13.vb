@@ -142,7 +142,7 @@ Partial Public Class Analyze_New
                 Next Y
             End If
             'If more pages available then loop 
-            If RecordCounter <= UBound(SelectedRecords) And Not (e Is Nothing) Then
+            If RecordCounter <= UBound(PrintSelectedRecords) And Not (e Is Nothing) Then
                 ' The PrintPage event is raised again for the next page. If the job is cancelled,
                 ' the counters are reset so the next run starts at the first record.
                 e.HasMorePages = True
@@ -151,7 +151,7 @@ Partial Public Class Analyze_New
                     MultiPageY = 0
                     RecordCounter = 0
                 End If
-            ElseIf RecordCounter <= UBound(SelectedRecords) And e Is Nothing Then
+            ElseIf RecordCounter <= UBound(PrintSelectedRecords) And e Is Nothing Then
             Else
                 ' All records are done, so the counters are reset for the next print or preview.
                 MultiPageX = 0

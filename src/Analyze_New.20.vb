@@ -403,14 +403,13 @@ Partial Public Class Analyze_New
             sum4 = 0
             C55 = omega * DampedFrequency
             C44 = My.Settings.Damping / 100 * omega
-            ' Trace n reads input row Wave(n + 1, r).
             For r = Window_Left To Window_Right
                 T = (r - Window_Left) / SampleRate 'Assigns the time based on the sample number
                 C33 = Math.Exp(-C44 * T)
                 C11 = Math.Cos(C55 * T)
                 C22 = Math.Sin(C55 * T)
-                sum1 = sum1 + Math.Exp(C44 * T) * Math.Cos(C55 * T) * Wave(Trace + 1, r)
-                sum2 = sum2 + Math.Exp(C44 * T) * Math.Sin(C55 * T) * Wave(Trace + 1, r)
+                sum1 = sum1 + Math.Exp(C44 * T) * Math.Cos(C55 * T) * Wave(Trace, r)
+                sum2 = sum2 + Math.Exp(C44 * T) * Math.Sin(C55 * T) * Wave(Trace, r)
                 sum4 = C33 * ((C11 - My.Settings.Damping / 100 / DampedFrequency * C22) * sum1 + (C22 + My.Settings.Damping / 100 / DampedFrequency * C11) * sum2)
                 ' Each sample stores the response at that time, rather than only the running peak.
                 Analysis(Trace, r) = sum4 * omega / SampleRate 'Sets the analysis to the appropriate portion of the Analysis array
@@ -445,15 +444,15 @@ Partial Public Class Analyze_New
         For PeakMaxCounter = 1 To 3
             ProgressDialog.ProgressBar1.Value = 4 + PeakMaxCounter
             My.Application.DoEvents()
-            ' This walks left from the peak to the first change of sign. Math.Sign(0) is 0, so a
-            ' zero sample counts as a change.
-            For m = XPeakPointer(PeakMaxCounter) To 1 Step -1
+            ' This walks left from the peak (kept relative to the trigger above) to the first
+            ' change of sign. Math.Sign(0) is 0, so a zero sample counts as a change.
+            For m = XPeakPointerRange(PeakMaxCounter) + PreTrigger To 1 Step -1
                 If Math.Sign(Analysis(PeakMaxCounter, m)) <> Math.Sign(Analysis(PeakMaxCounter, m - 1)) Then
                     PointerLeft = m - 1
                     Exit For
                 End If
             Next m
-            For m = XPeakPointer(PeakMaxCounter) To DisplayedWindowRight
+            For m = XPeakPointerRange(PeakMaxCounter) + PreTrigger To DisplayedWindowRight
                 If Math.Sign(Analysis(PeakMaxCounter, m)) <> Math.Sign(Analysis(PeakMaxCounter, m + 1)) Then
                     PointerRight = m + 1
                     Exit For

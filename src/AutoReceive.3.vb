@@ -16,6 +16,9 @@ Partial Public Class AutoReceive
     ''' record file below are still saved.
     ''' </summary>
     Private Sub AutoReceive_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Mono validates every box of the window before it closes (Windows only the active one), so
+        ' an empty image folder on a hidden page would keep the window open: it closes anyway.
+        e.Cancel = False
         Try
             tcpListen.Stop()
             My.Settings.TCPListenPort = TextBoxTCPListenPort.Text

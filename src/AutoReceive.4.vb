@@ -339,17 +339,18 @@ Partial Public Class AutoReceive
 
 
         ' Grid rows must be added on the UI thread, so calls from other threads are redirected
-        ' through Invoke.
-        If Me.DataGridView1.InvokeRequired Then
+        ' through Invoke. The form is asked, not the grids: under Mono a grid on a page not shown
+        ' yet has no handle and would answer False on any thread.
+        If Me.InvokeRequired Then
             Dim d As New SetGridInvoker(AddressOf SetGrid)
-            Me.DataGridView1.Invoke(d, New Object() {arSN, arDescription, arEvent, arDate, arRadial, arVertical, arTransverse, arAcoustic, arNotes})
+            Me.Invoke(d, New Object() {arSN, arDescription, arEvent, arDate, arRadial, arVertical, arTransverse, arAcoustic, arNotes})
         Else
             DataGridView1.Rows.Add(arSN, arDescription, arEvent, arDate, arRadial, arVertical, arTransverse, arAcoustic, arNotes)
         End If
 
         ' Off the UI thread the Invoke above reruns SetGrid on the UI thread, and that call
         ' rebinds the events grid, so this caller returns without rebinding.
-        If Me.DataGridViewEvents.InvokeRequired Then
+        If Me.InvokeRequired Then
             Exit Sub
         End If
 

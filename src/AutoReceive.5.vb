@@ -500,7 +500,7 @@ Partial Public Class AutoReceive
                             Path = dr("ImageFolder") + Image + Format(DownloadEvent, "000") + "." + dr("ImageType")
                         End If
                         ' GDI+ writes the file itself, so it gets the path with the system's separators.
-                        Path = System.IO.Path.GetFullPath(Path)
+                        Path = Path.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
                         SetText("Image created: " & Path & vbCrLf)
                         Select Case dr("ImageType")
                             Case "bmp"

@@ -212,10 +212,10 @@ Partial Public Class AutoReceive
         Dim MaxHeight As Integer
 
         If PrintPage.Landscape = False Then
-            ' Sizes are in hundredths of an inch. For example, printable height 1069, top and
-            ' bottom margins of 100 and HardMarginY 16 give 1069 - 200 + 32 = 901.
-            MaxHeight = PrintPage.PrintableArea.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom + (2 * PrintPage.HardMarginY)
-            RightEdge = PrintPage.PrintableArea.Width - PrintPage.Margins.Left - PrintPage.Margins.Right + (2 * PrintPage.HardMarginX)
+            ' Sizes are in hundredths of an inch: the paper less the margins, e.g. letter height
+            ' 1100 with top and bottom margins of 100 gives 900 (Mono leaves PrintableArea empty).
+            MaxHeight = PrintPage.PaperSize.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom
+            RightEdge = PrintPage.PaperSize.Width - PrintPage.Margins.Left - PrintPage.Margins.Right
             CenterOfPage = RightEdge / 2
         Else
             ' In landscape the paper is turned, so the width comes from PaperSize.Height. Letter
@@ -304,8 +304,8 @@ Partial Public Class AutoReceive
         Dim MaxHeight As Integer
 
         If PrintPage.Landscape = False Then
-            MaxHeight = PrintPage.PrintableArea.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom + (2 * PrintPage.HardMarginY)
-            RightEdge = PrintPage.PrintableArea.Width - PrintPage.Margins.Left - PrintPage.Margins.Right + (2 * PrintPage.HardMarginX)
+            MaxHeight = PrintPage.PaperSize.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom
+            RightEdge = PrintPage.PaperSize.Width - PrintPage.Margins.Left - PrintPage.Margins.Right
             CenterOfPage = RightEdge / 2
         Else
             RightEdge = PrintPage.PaperSize.Height - PrintPage.Margins.Left - PrintPage.Margins.Right
@@ -384,9 +384,9 @@ Partial Public Class AutoReceive
         For Each row As DataGridViewRow In DataGridView1.Rows
             For Each Column As DataGridViewColumn In DataGridView1.Columns
                 If Column.Index <> DataGridView1.ColumnCount - 1 Then
-                    OutString += row.Cells(Column.Index).Value + ","
+                    OutString &= row.Cells(Column.Index).Value & ","
                 Else
-                    OutString += row.Cells(Column.Index).Value + vbCrLf
+                    OutString &= row.Cells(Column.Index).Value & vbCrLf
 
                 End If
             Next
@@ -414,15 +414,15 @@ Partial Public Class AutoReceive
 
 
     Private Sub ButtonClearText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClearText.Click
-        SetText("")
+        TextBoxLog.Clear()
     End Sub
 
     Private Sub ButtonPrintText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrintText.Click
-        PrintDialog1.Document = docToPrint
+        PrintDialog1.Document = PrintText
         If PrintDialog1.ShowDialog(Me) = DialogResult.OK Then
             PageNumber = 0
             PrintStartRow = 0
-            docToPrint.Print()
+            PrintText.Print()
         End If
 
     End Sub
@@ -438,8 +438,8 @@ Partial Public Class AutoReceive
         Dim MaxHeight As Integer
 
         If PrintPage.Landscape = False Then
-            MaxHeight = PrintPage.PrintableArea.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom + (2 * PrintPage.HardMarginY)
-            RightEdge = PrintPage.PrintableArea.Width - PrintPage.Margins.Left - PrintPage.Margins.Right + (2 * PrintPage.HardMarginX)
+            MaxHeight = PrintPage.PaperSize.Height - PrintPage.Margins.Top - PrintPage.Margins.Bottom
+            RightEdge = PrintPage.PaperSize.Width - PrintPage.Margins.Left - PrintPage.Margins.Right
             CenterOfPage = RightEdge / 2
 
         Else

@@ -82,7 +82,8 @@ Public Class ClientDataImages
             DoPrint(pageArgs, intCount, docToPrint, PrintRecords)
             printSettings = Nothing  ''end of the print job
             g.DrawImage(GlobalImage, New Point(CInt(ps.Margins.Left * My.Settings.DPI), CInt(ps.Margins.Top * My.Settings.DPI)))
-            b.Save(My.Application.Info.DirectoryPath & "\temp.jpeg", Imaging.ImageFormat.Jpeg)
+            ' Combined with the system's separator: GDI+ writes a "\" path under Mono as a file name.
+            b.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "temp.jpeg"), Imaging.ImageFormat.Jpeg)
             Dim Request As FtpWebRequest = WebRequest.Create(My.Settings.FTPServer & "/" & RemoteFolder & RecordName)
 
             Request.Credentials = New NetworkCredential(My.Settings.FTPUser, My.Settings.FTPPassword)
@@ -107,7 +108,7 @@ Public Class ClientDataImages
     End Sub
 
     Private Sub DataGridView1_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.RowEnter
-        RemoteFolder = DataGridView1.Rows(e.RowIndex).Cells(2).Value
+        RemoteFolder = DataGridView1.Rows(e.RowIndex).Cells(2).Value & "" ' a station may have no folder (DBNull)
         If Strings.Right(RemoteFolder, 1) <> "/" Then
             RemoteFolder = RemoteFolder & "/"
         End If

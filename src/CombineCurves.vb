@@ -32,7 +32,7 @@ Public Class CombineCurves
         MyImage = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         g = Graphics.FromImage(MyImage)
 
-        Curves1.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+        Curves1.ReadXml("VFCurves.xml")
         ListBoxCurves.Items.Clear()
 
         For Each gRow In Curves1.Titles.Rows
@@ -55,7 +55,7 @@ Public Class CombineCurves
         Me.Cursor = Cursors.WaitCursor
 
 
-        Curves1.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+        Curves1.ReadXml("VFCurves.xml")
         For Each gRow In Curves1.Titles.Rows
             If gRow("Criteria") = ListBoxCurves.SelectedItem Then
                 Exit For
@@ -416,7 +416,7 @@ Public Class CombineCurves
             Curves2 = New Curves
             CurvesCurrent = Nothing
 
-            Curves2.ReadXml(My.Application.Info.DirectoryPath & "\VFCurves.xml")
+            Curves2.ReadXml("VFCurves.xml")
 
             ' All three curve sets are drawn on every band, whichever channel the band shows.
             For looper = 0 To 2

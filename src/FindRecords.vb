@@ -365,6 +365,8 @@ Public Class FindRecords
         MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabReview")
         UsedFind = True
         ReviewRecords.MdiParent = MainForm
+        ' A Review window loads its records only when first shown, so an open one is reloaded here.
+        If ReviewRecords.Visible Then ReviewRecords.LoadFiles()
         ReviewRecords.Show()
         ReviewRecords.BringToFront()
     End Sub

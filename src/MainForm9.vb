@@ -263,6 +263,9 @@ Partial Public Class MainForm
                             publicEvents.Counter += 1
                             publicEvents.ChargeSize(publicEvents.Counter) = A
                             publicEvents.Timing(1, publicEvents.Counter) = T
+                            ' A deck lies in its hole, so it takes the hole's coordinates.
+                            publicEvents.ECoordinate(publicEvents.Counter) = publicEvents.ECoordinate(publicEvents.Counter - 1)
+                            publicEvents.NCoordinate(publicEvents.Counter) = publicEvents.NCoordinate(publicEvents.Counter - 1)
                         End If
                     Next K
                 Next I
@@ -703,7 +706,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The program holds no seismograph command for these jobs (clear log, manual trigger, reset,
-    ''' serial number, sensor gain, time log, receive string upload), so none is sent.
+    ''' serial number, sensor gain, time log), so none is sent.
     ''' </summary>
     Private Sub UnitCommandNotAvailable(sender As Object, e As EventArgs) Handles RRBClearLog.Click, RRBManualTrigger.Click, RRBResetSeismograph.Click, RRBUploadSN.Click, RadMenuItemX1.Click, RadMenuItemX2.Click, RadMenuItemX4.Click, RadMenuItemX8.Click
         MsgBox("This seismograph command is not available in this program.", MsgBoxStyle.Information)
@@ -715,7 +718,7 @@ Partial Public Class MainForm
 
     Private Sub RRBModemString_Click(sender As Object, e As EventArgs) Handles RRBModemString.Click
         ' The dialog keeps the string in publicEvents.ReceiveString.
-        If UploadReceiveString.ShowDialog() = Windows.Forms.DialogResult.OK Then UnitCommandNotAvailable(sender, e)
+        If UploadReceiveString.ShowDialog() = Windows.Forms.DialogResult.OK Then AdvancedCommunication.UploadModemString()
     End Sub
 
     ''' <summary>
@@ -788,12 +791,15 @@ Partial Public Class MainForm
         If sender Is RRBVectorSum Then My.Settings.ShowVS = RRBVectorSum.IsChecked
     End Sub
 
+    ''' <summary>
+    ''' PrintSetup chooses the records (PrintSelectedRecords), scales and window first.
+    ''' </summary>
     Private Sub RRBAnalyzePrint_Click(sender As Object, e As EventArgs) Handles RRBAnalyzePrint.Click
-        Analyze.PrintRecords()
+        If PrintSetup.ShowDialog() = Windows.Forms.DialogResult.OK Then Analyze.PrintRecords()
     End Sub
 
     Private Sub RRBPreview_Click(sender As Object, e As EventArgs) Handles RRBPreview.Click
-        Analyze.PreviewRecords()
+        If PrintSetup.ShowDialog() = Windows.Forms.DialogResult.OK Then Analyze.PreviewRecords()
     End Sub
 
     Private Sub RRBPageSetup_Click(sender As Object, e As EventArgs) Handles RRBPageSetup.Click

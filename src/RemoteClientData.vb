@@ -443,6 +443,20 @@ DoneSending:
         End Try
     End Sub
 
+    ' Mono's grid removes the selected rows on the Delete key without raising UserDeletingRow, so
+    ' their database rows would stay: the key raises it here first; a row the user keeps is unselected,
+    ' so the grid leaves it.
+    Private Sub Grids_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridViewClients.KeyDown, DataGridViewStations.KeyDown, DataGridViewData.KeyDown
+        If e.KeyCode <> Keys.Delete Then Exit Sub
+        For Each row As DataGridViewRow In CType(sender, DataGridView).SelectedRows.Cast(Of DataGridViewRow).ToList()
+            Dim args As New DataGridViewRowCancelEventArgs(row)
+            If sender Is DataGridViewClients Then DataGridViewClients_UserDeletingRow(sender, args)
+            If sender Is DataGridViewStations Then DataGridViewStations_UserDeletingRow(sender, args)
+            If sender Is DataGridViewData Then DataGridViewData_UserDeletingRow(sender, args)
+            If args.Cancel Then row.Selected = False
+        Next
+    End Sub
+
     Private Sub DataGridViewData_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DataGridViewData.UserDeletingRow
         If MsgBox("Delete Record(s).  Are you sure?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
             e.Cancel = True

@@ -267,7 +267,7 @@ Partial Public Class ReviewRecords
         End If
 
         GetSelectedRecords()
-        If UBound(SelectedRecords) > 0 Then
+        If NumberSelected > 0 Then
             EnableSelectedCommands()
         Else
             DisableCommands()
@@ -316,14 +316,17 @@ Partial Public Class ReviewRecords
             End With
 
             Cursor = Cursors.WaitCursor
-            Dim proceed As Boolean = True
 
             ' Reset so each export starts by asking about duplicates. A value of 2 means skip
             ' them.
             AutoFileReplace = 0
             For x = 0 To UBound(SelectedRecords)
+                ' A "Leave As Is" answer holds for this record only.
+                Dim proceed As Boolean = True
 
                 file_name = My.Computer.FileSystem.GetName(SelectedRecords(x))
+                ' The saved text names the record from Current_Waveform.
+                Current_Waveform = file_name
                 ' The last three characters are replaced, so "rec.mbr" becomes "rec.txt". This
                 ' assumes a three-character extension.
                 text_path = destination & Microsoft.VisualBasic.Left(file_name, Len(file_name) - 3) & "txt"
@@ -389,6 +392,9 @@ Partial Public Class ReviewRecords
                         End Try
                     Else    'bar
                         Decompresssum_Bar(SelectedRecords(x))
+                        ' SaveBarGraphData adds to TextFile and steps the bar by 100 per channel.
+                        TextFile = "Bargraph Data File" & vbNewLine & vbNewLine
+                        ProgressDialog.ProgressBar1.Maximum = 300
 
                         Try
                             SaveBarGraphData(text_path)

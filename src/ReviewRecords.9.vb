@@ -8,8 +8,8 @@ Partial Public Class ReviewRecords
 
     ''' <summary>
     ''' Builds one row of Summary per ticked grid row, in grid order, then opens SummaryReport.
-    ''' Summary, SummaryNotes and SummaryThumbnails are sized from UBound(SelectedRecords), so the
-    ''' number of ticked rows must not exceed UBound(SelectedRecords) + 1.
+    ''' Summary, SummaryNotes and SummaryThumbnails are sized from UBound(SelectedRecords), which
+    ''' leaves out the "Summary Data Only" rows, so those rows are passed over here too.
     ''' </summary>
     Public Sub CreateSummary()
 
@@ -48,7 +48,7 @@ Partial Public Class ReviewRecords
         For Each R As DataGridViewRow In DataGridView1.Rows
             ' A value of 1 in column 0 marks a ticked row. The same test in the thumbnail pass
             ' below keeps both passes in step.
-            If R.Cells.Item(0).Value = 1 Then
+            If R.Cells.Item(0).Value = 1 And InStr(R.Cells.Item(10).Value, "Summary") = 0 Then
                 My.Forms.ProgressDialog.ProgressBar1.PerformStep()
                 My.Application.DoEvents()
                 ' The flag is reset before leaving so the next run is not cancelled at once. Rows
@@ -345,7 +345,7 @@ Partial Public Class ReviewRecords
             ' Summary_Counter is reused here as a grid row index, so after this loop it no longer
             ' holds the count of summary rows.
             For Summary_Counter = 0 To DataGridView1.Rows.Count - 1
-                If DataGridView1.Rows(Summary_Counter).Cells(0).Value = 1 Then
+                If DataGridView1.Rows(Summary_Counter).Cells(0).Value = 1 And InStr(DataGridView1.Rows(Summary_Counter).Cells(10).Value, "Summary") = 0 Then
                     SummaryThumbnails(Counter) = DataGridView1.Rows(Summary_Counter).Cells(11).Value
                     Counter = Counter + 1
                 End If

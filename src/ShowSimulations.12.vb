@@ -71,7 +71,7 @@ Partial Public Class ShowSimulations
     ''' The previous directory's next-page pointer (at PagePointer) is set to this one. Returns
     ''' the position of this directory's next-page pointer, which stays 0 on the last page.
     ''' </summary>
-    Private Function WriteTiffPage(ByVal bw As System.IO.BinaryWriter, ByVal Page As Bitmap, ByVal PagePointer As Long, ByVal Dpi As Integer) As Long
+    Friend Shared Function WriteTiffPage(ByVal bw As System.IO.BinaryWriter, ByVal Page As Bitmap, ByVal PagePointer As Long, ByVal Dpi As Integer) As Long
         Dim W As Integer = Page.Width
         Dim H As Integer = Page.Height
         Dim DataOffset As Long = bw.BaseStream.Position
@@ -122,7 +122,7 @@ Partial Public Class ShowSimulations
     ''' <summary>
     ''' One 12-byte directory entry. SHORT values sit in the first two bytes of the value field.
     ''' </summary>
-    Private Sub TiffEntry(ByVal bw As System.IO.BinaryWriter, ByVal Tag As Integer, ByVal FieldType As Integer, ByVal Count As Integer, ByVal Value As Long)
+    Private Shared Sub TiffEntry(ByVal bw As System.IO.BinaryWriter, ByVal Tag As Integer, ByVal FieldType As Integer, ByVal Count As Integer, ByVal Value As Long)
         bw.Write(CUShort(Tag))
         bw.Write(CUShort(FieldType))
         bw.Write(Count)
@@ -138,7 +138,7 @@ Partial Public Class ShowSimulations
     ''' PackBits coding of one row: a run of 2 to 128 equal bytes is written as 1 - n and the
     ''' byte; other bytes go in literal groups of up to 128, headed by the group length - 1.
     ''' </summary>
-    Private Sub PackBits(ByVal Source() As Byte, ByVal bw As System.IO.BinaryWriter)
+    Private Shared Sub PackBits(ByVal Source() As Byte, ByVal bw As System.IO.BinaryWriter)
         Dim i As Integer = 0
         Dim n As Integer = Source.Length
         Do While i < n

@@ -249,35 +249,23 @@ Partial Public Class ShowSimulations
                     newRow(5) = PeakAmplitude(Record, HoleRow)
                     newRow(6) = Amplitude(Record, HoleRow, 0)
 
-                    Dim ImageStream As New MemoryStream
-                    Thumb(Record, HoleRow, 0).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    ' ToArray returns a new array, so emptying the stream with SetLength(0) for
-                    ' the next image leaves this value unchanged.
-                    newRow(7) = ImageStream.ToArray
+                    ' The thumbnails go in as bitmaps: the grid makes image columns only for bitmap
+                    ' columns (a Byte() column gets no grid column under Mono).
+                    newRow(7) = Thumb(Record, HoleRow, 0)
                     newRow(8) = Amplitude(Record, HoleRow, 1)
-                    ImageStream.SetLength(0)
-                    Thumb(Record, HoleRow, 1).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    newRow(9) = ImageStream.ToArray
+                    newRow(9) = Thumb(Record, HoleRow, 1)
                     newRow(10) = Amplitude(Record, HoleRow, 2)
-                    ImageStream.SetLength(0)
-                    Thumb(Record, HoleRow, 2).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    newRow(11) = ImageStream.ToArray
+                    newRow(11) = Thumb(Record, HoleRow, 2)
                     newRow(12) = VS(Record, HoleRow)
                     newRow(13) = FFTHz(Record, HoleRow, 0)
                     newRow(14) = HL(Record, HoleRow, 0)
-                    ImageStream.SetLength(0)
-                    Thumb(Record, HoleRow, 3).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    newRow(15) = ImageStream.ToArray
+                    newRow(15) = Thumb(Record, HoleRow, 3)
                     newRow(16) = FFTHz(Record, HoleRow, 1)
                     newRow(17) = HL(Record, HoleRow, 1)
-                    ImageStream.SetLength(0)
-                    Thumb(Record, HoleRow, 4).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    newRow(18) = ImageStream.ToArray
+                    newRow(18) = Thumb(Record, HoleRow, 4)
                     newRow(19) = FFTHz(Record, HoleRow, 2)
                     newRow(20) = HL(Record, HoleRow, 2)
-                    ImageStream.SetLength(0)
-                    Thumb(Record, HoleRow, 5).Save(ImageStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    newRow(21) = ImageStream.ToArray
+                    newRow(21) = Thumb(Record, HoleRow, 5)
                     newRow(22) = VSHz(Record, HoleRow)
                     newRow(23) = VSHL(Record, HoleRow)
                     ABWGraphs.Tables(0).LoadDataRow(newRow, True)

@@ -142,13 +142,20 @@ Public Class SummaryReport
             e.Value = Summary(e.RowIndex, e.ColumnIndex)
          End If
       Else
-         If e.ColumnIndex = DataGridView1.Columns.Count - 2 Then
+         If e.ColumnIndex = DataGridView1.Columns.Count - 1 Then
             e.Value = SummaryNotes(e.RowIndex)
          Else
             e.Value = Summary(e.RowIndex, e.ColumnIndex)
          End If
       End If
    End Sub
+   ''' <summary>
+   ''' The Notes column is the last one, or the one before the thumbnails when they are shown.
+   ''' </summary>
+   Private Function NotesColumn() As Integer
+      Return DataGridView1.Columns.Count - If(MainForm.RRBThumbnails.IsChecked, 2, 1)
+   End Function
+
    ''' <summary>
    ''' Only PageNumber is reset here. This relies on PrintPage leaving both cursors at 0 after the
    ''' last page of the previous job.
@@ -157,6 +164,8 @@ Public Class SummaryReport
       PrintDialog1.Document = docToPrint
       If PrintDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
          PageNumber = 0
+         ' Mono's print and preview dialogs leave their own controllers on the document.
+         docToPrint.PrintController = New Printing.StandardPrintController
          docToPrint.Print()
       End If
    End Sub
@@ -215,7 +224,7 @@ Public Class SummaryReport
             e.Graphics.DrawString(vbLf & vbLf & vbLf & vbLf & vbLf & "Graph", _
                                   My.Settings.SummaryColumnsFont, _
                                   myBrush, X, Y)
-         ElseIf c = DataGridView1.Columns.Count - 2 Then
+         ElseIf c = NotesColumn() Then
             e.Graphics.DrawString("Notes", My.Settings.SummaryColumnsFont, myBrush, X, Y)
          Else
             e.Graphics.DrawString(SummaryColumnHeader(c), _
@@ -243,7 +252,7 @@ Public Class SummaryReport
                   formatString.Alignment = StringAlignment.Far
                End Try
                My.Application.DoEvents()
-            ElseIf c <> DataGridView1.Columns.Count - 2 Then
+            ElseIf c <> NotesColumn() Then
                e.Graphics.DrawString(Summary(r, c), My.Settings.SummaryDataFont, myBrush, X, Y)
             Else
                formatString.Alignment = StringAlignment.Near
@@ -398,24 +407,7 @@ Public Class SummaryReport
       ' xpos is 200.
       Dim xpos As Integer = CInt(docToPrint.DefaultPageSettings.Margins.Left * My.Settings.DPI)
       Dim ypos As Integer = CInt(docToPrint.DefaultPageSettings.Margins.Top * My.Settings.DPI)
-      Dim myImageCodecInfo As ImageCodecInfo = Nothing
-      Dim Encoder As Encoder
-      Dim EncoderParameters As EncoderParameters
       Dim bitmap1 As Bitmap
-      Dim iiEncoders() As ImageCodecInfo
-      iiEncoders = ImageCodecInfo.GetImageEncoders()
-      ' If no codec name matches, the loop leaves myImageCodecInfo set to the last encoder in the
-      ' list.
-      For j As Integer = 0 To iiEncoders.Length - 1
-         myImageCodecInfo = iiEncoders(j)
-         If myImageCodecInfo.CodecName = "Built-in TIFF Codec" Then
-            Exit For
-         End If
-      Next j
-      Encoder = System.Drawing.Imaging.Encoder.SaveFlag
-      EncoderParameters = New EncoderParameters(1)
-      ' 18 is EncoderValue.MultiFrame, which makes the first Save open a multi-page TIFF.
-      EncoderParameters.Param(0) = New EncoderParameter(Encoder, 18)
       Dim LastColumnIndex As Integer
       Dim SavingImage As Boolean
       CurrentSummaryIndex = 0
@@ -423,6 +415,8 @@ Public Class SummaryReport
       Dim X As Integer
       Dim Y As Integer
       Dim r As Integer
+      Dim Tiff As System.IO.BinaryWriter = Nothing
+      Dim NextPagePointer As Long
       Try
          With docToPrint.DefaultPageSettings
             If Not .Landscape Then
@@ -480,6 +474,8 @@ Public Class SummaryReport
                      g.DrawString(vbLf & vbLf & vbLf & vbLf & vbLf & "Graph", _
                                            My.Settings.SummaryColumnsFont, _
                                            myBrush, X, Y)
+                  ElseIf c = NotesColumn() Then
+                     g.DrawString("Notes", My.Settings.SummaryColumnsFont, myBrush, X, Y)
                   Else
                      g.DrawString(SummaryColumnHeader(c), _
                                            My.Settings.SummaryColumnsFont, _
@@ -508,7 +504,7 @@ Public Class SummaryReport
                         Dim pt As New Point(X, Y)
                         If SummaryThumbnails(r) IsNot Nothing Then g.DrawImage(SummaryThumbnails(r), pt)
                         My.Application.DoEvents()
-                     ElseIf c <> DataGridView1.Columns.Count - 2 Then
+                     ElseIf c <> NotesColumn() Then
                         g.DrawString(Summary(r, c), My.Settings.SummaryDataFont, myBrush, X, Y)
                      Else
                         formatString.Alignment = StringAlignment.Near
@@ -557,28 +553,25 @@ Public Class SummaryReport
                   CurrentSummaryIndex = r + 1
                   SavingImage = True
                End If
-               ' Only the page with PageNumber 1 creates the file. This works only if PageNumber
-               ' is 0 on entry, which CreateImages ensures.
-               If PageNumber = 1 Then
-                  bitmap1.Save(SaveFileDialog1.FileName, myImageCodecInfo, EncoderParameters)
-               Else
-                  ' 23 is EncoderValue.FrameDimensionPage, so each later page is appended to the
-                  ' file as a new frame.
-                  EncoderParameters.Param(0) = New EncoderParameter(Encoder, 23)
-                  bitmap1.SaveAdd(EncoderParameters)
+               ' The first page creates the file and each page is appended to it by ShowSimulations'
+               ' TIFF writer, since Mono's libgdiplus cannot add pages with SaveAdd.
+               If Tiff Is Nothing Then
+                  Tiff = New System.IO.BinaryWriter(New System.IO.FileStream(SaveFileDialog1.FileName, System.IO.FileMode.Create))
+                  Tiff.Write(New Byte() {73, 73, 42, 0, 0, 0, 0, 0})
+                  NextPagePointer = 4
                End If
+               NextPagePointer = ShowSimulations.WriteTiffPage(Tiff, bitmap1, NextPagePointer, CInt(100 * My.Settings.DPI))
                If SavingImage = False Then Exit Do
             End Using
          Loop
 
-         EncoderParameters.Param(0) = New EncoderParameter(Encoder, 20)
          CurrentSummaryIndex = 0
          bitmap1.Dispose()
-         EncoderParameters.Dispose()
       Catch ex As Exception
          Me.Cursor = Cursors.Default
          MsgBox("The following error occurred attempting to create the bitmap:" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
       End Try
+      If Tiff IsNot Nothing Then Tiff.Close()
       CurrentSummaryIndex = 0
    End Sub
    Private Sub ToolStripButtonExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonExcel.Click
@@ -618,12 +611,12 @@ Public Class SummaryReport
             ' Leaves a blank row between the heading lines and the column headers.
             XL_Row += 1
 
-            ' Stops at Count - 2, so the last grid column is never sent to Excel.
-            For c = 0 To DataGridView1.Columns.Count - 2
+            ' Stops at the Notes column, so the thumbnail column is never sent to Excel.
+            For c = 0 To NotesColumn()
                .Cells(XL_Row, c + 1).value = DataGridView1.Columns(c).HeaderText
             Next
-            ' After the loop, c equals Columns.Count - 1, which is the number of the last Excel
-            ' column written.
+            ' After the loop, c is one past the Notes column, which is the number of the last
+            ' Excel column written.
             .Columns.Range(.Cells(XL_Row, 1), .Cells(XL_Row, c)).Font.Name = My.Settings.SummaryColumnsFont.Name
             .Columns.Range(.Cells(XL_Row, 1), .Cells(XL_Row, c)).Font.Size = My.Settings.SummaryColumnsFont.Size
             .Columns.Range(.Cells(XL_Row, 1), .Cells(XL_Row, c)).Font.Bold = My.Settings.SummaryColumnsFont.Bold
@@ -638,7 +631,7 @@ Public Class SummaryReport
                ' Cancelling skips the autofit but still reaches the cleanup that shows the
                ' workbook and releases COM.
                If StopProcess Then GoTo CleanUp
-               For c = 0 To DataGridView1.Columns.Count - 2
+               For c = 0 To NotesColumn()
                   .Cells(XL_Row, c + 1).value = DataGridView1.Rows(r).Cells(c).Value
                Next
             Next
@@ -668,8 +661,7 @@ CleanUp:
    End Sub
 
    ''' <summary>
-   ''' PageNumber must be 0 before CreateTiff runs, because CreateTiff uses it to tell the first
-   ''' page from later ones.
+   ''' PageNumber is set to 0 so the image pages are numbered from 1.
    ''' </summary>
    Private Sub CreateImages(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonImage.Click
       With SaveFileDialog1

@@ -17,42 +17,42 @@ Partial Module publicEvents
         Dim d As Integer
         Dim c As Integer
 
-        'Decryption key bytes.
+        'Decryption key bytes: the key and IV Encrypt writes with.
         ReDim Key(23)
-        Key(0) = &H0
-        Key(1) = &H0
-        Key(2) = &H0
-        Key(3) = &H0
-        Key(4) = &H0
-        Key(5) = &H0
-        Key(6) = &H0
-        Key(7) = &H0
-        Key(8) = &H0
-        Key(9) = &H0
-        Key(10) = &H0
-        Key(11) = &H0
-        Key(12) = &H0
-        Key(13) = &H0
-        Key(14) = &H0
-        Key(15) = &H0
-        Key(16) = &H0
-        Key(17) = &H0
-        Key(18) = &H0
-        Key(19) = &H0
-        Key(20) = &H0
-        Key(21) = &H0
-        Key(22) = &H0
-        Key(23) = &H0
+        Key(0) = &H10
+        Key(1) = &H11
+        Key(2) = &H12
+        Key(3) = &H13
+        Key(4) = &H14
+        Key(5) = &H15
+        Key(6) = &H16
+        Key(7) = &H17
+        Key(8) = &H18
+        Key(9) = &H19
+        Key(10) = &H1A
+        Key(11) = &H1B
+        Key(12) = &H1C
+        Key(13) = &H1D
+        Key(14) = &H1E
+        Key(15) = &H1F
+        Key(16) = &H20
+        Key(17) = &H21
+        Key(18) = &H22
+        Key(19) = &H23
+        Key(20) = &H24
+        Key(21) = &H25
+        Key(22) = &H26
+        Key(23) = &H27
 
         ReDim IV(7)
-        IV(0) = &HD ' (13)
-        IV(1) = &H7 ' (7)
-        IV(2) = &H13 ' (19)
-        IV(3) = &H25 ' (37)
-        IV(4) = &HB ' (11)
-        IV(5) = &H17 ' (23)
-        IV(6) = &H1F ' (31)
-        IV(7) = &H2B ' (43)
+        IV(0) = &H30
+        IV(1) = &H31
+        IV(2) = &H32
+        IV(3) = &H33
+        IV(4) = &H34
+        IV(5) = &H35
+        IV(6) = &H36
+        IV(7) = &H37
 
         'Open and read the encrypted file.
         Szyfr = Nothing

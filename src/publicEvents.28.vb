@@ -98,12 +98,16 @@ Partial Module publicEvents
         Array.Clear(FFTDataArray, 0, FFTDataArray.Length)
 
         '---- Compute Real Value...
+        Dim Slot As Long
         For A = 0 To 3 Step 1
             For K = 1 To FFTduration Step 1
-                ' The output is stored in reversed order (K = 1 goes to FFTduration - 1, K =
-                ' FFTduration goes to 0). Samples past the array's second bound are dropped.
-                If FFTduration - K <= UBound(FFTDataArray, 2) Then
-                    FFTDataArray(A, FFTduration - K) = Real(A, K) / FFTduration
+                ' The output comes in reversed order: K holds input sample (FFTduration - K + 1)
+                ' Mod FFTduration, which FFT took from FFTDataArray one index higher, so each
+                ' sample goes back to its own index. Samples past the array's second bound are
+                ' dropped.
+                Slot = (FFTduration - K + 1) Mod FFTduration + 1
+                If Slot <= UBound(FFTDataArray, 2) Then
+                    FFTDataArray(A, Slot) = Real(A, K) / FFTduration
                 End If
             Next K
         Next A

@@ -360,6 +360,8 @@ Partial Module publicEvents
         Dim RecordText As String = ""
         IsSimulation = False
         Status = "OK"
+        ' Records carry 512 pre-trigger samples; only a .dts sets 0, for itself alone.
+        If FirstWave Then PreTrigger = 512
 
         If UCase(Right(FilePath, 1)) = "B" Then
             Try

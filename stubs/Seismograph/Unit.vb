@@ -194,6 +194,11 @@ Public Class Session
             Star = True
         Else
             Line &= ChrW(b)
+            ' The modem escape "+++" comes without CR (a guard time before and after it).
+            If Line = "+++" Then
+                Line = ""
+                Out(vbCrLf & "OK" & vbCrLf)
+            End If
         End If
     End Sub
 
@@ -220,8 +225,6 @@ Public Class Session
         ElseIf l.ToUpperInvariant().StartsWith("AT") Then
             ' Modem commands: ATD... connects, the rest (init string, ATH) answer OK.
             Out(vbCrLf & If(l.ToUpperInvariant().StartsWith("ATD"), "CONNECT 9600", "OK") & vbCrLf)
-        ElseIf l = "+++" Then
-            Out(vbCrLf & "OK" & vbCrLf)
         Else
             Select Case last
                 Case "GO" : u.Maint = False : Out(vbLf)

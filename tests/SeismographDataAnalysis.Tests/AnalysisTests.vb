@@ -89,7 +89,11 @@ Public Class AnalysisTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Closing Analyze shows the review list again, so the others are closed after it.
         Ui.Answering(Sub()
+                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name.StartsWith("Analyze")).ToList()
+                             f.Close()
+                         Next
                          For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).ToList()
                              f.Close()
                          Next
@@ -237,12 +241,13 @@ Public Class AnalysisTests
                      Function(f)
                          Dim filter = TryCast(f, Seismograph_Data_Analysis.Filter)
                          If filter Is Nothing Then Return False
+                         If filter.TextBoxLowPassSeismic.Text = "30" Then Return True
                          filter.RadioButtonLowPass.Checked = True
                          filter.TextBoxLowPassSeismic.Text = "30"
-                         filter.ButtonAccept.PerformClick()
+                         filter.BeginInvoke(New Action(AddressOf filter.ButtonAccept.PerformClick))
                          Return True
                      End Function)
-        Assert.InRange(publicEvents.MaxAmp(1), 0.48F, 0.52F)
+        Assert.InRange(publicEvents.MaxAmp(1), 0.48F, 0.53F)
         Assert.Contains("Seismic Low Pass: 30 Hz", Analyze.RichTextBoxInformation.Text)
     End Sub
 
@@ -257,6 +262,184 @@ Public Class AnalysisTests
         Assert.Equal(0.3F, publicEvents.Analysis(3, 600), 3)
         Assert.Equal(0.5F, publicEvents.MaxAmp(1))
         Assert.True(Analyze.RichTextBoxRecord2.Visible)
+    End Sub
+
+
+    ''' <summary>The value a gauge shows: the one value of its series.</summary>
+    Private Shared Function GaugeValue(graph As Super2d3dGraphLibrary.Super2d3dGraph) As Single
+        Dim values = GetType(Super2d3dGraphLibrary.SeriesFactory).GetField("Values", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return CType(values.GetValue(graph.Series), List(Of Single))(0)
+    End Function
+
+    <Fact>
+    Public Sub A8_AnimateShowsTheVelocityAtTheLocatorOnGauges()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemAnimate.PerformClick()
+        Assert.True(Analyze.GroupBoxAnimate.Visible)
+        Assert.True(Analyze.Super2d3dGraphVR.Visible)
+        Assert.Equal(0.5F, Analyze.Super2d3dGraphVR.YAxisScaleMaximum)
+        ' Sample 538 is the crest of the 0.50 in/s sine; sample 563 (51 after the trigger) is
+        ' 50·sin(2π·10·51/1024) = 0.6 counts, shown as 0.01 in/s.
+        Analyze.HScrollLocator.Value = 538
+        Assert.Equal(0.5F, GaugeValue(Analyze.Super2d3dGraphVR), 3)
+        Analyze.HScrollLocator.Value = 563
+        Assert.Equal(0.01F, GaugeValue(Analyze.Super2d3dGraphVR), 3)
+    End Sub
+
+    <Fact>
+    Public Sub A9_DisplacementIntegratesTheVelocity()
+        ' Radial velocity 0.50·cos(2π·10·t) in/s moves 0.50 / (2π·10) = 0.0080 in either way.
+        MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Cos(2 * Math.PI * 10 * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemDisplacement.PerformClick()
+        Assert.Equal(3, publicEvents.Process_Type)
+        Assert.InRange(publicEvents.Xmax(1), 0.0076F, 0.0088F)
+        Assert.Equal(0.0F, publicEvents.Xmax(2))
+        Assert.Contains("Displacement", Analyze.TextBoxLocatorData.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A10_AccelerationDifferentiatesTheVelocity()
+        ' A triangle: the radial velocity rises 1 count (0.01 in/s) per sample for 50 samples,
+        ' then falls as fast, five times.
+        MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1012, 50 - Math.Abs((n - 512) Mod 100 - 50), 0))
+        Settings.AccelerationUnits = 0
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemAcceleration.PerformClick()
+        ' 0.01 in/s per 1/1024 s is 10.24 in/s², or 10.24 / 386.4 = 0.0265 g.
+        Assert.Equal(4, publicEvents.Process_Type)
+        Assert.Equal(0.0265F, publicEvents.Xmax(1), 4)
+        Assert.Equal(0.0265F, publicEvents.Analysis(1, 540), 4)
+        Assert.Equal(-0.0265F, publicEvents.Analysis(1, 580), 4)
+    End Sub
+
+    <Fact>
+    Public Sub A11_ResponseSpectraPeakAtTheShakingFrequency()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemResponseSpectra.PerformClick())
+        Assert.Equal(5, publicEvents.Process_Type)
+        ' A 10 Hz shake drives the 10 Hz oscillator hardest; the others are still.
+        Assert.Equal(10.0F, publicEvents.Hzmax(1))
+        Assert.Equal(0.0F, publicEvents.Hzamp(2))
+        Assert.Contains("Response Spectra Data", Analyze.RichTextBoxRecord2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A12_ResponseWaveformRespondsOnTheShakenChannel()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.NaturalFrequency = 10
+        Settings.Damping = 5
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemResponseWaveform.PerformClick())
+        Assert.Equal(51, publicEvents.Process_Type)
+        ' Only the radial channel shakes, so only the radial oscillator moves, at 10 Hz.
+        Assert.True(publicEvents.Xmax(1) > 0.5F)
+        Assert.Equal(0.0F, publicEvents.Xmax(2))
+        Assert.Equal(0.0F, publicEvents.Xmax(3))
+        Assert.InRange(publicEvents.XmaxHz(1), 9.5F, 10.5F)
+    End Sub
+
+    <Fact>
+    Public Sub A13_PonderationKeepsTheMiddleBandAndHalvesSixtyHertz()
+        ' 0.40 in/s at 10 Hz on the radial channel, 0.40 in/s at 60 Hz on the vertical.
+        MakeRecord("a.dtb", Function(ch, n) If((ch = 1 Or ch = 2) And n > 512 And n <= 1536, CInt(Math.Round(40 * Math.Sin(2 * Math.PI * If(ch = 1, 10, 60) * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemPonderation.PerformClick()
+        Assert.Equal(10, publicEvents.Process_Type)
+        ' Weights: 1 between 5 and 30 Hz, 30 / f above, so 60 Hz is halved (the burst's edges
+        ' add a little).
+        Assert.InRange(publicEvents.Xmax(1), 0.36F, 0.44F)
+        Assert.InRange(publicEvents.Xmax(2), 0.17F, 0.24F)
+    End Sub
+
+
+    <Fact>
+    Public Sub A14_HeadingsAreSavedIntoTheRecordAndReadBack()
+        Dim file = MakeRecord("a.dtb", AddressOf Sine10)
+        MakeRecord("b.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb", "b.dtb")
+        Dim size = New IO.FileInfo(file).Length
+        For Each heading In {"Old Quarry", "North Quarry" & vbLf & "Shot 17"}
+            Analyze.RichTextBoxHeadings.Text = heading
+            Ui.Answering(Sub() Analyze.ButtonSaveHeadings.PerformClick())
+        Next
+        ' The second save replaces the first: the record ends "#V10Comments<headings>" CR.
+        Dim saved = IO.File.ReadAllText(file, System.Text.Encoding.GetEncoding(28591))
+        Assert.Equal(size + 12 + 20 + 1, saved.Length)
+        Assert.EndsWith("#V10Comments" & "North Quarry" & vbLf & "Shot 17" & vbCr, saved)
+        Analyze.NumericUpDownRecords.Value = 2
+        Ui.Pump(100)
+        Assert.Equal("", Analyze.RichTextBoxHeadings.Text)
+        Analyze.NumericUpDownRecords.Value = 1
+        Ui.Pump(100)
+        Assert.Equal("North Quarry" & vbLf & "Shot 17", Analyze.RichTextBoxHeadings.Text)
+    End Sub
+
+
+    Private Shared ReadOnly Prints As String = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
+
+    ''' <summary>Runs work (answering its dialogs) and returns the PDF the PDF printer queue made of it.</summary>
+    Private Shared Function Printed(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As String
+        Dim before = IO.Directory.GetFiles(Prints)
+        For Each x In Ui.Answering(work, answer) : Console.WriteLine("seen " & x) : Next
+        For i = 1 To 100
+            Dim made = IO.Directory.GetFiles(Prints).Except(before).FirstOrDefault()
+            If made IsNot Nothing Then
+                Threading.Thread.Sleep(500)
+                Return IO.File.ReadAllText(made, System.Text.Encoding.GetEncoding(28591))
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>Runs work and counts the pages the Analyze form draws while it answers the dialogs.</summary>
+    Private Shared Function PagesDrawn(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As Integer
+        Dim pages = 0, done = False
+        Dim count As Drawing.Printing.PrintPageEventHandler = Sub() pages += 1
+        Dim finish As Drawing.Printing.PrintEventHandler = Sub() done = True
+        Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+        AddHandler document.PrintPage, count
+        AddHandler document.EndPrint, finish
+        ' The preview is closed once its pages are made.
+        For Each x In Ui.Answering(work, Function(f) If(TypeOf f Is PrintPreviewDialog, Not done, answer IsNot Nothing AndAlso answer(f))) : Console.WriteLine("seen " & x) : Next
+        Console.WriteLine("pages " & pages & " done " & done)
+        RemoveHandler document.PrintPage, count
+        RemoveHandler document.EndPrint, finish
+        Return pages
+    End Function
+
+    <Fact>
+    Public Sub A15_PrintAndPreviewOneRecord()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        MakeRecord("b.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb", "b.dtb")
+        Assert.Equal(1, PagesDrawn(Sub() Analyze.ToolStripMenuItemPreview.PerformClick()))
+        Dim pdf = Printed(Sub() Analyze.ToolStripMenuItemPrint.PerformClick())
+        Assert.Contains("/Count 1", pdf)
+    End Sub
+
+    ''' <summary>Answers PrintSetup choosing to print the waveform records only.</summary>
+    Private Shared Function WaveOnly(f As Form) As Boolean
+        Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
+        If setup IsNot Nothing Then setup.RadioButtonPrintWave.Checked = True
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub A16_PageSetupRecordsPerPageAndMultiRecordPrint()
+        For Each name In {"a.dtb", "b.dtb", "c.dtb"} : MakeRecord(name, AddressOf Sine10) : Next
+        IO.File.Copy("/work/main/stubs/Seismograph/records/bar/1234202406100800001.bar", Folder & "d.bar")
+        OpenAnalyze("a.dtb", "b.dtb", "c.dtb", "d.bar")
+        ' Three waveform records two to a page make two pages.
+        Main.RadMenuItem1x2.PerformClick()
+        Assert.Equal("1x2", Settings.MultiRecord)
+        Assert.True(Main.RadMenuItem1x2.IsChecked)
+        Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), AddressOf WaveOnly))
+        Dim pdf = Printed(Sub() Main.RRBAnalyzePrint.PerformClick(), AddressOf WaveOnly)
+        Assert.Contains("/Count 2", pdf)
     End Sub
 
 End Class

@@ -32,6 +32,8 @@ Public Class AutoReceiveTests
         Ui.Pump(100)
         If Unit IsNot Nothing AndAlso Not Unit.HasExited Then Unit.Kill()
         Sql("DELETE FROM Data WHERE ClientID = 'AR" & Id & "'; DELETE FROM Images WHERE ClientID = 'AR" & Id & "'; DELETE FROM Clients WHERE ClientID = 'AR" & Id & "'; DELETE FROM Stations WHERE ClientID = 'AR" & Id & "';")
+        If IO.Directory.Exists(RunDir & "/ftp/ar" & Id) Then IO.Directory.Delete(RunDir & "/ftp/ar" & Id, True)
+        IO.Directory.Delete(Work, True)
     End Sub
 
     Private Shared Function FreePort() As Integer
@@ -96,7 +98,7 @@ Public Class AutoReceiveTests
                      End Function)
     End Sub
 
-    ''' <summary>Plays a unit calling in with the given report; returns the bytes the program answers.</summary>
+    ''' <summary>Plays a unit calling in with the given report; returns what the program answers.</summary>
     Private Function Report(form As AutoReceive, text As String) As String
         Dim answer = ""
         Dim client As Net.Sockets.TcpClient = Nothing
@@ -104,14 +106,15 @@ Public Class AutoReceiveTests
                          If client Is Nothing Then
                              client = New Net.Sockets.TcpClient("127.0.0.1", Settings.TCPListenPort)
                              client.GetStream().Write(System.Text.Encoding.ASCII.GetBytes(text), 0, text.Length)
-                             client.ReceiveTimeout = 5000
-                             Dim b(15) As Byte
-                             Dim n = client.GetStream().Read(b, 0, b.Length)
-                             answer = System.Text.Encoding.ASCII.GetString(b, 0, n)
-                             client.Close()
+                             Return False
                          End If
-                         Return form.TextBoxLog.Text.Contains(text)
+                         If Not client.Client.Poll(0, Net.Sockets.SelectMode.SelectRead) Then Return False
+                         ' An answer, or none when the program closed the link.
+                         Dim b(15) As Byte
+                         answer = System.Text.Encoding.ASCII.GetString(b, 0, client.GetStream().Read(b, 0, b.Length))
+                         Return True
                      End Function)
+        client.Close()
         Return answer
     End Function
 
@@ -141,6 +144,7 @@ Public Class AutoReceiveTests
     ' AR2
     <Fact>
     Public Sub CallInSavesEachNewEventNamedFromItsOwnDateAndLogsIt()
+        IO.File.WriteAllText(Work & "data/AutoReceive.xml", "<AutoReceiveDataSet xmlns=""http://tempuri.org/DataSet2.xsd""><Records><SN>1234</SN><DataFolder>" & Work & "data\</DataFolder><Description>Quarry</Description></Records></AutoReceiveDataSet>")
         Dim form = Open()
         CallIn(form, "1234202406031435001.dtb", "1234202406040912002.dtb", "1234202406051648003.dtb")
         Dim names = {"1234202406031435001.dtb", "1234202406040912002.dtb", "1234202406051648003.dtb"}
@@ -155,6 +159,8 @@ Public Class AutoReceiveTests
         Assert.Equal({"1 2024-06-03 14:35 0.25 0.3 0.2 120", "2 2024-06-04 09:12 0.4 0.22 0.31 123", "3 2024-06-05 16:48 0.12 0.18 0.09 116"},
                      events.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("Event") & " " & Format(r("Date/Time"), "yyyy-MM-dd HH:mm") & " " & r("Radial") & " " & r("Vertical") & " " & r("Transverse") & " " & r("Acoustic")).ToArray())
         Assert.Equal(3, form.DataGridView1.Rows.Count)
+        form.TabControl1.SelectedTab = form.Setup
+        Ui.Pump(100)
         Assert.Equal(3, form.DataGridViewEvents.Rows.Count)
     End Sub
 
@@ -192,12 +198,44 @@ Public Class AutoReceiveTests
     <Fact>
     Public Sub TestButtonsRemoteIDsAndSavingAndPrintingTheLogs()
         Dim form = Open()
+        CallIn(form, "1234202406031435001.dtb")
+        form.TabControl1.SelectedTab = form.DataLog
+        form.ButtonSaveGrid.PerformClick()
+        form.ButtonSaveText.PerformClick()
+        Dim grid = IO.File.ReadAllLines(IO.Directory.GetFiles(Work, "Auto Receive Data Log *.txt").Single())
+        Assert.Equal("S/N,Description,Event,Date/Time,Radial,Vertical,Transverse,Acoustic,Notes", grid(1))
+        Assert.StartsWith("1234,,1," & CDate("2024-06-03 14:35") & ",0.25,0.3,0.2,120,", grid(2))
+        Assert.Equal(form.TextBoxLog.Text, IO.File.ReadAllText(IO.Directory.GetFiles(Work, "Auto Receive Connection Log *.txt").Single()))
+        ' Each print dialog is answered once; the document prints to a preview, not the printer.
+        Dim printed As New List(Of Printing.PrintDocument), pages As New List(Of Printing.PreviewPrintController)
+        For Each button In {form.ButtonPrintGrid, form.ButtonPrintText}
+            Dim done = False
+            Ui.Answering(Sub() button.PerformClick(), Function(f)
+                                                          If Not done Then
+                                                              done = True
+                                                              printed.Add(form.PrintDialog1.Document)
+                                                              pages.Add(New Printing.PreviewPrintController)
+                                                              form.PrintDialog1.Document.PrintController = pages.Last()
+                                                              f.AcceptButton.PerformClick()
+                                                          End If
+                                                          Return True
+                                                      End Function)
+        Next
+        Assert.Equal(2, printed.Distinct().Count())
+        Assert.All(pages, Sub(p) Assert.Single(p.GetPreviewPageInfo()))
+        form.ButtonClearText.PerformClick()
+        Assert.Equal("", form.TextBoxLog.Text)
+        form.TabControl1.SelectedTab = form.Communications
+        form.TextBoxLogPath.Text = Work & "data"
+        Ui.Answering(Sub() form.ButtonBrowseLogPath.PerformClick())
+        Assert.Equal(Work & "data\", Settings.LogFilePath)
+
         form.TabControl1.SelectedTab = form.SMS_Email
         form.TextBoxEmailRecipient.Text = "test" & Id & "@example.com"
         Dim said = Ui.Answering(Sub() form.ButtonTestEmail.PerformClick())
         Assert.Contains("Subject: AutoReceive Test Email", Mail("test" & Id & "@example.com"))
 
-        IO.Directory.CreateDirectory(RunDir & "/ftp/ar" & Id & "/site")
+        IO.Directory.CreateDirectory(RunDir & "/ftp/ar" & Id & "/site")   ' the test lists one line
         form.TabControl1.SelectedTab = form.Setup
         form.TabControl2.SelectedTab = form.TabPage5
         form.TextBoxServer.Text = "ftp://127.0.0.1:2121"
@@ -211,19 +249,33 @@ Public Class AutoReceiveTests
         form.TextBoxDatabase.Text = "ClientData"
         form.TextBoxDataUser.Text = "sda"
         form.TextBoxDataPassword.Text = "sda"
-        Ui.Answering(Sub() form.ButtonOpenConnection.PerformClick(),
+        said.AddRange(Ui.Answering(Sub() form.ButtonOpenConnection.PerformClick(),
                      Function(f)
                          Dim pick = TryCast(f, SelectRemoteIDs)
                          If pick Is Nothing Then Return False
                          pick.DataGridViewClients.CurrentCell = pick.DataGridViewClients.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "AR" & Id).Cells(0)
-                         Return False
-                     End Function)
+                         pick.Tag = "answered"
+                         pick.ButtonAccept.PerformClick()
+                         Return True
+                     End Function))
         Assert.Equal({"AR" & Id, "Gate"}, {form.TextBoxClientID.Text, form.TextBoxStationID.Text})
         Dim saved As New AutoReceiveDataSet
         saved.ReadXml(Work & "data/AutoReceive.xml")
         Assert.Equal("AR" & Id, saved.Tables("Records").Rows(0)("ClientID"))
         Assert.Contains(said, Function(s) s.Contains("Sending email"))
         Assert.Contains(said, Function(s) s.Contains("The Site Test was successful."))
+    End Sub
+
+    ' The unit's report "YX ssss lll fff": serial number in hex, last event, event before the first new one.
+    <Theory>
+    <InlineData("YX 00A1 012 009", "^", "Valid Data Received Event: 10 to 12 S/N: 161")>
+    <InlineData("YX 04D2 002 340", "^", "Valid Data Received Event: 1 to 2 S/N: 1234")>
+    <InlineData("YX 0G1Z 012 009", "", Nothing)>
+    Public Sub ReportIsAnsweredOnlyWhenItParses(sent As String, answer As String, logged As String)
+        Dim form = Open()
+        Assert.Equal(answer, Report(form, sent & vbCr))
+        Assert.Contains(sent, form.TextBoxLog.Text)
+        If logged Is Nothing Then Assert.DoesNotContain("Valid Data", form.TextBoxLog.Text) Else Assert.Contains(logged, form.TextBoxLog.Text)
     End Sub
 
 End Class

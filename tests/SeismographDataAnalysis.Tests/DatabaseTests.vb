@@ -11,6 +11,7 @@ Public Class DatabaseTests
     Private ReadOnly FtpDir As String = If(Environment.GetEnvironmentVariable("FTP_DIR"), "/tmp/sda-run/ftp")
 
     Public Sub New()
+        CloseWindows()
         IO.Directory.CreateDirectory(Folder)
         Dim records = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(DatabaseTests).Assembly.Location), "../../../../../stubs/Seismograph/records/wave")
         For Each f In IO.Directory.GetFiles(records, "*.dtb") : IO.File.Copy(f, Folder & IO.Path.GetFileName(f), True) : Next
@@ -18,15 +19,25 @@ Public Class DatabaseTests
         Settings.RemoteDataSource = "127.0.0.1"
         Settings.RemoteCatalog = "ClientData"
         Settings.AirUnits = 0
+        Settings.RemoteImageAnalysis = "None"
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Private Sub CloseWindows()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f IsNot Forms.MainForm Then f.Close()
         Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseWindows()
+        If IO.Directory.Exists(FtpDir & "/dbt2") Then IO.Directory.Delete(FtpDir & "/dbt2", True)
         Forms.CDCAccess = Nothing
         Forms.RemoteClientData = Nothing
+        Forms.ClientDataImages = Nothing
+        Forms.SelectRemoteIDs = Nothing
+        Forms.PreviewRecord = Nothing
         Sql("ClientData", "DELETE FROM Clients WHERE ClientID LIKE 'DBT%'; DELETE FROM Login WHERE ClientID LIKE 'DBT%'; DELETE FROM Stations WHERE ClientID LIKE 'DBT%'; DELETE FROM Data WHERE ClientID LIKE 'DBT%'; DELETE FROM Images WHERE ClientID LIKE 'DBT%';")
+        Sql("eBlast", "DELETE FROM BlastLogin WHERE ClientID LIKE 'DBT%'; DELETE FROM LogData WHERE ClientID LIKE 'DBT%'; DELETE FROM Seismographs WHERE ClientID LIKE 'DBT%'; DELETE FROM Measurements WHERE ClientID LIKE 'DBT%';")
     End Sub
 
     ' Runs statements on the stand-in's SQLite file of a database; returns the rows, "|" between columns.
@@ -57,15 +68,18 @@ Public Class DatabaseTests
                                          Try
                                              work(CType(f, T))
                                          Catch ex As Exception
-                                             Console.WriteLine("WORK " & ex.ToString())
+                                             Console.WriteLine(ex.ToString())
                                          Finally
                                              f.Close()
                                          End Try
                                      End Sub)
                        Return True
                    End If
-                   Console.WriteLine("ANSWER " & f.Text & ": " & Strings.Left(Ui.WindowText(f), 400))
-                   Return False
+                   Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                   If yes Is Nothing Then Return False
+                   f.Tag = "answered"   ' "Are you sure?": Yes
+                   yes.PerformClick()
+                   Return True
                End Function
     End Function
 
@@ -73,19 +87,16 @@ Public Class DatabaseTests
         Dim main = Forms.MainForm
         main.Show()
         main.RRBReview.PerformClick()
-        Ui.Pump(1500)
+        Dim until = Date.Now.AddSeconds(20)
+        Do
+            Ui.Pump(200)
+        Loop Until Forms.ReviewRecords.DataGridView1.Rows.Count = 3 OrElse Date.Now > until
         Return Forms.ReviewRecords
     End Function
 
-    Private Sub Dump(grid As DataGridView)
-        Console.WriteLine("grid rows " & grid.Rows.Count & " new " & grid.NewRowIndex & " cur " & If(grid.CurrentCell Is Nothing, -1, grid.CurrentCell.RowIndex))
-        For Each r As DataGridViewRow In grid.Rows
-            Console.WriteLine("  " & r.Index & ": " & String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) "" & If(c.Value Is Nothing, "<nothing>", c.Value.ToString()))))
-        Next
-    End Sub
-
-    ' Adds a row to the table a grid shows (Mono's grid cannot take typing into its new row reliably).
-    Private Sub TypeRow(grid As DataGridView, ParamArray values As String())
+    ' Adds a row to the table a grid shows, as the user types it into the grid's new row (Mono's
+    ' grid cannot take typing into its new row reliably).
+    Private Sub AddRow(grid As DataGridView, ParamArray values As String())
         Dim table = CType(CType(grid.DataSource, BindingSource).DataSource, DataTable)
         Dim row = table.NewRow()
         For i = 0 To values.Length - 1
@@ -95,44 +106,151 @@ Public Class DatabaseTests
     End Sub
 
     ' Clicks the row of a grid whose first cells hold these values.
-    Private Sub ClickRow(grid As DataGridView, ParamArray values As String())
+    Private Function ClickRow(grid As DataGridView, ParamArray values As String()) As DataGridViewRow
         Dim row = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) values.Select(Function(v, i) v = r.Cells(i).Value & "").All(Function(x) x))
         grid.CurrentCell = Nothing
         grid.CurrentCell = row.Cells(0)
+        Return row
+    End Function
+
+    ' Selects a row by its header and presses Delete, as the user deletes a row of a grid.
+    Private Sub DeleteRow(grid As DataGridView, ParamArray values As String())
+        ClickRow(grid, values).Selected = True
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Delete)})
     End Sub
 
+    ' D1: Ctrl+Shift+F12 in Review; the client, login, station and the ticked records' Data and Images
+    ' rows land in ClientData and are deleted again. Peaks from the records' headers (notes E C.3):
+    ' 001 radial 25 counts/100 = 0.25 at 100/10 = 10.0 Hz, ..., air 2*10/100 = 0.2 -> 20 log10(0.2/2e-7) = 120 dB.
     <Fact>
-    Public Sub D1RemoteClientDataAddsClientLoginStationAndRecords()
+    Public Sub D1RemoteClientDataStoresAndDeletesClientStationAndRecords()
         Dim review = OpenReview()
         Forms.MainForm.RRBSelectAll.PerformClick()
-        Sql("ClientData", "INSERT INTO Clients (ClientID) VALUES ('DBT0'); INSERT INTO Stations VALUES ('DBT0','S0','p0')")
-        Dim seen = Ui.Answering(Sub() CtrlShiftF12(review), LogIn(Of RemoteClientData)(
+        Dim rows As New List(Of String)
+        Ui.Answering(Sub() CtrlShiftF12(review), LogIn(Of RemoteClientData)(
             Sub(rcd)
-                Dump(rcd.DataGridViewClients)
-                Dump(rcd.DataGridViewStations)
-                ClickRow(rcd.DataGridViewClients, "DBT0")
-                Dump(rcd.DataGridViewStations)
-                TypeRow(rcd.DataGridViewClients, "DBT1", "Test Client")
+                AddRow(rcd.DataGridViewClients, "DBT1", "Test Client")
                 rcd.ButtonSaveClients.PerformClick()
                 ClickRow(rcd.DataGridViewClients, "DBT1")
-                Console.WriteLine("clients: " & Sql("ClientData", "SELECT * FROM Clients"))
                 rcd.TextBoxUser.Text = "tuser"
                 rcd.TextBoxPassword.Text = "tpass"
                 rcd.ButtonSaveLogin.PerformClick()
-                Console.WriteLine("login: " & Sql("ClientData", "SELECT * FROM Login"))
-                TypeRow(rcd.DataGridViewStations, Nothing, "TS1", "tc1/ts1")
+                AddRow(rcd.DataGridViewStations, Nothing, "TS1", "dbt1/ts1")
                 rcd.ButtonSaveStations.PerformClick()
-                Console.WriteLine("stations: " & Sql("ClientData", "SELECT * FROM Stations"))
-                ClickRow(rcd.DataGridViewClients, "DBT0")
                 ClickRow(rcd.DataGridViewClients, "DBT1")
-                Dump(rcd.DataGridViewStations)
                 ClickRow(rcd.DataGridViewStations, "DBT1", "TS1")
                 rcd.ButtonAdd.PerformClick()
-                Console.WriteLine("data: " & Sql("ClientData", "SELECT * FROM Data"))
-                Console.WriteLine("images: " & Sql("ClientData", "SELECT ClientID, StationName, Number, DateTime, hex(substr(Image,1,3)), length(Image) FROM Images"))
-                Dump(rcd.DataGridViewData)
+                rows.Add(Sql("ClientData", "SELECT * FROM Clients WHERE ClientID = 'DBT1'; SELECT * FROM Login WHERE ClientID = 'DBT1'; SELECT * FROM Stations WHERE ClientID = 'DBT1'"))
+                rows.Add(Sql("ClientData", "SELECT * FROM Data WHERE ClientID = 'DBT1' ORDER BY Number"))
+                rows.Add(Sql("ClientData", "SELECT Number, DateTime, hex(substr(Image, 1, 3)) FROM Images WHERE ClientID = 'DBT1' ORDER BY Number"))
+                DeleteRow(rcd.DataGridViewData, "DBT1", "TS1", "2")
+                rows.Add(Sql("ClientData", "SELECT Number FROM Data WHERE ClientID = 'DBT1' ORDER BY Number; SELECT Number FROM Images WHERE ClientID = 'DBT1' ORDER BY Number"))
+                DeleteRow(rcd.DataGridViewStations, "DBT1", "TS1")
+                rcd.ButtonSaveStations.PerformClick()
+                rows.Add(Sql("ClientData", "SELECT count(*) FROM Stations WHERE ClientID = 'DBT1'; SELECT count(*) FROM Data WHERE ClientID = 'DBT1'; SELECT count(*) FROM Images WHERE ClientID = 'DBT1'"))
+                DeleteRow(rcd.DataGridViewClients, "DBT1")
+                rows.Add(Sql("ClientData", "SELECT count(*) FROM Clients WHERE ClientID = 'DBT1'; SELECT count(*) FROM Login WHERE ClientID = 'DBT1'"))
             End Sub))
-        For Each s In seen : Console.WriteLine("SEEN " & Strings.Left(s, 300)) : Next
+        Assert.Equal({"DBT1|Test Client||||||" & vbLf & "DBT1|tuser|tpass" & vbLf & "DBT1|TS1|dbt1/ts1",
+                      "DBT1|TS1|1|2024-06-03 14:35:00.000|0.25|10.0|0.3|15.0|0.2|20.0|120.0|5.0" & vbLf &
+                      "DBT1|TS1|2|2024-06-04 09:12:00.000|0.4|8.0|0.22|12.0|0.31|9.5|123.0|5.0" & vbLf &
+                      "DBT1|TS1|3|2024-06-05 16:48:00.000|0.12|25.0|0.18|30.0|0.09|18.0|116.0|5.0",
+                      "1|2024-06-03 14:35:00.000|FFD8FF" & vbLf & "2|2024-06-04 09:12:00.000|FFD8FF" & vbLf & "3|2024-06-05 16:48:00.000|FFD8FF",
+                      "1" & vbLf & "3" & vbLf & "1" & vbLf & "3", "0" & vbLf & "0" & vbLf & "0", "0" & vbLf & "0"}, rows)
+    End Sub
+
+    ' D2: Ctrl+Shift+F12 in the print window; the chosen station's report pages go by FTP to its folder.
+    <Fact>
+    Public Sub D2ClientDataImagesUploadsReportPagesToTheStationFolder()
+        Sql("ClientData", "INSERT INTO Stations VALUES ('DBT2', 'TS2', 'dbt2/ts2')")
+        IO.Directory.CreateDirectory(FtpDir & "/dbt2/ts2")
+        Dim review = OpenReview()
+        Forms.MainForm.RRBSelectAll.PerformClick()
+        Dim print = Function(f As Form)
+                        If TypeOf f Is PrintRecords Then
+                            f.Tag = "answered"
+                            f.BeginInvoke(Sub()
+                                              CtrlShiftF12(f)
+                                              f.Close()
+                                          End Sub)
+                            Return True
+                        End If
+                        Return LogIn(Of ClientDataImages)(Sub(cdi)
+                                                                ClickRow(cdi.DataGridView1, "DBT2", "TS2")
+                                                                cdi.Button1.PerformClick()
+                                                            End Sub)(f)
+                    End Function
+        Ui.Answering(Sub() Forms.MainForm.RRBPrintSetup.PerformClick(), print)
+        Dim pages = IO.Directory.GetFiles(FtpDir & "/dbt2/ts2").Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f)
+        Assert.Equal({"1234202406031435001.jpeg", "1234202406040912002.jpeg", "1234202406051648003.jpeg"}, pages)
+        Assert.Equal({&HFF, &HD8}, IO.File.ReadAllBytes(FtpDir & "/dbt2/ts2/1234202406031435001.jpeg").Take(2).Select(Function(b) CInt(b)))
+    End Sub
+
+    ' D3: AutoReceive's Open Connection; the client and station picked in SelectRemoteIDs are kept.
+    <Fact>
+    Public Sub D3SelectRemoteIDsKeepsTheChosenClientAndStation()
+        Sql("ClientData", "INSERT INTO Clients (ClientID) VALUES ('DBT3'); INSERT INTO Stations VALUES ('DBT3', 'TS3a', ''); INSERT INTO Stations VALUES ('DBT3', 'TS3b', '')")
+        Settings.AutoReceiveDataPath = Folder
+        Dim main = Forms.MainForm
+        main.Show()
+        main.RRBAutoReceive.PerformClick()
+        Dim auto = Forms.AutoReceive
+        Dim page As Control = auto.ButtonOpenConnection
+        Do Until page Is auto   ' the Upload tab, as the user opens it
+            If TypeOf page Is TabPage Then CType(page.Parent, TabControl).SelectedTab = CType(page, TabPage)
+            page = page.Parent
+        Loop
+        auto.TextBoxDataServer.Text = "127.0.0.1"
+        auto.TextBoxDatabase.Text = "ClientData"
+        auto.TextBoxDataUser.Text = "sda"
+        auto.TextBoxDataPassword.Text = "sda"
+        Ui.Answering(Sub() auto.ButtonOpenConnection.PerformClick(),
+                     Function(f)
+                         If Not TypeOf f Is SelectRemoteIDs Then Return False
+                         Dim ids = CType(f, SelectRemoteIDs)
+                         ClickRow(ids.DataGridViewClients, "DBT3")
+                         ClickRow(ids.DataGridViewStations, "DBT3", "TS3b")
+                         ids.ButtonAccept.PerformClick()
+                         Return True
+                     End Function)
+        Assert.Equal({"DBT3", "TS3b", "DBT3", "TS3b"}, {Settings.RemoteClientID, Settings.RemoteStationID, auto.TextBoxClientID.Text, auto.TextBoxStationID.Text})
+    End Sub
+
+    ' D4: a record previewed (as Communication.GetPreviewRecord leaves it) is sent to eBlast: the login
+    ' is checked, shots and stations are listed, and a Measurements row holds its peaks and page.
+    ' Header of record 001: SN 0x04D2 = 1234, seismic trigger 50/100 = 0.5 in/s, air trigger byte 50 ->
+    ' 20 log10(2*50/100/2e-7) = 133.98 dB; peaks as in D1; the page is a TIFF ("II*").
+    <Fact>
+    Public Sub D4PreviewRecordSendsTheRecordToEBlast()
+        Sql("eBlast", "INSERT INTO BlastLogin VALUES ('DBT4', 'blaster', 'pw'); INSERT INTO LogData VALUES ('DBT4', 17, '2024-06-03 14:00:00.000'); " &
+            "INSERT INTO Seismographs (ClientID, StationID, Location, LatD) VALUES ('DBT4', 'ST4', 'North wall', 41)")
+        Forms.MainForm.Show()
+        Decompression(Folder & "1234202406031435001.dtb", True)
+        CalibrationDate = "01/15/2024"
+        Dim lists As String = ""
+        Ui.Answering(Sub() Forms.PreviewRecord.ShowDialog(),
+                     Function(f)
+                         If Not TypeOf f Is PreviewRecord Then Return False
+                         Dim pr = CType(f, PreviewRecord)
+                         f.Tag = "answered"
+                         f.BeginInvoke(Sub()
+                                           pr.TextBoxeBlastServer.Text = "127.0.0.1"
+                                           pr.TextBoxeBlastDatabase.Text = "eBlast"
+                                           pr.TextBoxeBlastID.Text = "DBT4"
+                                           pr.TextBoxeBlastUser.Text = "blaster"
+                                           pr.TextBoxeBlastPassword.Text = "pw"
+                                           pr.ButtonConnect.PerformClick()
+                                           lists = String.Join(",", pr.ListBoxShotNumber.Items.Cast(Of Object)) & ";" & String.Join(",", pr.ListBoxStation.Items.Cast(Of Object))
+                                           pr.ListBoxShotNumber.SelectedIndex = 0
+                                           pr.ListBoxStation.SelectedIndex = 0
+                                           pr.ButtonSend.PerformClick()
+                                           f.Close()
+                                       End Sub)
+                         Return True
+                     End Function)
+        Assert.Equal("17;ST4", lists)
+        Assert.Equal("DBT4|17|ST4|Mini-Seis|1234|0.5|133.98|01/15/2024|0.25|10.0|0.3|15.0|0.2|20.0|120.0|5.0|North wall|41|49492A",
+                     Sql("eBlast", "SELECT ClientID, LogID, StationID, SeisType, SN, SeisTrig, round(AirTrig, 2), CalDate, Rad, RadHz, Ver, VerHz, Tra, TraHz, Air, AirHz, Location, LatD, hex(substr(Image, 1, 3)) FROM Measurements WHERE ClientID = 'DBT4'"))
     End Sub
 
 End Class

@@ -1,11 +1,16 @@
-' R1-R14: reviewing, finding, reporting and sharing records, run from MainForm's ribbon on a
+' R1-R14: reviewing, finding, reporting and sharing records, each run from MainForm's ribbon on a
 ' folder holding copies of the sample records (stubs/Seismograph/records: three .dtb, two .bar).
+' Expected values are worked out from the records' bytes (notes E §C), e.g. record 001: radial
+' count 25 -> 0.25 in/s at 10.0 Hz, air count 10 -> 0.2 mb = 20·log10(0.2/2e-7) = 120 dB.
 Public Class ReviewTests
     Implements IDisposable
 
     Private ReadOnly Main As MainForm = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
     Private ReadOnly Settings As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "reviewtests" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
+    Private ReadOnly StartFolder As String = Environment.CurrentDirectory
+    Private Const Wave1 = "1234202406031435001.dtb", Wave2 = "1234202406040912002.dtb", Wave3 = "1234202406051648003.dtb"
+    Private Const Bar1 = "1234202406100800001.bar", Bar2 = "1234202406110730002.bar"
 
     Public Sub New()
         Dim records = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ReviewTests).Assembly.Location), "../../../../../stubs/Seismograph/records")
@@ -13,7 +18,10 @@ Public Class ReviewTests
         For Each f In IO.Directory.GetFiles(records, "*.*", IO.SearchOption.AllDirectories)
             IO.File.Copy(f, Folder & IO.Path.GetFileName(f))
         Next
+        ' Headings.xml and VFCurves.xml are read from the working folder.
+        Environment.CurrentDirectory = Folder
         Settings.DataPath = Folder
+        Settings.LastUsedHeading = ""
         Main.Show()
     End Sub
 
@@ -22,10 +30,11 @@ Public Class ReviewTests
             f.Close()
         Next
         Ui.Pump(100)
+        Environment.CurrentDirectory = StartFolder
         IO.Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>R1's entry: Review Records on the Processing tab; waits until the grid is filled.</summary>
+    ''' <summary>R1's entry, Review Records; waits until the grid holds every record of the folder.</summary>
     Private Function OpenReview() As ReviewRecords
         Main.RRBReview.PerformClick()
         Dim review = Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords
@@ -37,75 +46,313 @@ Public Class ReviewTests
     End Function
 
     Private Shared Function Row(review As ReviewRecords, name As String) As DataGridViewRow
-        Return review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value).StartsWith(name))
+        Return review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = name)
     End Function
 
-    ''' <summary>Answers a folder browser with Target as the folder, a file dialog with Target as the file.</summary>
-    Private Target As String
-
-    Private Function Choose(f As Form) As Boolean
-        For Each c As Control In f.Controls
-            If c.GetType().Name = "FolderBrowserTreeView" Then c.GetType().GetProperty("SelectedPath").SetValue(c, Target)
-            If c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then c.Text = Target
-            Console.WriteLine("  ctl " & c.GetType().FullName & " " & c.Text & " accept " & (f.AcceptButton Is c))
+    ''' <summary>Ticks exactly the named records, as clicks in the Select column do.</summary>
+    Private Shared Sub Tick(review As ReviewRecords, ParamArray names() As String)
+        For Each r As DataGridViewRow In review.DataGridView1.Rows
+            r.Cells(0).Value = If(names.Contains(CStr(r.Cells(1).Value)), 1, 0)
         Next
-        Return False
+        review.GetSelectedRecords()
+    End Sub
+
+    Private Shared Function Texts(r As DataGridViewRow) As String()
+        Return r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(TypeOf c.Value Is Date, Format(c.Value, "yyyy-MM-dd HH:mm"), CStr(If(TypeOf c.Value Is Image, "image", c.Value)))).ToArray()
+    End Function
+
+    ''' <summary>Answers a folder browser with target as the folder, a file dialog with target as the file.</summary>
+    Private Shared Function Choose(target As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   For Each c As Control In f.Controls
+                       If c.GetType().Name = "FolderBrowserTreeView" Then
+                           CType(c.GetType().GetField("parentDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c), FolderBrowserDialog).SelectedPath = target
+                       ElseIf c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then
+                           c.Text = target
+                       End If
+                   Next
+                   Return False
+               End Function
+    End Function
+
+    ''' <summary>Answers the dialog of type T by running work on it after it has opened.</summary>
+    Private Shared Function Answer(Of T As Form)(work As Action(Of T), Optional others As Func(Of Form, Boolean) = Nothing) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If TypeOf f IsNot T Then Return others IsNot Nothing AndAlso others(f)
+                   f.Tag = "answered"
+                   f.BeginInvoke(Sub() work(CType(f, T)))
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function ServerFolder(variable As String, fallback As String) As String
+        Return If(Environment.GetEnvironmentVariable(variable), fallback)
+    End Function
+
+    ''' <summary>Runs work and returns the PDF files the PDF printer queue wrote meanwhile.</summary>
+    Private Shared Function Printed(work As Action) As String()
+        Dim prints = ServerFolder("PRINT_DIR", "/tmp/sda-run/prints")
+        Dim before = IO.Directory.GetFiles(prints)
+        work()
+        Dim until = Date.Now.AddSeconds(15)
+        Do
+            Ui.Pump(200)
+        Loop Until IO.Directory.GetFiles(prints).Length > before.Length AndAlso Date.Now > until.AddSeconds(-12) OrElse Date.Now > until
+        Return IO.Directory.GetFiles(prints).Except(before).ToArray()
+    End Function
+
+    Private Shared Function Pages(pdf As String) As Integer
+        Return Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(pdf, Text.Encoding.GetEncoding(28591)), "/Type\s*/Page[^s]").Count
     End Function
 
     <Fact>
-    Public Sub ExploreSummary()
+    Public Sub R1_ReviewListsTheRecordsWithSummaryColumnsAndNotes()
+        IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
+        IO.File.AppendAllText(Folder & "1234202406041000004.dtb", "OVERWRITTEN")
         Dim review = OpenReview()
-        Main.RRBSelectAll.PerformClick()
-        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
-        Target = Folder & "summary.tiff"
-        Dim seen = Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
-            Function(f)
-                Console.WriteLine("FORM " & f.GetType().FullName & " " & f.Text)
-                If TypeOf f Is SummaryReport Then
-                    f.Tag = "answered"
-                    Dim rep = CType(f, SummaryReport)
-                    f.BeginInvoke(Sub()
-                                      For Each r As DataGridViewRow In rep.DataGridView1.Rows
-                                          Console.WriteLine(String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(If(TypeOf c.Value Is Image, "img", c.Value)).Replace(vbLf, "/"))))
-                                      Next
-                                      rep.ToolStripButtonExcel.PerformClick()
-                                      rep.ToolStripButtonImage.PerformClick()
-                                      Dim doc = CType(GetType(SummaryReport).GetField("_docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(rep), Printing.PrintDocument)
-                                      AddHandler doc.BeginPrint, Sub() Console.WriteLine("BEGIN")
-                                      AddHandler doc.PrintPage, Sub(o, e) Console.WriteLine("PAGE " & e.HasMorePages)
-                                      AddHandler doc.EndPrint, Sub() Console.WriteLine("END " & doc.PrinterSettings.PrinterName & " " & doc.PrinterSettings.PrintToFile & " [" & doc.PrinterSettings.PrintFileName & "] " & doc.PrintController.GetType().FullName)
-                                      Try
-                                          rep.ToolStripButtonPrint.PerformClick()
-                                      Catch ex As Exception
-                                          Console.WriteLine("PRINT EX " & ex.ToString())
-                                      End Try
-                                      rep.ToolStripButtonPreview.PerformClick()
-                                      Console.WriteLine("after preview " & doc.PrintController.GetType().FullName)
-                                      IO.File.Copy(Folder & "summary.tiff", "/tmp/rev/summary.tiff", True)
-                                      rep.Close()
-                                  End Sub)
-                    Return True
-                End If
-                Return Choose(f)
-            End Function)
-        For Each s In seen : Console.WriteLine("SEEN " & s) : Next
-        For Each f In IO.Directory.GetFiles(Folder, "*", IO.SearchOption.AllDirectories) : Console.WriteLine(f & " " & New IO.FileInfo(f).Length) : Next
-        For Each f In IO.Directory.GetFiles(Folder & "excel") : Console.WriteLine(IO.File.ReadAllText(f)) : Next
+
+        Dim rows = review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(AddressOf Texts).ToList()
+        Assert.Equal({Wave1, Wave2, "1234202406041000004.dtb", Wave3, Bar1, Bar2}, rows.Select(Function(r) r(1)))
+        Assert.Equal({"0", Wave1, "001", "2024-06-03 14:35", "14:35", "0.30", "120", "0.25", "0.30", "0.20", ""}, rows(0).Take(11))
+        Assert.Equal({"0", Bar1, "001", "2024-06-10 08:00", "08:00 - 08:30", "0.40", "124", "", "", "", ""}, rows(4).Take(11))
+        Assert.Equal("Summary Data Only", rows(2)(10))
+        Assert.Equal("Records Shown: 6", review.StatusStrip1.Items(0).Text)
+        review.DataGridView1.CurrentCell = review.DataGridView1.Rows(2).Cells(1)
+        Assert.StartsWith("Summary Data Only means that there is no record data", review.TextBoxNotes.Text)
+
+        ' View toggles: thumbnails add a picture per record, the graphics window goes away.
+        Main.RRBThumbnails.IsChecked = True
+        Ui.Pump(300)
+        Assert.True(review.DataGridView1.Columns(11).Visible)
+        Assert.IsAssignableFrom(Of Image)(Row(review, Wave1).Cells(11).Value)
+        Main.RRBThumbnails.IsChecked = False
+        Main.RRBGraphicsWindow.IsChecked = False
+        Assert.False(review.PictureBoxReview.Visible)
+        Main.RRBGraphicsWindow.IsChecked = True
+        Assert.True(review.PictureBoxReview.Visible)
     End Sub
 
     <Fact>
-    Public Sub Explore()
+    Public Sub R2_SelectionCommandsTickRecordsAndListTheirFiles()
+        IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
+        IO.File.AppendAllText(Folder & "1234202406041000004.dtb", "OVERWRITTEN")
         Dim review = OpenReview()
-        For Each r As DataGridViewRow In review.DataGridView1.Rows
-            Console.WriteLine(String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(If(TypeOf c.Value Is Image, "img", c.Value)))))
+
+        Main.RRBSelectAll.PerformClick()
+        Assert.Equal("Records Selected: 6", review.StatusStrip1.Items(1).Text)
+        ' A record holding summary data only is ticked but not taken.
+        Assert.Equal({Wave1, Wave2, Wave3, Bar1, Bar2}, SelectedRecords.Select(Function(p) IO.Path.GetFileName(p.Replace("\", "/"))))
+        Assert.True(Main.RadRibbonBarChunkProcesses.Enabled)
+
+        Main.RRBClearAll.PerformClick()
+        Assert.Null(SelectedRecords)
+        Assert.False(Main.RadRibbonBarChunkProcesses.Enabled)
+
+        review.DataGridView1.ClearSelection()
+        Row(review, Wave3).Selected = True
+        Row(review, Bar1).Selected = True
+        Main.RRBSelectHighlighted.PerformClick()
+        Assert.Equal({Wave3, Bar1}, SelectedRecords.Select(Function(p) IO.Path.GetFileName(p.Replace("\", "/"))))
+
+        ' Clearing one of the two leaves one record selected, and its commands stay available.
+        review.DataGridView1.ClearSelection()
+        Row(review, Bar1).Selected = True
+        Main.RRBClearHighlighted.PerformClick()
+        Assert.Equal("Records Selected: 1", review.StatusStrip1.Items(1).Text)
+        Assert.Equal({Wave3}, SelectedRecords.Select(Function(p) IO.Path.GetFileName(p.Replace("\", "/"))))
+        Assert.True(Main.RadRibbonBarChunkProcesses.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub R3_PropertiesOfAWaveformAndABarRecord()
+        Dim review = OpenReview()
+
+        review.DataGridView1.CurrentCell = Row(review, Wave2).Cells(1)
+        Dim shown = String.Join(vbLf, Ui.Answering(Sub() Main.RRBProperties.PerformClick()))
+        For Each line In {"Record Number: 002", "Date: 06/04/2024", "Acoustic: 123 dBL", "Radial: 0.40 in/sec @ 8.0 Hz", "Vertical: 0.22 in/sec @ 12.0 Hz",
+                          "Transverse: 0.31 in/sec @ 9.5 Hz", "Vector Sum: 0.55 in/sec", "Serial Number: 1234", "Last Calibration Date: 05/12/2024", "Stand-in record 2"}
+            Assert.Contains(line, shown)
         Next
-        review.DataGridView1.CurrentCell = Row(review, "1234202406040912002").Cells(1)
-        Dim seen = Ui.Answering(Sub() Main.RRBProperties.PerformClick())
-        For Each s In seen : Console.WriteLine("SEEN " & s) : Next
-        review.DataGridView1.CurrentCell = Row(review, "1234202406110730002").Cells(1)
-        seen = Ui.Answering(Sub() Main.RRBProperties.PerformClick())
-        For Each s In seen : Console.WriteLine("SEEN " & s) : Next
-        Console.WriteLine("notes: " & review.TextBoxNotes.Text)
+
+        ' The bar record's own air peak (0.30 mb, 124 dB), not the waveform's read before it.
+        review.DataGridView1.CurrentCell = Row(review, Bar2).Cells(1)
+        shown = String.Join(vbLf, Ui.Answering(Sub() Main.RRBProperties.PerformClick()))
+        For Each line In {"Record Number: 002", "Range: 06/11/2024 07:30:00 - 06/11/2024 08:15:00", "Acoustic: 124 dBL", "Seismic (PPV): 0.40 in/sec",
+                          "Seismic (Vector Sum): 0.45 in/sec", "Duration: 0.75 Hours", "Samples: 45", "Starting Voltage: 6.2", "Ending Voltage: 6.1"}
+            Assert.Contains(line, shown)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub R4_FindOpensReviewWithExactlyTheMatchingRecords()
+        Dim review = OpenReview()
+        ' Dates 3 to 4 June (001, 002) and air 121 to 130 dB (002: 123, not 001: 120).
+        Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+            Answer(Of FindRecords)(Sub(find)
+                                       find.TextBoxFolder.Text = Folder
+                                       find.RadioButtonDateFrom.Checked = True
+                                       find.TextBoxDateFrom.Text = "2024-06-03"
+                                       find.TextBoxDateTo.Text = "2024-06-04"
+                                       find.RadioButtonAcousticFrom.Checked = True
+                                       find.TextBoxAcousticFrom.Text = "121"
+                                       find.TextBoxAcousticTo.Text = "130"
+                                       find.ButtonStart.PerformClick()
+                                   End Sub))
+        Ui.Pump(300)
+        Assert.Same(review, Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords)
+        Assert.Equal({Wave2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+        Assert.Equal("0.40", Row(review, Wave2).Cells(5).Value)
+    End Sub
+
+    <Fact>
+    Public Sub R5_SummaryReportShowsPrintsAndExportsTheSelectedRecords()
+        IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
+        IO.File.AppendAllText(Folder & "1234202406041000004.dtb", "OVERWRITTEN")
+        ' Forty more records make the report run onto a second page.
+        For i = 10 To 49
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Dim cells As New List(Of String())
+        Dim pdfs As String() = Nothing
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         cells = report.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(AddressOf Texts).ToList()
+                                         report.ToolStripButtonExcel.PerformClick()
+                                         report.ToolStripButtonImage.PerformClick()
+                                         pdfs = Printed(Sub()
+                                                            report.ToolStripButtonPreview.PerformClick()
+                                                            report.ToolStripButtonPrint.PerformClick()
+                                                        End Sub)
+                                         report.Close()
+                                     End Sub, Choose(Folder & "summary.tiff")))
+
+        ' Record, date, peak, air and notes columns; the summary-only record is left out.
+        Assert.Equal(45, cells.Count)
+        Assert.Equal({Wave1 & vbLf & "001" & vbLf, "06/03/2024" & vbLf & "14:35" & vbLf, "0.30" & vbLf & "15.0" & vbLf, "120" & vbLf & "5.0" & vbLf, ""}, cells(0))
+        Assert.Equal("124", cells(43)(3))
+        Dim csv = IO.File.ReadAllText(IO.Directory.GetFiles(Folder & "excel").Single())
+        Assert.Contains("Notes", csv)
+        Assert.Contains("""120" & vbLf & "5.0", csv)
+        Using tiff = Image.FromFile(Folder & "summary.tiff")
+            Assert.Equal(2, tiff.GetFrameCount(Imaging.FrameDimension.Page))
+        End Using
+        Assert.Equal(1, pdfs.Length)
+        Assert.Equal(2, Pages(pdfs(0)))
+    End Sub
+
+    <Fact>
+    Public Sub R6_ExcelReceivesTheValuesOfTheSelectedRecords()
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
+        Dim review = OpenReview()
+        Tick(review, Wave1, Bar1)
+        Main.RRBExcel.PerformClick()
+
+        Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(Folder & "excel").Single())
+        Assert.Equal(",Record,Number,Date,Time,PPV,PPV Hz,Radial,Radial Hz,Vertical,Vertical Hz,Transverse,Transverse Hz,Vector Sum,Acoustic dBL,Seismic Trigger,Acoustic Trigger,Serial Number,Voltage", lines(3))
+        ' Vector sum √(120·16 + 5) = 43.9 counts, acoustic trigger 20·log10(50·2/100/2e-7) = 134 dB.
+        Assert.Equal("," & Wave1 & ",001,06/03/2024,14:35,0.30,15.0,0.25,10.0,0.30,15.0,0.20,20.0,0.44,120,0.50,134,1234,6.2", lines(4))
+        Assert.StartsWith("," & Bar1 & ",001,06/10/2024,08:00 - 08:30,0.40,,,,,,,,0.45,124,,,1234,", lines(5))
+    End Sub
+
+    <Fact>
+    Public Sub R7_SaveAsTextWritesATextFilePerRecord()
+        IO.Directory.CreateDirectory(Folder & "text")
+        IO.File.WriteAllText(Folder & "text/1234202406031435001.txt", "kept")
+        Dim review = OpenReview()
+        Tick(review, Wave1, Wave2, Bar1)
+        ' The existing text file of the first record is left as it is; the others are written.
+        Ui.Answering(Sub() Main.RRBSaveasText.PerformClick(),
+                     Function(f)
+                         If TypeOf f IsNot DuplicateFileDialog Then Return Choose(Folder & "text")(f)
+                         f.Tag = "answered"
+                         CType(f, DuplicateFileDialog).BottonSkip.PerformClick()
+                         Return True
+                     End Function)
+
+        Assert.Equal("kept", IO.File.ReadAllText(Folder & "text/1234202406031435001.txt"))
+        Dim wave = IO.File.ReadAllLines(Folder & "text/1234202406040912002.txt")
+        Assert.Equal({"Waveform Data File", "", "Record: " & Wave2, "Number: 002", "Date: 06/04/2024", "Time: 09:12"}, wave.Take(6))
+        Assert.Contains("Radial: 0.40 in/sec @ 8.0 Hz", wave)
+        Assert.Equal("-0.5000000,0,0.0000000,0.0000000,0.0000000", wave(wave.ToList().IndexOf("   Transverse in/sec") + 1))
+        Dim bar = IO.File.ReadAllLines(Folder & "text/1234202406100800001.txt")
+        Assert.Equal({"Bargraph Data File", "", "", "Record: " & Bar1, "Number: 001"}, bar.Take(5))
+        ' First sample: air count 12 -> 0.24 mb = 122 dB, one minute after the start.
+        Assert.Equal("2024/06/10 08:01:00, 122", bar(bar.ToList().IndexOf("Sample Date and Time,    Acoustic (dBL)") + 1))
+    End Sub
+
+    <Fact>
+    Public Sub R8_CopyMoveAndDeleteActOnTheRecordFiles()
+        IO.Directory.CreateDirectory(Folder & "copies")
+        IO.Directory.CreateDirectory(Folder & "moved")
+        Dim review = OpenReview()
+
+        Tick(review, Wave1, Bar1)
+        Ui.Answering(Sub() Main.RRBCopy.PerformClick(), Choose(Folder & "copies"))
+        Assert.Equal({Bar1, Wave1}, IO.Directory.GetFiles(Folder & "copies").Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
+        Assert.True(IO.File.Exists(Folder & Wave1))
+        Assert.Equal(5, review.DataGridView1.Rows.Count)
+
+        Ui.Answering(Sub() Main.RRBMove.PerformClick(), Choose(Folder & "moved"))
+        Assert.Equal(IO.File.ReadAllBytes(Folder & "copies/" & Bar1), IO.File.ReadAllBytes(Folder & "moved/" & Bar1))
+        Assert.True(IO.File.Exists(Folder & "moved/" & Wave1))
+        Assert.False(IO.File.Exists(Folder & Wave1) Or IO.File.Exists(Folder & Bar1))
+        Assert.Equal({Wave2, Wave3, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+
+        Tick(review, Wave3)
+        Ui.Answering(Sub() Main.RRBDelete.PerformClick())
+        Assert.False(IO.File.Exists(Folder & Wave3))
+        Assert.Equal({Wave2, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub R9_EmailSendsTheRecordsAsAttachments()
+        Dim box = IO.Path.Combine(ServerFolder("MAIL_DIR", "/tmp/sda-run/mail"), "box/new")
+        Dim review = OpenReview()
+        Tick(review, Wave1, Bar2)
+        review.DataGridView1.CurrentCell = Row(review, Wave3).Cells(1)
+        Dim send = Answer(Of SendEMail)(Sub(mail)
+                                            mail.TextBoxEmailSender.Text = "review@example.org"
+                                            mail.TextBoxEmailRecipient.Text = "office@example.org"
+                                            mail.TextBoxEmailSubject.Text = "records " & Folder
+                                            mail.ButtonSend.PerformClick()
+                                        End Sub)
+        Dim before = IO.Directory.GetFiles(box)
+        Ui.Answering(Sub() Main.RRBEmailSelected.PerformClick(), send)
+        Ui.Answering(Sub() Main.RRBEmailCurrent.PerformClick(), send)
+        Ui.Pump(500)
+
+        ' The attachments carry the files' bytes, base64 encoded.
+        Dim messages = IO.Directory.GetFiles(box).Except(before).Select(Function(f) IO.File.ReadAllText(f).Replace(vbCr, "").Replace(vbLf, "")).ToList()
+        Dim carries = Function(m As String, name As String) m.Contains(Convert.ToBase64String(IO.File.ReadAllBytes(Folder & name)))
+        Assert.Equal(2, messages.Count)
+        Assert.Single(messages, Function(m) carries(m, Wave1) And carries(m, Bar2) And Not carries(m, Wave3))
+        Assert.Single(messages, Function(m) carries(m, Wave3) And Not carries(m, Wave1))
+    End Sub
+
+    <Fact>
+    Public Sub R10_StoredHeadingsAreWrittenIntoTheFilesAndReadBack()
+        Dim review = OpenReview()
+        Tick(review, Wave2, Bar1)
+        For Each heading In {"Old heading", "Quarry North" & vbLf & "Blast 44"}
+            Ui.Answering(Sub() Main.RRBStoreHeadings.PerformClick(),
+                         Answer(Of StoreHeadings)(Sub(store)
+                                                      store.RichTextBoxHeadings.Text = heading
+                                                      store.ToolStripButtonStore.PerformClick()
+                                                  End Sub))
+        Next
+
+        ' A second store replaces the first heading.
+        For Each name In {Wave2, Bar1}
+            Dim record = IO.File.ReadAllText(Folder & name, Text.Encoding.GetEncoding(28591))
+            Assert.EndsWith("#CalDate05/12/2024" & vbCr & "#V10Comments" & "Quarry North" & vbLf & "Blast 44" & vbCr, record)
+            Assert.Equal(1, Text.RegularExpressions.Regex.Matches(record, "#V10Comments").Count)
+        Next
+        review.DataGridView1.CurrentCell = Row(review, Wave2).Cells(1)
+        Dim shown = String.Join(vbLf, Ui.Answering(Sub() Main.RRBProperties.PerformClick()))
+        Assert.Contains("User Headings: " & vbLf & "Quarry North" & vbLf & "Blast 44", shown)
     End Sub
 
 End Class

@@ -1,146 +1,288 @@
-Imports Seismograph_Data_Analysis
 Imports System.IO
+Imports System.Reflection
+Imports Seismograph_Data_Analysis
 
+' S1-S6: blast simulation on the ABW tab. The tab needs a valid Alpha-Blast code, which is not made
+' here: the ABW handlers are clicked directly, as the ribbon would (the elements exist while hidden).
+' The signature data/sim/sig20hz.dtb holds 10 cycles of a 20 Hz sine (0.5 s at 1024 samples/s),
+' peaks R 1.00, V 0.50, T 0.25 in/s. A second copy delayed by d ms is added d * 1.024 samples
+' later (rounded), and where the two overlap the sum has amplitude 2 |cos(pi * 20 Hz * offset / 1024)|;
+' where only one copy is present it stays 1. The 2-100 Hz band filter of the simulation moves the
+' peaks by a few hundredths, hence the tolerances.
 Public Class SimulationTests
+    Private ReadOnly Main As MainForm = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "simtests") & "/"
 
-    <Fact>
-    Public Sub Explore()
-        Dim main = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
-        main.Show()
-        Dim dir = Path.Combine(Path.GetTempPath(), "simtest") & "/"
-        Directory.CreateDirectory(dir)
-        Dim src = Path.Combine(Path.GetDirectoryName(GetType(SimulationTests).Assembly.Location), "../../../data/sim")
-        For Each f In Directory.GetFiles(src) : File.Copy(f, dir & Path.GetFileName(f), True) : Next
-        Global.Seismograph_Data_Analysis.My.MySettings.Default.SignaturePath = dir
-        Dim seen = Ui.Answering(Sub() main.RRBSelectSignatures.PerformClick(),
-            Function(f)
-                Console.WriteLine("FORM " & f.GetType().FullName & " " & f.Text & ": " & Ui.WindowText(f))
-                If TypeOf f Is SelectSignatures Then
-                    If CType(f, SelectSignatures).DataGridView1.RowCount = 0 Then Return True
-                    f.Tag = "answered"
-                    f.BeginInvoke(Sub() CType(f, SelectSignatures).ToolStripButtonProcess.PerformClick())
-                    Return True
-                End If
-                If f.GetType().Name = "DialogForm" Then
-                    Dim name = All(f).OfType(Of ComboBox)().First(Function(c) c.Text = "OpenFileDialog1")
-                    name.Text = "sig20hz.dtb"
-                End If
-                Return False
-            End Function)
-        Ui.Pump(2000)
-        Console.WriteLine("MaxSampleTime=" & MaxSampleTime & " paths=" & String.Join(",", SignaturePath))
-        For i = 0 To 40 : Console.Write(Signature(0, 0, i) & " ") : Next
-        Console.WriteLine()
-        Console.WriteLine("ShowSignatures visible=" & Global.Seismograph_Data_Analysis.My.MyProject.Forms.ShowSignatures.Visible)
-        Global.Seismograph_Data_Analysis.My.MyProject.Forms.ShowSignatures.PictureBox1.Image.Save("/tmp/sim/showsig.png")
-        seen = Ui.Answering(Sub()
-                                main.RRBEvaluateDelays.PerformClick()
-                            End Sub,
-            Function(f)
-                Console.WriteLine("FORM " & f.GetType().FullName & " " & f.Text & ": " & Ui.WindowText(f))
-                If TypeOf f Is EvaluateDelays Then
-                    Dim ed = CType(f, EvaluateDelays)
-                    If f.Tag Is "accepted" Then
-                        If Application.OpenForms.OfType(Of ShowSimulations).Any() Then ed.ButtonCancel.PerformClick()
-                        Return True
-                    End If
-                    f.Tag = "accepted"
-                    ed.TextBoxRows.Text = "1"
-                    ed.ButtonApply.PerformClick()
-                    ed.DataGridView1.Rows(0).Cells(1).Value = 2
-                    ed.TextBoxStartHoleDelay.Text = "17" : ed.TextBoxEndHoleDelay.Text = "53" : ed.TextBoxHoleResolution.Text = "9"
-                    ed.TextBoxDecks.Text = "0"
-                    ed.RadioButtonValues.Checked = True
-                    f.BeginInvoke(Sub() ed.ButtonAccept.PerformClick())
-                    Return True
-                End If
-                Return False
-            End Function)
-        Dim ss = Application.OpenForms.OfType(Of ShowSimulations)().First()
-        ss.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ss, {EventArgs.Empty})
-        For Each x In Ui.Answering(Sub() Ui.Pump(3000)) : Console.WriteLine("SEEN2 " & x) : Next
-        Console.WriteLine("timer=" & ss.Timer1.Enabled & " loaded=" & ss.GetType().GetField("FormLoaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ss))
-        Console.WriteLine("rows=" & ss.ABWValues.Tables(0).Rows.Count & " grid=" & ss.DataGridViewValues.RowCount & " vis=" & ss.Visible & " " & ss.Size.ToString())
-        Dim bmp As New Bitmap(ss.Width, ss.Height) : ss.DrawToBitmap(bmp, New Rectangle(0, 0, ss.Width, ss.Height)) : bmp.Save("/tmp/sim/showsim.png")
-        For Each r As DataGridViewRow In ss.DataGridViewValues.Rows
-            Console.WriteLine(String.Join(" | ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.OwningColumn.Name & "=" & CStr(c.FormattedValue))))
-        Next
-        Dim out = "/tmp/sim/out/"
-        Directory.CreateDirectory(out)
-        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", out)
-        TryIt("graphs", Sub() ss.ToolStripMenuItemGraphs.PerformClick())
-        Console.WriteLine("graph rows=" & ss.DataGridViewGraphs.RowCount)
-        TryIt("colors", Sub() ss.ToolStripMenuItemColors.PerformClick())
-        Console.WriteLine("color rows=" & ss.DataGridViewColors.RowCount & " color(1,6)=" & ss.DataGridViewColors.Rows(1).Cells(6).Style.BackColor.ToString())
-        TryIt("3d", Sub() ss.ToolStripMenuItem3D.PerformClick())
-        ss.Super2d3dGraphRV.Image.Save(out & "rv.png")
-        TryIt("values", Sub() ss.ToolStripMenuItemValues.PerformClick())
-        TryIt("fields", Sub() ss.ToolStripButton1.PerformClick())
-        ss.DataGridViewValues.CurrentCell = ss.DataGridViewValues.Rows(4).Cells(5)
-        TryIt("fft", Sub() ss.ToolStripButtonFFT.PerformClick())
-        Global.Seismograph_Data_Analysis.My.MyProject.Forms.ViewSimulationFFT.PictureBoxR.Image.Save(out & "fftr.png")
-        TryIt("excel", Sub() ss.ToolStripButtonExcel.PerformClick())
-        TryIt("save", Sub() ss.ToolStripButtonSave.PerformClick(), out & "vals.txt")
-        TryIt("tiff", Sub() ss.ToolStripButtonImage.PerformClick(), out & "vals.tiff")
-        TryIt("print", Sub() ss.ToolStripButtonPrint.PerformClick())
-        TryIt("filter", Sub()
-                           ss.ToolStripButtonFilter.PerformClick()
-                           ss.DataGridViewFilter.Rows(0).Cells(2).Value = "30"
-                           ss.ButtonApplyFilter.PerformClick()
-                       End Sub)
-        Console.WriteLine("filtered rows=" & ss.DataGridViewValues.RowCount)
-        TryIt("sort", Sub() ss.GetType().GetMethod("ShowSorting", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ss, {ss.DataGridViewValues, New DataGridViewCellMouseEventArgs(6, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))}))
-        For Each r As DataGridViewRow In ss.DataGridViewValues.Rows
-            Console.WriteLine(String.Join(" | ", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.OwningColumn.Name & "=" & CStr(c.FormattedValue))))
-        Next
-        ss.Close()
-    End Sub
-    <Fact>
-    Public Sub ExploreActivated()
-        Dim main = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
-        main.Show()
-        Ui.Pump(300)
-        Dim n = 0
-        Dim f As New Form
-        AddHandler f.Activated, Sub() n += 1
-        f.Show() : Ui.Pump(500)
-        Console.WriteLine("plain activated " & n)
-        Dim g As New Form
-        Dim m = 0
-        AddHandler g.Activated, Sub() m += 1
-        Dim d As New Form
-        AddHandler d.Shown, Sub() g.Show()
-        AddHandler d.Shown, Sub() d.BeginInvoke(Sub() d.Close())
-        d.ShowDialog() : Ui.Pump(500)
-        Console.WriteLine("during modal activated " & m)
-        g.Activate() : Ui.Pump(500)
-        Console.WriteLine("after Activate " & m)
-        f.Close() : g.Close()
+    Public Sub New()
+        Main.Show()
+        Directory.CreateDirectory(Folder)
+        Dim data = Path.Combine(Path.GetDirectoryName(GetType(SimulationTests).Assembly.Location), "../../../data/sim")
+        For Each f In Directory.GetFiles(data) : File.Copy(f, Folder & Path.GetFileName(f), True) : Next
+        With Global.Seismograph_Data_Analysis.My.MySettings.Default
+            .SignaturePath = Folder
+            .ABWFilterStart = 2 : .ABWFilterEnd = 100 : .HLPivot = 10 : .Units = 0 : .UnitsFormat = "0.000"
+        End With
     End Sub
 
-    Private Sub TryIt(name As String, act As Action, Optional file As String = Nothing)
+    <Fact>
+    Public Sub AbwTabStaysHiddenWithoutValidCode()
+        ' No code has been accepted (Preferences stores only a valid one).
+        Global.Seismograph_Data_Analysis.My.MySettings.Default.ABWCode = ""
+        Dim tabs = Main.RadRibbonBar1.RibbonBarElement.TabStripElement
+        Ui.Answering(Sub() Main.RRBMode.PerformClick(), Function(f)
+                                                            If TypeOf f Is ProgramMode Then CType(f, ProgramMode).RadioButtonAdvanced.Checked = True
+                                                            Return False
+                                                        End Function)
+        Assert.Equal(Telerik.WinControls.ElementVisibility.Visible, tabs.Items("RadRibbonBarCommandTabAdvanced").Visibility)
+        Assert.Equal(Telerik.WinControls.ElementVisibility.Collapsed, tabs.Items("RadRibbonBarCommandTabABW").Visibility)
+    End Sub
+
+    <Fact>
+    Public Sub SelectSignaturesLoadsAndDrawsTheRecord()
         Try
-            For Each x In Ui.Answering(act, Function(f)
-                                                If f.GetType().Name = "DialogForm" AndAlso file IsNot Nothing Then
-                                                    Dim cb = All(f).OfType(Of ComboBox)().Skip(1).FirstOrDefault()
-                                                    For Each c In All(f).OfType(Of ComboBox)() : Console.WriteLine("   combo " & c.Text) : Next
-                                                    If cb IsNot Nothing Then cb.Text = file
-                                                End If
-                                                Return False
-                                            End Function)
-                Console.WriteLine(name & " SEEN " & x)
-            Next
-            Ui.Pump(500)
-            Console.WriteLine(name & " OK")
-        Catch ex As Exception
-            Console.WriteLine(name & " EXC " & ex.ToString())
+            SelectSignature()
+            ' 1024 samples after the trigger plus 512 before: (512 + 512) / 1024 = 1 s.
+            Assert.Equal(1.0F, MaxSampleTime)
+            Assert.Equal(Folder & "sig20hz.dtb", SignaturePath(0))
+            ' Sample 13 is sin(2 pi 20 * 13 / 1024) = 1.00 (raw 100 counts x 1/100 in/s).
+            Assert.Equal(1.0F, Signature(0, 0, 13), 2)
+            Assert.Equal(0.5F, Signature(0, 1, 13), 2)
+            Assert.Equal(0.25F, Signature(0, 2, 13), 2)
+            Dim shown = Application.OpenForms.OfType(Of ShowSignatures)().Single()
+            Assert.NotNull(shown.PictureBox1.Image)
+            ' The drawn spectra peak at the sine's 20 Hz.
+            Assert.Equal(20.0F, SignatureFFTHz(0, 0), 1)
+            Assert.True(Main.RRBEvaluateDelays.Enabled)
+        Finally
+            CloseAll()
         End Try
     End Sub
 
-    Private Iterator Function All(c As Control) As IEnumerable(Of Control)
+    <Fact>
+    Public Sub EvaluateDelaysShowsSimulatedPeaksForEachHoleDelay()
+        Try
+            SelectSignature()
+            Dim results = EvaluateDelays(17, 53, 9)
+            ' Hole delays 17, 26, 35, 44, 53 ms put the second hole 17, 27, 36, 45, 54 samples later:
+            ' overlap amplitudes 1.01, 0.17 (the lone first half cycle gives 1.00), 1.19, 1.86, 1.97.
+            Dim grid = results.DataGridViewValues
+            Assert.Equal({17, 26, 35, 44, 53}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("Hole").Value)))
+            Dim expected = {1.01, 1.0, 1.19, 1.86, 1.97}
+            For i = 0 To 4
+                Assert.InRange(CDbl(grid.Rows(i).Cells("R").Value), expected(i) - 0.1, expected(i) + 0.1)
+                Assert.InRange(CDbl(grid.Rows(i).Cells("V").Value), expected(i) / 2 - 0.05, expected(i) / 2 + 0.05)
+            Next
+            Assert.Equal(20.0F, CSng(grid.Rows(4).Cells("RHz").Value))
+            ' The filter works on the columns it names: hole delays 30 to 45 keep 35 and 44.
+            results.ToolStripButtonFilter.PerformClick()
+            results.DataGridViewFilter.Rows(0).Cells(2).Value = 30
+            results.DataGridViewFilter.Rows(0).Cells(3).Value = 45
+            results.ButtonApplyFilter.PerformClick()
+            Assert.Equal({35, 44}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("Hole").Value)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SimulationViewsGraphsThreeDFftAndExcel()
+        Dim excel = Path.Combine(Folder, "excel")
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", excel)
+        Try
+            SelectSignature()
+            Dim results = EvaluateDelays(44, 53, 9)
+            results.ToolStripMenuItemGraphs.PerformClick()
+            Dim graphs = results.DataGridViewGraphs
+            Assert.Equal(2, graphs.RowCount)
+            Assert.IsType(Of Bitmap)(graphs.Rows(0).Cells("R Wave").FormattedValue)
+            results.ToolStripMenuItem3D.PerformClick()
+            Assert.Equal("3D Radial Peak Velocity Graph", results.Super2d3dGraphRV.Title)
+            results.ToolStripMenuItemValues.PerformClick()
+            results.DataGridViewValues.CurrentCell = results.DataGridViewValues.Rows(1).Cells("Peak")
+            Dim seen = Ui.Answering(Sub() results.ToolStripButtonFFT.PerformClick())
+            Assert.Contains("View Simulation FFT - Hole Delay: 53, Row Delay: 0, Deck Delay: 0: ", seen)
+            If Directory.Exists(excel) Then Directory.Delete(excel, True)
+            Ui.Answering(Sub() results.ToolStripButtonExcel.PerformClick())
+            Dim rows = File.ReadAllLines(Directory.GetFiles(excel, "*.csv").Single())
+            Assert.Contains(rows, Function(r) r.StartsWith("Hole,Row,Deck,Holes/Delay,Peak,R,V,T,VS"))
+            Assert.Contains(rows, Function(r) r.StartsWith("53,0,0,1,"))
+        Finally
+            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DynamicSimulationAndItsAnimation()
+        Try
+            SelectSignature()
+            Main.RRBDynamicSimulation.PerformClick()
+            Dim sim = Activated(Of Dynamic_Simulation)()
+            sim.TextBoxRows.Text = "1"
+            sim.ButtonApply.PerformClick()
+            sim.DataGridView1.Rows(0).Cells(1).Value = 2
+            sim.NumericUpDownHoles.Value = 50
+            WaitForSimulation()
+            ' 50 ms is 51 samples: the copies add in phase, 2 |cos(pi 20 51 / 1024)| = 2.00.
+            Assert.Equal({0, 0, 50}, Enumerable.Range(0, 3).Select(Function(i) Timing(1, i)))
+            Assert.InRange(SimulationAmplitude(0, 1, 0), 1.9, 2.1)
+            Assert.InRange(SimulationAmplitude(0, 1, 1), 0.95, 1.05)
+            Dim shown As Animation = Nothing
+            Ui.Answering(Sub() sim.ToolStripButtonAnimate.PerformClick(), Function(f)
+                                                                            shown = TryCast(f, Animation)
+                                                                            Return False
+                                                                        End Function)
+            Assert.NotNull(shown.PictureBoxHoles.Image)
+            Assert.NotNull(shown.PictureBoxSimulation.Image)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ImportTimingThenAdvancedParameters()
+        Try
+            SelectSignature()
+            ImportTimingFile()
+            ' timing.csv: two holes at N 200, E 0, 20 units of charge, fired at 100 and 150 ms.
+            Assert.Equal("Import", SimulationType)
+            Assert.Equal({0, 0, 50}, Enumerable.Range(0, 3).Select(Function(i) Timing(1, i)))
+            Dim plain = SimulationAmplitude(0, 1, 0)
+            Assert.InRange(plain, 1.9, 2.1)
+            ' Signature recorded 100 away with a load of 10, decay rate 1: each hole is scaled by
+            ' (100 / sqrt 10) / (200 / sqrt 20) = 0.7071 for its distance and by 20 / 10 for its load.
+            Dim seen = Ui.Answering(Sub() Main.RRBABWAdvanced.PerformClick(),
+                                    Function(f)
+                                        Dim p = TryCast(f, AdvancedParameters)
+                                        If p IsNot Nothing Then
+                                            p.CheckBoxUseAdvanced.Checked = True
+                                            p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
+                                            p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
+                                            p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
+                                        End If
+                                        Return False
+                                    End Function)
+            WaitForSimulation()
+            Assert.Equal(1.414, SimulationAmplitude(0, 1, 0) / plain, 2)
+        Finally
+            UseAdvanced = False
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ImportAbwFileGivesDecksTheirHoleCoordinates()
+        Try
+            SelectSignature()
+            ' blast.abw: one hole at E 100, N 200 with 20 units at 10 ms and a deck of 20 at 60 ms.
+            Ui.Answering(Sub() Main.RRBImportABWFile.PerformClick(), FileDialog(Folder & "blast.abw"))
+            Activated(Of Dynamic_Simulation)()
+            WaitForSimulation()
+            Assert.Equal("ABW File", SimulationType)
+            Assert.Equal({0, 0, 50}, Enumerable.Range(0, 3).Select(Function(i) Timing(1, i)))
+            Assert.Equal({0.0F, 100.0F, 100.0F}, ECoordinate)
+            Assert.Equal({0.0F, 200.0F, 200.0F}, NCoordinate)
+            Assert.InRange(SimulationAmplitude(0, 1, 0), 1.9, 2.1)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ' S1 through the ribbon: pick sig20hz.dtb in the file dialog, then Process.
+    Private Sub SelectSignature()
+        ReDim SignaturePath(0)
+        Ui.Answering(Sub() Main.RRBSelectSignatures.PerformClick(),
+                     Function(f)
+                         Dim s = TryCast(f, SelectSignatures)
+                         If s Is Nothing Then Return FileDialog("sig20hz.dtb")(f)
+                         If s.DataGridView1.RowCount > 0 Then
+                             f.Tag = "answered"
+                             f.BeginInvoke(Sub() s.ToolStripButtonProcess.PerformClick())
+                         End If
+                         Return True
+                     End Function)
+        Ui.Pump(300)
+    End Sub
+
+    ' S2: one row of two holes, hole delays From To Step; returns the results window.
+    Private Function EvaluateDelays(From As Integer, [To] As Integer, [Step] As Integer) As ShowSimulations
+        Ui.Answering(Sub() Main.RRBEvaluateDelays.PerformClick(),
+                     Function(f)
+                         Dim d = TryCast(f, EvaluateDelays)
+                         If d Is Nothing Then Return False
+                         If d.Tag Is Nothing Then
+                             d.Tag = "accepted"
+                             d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
+                             d.ButtonApply.PerformClick()
+                             d.DataGridView1.Rows(0).Cells(1).Value = 2
+                             d.TextBoxStartHoleDelay.Text = From : d.TextBoxEndHoleDelay.Text = [To] : d.TextBoxHoleResolution.Text = [Step]
+                             d.RadioButtonValues.Checked = True
+                             d.BeginInvoke(Sub() d.ButtonAccept.PerformClick())
+                         ElseIf Application.OpenForms.OfType(Of ShowSimulations).Any() Then
+                             d.ButtonCancel.PerformClick()   ' the user closes the tool window
+                         End If
+                         Return True
+                     End Function)
+        Dim results = Activated(Of ShowSimulations)()
+        Ui.Pump(1000)
+        Return results
+    End Function
+
+    ' S4 through the ribbon: browse to timing.csv, keep the column roles offered, import.
+    Private Sub ImportTimingFile()
+        Ui.Answering(Sub() Main.RRBImportTiming.PerformClick(),
+                     Function(f)
+                         Dim t = TryCast(f, ImportTiming)
+                         If t Is Nothing Then Return FileDialog(Folder & "timing.csv")(f)
+                         f.Tag = "answered"
+                         f.BeginInvoke(Sub()
+                                           t.ButtonBrowse.PerformClick()
+                                           t.ButtonImport.PerformClick()
+                                       End Sub)
+                         Return True
+                     End Function)
+        Activated(Of Dynamic_Simulation)()
+        WaitForSimulation()
+    End Sub
+
+    ' Types the file name into Mono's file dialog and opens / saves it.
+    Private Function FileDialog(name As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType().Name <> "DialogForm" Then Return False
+                   Controls(f).OfType(Of ComboBox)().ElementAt(1).Text = name   ' the File name box
+                   f.AcceptButton.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Iterator Function Controls(c As Control) As IEnumerable(Of Control)
         For Each k As Control In c.Controls
             Yield k
-            For Each j In All(k) : Yield j : Next
+            For Each j In Controls(k) : Yield j : Next
         Next
     End Function
+
+    ' Xvfb has no window manager to activate a window; raise Activated as a click on it would.
+    Private Function Activated(Of T As Form)() As T
+        Dim f = Application.OpenForms.OfType(Of T)().Single()
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+        Ui.Pump(300)
+        Return f
+    End Function
+
+    Private Sub WaitForSimulation()
+        Dim sim = Application.OpenForms.OfType(Of Dynamic_Simulation)().Single()
+        Dim until = Date.Now.AddSeconds(30)
+        Do
+            Ui.Pump(200)
+        Loop While (sim.Timer1.Enabled OrElse sim.BackgroundWorker1.IsBusy OrElse sim.PictureBox1.Image Is Nothing) AndAlso Date.Now < until
+    End Sub
+
+    Private Sub CloseAll()
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is ShowSimulations OrElse TypeOf x Is Dynamic_Simulation OrElse TypeOf x Is ShowSignatures).ToList()
+            f.Close()
+        Next
+        Ui.Pump(100)
+    End Sub
+
 End Class

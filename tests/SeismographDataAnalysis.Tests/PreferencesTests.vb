@@ -1,0 +1,162 @@
+Imports Telerik.WinControls
+
+' P1, P2: Preferences opened from MainForm's ribbon. Gains.XML, Advanced.XML and VFCurves.xml live in
+' the working folder, so each test works in a folder of its own.
+Public Class PreferencesTests
+    Implements IDisposable
+
+    Private ReadOnly S As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
+    Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "prefs-" & Guid.NewGuid().ToString("N")) & "/"
+    Private ReadOnly OldFolder As String = Environment.CurrentDirectory
+    Private ReadOnly Main As MainForm
+
+    Public Sub New()
+        IO.Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
+        S.HeadingsPath = Folder & "headings.xml"
+        S.RemotePath = Folder & "remoteaccess.xml"
+        IO.File.WriteAllText(S.HeadingsPath, New DataSet1().GetXml())
+        IO.File.WriteAllText(S.RemotePath, New Remote().GetXml())
+        Main = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
+        Main.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ' The next open builds the dialog anew, as after a restart of the program.
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.Preferences = Nothing
+        Environment.CurrentDirectory = OldFolder
+    End Sub
+
+    ''' <summary>Clicks a ribbon button; when Preferences shows, runs work in it and closes it.</summary>
+    Private Function InPreferences(button As RadElement, work As Action(Of Preferences)) As List(Of String)
+        Return Ui.Answering(AddressOf button.PerformClick,
+                            Function(f)
+                                If TypeOf f IsNot Preferences Then Return False
+                                work(CType(f, Preferences))
+                                f.Close()
+                                Return True
+                            End Function)
+    End Function
+
+    Private Shared Function Table(grid As DataGridView) As DataTable
+        Return CType(grid.DataSource, DataTable)
+    End Function
+
+    <Fact>
+    Public Sub EachPreferencesButtonOpensItsTab()
+        Dim pages As New List(Of String)
+        For Each button In {Main.RRBBasicSetup, Main.RRBColors, Main.RRBLogo, Main.RRBComSetup, Main.RRBHeadings, Main.RRBCurves, Main.RRBRemoteAccess, Main.RRBSpecialGains, Main.RRBSummaryFields, Main.RRBAlphaBlast}
+            InPreferences(button, Sub(p) pages.Add(p.PreferencesTab.SelectedTab.Name))
+        Next
+        Assert.Equal({"General", "Colors", "Logo", "Communications", "Headings", "VFCurves", "RemoteAccess", "Gains", "Summary", "AlphaBlast"}, pages)
+    End Sub
+
+    <Fact>
+    Public Sub EachTabSavesItsFileAndReadsItBack()
+        Dim curve As Integer, frequency As Double
+        InPreferences(Main.RRBHeadings,
+            Sub(p)
+                Table(p.HeadingDataGridView).Rows.Add("Quarry", "North pit", 1234)
+                p.ButtonSaveHeadings.PerformClick()
+                Table(p.RemoteDataDataGridView).Rows.Add("Pit", "127.0.0.1", 5000)
+                p.ButtonSaveRemote.PerformClick()
+                Table(p.GainsDataGridView).Rows.Add("0123", 2.5)
+                p.ButtonSaveGains.PerformClick()
+                Dim sensors = CType(p.RecordsBindingSource.DataSource, DataTable)
+                Dim sensor = sensors.NewRow()
+                sensor("SN") = 4321
+                sensor("Name1") = "Hydrophone"
+                sensors.Rows.Add(sensor)
+                p.ButtonSaveAdvanced.PerformClick()
+                ' Velocity curves: set 1 of the highlighted criteria, edited in its own dialog.
+                p.PreferencesTab.SelectedTab = p.VFCurves
+                curve = p.CurvesDataGridView.CurrentRow.Cells(0).Value
+                Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
+                    Function(f)
+                        Dim dialog = TryCast(f, VFDataSet1)
+                        If dialog Is Nothing Then Return False
+                        Dim row = dialog.Set_1_CurvesDataGridView.Rows(0)
+                        frequency = row.Cells(1).Value
+                        row.Cells(2).Value = 0.123
+                        dialog.ButtonSaveCurves.PerformClick()
+                        dialog.Close()
+                        Return True
+                    End Function)
+            End Sub)
+        Assert.Contains("<Code>Quarry</Code>", IO.File.ReadAllText(S.HeadingsPath))
+        Assert.Contains("<Number>127.0.0.1</Number>", IO.File.ReadAllText(S.RemotePath))
+        Assert.Equal({"Gains.XML", "Advanced.XML"}.OrderBy(Function(n) n), IO.Directory.GetFiles(Folder, "*.XML").Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
+        Dim curves As New Curves
+        curves.ReadXml(Folder & "VFCurves.xml")
+        Assert.Equal(0.123, curves.Tables("Set 1 Curves").Select("Index = " & curve & " AND Frequency = " & frequency).Single()("Amplitude"))
+
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.Preferences = Nothing
+        InPreferences(Main.RRBSpecialGains,
+            Sub(p)
+                Assert.Equal("North pit", Table(p.HeadingDataGridView).Rows(0)("Heading"))
+                Assert.Equal(5000, Table(p.RemoteDataDataGridView).Rows(0)("Port"))
+                Assert.Equal(2.5, Table(p.GainsDataGridView).Rows(0)("Gain"))
+                Assert.Equal("Hydrophone", CType(p.RecordsBindingSource.DataSource, DataTable).Rows(0)("Name1"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreKeptAndShownOnTheNextOpen()
+        S.EnableDTR = False
+        S.FilterABW = False
+        S.AnalysisForm = "Old"
+        S.ModemString = "ATS0=1"
+        S.ABWFilterStart = 5
+        S.ABWFilterEnd = 80
+        S.DefaultBaudRate = 9600
+        InPreferences(Main.RRBComSetup,
+            Sub(p)
+                Assert.False(p.CheckBoxDTR.Checked)
+                Assert.Equal("ATS0=1", p.TextBoxModemString.Text)
+                Assert.Equal("5", p.TextBoxFilterFrom.Text)
+                Assert.False(p.TextBoxFilterFrom.Enabled)
+                Assert.False(p.TextBoxBaud.Enabled)
+                p.BaudOther.PerformClick()
+                Assert.True(p.TextBoxBaud.Enabled)
+            End Sub)
+        Assert.False(S.EnableDTR)
+        Assert.False(S.FilterABW)
+        Assert.Equal("Old", S.AnalysisForm)
+        Assert.Equal("ATS0=1", S.ModemString)
+        Assert.Equal(5, S.ABWFilterStart)
+        Assert.Equal(80, S.ABWFilterEnd)
+    End Sub
+
+    <Fact>
+    Public Sub WrongAlphaBlastCodeIsRefused()
+        S.ProgramMode = "Advanced"
+        S.ABWCode = ""
+        Dim serial As String = "N/A"
+        If IO.File.Exists("/sys/class/dmi/id/product_serial") Then serial = IO.File.ReadAllText("/sys/class/dmi/id/product_serial").Trim()
+        Dim seen = InPreferences(Main.RRBAlphaBlast,
+            Sub(p)
+                Assert.Equal(serial, p.TextBoxComputerSN.Text)
+                p.TextBoxABWCode.Text = "WRONG-CODE"
+                p.ButtonABWCode.PerformClick()
+            End Sub)
+        Assert.Contains(seen, Function(w) w.Contains("The authorization code is invalid."))
+        Assert.Equal("", S.ABWCode)
+        publicEvents.SetMode()
+        Assert.Equal(ElementVisibility.Collapsed, Main.RadRibbonBarCommandTabABW.Visibility)
+    End Sub
+
+    <Fact>
+    Public Sub ColorBandsOkStoresTheBands()
+        Ui.Answering(Sub() Global.Seismograph_Data_Analysis.My.MyProject.Forms.ColorBands.ShowDialog(),
+            Function(f)
+                Dim bands = CType(f, ColorBands)
+                bands.TextBoxAmp2.Text = "35"
+                bands.TextBoxHz5.Text = "70"
+                bands.OK_Button.PerformClick()
+                Return True
+            End Function)
+        Assert.Equal(35, S.ColorBand2Amp)
+        Assert.Equal(70, S.ColorBand5Hz)
+    End Sub
+
+End Class
