@@ -53,12 +53,16 @@ Partial Public Class Analyze
         End With
         ' Any exception from the preview is swallowed, so the margin and settings restores below
         ' always run.
+        ' Mono's preview leaves its own print controller on the document, so that a later
+        ' print would only preview; the document's own is put back afterwards.
+        Dim Controller As System.Drawing.Printing.PrintController = docToPrint.PrintController
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
         End Try
+        docToPrint.PrintController = Controller
         With docToPrint.DefaultPageSettings.Margins
             .Left = CInt(.Left - docToPrint.DefaultPageSettings.HardMarginX)
             .Right = CInt(.Right + docToPrint.DefaultPageSettings.HardMarginX)
@@ -172,7 +176,10 @@ Partial Public Class Analyze
             ' High Quality Anti-Aliasing
             BitmapGraphic.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
 
+            ' The image is of the record shown, as a single-record print.
+            SingleRecord = True
             HandlePrint(ppevent, BitmapGraphic)
+            SingleRecord = False
             ' GlobalImage is placed at the left and top margins, scaled by the same DPI factor as
             ' the bitmap size.
             BitmapGraphic.DrawImage(GlobalImage, New Point(CInt((pagesettings.Margins.Left) * My.Settings.DPI), CInt((pagesettings.Margins.Top) * My.Settings.DPI)))

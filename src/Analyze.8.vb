@@ -257,12 +257,16 @@ Partial Public Class Analyze
         ' content to where the printer will put it.
         docToPrint.DefaultPageSettings.Margins.Left += docToPrint.DefaultPageSettings.HardMarginX
         docToPrint.DefaultPageSettings.Margins.Right -= docToPrint.DefaultPageSettings.HardMarginX
+        ' Mono's preview leaves its own print controller on the document, so that a later
+        ' print would only preview; the document's own is put back afterwards.
+        Dim Controller As System.Drawing.Printing.PrintController = docToPrint.PrintController
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
         End Try
+        docToPrint.PrintController = Controller
         ' Undo the shift once the dialog closes, so that repeated previews do not keep moving the
         ' stored margins.
         docToPrint.DefaultPageSettings.Margins.Left -= docToPrint.DefaultPageSettings.HardMarginX
@@ -288,7 +292,22 @@ Partial Public Class Analyze
     End Sub
 
     Private Sub doctoprint_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
-        HandlePrint(e, e.Graphics)
+        ' Mono leaves the origin at the paper corner despite OriginAtMargins, and draws text on a
+        ' printer page at a size of its own. So the origin is moved here, and the page is drawn
+        ' as a preview page is, one unit to the hundredth of an inch, onto a bitmap of twice that
+        ' resolution, and the bitmap onto the page.
+        If docToPrint.OriginAtMargins And e.Graphics.Transform.IsIdentity Then e.Graphics.TranslateTransform(e.MarginBounds.Left, e.MarginBounds.Top)
+        Dim Page As New Bitmap(e.PageBounds.Width * 2, e.PageBounds.Height * 2)
+        Page.SetResolution(100, 100)
+        Dim PageGraphics As Graphics = Graphics.FromImage(Page)
+        PageGraphics.Clear(Color.White)
+        PageGraphics.ScaleTransform(2, 2)
+        Dim PageArgs As New PrintPageEventArgs(PageGraphics, e.MarginBounds, e.PageBounds, e.PageSettings)
+        HandlePrint(PageArgs, PageGraphics)
+        e.HasMorePages = PageArgs.HasMorePages
+        e.Graphics.DrawImage(Page, 0, 0, e.PageBounds.Width, e.PageBounds.Height)
+        PageGraphics.Dispose()
+        Page.Dispose()
     End Sub
 
     ''' <summary>

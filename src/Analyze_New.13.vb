@@ -55,6 +55,9 @@ Partial Public Class Analyze_New
         docToPrint.DefaultPageSettings.Margins.Bottom = CInt(docToPrint.DefaultPageSettings.Margins.Bottom - docToPrint.DefaultPageSettings.HardMarginY)
         ' Errors from the dialog are ignored so that the margin, scale and window restores below
         ' always run.
+        ' Mono's preview leaves its own print controller on the document, so that a later
+        ' print would only preview; the document's own is put back afterwards.
+        Dim Controller As System.Drawing.Printing.PrintController = docToPrint.PrintController
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
@@ -62,6 +65,7 @@ Partial Public Class Analyze_New
         Catch ex As Exception
 
         End Try
+        docToPrint.PrintController = Controller
         docToPrint.DefaultPageSettings.Margins.Left = CInt(docToPrint.DefaultPageSettings.Margins.Left - docToPrint.DefaultPageSettings.HardMarginX)
         docToPrint.DefaultPageSettings.Margins.Right = CInt(docToPrint.DefaultPageSettings.Margins.Right + docToPrint.DefaultPageSettings.HardMarginX)
         docToPrint.DefaultPageSettings.Margins.Bottom = CInt(docToPrint.DefaultPageSettings.Margins.Bottom + docToPrint.DefaultPageSettings.HardMarginY)
@@ -81,7 +85,22 @@ Partial Public Class Analyze_New
 #End Region
 #Region "Printing"
     Private Sub doctoprint_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
-        HandlePrint(e, e.Graphics)
+        ' Mono leaves the origin at the paper corner despite OriginAtMargins, and draws text on a
+        ' printer page at a size of its own. So the origin is moved here, and the page is drawn
+        ' as a preview page is, one unit to the hundredth of an inch, onto a bitmap of twice that
+        ' resolution, and the bitmap onto the page.
+        If docToPrint.OriginAtMargins And e.Graphics.Transform.IsIdentity Then e.Graphics.TranslateTransform(e.MarginBounds.Left, e.MarginBounds.Top)
+        Dim Page As New Bitmap(e.PageBounds.Width * 2, e.PageBounds.Height * 2)
+        Page.SetResolution(100, 100)
+        Dim PageGraphics As Graphics = Graphics.FromImage(Page)
+        PageGraphics.Clear(Color.White)
+        PageGraphics.ScaleTransform(2, 2)
+        Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, e.PageBounds, e.PageSettings)
+        HandlePrint(PageArgs, PageGraphics)
+        e.HasMorePages = PageArgs.HasMorePages
+        e.Graphics.DrawImage(Page, 0, 0, e.PageBounds.Width, e.PageBounds.Height)
+        PageGraphics.Dispose()
+        Page.Dispose()
     End Sub
     ''' <summary>
     ''' This runs once per page. RecordCounter is a form field, so each page starts at the first

@@ -420,6 +420,9 @@ Partial Public Class Analyze_New
 
         ' Any exception from the preview is dropped, so the margin restore and GetRecord below
         ' still run.
+        ' Mono's preview leaves its own print controller on the document, so that a later
+        ' print would only preview; the document's own is put back afterwards.
+        Dim Controller As System.Drawing.Printing.PrintController = docToPrint.PrintController
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
@@ -427,6 +430,7 @@ Partial Public Class Analyze_New
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
         End Try
+        docToPrint.PrintController = Controller
 
         printsettings = docToPrint.DefaultPageSettings.Margins
         printsettings.Left -= docToPrint.DefaultPageSettings.HardMarginX

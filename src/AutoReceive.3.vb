@@ -161,7 +161,8 @@ Partial Public Class AutoReceive
             Dim EventSource = New BindingSource
             EventSource.DataSource = dsEvents.Tables(0)
             DataGridViewEvents.DataSource = EventSource
-            EventSource.Filter = "SN = " & dr(0)
+            ' Only the events of the seismograph shown (dr is not set yet when the form opens).
+            EventSource.Filter = "SN = " & TextBoxSN.Text
             DataGridViewEvents.Columns(3).SortMode = DataGridViewColumnSortMode.NotSortable
         Catch ex As Exception
 

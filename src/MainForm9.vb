@@ -205,6 +205,9 @@ Partial Public Class MainForm
     Private Sub RRBDynamicSimulation_Click(sender As Object, e As EventArgs) Handles RRBDynamicSimulation.Click
         publicEvents.msg = ""
         publicEvents.SimulationType = ""
+        ' The holes of an earlier import are not part of a pattern set here (Animation draws
+        ' imported coordinates whenever there are any).
+        ReDim publicEvents.ECoordinate(0), publicEvents.NCoordinate(0)
         Dynamic_Simulation.Show()
     End Sub
 

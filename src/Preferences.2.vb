@@ -27,7 +27,12 @@ Partial Public Class Preferences
 #End Region
 
     Public Sub New()
+        ' The designer's checked boxes raise their handlers, which would overwrite these settings.
+        Dim dtr As Boolean = My.Settings.EnableDTR, filter As Boolean = My.Settings.FilterABW, analysis As String = My.Settings.AnalysisForm
         InitializeComponent()
+        My.Settings.EnableDTR = dtr
+        My.Settings.FilterABW = filter
+        My.Settings.AnalysisForm = analysis
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

@@ -256,6 +256,9 @@ Partial Public Class Preferences
 
         CheckBoxAlphaBlast.Checked = My.Settings.FilterABW
         TextBoxHLPivot.Text = My.Settings.HLPivot
+        TextBoxFilterFrom.Text = My.Settings.ABWFilterStart
+        TextBoxFilterTo.Text = My.Settings.ABWFilterEnd
+        TextBoxModemString.Text = My.Settings.ModemString
 
         ' A stored code locks the entry controls and shows the authorized label.
         If Len(My.Settings.ABWCode) > 0 Then

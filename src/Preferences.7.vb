@@ -275,7 +275,7 @@ Partial Public Class Preferences
         If Not IsNumeric(TextBoxFilterFrom.Text) Or TextBoxFilterFrom.TextLength = 0 Then
             ErrorProvider1.SetError(TextBoxFilterFrom, "The Filter From value must be numeric.")
             e.Cancel = True
-        ElseIf CInt(TextBoxFilterFrom.Text) <= 2 Or CInt(TextBoxFilterFrom.Text) > 49 Then
+        ElseIf CInt(TextBoxFilterFrom.Text) < 2 Or CInt(TextBoxFilterFrom.Text) > 49 Then
             ErrorProvider1.SetError(TextBoxFilterFrom, "The Filter From value must be at least 2 and less than 50.")
             e.Cancel = True
         Else

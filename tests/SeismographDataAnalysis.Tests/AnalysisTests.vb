@@ -424,8 +424,12 @@ Public Class AnalysisTests
     ''' <summary>Answers PrintSetup choosing to print the waveform records only.</summary>
     Private Shared Function WaveOnly(f As Form) As Boolean
         Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
-        If setup IsNot Nothing Then setup.RadioButtonPrintWave.Checked = True
-        Return False
+        If setup Is Nothing Then Return False
+        If Not setup.RadioButtonPrintWave.Checked Then
+            setup.RadioButtonPrintWave.Checked = True
+            setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
+        End If
+        Return True
     End Function
 
     <Fact>
@@ -440,6 +444,28 @@ Public Class AnalysisTests
         Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), AddressOf WaveOnly))
         Dim pdf = Printed(Sub() Main.RRBAnalyzePrint.PerformClick(), AddressOf WaveOnly)
         Assert.Contains("/Count 2", pdf)
+    End Sub
+
+
+    <Fact>
+    Public Sub A17_ImageOfTheShownRecordInEachFormat()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1536, 30, 0))
+        OpenAnalyze("a.dtb", "b.dtb")
+        Analyze.NumericUpDownRecords.Value = 2
+        Ui.Pump(100)
+        Dim paper = New Drawing.Printing.PrintDocument().DefaultPageSettings.PaperSize.Width
+        For Each item In {Main.RadMenuItemBMP, Main.RadMenuItemEMF, Main.RadMenuItemEXIF, Main.RadMenuItemGIF, Main.RadMenuItemJPEG, Main.RadMenuItemPNG, Main.RadMenuItemTIFF, Main.RadMenuItemWMF}
+            Dim file = Folder & "image." & item.Text.ToLower()
+            publicEvents.Current_Waveform = ""
+            Ui.Answering(Sub() item.PerformClick(), FileAnswer(file))
+            ' The page drawn is the record shown, on the printer's paper plus both margins.
+            Assert.EndsWith("b.dtb", publicEvents.Current_Waveform)
+            Using picture = Drawing.Image.FromFile(file)
+                Console.WriteLine(item.Text & " " & picture.RawFormat.Guid.ToString() & " " & picture.Width & "x" & picture.Height)
+                Assert.Equal(paper + Settings.ReportMarginLeft + Settings.ReportMarginRight, picture.Width)
+            End Using
+        Next
     End Sub
 
 End Class

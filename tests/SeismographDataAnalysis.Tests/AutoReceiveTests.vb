@@ -121,8 +121,10 @@ Public Class AutoReceiveTests
     ' AR1
     <Fact>
     Public Sub SettingsAreSavedAndListeningStartsAndStops()
+        IO.File.WriteAllText(Work & "data/AutoReceiveEvents.xml", "<AutoReceiveData xmlns=""http://tempuri.org/AutoReceiveData.xsd""><EventData><SN>0</SN><Event>1</Event></EventData><EventData><SN>999</SN><Event>1</Event></EventData></AutoReceiveData>")
         Dim form = Open()
         Assert.True(form.Visible)
+        Assert.Equal(1, form.DataGridViewEvents.Rows.Count)   ' the events of the unit shown (SN 0, a new file's row)
         form.TextBoxSN.Text = "1234"
         form.TextBoxDescription.Text = "Quarry"
         form.ToolStripButtonSave.PerformClick()

@@ -553,6 +553,7 @@ Public Class CommunicationTests
 
     <Fact>
     Public Sub C19_CommunicationSetupKeepsThePortSettings()
+        ' Preferences closes only when its boxes validate (the response timeout is at least 6 s).
         Settings.ResponseTimeout = 12
         Dim tab As String = Nothing
         Ui.Answering(Sub() Main.RRBCommunicationSetup.PerformClick(),
@@ -562,12 +563,10 @@ Public Class CommunicationTests
                              tab = p.PreferencesTab.SelectedTab.Name
                              p.Baud19200.PerformClick()
                              p.CheckBoxDTR.Checked = True
-                             For Each c In All(p)
-                                 Dim ce As New System.ComponentModel.CancelEventArgs()
-                                 Raise(c, "OnValidating", ce)
-                                 If ce.Cancel Then Console.WriteLine("INVALID " & c.Name & " [" & c.Text & "]")
-                             Next
-                             Console.WriteLine("active " & If(p.ActiveControl Is Nothing, "-", p.ActiveControl.Name))
+                         Else
+                             ' No headings file here: the folder browsers Load opens are cancelled.
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
                          End If
                          Return False
                      End Function)

@@ -94,8 +94,8 @@ Public Class DatabaseTests
         Return Forms.ReviewRecords
     End Function
 
-    ' Adds a row to the table a grid shows, as the user types it into the grid's new row (Mono's
-    ' grid cannot take typing into its new row reliably).
+    ' Adds a row to the table a grid shows, as the user types it into the grid's new row (Mono's grid
+    ' cannot take typing into its new row, nor show a row added to an empty list, reliably).
     Private Sub AddRow(grid As DataGridView, ParamArray values As String())
         Dim table = CType(CType(grid.DataSource, BindingSource).DataSource, DataTable)
         Dim row = table.NewRow()
@@ -131,6 +131,9 @@ Public Class DatabaseTests
             Sub(rcd)
                 AddRow(rcd.DataGridViewClients, "DBT1", "Test Client")
                 rcd.ButtonSaveClients.PerformClick()
+            End Sub))
+        Ui.Answering(Sub() CtrlShiftF12(review), LogIn(Of RemoteClientData)(
+            Sub(rcd)
                 ClickRow(rcd.DataGridViewClients, "DBT1")
                 rcd.TextBoxUser.Text = "tuser"
                 rcd.TextBoxPassword.Text = "tpass"

@@ -32,8 +32,11 @@ Public Class PreferencesTests
         Return Ui.Answering(AddressOf button.PerformClick,
                             Function(f)
                                 If TypeOf f IsNot Preferences Then Return False
-                                work(CType(f, Preferences))
-                                f.Close()
+                                Try
+                                    work(CType(f, Preferences))
+                                Finally
+                                    f.Close()
+                                End Try
                                 Return True
                             End Function)
     End Function
@@ -106,15 +109,17 @@ Public Class PreferencesTests
         S.FilterABW = False
         S.AnalysisForm = "Old"
         S.ModemString = "ATS0=1"
-        S.ABWFilterStart = 5
+        S.ABWFilterStart = 2
         S.ABWFilterEnd = 80
         S.DefaultBaudRate = 9600
         InPreferences(Main.RRBComSetup,
             Sub(p)
                 Assert.False(p.CheckBoxDTR.Checked)
                 Assert.Equal("ATS0=1", p.TextBoxModemString.Text)
-                Assert.Equal("5", p.TextBoxFilterFrom.Text)
+                Assert.Equal("2", p.TextBoxFilterFrom.Text)
                 Assert.False(p.TextBoxFilterFrom.Enabled)
+                ' Every box holds a value its own check accepts ("at least 2" for Filter From).
+                Assert.True(p.ValidateChildren())
                 Assert.False(p.TextBoxBaud.Enabled)
                 p.BaudOther.PerformClick()
                 Assert.True(p.TextBoxBaud.Enabled)
@@ -123,7 +128,7 @@ Public Class PreferencesTests
         Assert.False(S.FilterABW)
         Assert.Equal("Old", S.AnalysisForm)
         Assert.Equal("ATS0=1", S.ModemString)
-        Assert.Equal(5, S.ABWFilterStart)
+        Assert.Equal(2, S.ABWFilterStart)
         Assert.Equal(80, S.ABWFilterEnd)
     End Sub
 

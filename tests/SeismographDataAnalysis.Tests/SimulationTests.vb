@@ -20,7 +20,7 @@ Public Class SimulationTests
         For Each f In Directory.GetFiles(data) : File.Copy(f, Folder & Path.GetFileName(f), True) : Next
         With Global.Seismograph_Data_Analysis.My.MySettings.Default
             .SignaturePath = Folder
-            .ABWFilterStart = 2 : .ABWFilterEnd = 100 : .HLPivot = 10 : .Units = 0 : .UnitsFormat = "0.000"
+            .ABWFilterStart = 2 : .ABWFilterEnd = 100 : .HLPivot = 10 : .Units = 0
         End With
     End Sub
 
@@ -30,8 +30,10 @@ Public Class SimulationTests
         Global.Seismograph_Data_Analysis.My.MySettings.Default.ABWCode = ""
         Dim tabs = Main.RadRibbonBar1.RibbonBarElement.TabStripElement
         Ui.Answering(Sub() Main.RRBMode.PerformClick(), Function(f)
-                                                            If TypeOf f Is ProgramMode Then CType(f, ProgramMode).RadioButtonAdvanced.Checked = True
-                                                            Return False
+                                                            Dim m = CType(f, ProgramMode)
+                                                            m.RadioButtonAdvanced.Checked = True
+                                                            m.OK_Button.PerformClick()
+                                                            Return True
                                                         End Function)
         Assert.Equal(Telerik.WinControls.ElementVisibility.Visible, tabs.Items("RadRibbonBarCommandTabAdvanced").Visibility)
         Assert.Equal(Telerik.WinControls.ElementVisibility.Collapsed, tabs.Items("RadRibbonBarCommandTabABW").Visibility)
@@ -85,8 +87,9 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
-    Public Sub SimulationViewsGraphsThreeDFftAndExcel()
+    Public Sub SimulationViewsGraphsThreeDFftExcelAndPrint()
         Dim excel = Path.Combine(Folder, "excel")
+        Dim before = Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR")
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", excel)
         Try
             SelectSignature()
@@ -97,17 +100,35 @@ Public Class SimulationTests
             Assert.IsType(Of Bitmap)(graphs.Rows(0).Cells("R Wave").FormattedValue)
             results.ToolStripMenuItem3D.PerformClick()
             Assert.Equal("3D Radial Peak Velocity Graph", results.Super2d3dGraphRV.Title)
+            Assert.NotNull(results.Super2d3dGraphRV.Image)
             results.ToolStripMenuItemValues.PerformClick()
             results.DataGridViewValues.CurrentCell = results.DataGridViewValues.Rows(1).Cells("Peak")
-            Dim seen = Ui.Answering(Sub() results.ToolStripButtonFFT.PerformClick())
-            Assert.Contains("View Simulation FFT - Hole Delay: 53, Row Delay: 0, Deck Delay: 0: ", seen)
+            Dim view As Form = Nothing
+            Ui.Answering(Sub() results.ToolStripButtonFFT.PerformClick(), Function(f)
+                                                                             view = f
+                                                                             f.Close()
+                                                                             Return True
+                                                                         End Function)
+            Assert.Equal("View Simulation FFT - Hole Delay: 53, Row Delay: 0, Deck Delay: 0", view.Text)
             If Directory.Exists(excel) Then Directory.Delete(excel, True)
             Ui.Answering(Sub() results.ToolStripButtonExcel.PerformClick())
             Dim rows = File.ReadAllLines(Directory.GetFiles(excel, "*.csv").Single())
             Assert.Contains(rows, Function(r) r.StartsWith("Hole,Row,Deck,Holes/Delay,Peak,R,V,T,VS"))
             Assert.Contains(rows, Function(r) r.StartsWith("53,0,0,1,"))
+            ' Printing goes to the default queue (CUPS PDF, files in /tmp/sda-run/prints).
+            Dim prints = "/tmp/sda-run/prints"
+            Dim count = If(Directory.Exists(prints), Directory.GetFiles(prints).Length, 0)
+            Ui.Answering(Sub() results.ToolStripButtonPrint.PerformClick(), Function(f)
+                                                                               f.DialogResult = DialogResult.OK
+                                                                               Return True
+                                                                           End Function)
+            Dim until = Date.Now.AddSeconds(20)
+            Do While Date.Now < until AndAlso (Not Directory.Exists(prints) OrElse Directory.GetFiles(prints).Length = count)
+                Ui.Pump(200)
+            Loop
+            Assert.True(Directory.GetFiles(prints).Length > count)
         Finally
-            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Nothing)
+            Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", before)
             CloseAll()
         End Try
     End Sub
@@ -129,8 +150,9 @@ Public Class SimulationTests
             Assert.InRange(SimulationAmplitude(0, 1, 1), 0.95, 1.05)
             Dim shown As Animation = Nothing
             Ui.Answering(Sub() sim.ToolStripButtonAnimate.PerformClick(), Function(f)
-                                                                            shown = TryCast(f, Animation)
-                                                                            Return False
+                                                                            shown = CType(f, Animation)
+                                                                            shown.ButtonClose.PerformClick()
+                                                                            Return True
                                                                         End Function)
             Assert.NotNull(shown.PictureBoxHoles.Image)
             Assert.NotNull(shown.PictureBoxSimulation.Image)
@@ -144,7 +166,7 @@ Public Class SimulationTests
         Try
             SelectSignature()
             ImportTimingFile()
-            ' timing.csv: two holes at N 200, E 0, 20 units of charge, fired at 100 and 150 ms.
+            ' timing.csv: holes at N 200, E 0 and N 0, E 200, 20 units of charge each, fired at 100 and 150 ms.
             Assert.Equal("Import", SimulationType)
             Assert.Equal({0, 0, 50}, Enumerable.Range(0, 3).Select(Function(i) Timing(1, i)))
             Dim plain = SimulationAmplitude(0, 1, 0)
@@ -159,8 +181,9 @@ Public Class SimulationTests
                                             p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
                                             p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
                                             p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
+                                            p.OK_Button.PerformClick()
                                         End If
-                                        Return False
+                                        Return p IsNot Nothing
                                     End Function)
             WaitForSimulation()
             Assert.Equal(1.414, SimulationAmplitude(0, 1, 0) / plain, 2)
@@ -191,12 +214,13 @@ Public Class SimulationTests
     ' S1 through the ribbon: pick sig20hz.dtb in the file dialog, then Process.
     Private Sub SelectSignature()
         ReDim SignaturePath(0)
+        Dim processing = False
         Ui.Answering(Sub() Main.RRBSelectSignatures.PerformClick(),
                      Function(f)
                          Dim s = TryCast(f, SelectSignatures)
                          If s Is Nothing Then Return FileDialog("sig20hz.dtb")(f)
-                         If s.DataGridView1.RowCount > 0 Then
-                             f.Tag = "answered"
+                         If s.DataGridView1.RowCount > 0 AndAlso Not processing Then
+                             processing = True
                              f.BeginInvoke(Sub() s.ToolStripButtonProcess.PerformClick())
                          End If
                          Return True
@@ -206,12 +230,13 @@ Public Class SimulationTests
 
     ' S2: one row of two holes, hole delays From To Step; returns the results window.
     Private Function EvaluateDelays(From As Integer, [To] As Integer, [Step] As Integer) As ShowSimulations
+        Dim accepted = False
         Ui.Answering(Sub() Main.RRBEvaluateDelays.PerformClick(),
                      Function(f)
                          Dim d = TryCast(f, EvaluateDelays)
                          If d Is Nothing Then Return False
-                         If d.Tag Is Nothing Then
-                             d.Tag = "accepted"
+                         If Not accepted Then
+                             accepted = True
                              d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
                              d.ButtonApply.PerformClick()
                              d.DataGridView1.Rows(0).Cells(1).Value = 2
@@ -230,11 +255,13 @@ Public Class SimulationTests
 
     ' S4 through the ribbon: browse to timing.csv, keep the column roles offered, import.
     Private Sub ImportTimingFile()
+        Dim importing = False
         Ui.Answering(Sub() Main.RRBImportTiming.PerformClick(),
                      Function(f)
                          Dim t = TryCast(f, ImportTiming)
                          If t Is Nothing Then Return FileDialog(Folder & "timing.csv")(f)
-                         f.Tag = "answered"
+                         If importing Then Return True
+                         importing = True
                          f.BeginInvoke(Sub()
                                            t.ButtonBrowse.PerformClick()
                                            t.ButtonImport.PerformClick()
