@@ -225,6 +225,8 @@ Public Class CombineCurves
         ' print the document.
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's print and preview dialogs leave their own controllers on the document.
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
 
@@ -303,10 +305,10 @@ Public Class CombineCurves
 
         With DoctoPrint.DefaultPageSettings
             If Not .Landscape Then
-                ' Portrait uses the printable area, while landscape uses the paper size with width
-                ' and height swapped.
-                RectangleHeight1 = .PrintableArea.Height - .Margins.Top - .Margins.Bottom + 2 * .HardMarginY
-                RectangleWidth = .PrintableArea.Width - .Margins.Left - .Margins.Right + 2 * .HardMarginX
+                ' Portrait uses the paper size (the printable area and the hard margins; Mono leaves
+                ' PrintableArea empty), while landscape uses it with width and height swapped.
+                RectangleHeight1 = .PaperSize.Height - .Margins.Top - .Margins.Bottom
+                RectangleWidth = .PaperSize.Width - .Margins.Left - .Margins.Right
                 'If we are only printing one graph 
                 columnwidth = RectangleWidth / 2
             Else

@@ -201,6 +201,8 @@ Public Class GraphMeasurements
     Private Sub ToolStripButtonPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonPrint.Click
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's print and preview dialogs leave their own controllers on the document.
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub

@@ -85,7 +85,7 @@ Public Class PrintRecords
         'get last used report headings
         RichTextBoxHeadings.ForeColor = My.Settings.ReportHeadingsColor
         RichTextBoxHeadings.Font = My.Settings.ReportHeadingsFont
-        ' A missing file, or a key not found by Rows.Find, throws and is ignored, leaving the
+        ' A missing file, or a heading no longer in it, throws and is ignored, leaving the
         ' headings box empty.
         If My.Settings.LastUsedHeading.Length > 0 Then
             Dim dsHeading As DataSet1
@@ -94,7 +94,7 @@ Public Class PrintRecords
             Try
                 dsHeading.Clear()
                 dsHeading.ReadXml(My.Settings.HeadingsPath) 'read headings file
-                drHeading = dsHeading.Tables("Heading").Rows.Find(My.Settings.LastUsedHeading)
+                drHeading = dsHeading.Headings.Select("Heading = '" & My.Settings.LastUsedHeading.Replace("'", "''") & "'")(0)
                 RichTextBoxHeadings.Text = drHeading.Item(1)
             Catch ex As Exception
             End Try
@@ -114,7 +114,7 @@ Public Class PrintRecords
             Dim CurvesFromFile As Curves ' Declare a variable for the Curves data
             CurvesFromFile = New Curves ' Create a new data set
             Dim rowCurves As DataRow = Nothing ' Declare a variable for the Titles table rows
-            CurvesFromFile.ReadXml(My.Application.Info.DirectoryPath + "\VFCurves.xml")   'load existing Curves
+            CurvesFromFile.ReadXml("VFCurves.xml")   'load existing Curves
             ListBoxCurves.Items.Clear() 'clear any previous content in the list box
             For Each rowCurves In CurvesFromFile.Titles.Rows  'cycle through each record in the Titles table
                 ListBoxCurves.Items.Add(rowCurves!Criteria) 'add criteria names to list box
@@ -467,6 +467,8 @@ Public Class PrintRecords
         ' Print raises PrintPage once per page until HasMorePages stays False.
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then 'print to screen or printer
+            ' Mono's print and preview dialogs leave their own controllers on the document.
+            docToPrint.PrintController = New StandardPrintController
             docToPrint.Print()
         End If
     End Sub

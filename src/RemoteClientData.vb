@@ -36,6 +36,8 @@ Public Class RemoteClientData
             My.Settings.RemoteStationID = Me.DataGridViewStations.CurrentRow.Cells(1).Value
         Catch ex As Exception
         End Try
+        ' Opened again, the window must load afresh: Mono's grids, refilled while bound, lose their rows.
+        Me.BeginInvoke(Sub() Me.Dispose())
     End Sub
 
     Private Sub RemoteClientData_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -54,11 +54,12 @@ Partial Public Class ReviewRecords
             Exit Sub
         End If
         ' Rows are put in ascending date order while the merge dialog is open, then the earlier
-        ' sort column is put back.
+        ' sort column and direction are put back.
         SelectedSortOrder = DataGridView1.SortedColumn
+        Dim SelectedDirection As SortOrder = DataGridView1.SortOrder
         DataGridView1.Sort(DataGridView1.Columns(3), System.ComponentModel.ListSortDirection.Ascending)
         MergeBarGraph.ShowDialog()
-        If DataGridView1.SortOrder = SortOrder.Ascending Then
+        If SelectedDirection = SortOrder.Ascending Then
             DataGridView1.Sort(SelectedSortOrder, System.ComponentModel.ListSortDirection.Ascending)
         Else
             DataGridView1.Sort(SelectedSortOrder, System.ComponentModel.ListSortDirection.Descending)

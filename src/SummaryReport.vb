@@ -184,10 +184,10 @@ Public Class SummaryReport
       Dim r As Integer
       With docToPrint.DefaultPageSettings
          If .Landscape = False Then
-            ' Portrait height and width come from the printable area plus twice the hard margin.
-            ' Landscape swaps the paper height and width instead.
-            PageHeight = CInt(.PrintableArea.Height - .Margins.Top - .Margins.Bottom + (2 * .HardMarginY))
-            PageWidth = CInt(.PrintableArea.Width - .Margins.Left - .Margins.Right + (2 * .HardMarginX))
+            ' Portrait height and width come from the paper size, the printable area plus the hard
+            ' margins (Mono leaves PrintableArea empty). Landscape swaps the paper height and width.
+            PageHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
+            PageWidth = .PaperSize.Width - .Margins.Left - .Margins.Right
             Center = CInt(PageWidth / 2)
          Else
             PageWidth = .PaperSize.Height - .Margins.Left - .Margins.Right

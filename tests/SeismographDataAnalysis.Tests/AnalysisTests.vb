@@ -458,6 +458,8 @@ Public Class AnalysisTests
         For Each item In {Main.RadMenuItemBMP, Main.RadMenuItemEMF, Main.RadMenuItemEXIF, Main.RadMenuItemGIF, Main.RadMenuItemJPEG, Main.RadMenuItemPNG, Main.RadMenuItemTIFF, Main.RadMenuItemWMF}
             Dim file = Folder & "image." & item.Text.ToLower()
             publicEvents.Current_Waveform = ""
+            ' A fresh save dialog, as Ui answers each dialog window once.
+            Analyze.SaveFileDialog1 = New SaveFileDialog()
             Ui.Answering(Sub() item.PerformClick(), FileAnswer(file))
             ' The page drawn is the record shown, on the printer's paper plus both margins.
             Assert.EndsWith("b.dtb", publicEvents.Current_Waveform)
@@ -466,6 +468,210 @@ Public Class AnalysisTests
                 Assert.Equal(paper + Settings.ReportMarginLeft + Settings.ReportMarginRight, picture.Width)
             End Using
         Next
+    End Sub
+
+
+    ''' <summary>Answers a file dialog with path and a question with No.</summary>
+    Private Shared Function FileThenNo(path As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim no = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "No")
+                   If no Is Nothing Then Return FileAnswer(path)(f)
+                   no.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub A18_SaveAsTextWritesEverySampleOfTheWindow()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Dim file = Folder & "a.txt"
+        Ui.Answering(Sub() Analyze.ToolStripMenuItemText.PerformClick(), FileThenNo(file))
+        Dim lines = IO.File.ReadAllLines(file)
+        ' Sample 538 is 26/1024 s after the trigger: acoustic 0, radial 0.50, vertical and
+        ' transverse 0 (in the channel order of the settings).
+        Assert.Contains("0.0253906,0,0.5000000,0.0000000,0.0000000", lines)
+        Assert.Contains("-0.5000000,0,0.0000000,0.0000000,0.0000000", lines)
+        ' Samples 0 to 1536 of the window, then the 50 calibration samples.
+        Assert.Equal(1537 + 50, lines.Count(Function(l) l.Split(","c).Length = 5))
+    End Sub
+
+
+    <Fact>
+    Public Sub A19_EnlargeStepsItsLocatorWithTheArrowKeys()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Analyze.WaveformTextBoxWindowFrom.Text = "0"
+        Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
+        Dim shown = ""
+        Ui.Answering(Sub() Analyze.ToolStripMenuItemEnlarge.PerformClick(),
+                     Function(f)
+                         Dim enlarge = TryCast(f, Seismograph_Data_Analysis.Analyze_Enlarge)
+                         If enlarge Is Nothing Then Return False
+                         ' From the window's first sample, 512: two steps of 10 and six of 1 reach 538.
+                         Dim press = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                         For Each key In {Keys.Right Or Keys.Shift, Keys.Right Or Keys.Shift, Keys.Right, Keys.Right, Keys.Right, Keys.Right, Keys.Right, Keys.Right}
+                             press.Invoke(enlarge, {New KeyEventArgs(key)})
+                         Next
+                         shown = enlarge.TextBoxLocator.Text
+                         Return False
+                     End Function)
+        Assert.Contains("Time = 0.0254 Seconds", shown)
+        Assert.Contains("Radial: 0.50", shown)
+    End Sub
+
+
+    ''' <summary>Whether the waveform picture shows any pixel of the colour.</summary>
+    Private Shared Function Shows(colour As Color) As Boolean
+        Dim image = CType(Analyze.PictureBoxWaveform.Image, Bitmap)
+        Return Enumerable.Range(0, image.Width).Any(Function(x) Enumerable.Range(0, image.Height).Any(Function(y) image.GetPixel(x, y).ToArgb() = colour.ToArgb()))
+    End Function
+
+    <Fact>
+    Public Sub A20_ChannelTogglesApplyResetColoursAndFonts()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RRBRadial.IsChecked = False
+        Main.RRBApply.PerformClick()
+        Assert.False(Settings.ShowRadial)
+        Assert.False(Shows(Settings.ColorRadial))
+        Main.RRBRadial.IsChecked = True
+        Main.RRBRefresh.PerformClick()
+        Assert.True(Shows(Settings.ColorRadial))
+        ' Reset shows the whole record again after a zoom.
+        Mouse(Analyze.PictureBoxWaveform, "MouseDown", 10, 10)
+        Assert.Equal(768, publicEvents.DisplayedWindowRight)
+        Main.RRBReset.PerformClick()
+        Assert.Equal(1536, publicEvents.DisplayedWindowRight)
+        ' Colours: the radial colour picked in Preferences draws the trace. (Preferences opens
+        ' on headings and remote stations files; empty ones are made for it.)
+        Settings.HeadingsPath = Folder & "headings.xml" : IO.File.WriteAllText(Settings.HeadingsPath, "<DataSet1 />")
+        Settings.RemotePath = Folder & "remote.xml" : IO.File.WriteAllText(Settings.RemotePath, "<Remote />")
+        Ui.Answering(Sub() Main.RRBSetColors.PerformClick(),
+                     Function(f)
+                         Dim preferences = TryCast(f, Seismograph_Data_Analysis.Preferences)
+                         If preferences Is Nothing OrElse preferences.RadioButtonRadial.Checked Then Return False
+                         preferences.RadioButtonRadial.Checked = True
+                         preferences.ColorDialog1.Color = Color.Orange
+                         preferences.BeginInvoke(New Action(AddressOf preferences.ButtonColor.PerformClick))
+                         Return True
+                     End Function)
+        Assert.Equal(Color.Orange.ToArgb(), Settings.ColorRadial.ToArgb())
+        Assert.True(Shows(Color.Orange))
+        ' Fonts: the headings font chosen is the headings box's.
+        Ui.Answering(Sub() Main.RadMenuItemHeading.PerformClick())
+        Assert.Equal(Settings.ReportHeadingsFont, Analyze.RichTextBoxHeadings.Font)
+    End Sub
+
+
+    ''' <summary>
+    ''' Writes a bar-graph record (notes C §5.3.5): job 007, serial 1234, from 05/17/2024 08:00, one
+    ''' sample a minute, 0.10 mb air throughout; seismic(k - 1) is sample k's seismic and vector-sum
+    ''' count (0.01 in/s).
+    ''' </summary>
+    Private Shared Sub MakeBar(name As String, seismic As Integer())
+        Dim h(49) As Byte
+        h(4) = 5 : h(5) = 17 : h(6) = 24 : h(7) = 8 : h(11) = 212 : h(12) = 204 : h(18) = 5
+        h(24) = CByte(seismic.Max()) : h(30) = h(24) : h(37) = 1 : h(44) = 1234 \ 256 : h(45) = 1234 Mod 256 : h(47) = CByte(seismic.Length)
+        Dim body As New List(Of Byte)(System.Text.Encoding.ASCII.GetBytes("#HDR007" & vbCrLf))
+        body.AddRange(h)
+        For Each s In seismic : body.AddRange({5, 0, CByte(s), 0, CByte(s)}) : Next
+        body.AddRange(System.Text.Encoding.ASCII.GetBytes(New String(" "c, 240) & "OK" & vbCrLf & vbCrLf & "#CalDate05/01/2024" & vbCr))
+        IO.File.WriteAllBytes(Folder & name, body.ToArray())
+    End Sub
+
+    ''' <summary>Answers Preferences by picking a colour for the item of the radio button named.</summary>
+    Private Shared Function PickColour(radio As String, colour As Color) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim preferences = TryCast(f, Seismograph_Data_Analysis.Preferences)
+                   If preferences Is Nothing Then Return False
+                   Dim button = CType(preferences.Controls.Find(radio, True)(0), RadioButton)
+                   If button.Checked Then Return False
+                   button.Checked = True
+                   preferences.ColorDialog1.Color = colour
+                   preferences.BeginInvoke(New Action(AddressOf preferences.ButtonColor.PerformClick))
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub A21_BarGraphTogglesColoursParametersAndPeakList()
+        MakeBar("d.bar", {5, 10, 50, 10, 5, 20, 30, 10, 5, 5})
+        Settings.HeadingsPath = Folder & "headings.xml" : IO.File.WriteAllText(Settings.HeadingsPath, "<DataSet1 />")
+        Settings.RemotePath = Folder & "remote.xml" : IO.File.WriteAllText(Settings.RemotePath, "<Remote />")
+        OpenAnalyze("d.bar")
+        Assert.True(Main.RRBBarList.Enabled)
+        Assert.True(Shows(Settings.ColorBarAcoustic))
+        Main.RRBBarAcoustic.IsChecked = False
+        Assert.False(Settings.ShowBarAcoustic)
+        Assert.False(Shows(Settings.ColorBarAcoustic))
+        Main.RRBBarAcoustic.IsChecked = True
+        Ui.Answering(Sub() Main.RRBBarColors.PerformClick(), PickColour("RadioButtonBarSeismic", Color.Orange))
+        Assert.Equal(Color.Orange.ToArgb(), Settings.ColorBarSeismic.ToArgb())
+        Assert.True(Shows(Color.Orange))
+        ' Peaks every 5 samples over 0.10 in/s: 0.50 at sample 3 (08:03), 0.30 at sample 7 (08:07).
+        Ui.Answering(Sub() Main.RRBBarParameters.PerformClick(),
+                     Function(f)
+                         Dim parameters = TryCast(f, Seismograph_Data_Analysis.ModifyBarParameters)
+                         If parameters Is Nothing OrElse parameters.NumericUpDown1.Value = 5 Then Return parameters IsNot Nothing
+                         parameters.NumericUpDown1.Value = 5
+                         parameters.TextBoxSeismic.Text = "0.1"
+                         parameters.BeginInvoke(New Action(AddressOf parameters.OK_Button.PerformClick))
+                         Return True
+                     End Function)
+        Assert.Equal(5, publicEvents.BarSkipSamples)
+        Dim peaks As New List(Of String)
+        Ui.Answering(Sub() Main.RRBBarList.PerformClick(),
+                     Function(f)
+                         Dim list = TryCast(f, Seismograph_Data_Analysis.BarDataList)
+                         If list IsNot Nothing Then peaks = list.DataGridViewS.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDate(r.Cells(0).Value).ToString("HH:mm") & " " & CSng(r.Cells(1).Value).ToString("0.00")).ToList()
+                         Return False
+                     End Function)
+        Assert.Equal({"08:03 0.50", "08:07 0.30"}, peaks)
+    End Sub
+
+
+    <Fact>
+    Public Sub FilterRoundTripKeepsEachSampleInPlace()
+        ' A unit impulse at sample 100 through the forward and inverse transform of a filter that
+        ' only removes the lowest bins stays at sample 100 (1 less 1/1024 of DC removed).
+        publicEvents.Process_Type = 0 : publicEvents.SampleRate = 1024 : publicEvents.IsSimulation = False
+        publicEvents.IsFiltered = True : publicEvents.DisplayedWindowWidth = 1023
+        ReDim publicEvents.FFTDataArray(4, 1023)
+        publicEvents.FFTDataArray(1, 100) = 1
+        publicEvents.FFT(1023)
+        publicEvents.IsFiltered = False
+        Assert.Equal(100, publicEvents.XPeakPointer(1))
+        Assert.InRange(publicEvents.FFTDataArray(1, 100), 0.99F, 1.0F)
+    End Sub
+
+    <Fact>
+    Public Sub SimulationWrittenByTheProgramIsReadBack()
+        ' Three samples after the 512 of pre-trigger, written by Encrypt as a saved simulation is.
+        Dim lines = {"North Quarry", "End Headings", "005", "05/17/2024", "14:30", "0.3", "10", "0", "0", "0", "0", "3", "120", "0.05", "6.2", "1234", "1024",
+                     "0.1", "0", "0", "0.1", "0.2", "0", "0", "0.2", "-0.3", "0", "0", "0.3"}
+        publicEvents.Encrypt(String.Join(vbCrLf, lines) & vbCrLf, Folder & "s.dtsx")
+        publicEvents.Decompression(Folder & "s.dtsx", True)
+        Assert.Equal("005", publicEvents.EventNumber)
+        Assert.Equal("North Quarry" & vbCrLf, publicEvents.RecordHeadings)
+        Assert.Equal(515, publicEvents.Samples)
+        Assert.Equal({0.1F, 0.2F, -0.3F}, {publicEvents.Wave(1, 513), publicEvents.Wave(1, 514), publicEvents.Wave(1, 515)})
+        Assert.Equal(0.3F, publicEvents.MaxAmp(4))
+    End Sub
+
+    <Fact>
+    Public Sub AWaveformRecordAfterASimulationHasItsPreTriggerAgain()
+        ' A V9 simulation (.dts) has no pre-trigger; the waveform record after it has 512 samples.
+        Dim dts As New Text.StringBuilder("""H1"",""H2"",""H3"",""H4"",""H5"",""H6"",""004"",#2024-05-17#,""14:30"",0.1,10,0,0,0,0,0.1,60,120,0.05,6.2,""1234"",1024" & vbCrLf)
+        For n = 1 To 60 : dts.AppendLine("0.1,0,0,0.1") : Next
+        IO.File.WriteAllText(Folder & "s.dts", dts.ToString())
+        MakeRecord("t.dtb", AddressOf Sine10)
+        OpenAnalyze("s.dts", "t.dtb")
+        Assert.Equal(0, publicEvents.PreTrigger)
+        Analyze.NumericUpDownRecords.Value = 2
+        Ui.Pump(100)
+        Assert.Equal(512, publicEvents.PreTrigger)
+        Assert.Equal("-0.50", Analyze.WaveformTextBoxWindowFrom.Text)
     End Sub
 
 End Class

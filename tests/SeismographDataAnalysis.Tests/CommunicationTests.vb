@@ -35,6 +35,11 @@ Public Class CommunicationTests
             f.Close()
         Next
         Ui.Pump(200)
+        ' Dialogs are hidden, not disposed, when they close: the next test gets new ones.
+        For Each fi In Forms.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim f = TryCast(fi.GetValue(Forms), Form)
+            If f IsNot Nothing AndAlso f IsNot Main Then f.Dispose()
+        Next
         IO.Directory.Delete(Work, True)
     End Sub
 
@@ -109,12 +114,21 @@ Public Class CommunicationTests
                End Function
     End Function
 
+    ''' <summary>Clicks the first station in DialModem (its grid has no current row until then).</summary>
+    Private Shared Function PickStation(f As Form) As Boolean
+        If TypeOf f Is DialModem Then
+            Dim g = CType(f, DialModem).RemoteDataDataGridView
+            g.CurrentCell = g.Rows(0).Cells(0)
+        End If
+        Return False
+    End Function
+
     ''' <summary>C2's way in: Remote Contact, the stand-in's station in DialModem, up to the Communication screen.</summary>
     Private Function RemoteContact() As Communication
         Ui.Answering(Sub()
                          Main.RRBRemoteContact.PerformClick()
                          WaitFor(Function() Forms.Communication.Visible, 20000)
-                     End Sub)
+                     End Sub, AddressOf PickStation)
         Return Forms.Communication
     End Function
 
@@ -172,7 +186,7 @@ Public Class CommunicationTests
                              d.TextBoxModemString.Text = "ATZ"
                              d.ButtonSaveRemote.PerformClick()
                          End If
-                         Return False
+                         Return PickStation(f)
                      End Function)
         Assert.Contains("<FileCode>QN</FileCode>", IO.File.ReadAllText(Settings.RemotePath))
         Assert.Equal("ATZ", Settings.ModemString)
@@ -280,7 +294,7 @@ Public Class CommunicationTests
         Ui.Answering(Sub()
                          Main.RRBAdvancedRemote.PerformClick()
                          Main.RRBAdvancedContact.PerformClick()
-                     End Sub)
+                     End Sub, AddressOf PickStation)
         Assert.Contains("Found Mini-Seis 1234", a.TextBox1.Text)
         Assert.Contains("The last recorded event number is 3", a.TextBox1.Text)
         Assert.Equal("3", a.TextBoxTo.Text)
@@ -305,7 +319,7 @@ Public Class CommunicationTests
         Main.RRBAdvancedTerminal.PerformClick()
         Ui.Pump(300)
         Dim a = Forms.AdvancedCommunication
-        Ui.Answering(Sub() Main.RRBAdvancedRemote.PerformClick())
+        Ui.Answering(Sub() Main.RRBAdvancedRemote.PerformClick(), AddressOf PickStation)
         WaitFor(Function() a.TextBox1.Text.Contains("CONNECT 9600"), 3000)
         Assert.Contains("AT&F" & vbCr & vbCrLf & "OK" & vbCrLf & "ATDT5551234" & vbCr & vbCrLf & "CONNECT 9600", a.TextBox1.Text)
         Ui.Answering(Sub() Raise(a, "OnKeyDown", New KeyEventArgs(Keys.F3)))
@@ -585,7 +599,7 @@ Public Class CommunicationTests
         Dim seen = Ui.Answering(Sub()
                                     Main.RRBRemoteContact.PerformClick()
                                     WaitFor(Function() Not Forms.FindInstrument.Visible, 15000)
-                                End Sub)
+                                End Sub, AddressOf PickStation)
         l.Stop()
         Assert.Contains("The seismograph did not respond.", seen.Last())
         Assert.False(Forms.Communication.Visible)

@@ -132,6 +132,7 @@ Public Class DatabaseTests
                 AddRow(rcd.DataGridViewClients, "DBT1", "Test Client")
                 rcd.ButtonSaveClients.PerformClick()
             End Sub))
+        Forms.CDCAccess.Tag = Nothing   ' opened again: the saved client is listed
         Ui.Answering(Sub() CtrlShiftF12(review), LogIn(Of RemoteClientData)(
             Sub(rcd)
                 ClickRow(rcd.DataGridViewClients, "DBT1")

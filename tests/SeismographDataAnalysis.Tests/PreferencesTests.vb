@@ -29,9 +29,12 @@ Public Class PreferencesTests
 
     ''' <summary>Clicks a ribbon button; when Preferences shows, runs work in it and closes it.</summary>
     Private Function InPreferences(button As RadElement, work As Action(Of Preferences)) As List(Of String)
+        Dim busy = False
         Return Ui.Answering(AddressOf button.PerformClick,
                             Function(f)
                                 If TypeOf f IsNot Preferences Then Return False
+                                If busy Then Return True
+                                busy = True
                                 Try
                                     work(CType(f, Preferences))
                                 Finally
@@ -61,10 +64,14 @@ Public Class PreferencesTests
             Sub(p)
                 Table(p.HeadingDataGridView).Rows.Add("Quarry", "North pit", 1234)
                 p.ButtonSaveHeadings.PerformClick()
+                ' A button acts only on the tab showing, as for a user.
+                p.PreferencesTab.SelectedTab = p.RemoteAccess
                 Table(p.RemoteDataDataGridView).Rows.Add("Pit", "127.0.0.1", 5000)
                 p.ButtonSaveRemote.PerformClick()
+                p.PreferencesTab.SelectedTab = p.Gains
                 Table(p.GainsDataGridView).Rows.Add("0123", 2.5)
                 p.ButtonSaveGains.PerformClick()
+                p.PreferencesTab.SelectedTab = p.Advanced
                 Dim sensors = CType(p.RecordsBindingSource.DataSource, DataTable)
                 Dim sensor = sensors.NewRow()
                 sensor("SN") = 4321
@@ -88,7 +95,8 @@ Public Class PreferencesTests
             End Sub)
         Assert.Contains("<Code>Quarry</Code>", IO.File.ReadAllText(S.HeadingsPath))
         Assert.Contains("<Number>127.0.0.1</Number>", IO.File.ReadAllText(S.RemotePath))
-        Assert.Equal({"Gains.XML", "Advanced.XML"}.OrderBy(Function(n) n), IO.Directory.GetFiles(Folder, "*.XML").Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
+        ' One gains file and one sensors file, under the names the analysis reads.
+        Assert.Equal({"Advanced.XML", "Gains.XML", "VFCurves.xml", "headings.xml", "remoteaccess.xml"}, IO.Directory.GetFiles(Folder).Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n, StringComparer.Ordinal))
         Dim curves As New Curves
         curves.ReadXml(Folder & "VFCurves.xml")
         Assert.Equal(0.123, curves.Tables("Set 1 Curves").Select("Index = " & curve & " AND Frequency = " & frequency).Single()("Amplitude"))
@@ -120,9 +128,10 @@ Public Class PreferencesTests
                 Assert.False(p.TextBoxFilterFrom.Enabled)
                 ' Every box holds a value its own check accepts ("at least 2" for Filter From).
                 Assert.True(p.ValidateChildren())
-                Assert.False(p.TextBoxBaud.Enabled)
                 p.BaudOther.PerformClick()
                 Assert.True(p.TextBoxBaud.Enabled)
+                p.Baud19200.PerformClick()
+                Assert.False(p.TextBoxBaud.Enabled)
             End Sub)
         Assert.False(S.EnableDTR)
         Assert.False(S.FilterABW)
@@ -130,6 +139,7 @@ Public Class PreferencesTests
         Assert.Equal("ATS0=1", S.ModemString)
         Assert.Equal(2, S.ABWFilterStart)
         Assert.Equal(80, S.ABWFilterEnd)
+        Assert.Equal(19200, S.DefaultBaudRate)
     End Sub
 
     <Fact>
@@ -138,11 +148,12 @@ Public Class PreferencesTests
         S.ABWCode = ""
         Dim serial As String = "N/A"
         If IO.File.Exists("/sys/class/dmi/id/product_serial") Then serial = IO.File.ReadAllText("/sys/class/dmi/id/product_serial").Trim()
-        Dim seen = InPreferences(Main.RRBAlphaBlast,
+        Dim seen As List(Of String) = Nothing
+        InPreferences(Main.RRBAlphaBlast,
             Sub(p)
                 Assert.Equal(serial, p.TextBoxComputerSN.Text)
                 p.TextBoxABWCode.Text = "WRONG-CODE"
-                p.ButtonABWCode.PerformClick()
+                seen = Ui.Answering(AddressOf p.ButtonABWCode.PerformClick)
             End Sub)
         Assert.Contains(seen, Function(w) w.Contains("The authorization code is invalid."))
         Assert.Equal("", S.ABWCode)

@@ -41,7 +41,7 @@ Public Class ReviewTests
         Dim until = Date.Now.AddSeconds(10)
         Do
             Ui.Pump(100)
-        Loop Until review.Enabled AndAlso review.DataGridView1.Rows.Count = IO.Directory.GetFiles(Folder).Length OrElse Date.Now > until
+        Loop Until review.Enabled AndAlso review.DataGridView1.Rows.Count > 0 AndAlso review.DataGridView1.Rows.Count = review.FileListBox1.Items.Count OrElse Date.Now > until
         Return review
     End Function
 
@@ -61,7 +61,10 @@ Public Class ReviewTests
         Return r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) If(TypeOf c.Value Is Date, Format(c.Value, "yyyy-MM-dd HH:mm"), CStr(If(TypeOf c.Value Is Image, "image", c.Value)))).ToArray()
     End Function
 
-    ''' <summary>Answers a folder browser with target as the folder, a file dialog with target as the file.</summary>
+    ''' <summary>
+    ''' Answers a folder browser with target as the folder, a file dialog with target as the file, and
+    ''' accepts any other dialog.
+    ''' </summary>
     Private Shared Function Choose(target As String) As Func(Of Form, Boolean)
         Return Function(f)
                    For Each c As Control In f.Controls
@@ -71,7 +74,9 @@ Public Class ReviewTests
                            c.Text = target
                        End If
                    Next
-                   Return False
+                   Answered(f)
+                   If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
+                   Return True
                End Function
     End Function
 
@@ -79,11 +84,23 @@ Public Class ReviewTests
     Private Shared Function Answer(Of T As Form)(work As Action(Of T), Optional others As Func(Of Form, Boolean) = Nothing) As Func(Of Form, Boolean)
         Return Function(f)
                    If TypeOf f IsNot T Then Return others IsNot Nothing AndAlso others(f)
-                   f.Tag = "answered"
+                   Answered(f)
                    f.BeginInvoke(Sub() work(CType(f, T)))
                    Return True
                End Function
     End Function
+
+    ''' <summary>Marks f as answered until it is hidden: a dialog form is kept for its next showing.</summary>
+    Private Shared Sub Answered(f As Form)
+        f.Tag = "answered"
+        Dim unmark As EventHandler = Nothing
+        unmark = Sub()
+                     If f.Visible Then Return
+                     f.Tag = Nothing
+                     RemoveHandler f.VisibleChanged, unmark
+                 End Sub
+        AddHandler f.VisibleChanged, unmark
+    End Sub
 
     Private Shared Function ServerFolder(variable As String, fallback As String) As String
         Return If(Environment.GetEnvironmentVariable(variable), fallback)
@@ -97,7 +114,9 @@ Public Class ReviewTests
         Dim until = Date.Now.AddSeconds(15)
         Do
             Ui.Pump(200)
-        Loop Until IO.Directory.GetFiles(prints).Length > before.Length AndAlso Date.Now > until.AddSeconds(-12) OrElse Date.Now > until
+        Loop Until IO.Directory.GetFiles(prints).Length > before.Length OrElse Date.Now > until
+        ' A second file would come from a print the preview should not have made.
+        Ui.Pump(1000)
         Return IO.Directory.GetFiles(prints).Except(before).ToArray()
     End Function
 
@@ -291,7 +310,7 @@ Public Class ReviewTests
 
         Tick(review, Wave1, Bar1)
         Ui.Answering(Sub() Main.RRBCopy.PerformClick(), Choose(Folder & "copies"))
-        Assert.Equal({Bar1, Wave1}, IO.Directory.GetFiles(Folder & "copies").Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
+        Assert.Equal({Wave1, Bar1}, IO.Directory.GetFiles(Folder & "copies").Select(AddressOf IO.Path.GetFileName).OrderBy(Function(n) n))
         Assert.True(IO.File.Exists(Folder & Wave1))
         Assert.Equal(5, review.DataGridView1.Rows.Count)
 
@@ -353,6 +372,117 @@ Public Class ReviewTests
         review.DataGridView1.CurrentCell = Row(review, Wave2).Cells(1)
         Dim shown = String.Join(vbLf, Ui.Answering(Sub() Main.RRBProperties.PerformClick()))
         Assert.Contains("User Headings: " & vbLf & "Quarry North" & vbLf & "Blast 44", shown)
+    End Sub
+
+    <Fact>
+    Public Sub R11_PrintRecordsPrintsTheSelectedRecordsUnderTheLastHeading()
+        Dim headings As New DataSet1
+        headings.Headings.Rows.Add("North", "Quarry North" & vbCrLf & "Blast 44", 1234)
+        IO.File.WriteAllText(Settings.HeadingsPath, headings.GetXml())
+        Settings.LastUsedHeading = "Quarry North" & vbCrLf & "Blast 44"
+        Dim review = OpenReview()
+        Tick(review, Wave1, Bar1)
+        Dim heading As String = Nothing
+        Dim pdfs As String() = Nothing
+        Ui.Answering(Sub() Main.RRBPrintSetup.PerformClick(),
+            Answer(Of PrintRecords)(Sub(print)
+                                        heading = print.RichTextBoxHeadings.Text
+                                        pdfs = Printed(Sub()
+                                                           print.ToolStripButtonPreview.PerformClick()
+                                                           print.ToolStripButtonPrint.PerformClick()
+                                                       End Sub)
+                                        print.Close()
+                                    End Sub, Choose("")))
+
+        Assert.Equal("Quarry North" & vbCrLf & "Blast 44", heading)
+        ' One record per page.
+        Assert.Equal(1, pdfs.Length)
+        Assert.Equal(2, Pages(pdfs(0)))
+    End Sub
+
+    <Fact>
+    Public Sub R12_MergedBarGraphsOpenInAnalyze()
+        Dim review = OpenReview()
+        ' Sorted by record name, newest first, as a user may have it.
+        review.DataGridView1.Sort(review.DataGridView1.Columns(1), ComponentModel.ListSortDirection.Descending)
+        Tick(review, Bar1, Bar2)
+        Ui.Answering(Sub() Main.RRBMergeBargraph.PerformClick(),
+                     Answer(Of MergeBarGraph)(Sub(merge) merge.ButtonMerge.PerformClick(), Choose(Folder & "merged.mbr")))
+        Assert.Equal(SortOrder.Descending, review.DataGridView1.SortOrder)
+        Assert.Equal(1, review.DataGridView1.SortedColumn.Index)
+        ' One "V10" block per record, oldest first.
+        Dim merged = IO.File.ReadAllText(Folder & "merged.mbr", Text.Encoding.GetEncoding(28591))
+        Assert.Equal({0, merged.IndexOf("V10" & vbCrLf & "#002" & vbCrLf)}, Text.RegularExpressions.Regex.Matches(merged, "V10" & vbCrLf & "#00[12]" & vbCrLf).Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Index))
+        Assert.StartsWith("V10" & vbCrLf & "#001", merged)
+
+        review.Close()
+        review = OpenReview()
+        Assert.Equal({"0", "merged.mbr", "000", "2024-06-10 08:00", "08:00 - 08:15", "0.40", "124"}, Texts(Row(review, "merged.mbr")).Take(7))
+        Tick(review, "merged.mbr")
+        Main.RRBAnalyze.PerformClick()
+        Ui.Pump(500)
+        Assert.True(Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze.Visible)
+        ' 30 one-minute samples from 10 June 08:00, then 45 from 11 June 07:30.
+        Assert.Equal(75, Bar_Samples)
+        Assert.Equal(#6/10/2024 8:00:00 AM#, JobStartDateTime)
+        Assert.Equal(#6/11/2024 8:15:00 AM#, JobEndDateTime)
+        Assert.Equal(#6/10/2024 8:30:00 AM#, CDate(Bar_DateTime(30)))
+        Assert.Equal(#6/11/2024 7:31:00 AM#, CDate(Bar_DateTime(31)))
+    End Sub
+
+    <Fact>
+    Public Sub R13_ChartShowsTheMeasurementsOverTime()
+        Dim review = OpenReview()
+        Tick(review, Wave1, Wave3, Bar1)
+        Dim peaks, airs As Single
+        Ui.Answering(Sub() Main.RRBChart.PerformClick(),
+                     Answer(Of GraphMeasurements)(Sub(chart)
+                                                      peaks = chart.Super2d3dGraph1.YAxisScaleMaximum
+                                                      chart.ToolStripMenuItemAcoustic.PerformClick()
+                                                      airs = chart.Super2d3dGraph1.YAxisScaleMaximum
+                                                      chart.Close()
+                                                  End Sub))
+
+        ' The waveform records only, PPV and air peak by date.
+        Assert.Equal({#6/3/2024 2:35:00 PM#, #6/5/2024 4:48:00 PM#}, GraphMeasurementsDates)
+        Assert.Equal({0.3F, 0.18F, 120, 116}, {GraphMeasurementsData(0, 0), GraphMeasurementsData(0, 1), GraphMeasurementsData(1, 0), GraphMeasurementsData(1, 1)})
+        Assert.Equal(0.3F, peaks)
+        Assert.Equal(120, airs)
+    End Sub
+
+    <Fact>
+    Public Sub R14_CombineCurvesPlotsTheRecordsAgainstTheCurve()
+        Dim curves As Data.DataSet = New Curves
+        curves.Tables("Titles").Rows.Add(1, "Test curve", "Test curve", 1, 100, 0)
+        curves.Tables("Set 1 Curves").Rows.Add(1, 1, 0.75)
+        curves.Tables("Set 1 Curves").Rows.Add(1, 100, 2)
+        curves.WriteXml("VFCurves.xml")
+        Settings.SelectedCurve = "Test curve"
+        Dim review = OpenReview()
+        Tick(review, Wave1, Wave2)
+        Dim shown As Boolean
+        Dim amp, hz As Single(,,)
+        Dim field = Function(name As String) GetType(CombineCurves).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ui.Answering(Sub() Main.RRBCombineCurves.PerformClick(),
+                     Answer(Of CombineCurves)(Sub(combine)
+                                                  shown = combine.PictureBox1.Image IsNot Nothing
+                                                  amp = CType(field("CombinedAmp").GetValue(combine), Single(,,))
+                                                  hz = CType(field("CombinedHz").GetValue(combine), Single(,,))
+                                                  combine.Close()
+                                              End Sub))
+
+        ' Every half cycle of the records' sine bursts: record 001 radial 0.25 in/s at 10 Hz,
+        ' vertical 0.30 at 15 Hz; record 002 radial 0.40 at 8 Hz (1024 samples a second).
+        Assert.True(shown)
+        For Each expected In {(0, 0, 0.25F, 10), (1, 0, 0.3F, 15), (0, 1, 0.4F, 8)}
+            Dim channel = expected.Item1, record = expected.Item2
+            Dim cycles = Enumerable.Range(0, 2001).Where(Function(k) amp(channel, record, k) > 0).ToList()
+            Assert.InRange(cycles.Count, 3, 8)
+            Assert.All(cycles.Take(3), Sub(k)
+                                           Assert.Equal(expected.Item3, amp(channel, record, k), 4)
+                                           Assert.InRange(hz(channel, record, k), expected.Item4 - 0.6, expected.Item4 + 0.6)
+                                       End Sub)
+        Next
     End Sub
 
 End Class

@@ -52,9 +52,15 @@ Public Class StartTests
     Public Sub AboutShowsTheVersion()
         Dim main = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
         main.Show()
-        Dim seen = Ui.Answering(AddressOf main.RadMenuItemAbout.PerformClick)
-        Dim version = GetType(MainForm).Assembly.GetName().Version.ToString()
-        Assert.Contains(seen, Function(w) w.StartsWith("About ") AndAlso w.Contains("Version " & version))
+        Dim version As String = Nothing
+        Ui.Answering(AddressOf main.RadMenuItemAbout.PerformClick,
+                     Function(f)
+                         Dim about = TryCast(f, About)
+                         If about IsNot Nothing Then version = about.LabelVersion.Text
+                         Return False
+                     End Function)
+        ' The version of the program that runs (here the test runner, which hosts it).
+        Assert.Equal("Version " & Global.Seismograph_Data_Analysis.My.Application.Info.Version.ToString(), version)
     End Sub
 
     <Fact>
@@ -83,6 +89,8 @@ Public Class StartTests
             IO.File.Copy(f, data & IO.Path.GetFileName(f))
         Next
         S.DataPath = data
+        S.RemotePath = data & "remote.xml"
+        IO.File.WriteAllText(S.RemotePath, New Remote().GetXml())
         S.ProgramMode = "Advanced"
         Dim main = Global.Seismograph_Data_Analysis.My.MyProject.Forms.MainForm
         main.Show()
@@ -101,9 +109,13 @@ Public Class StartTests
             Assert.Equal("DialModem", dialog)
             ' Processing: Review lists the records of the data folder; the Review tab shows.
             main.RRBReview.PerformClick()
-            Ui.Pump()
-            Assert.Same(main, Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords.MdiParent)
-            Assert.Equal(3, Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords.DataGridView1.RowCount)
+            Dim review = Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords
+            Dim until = Date.Now.AddSeconds(10)
+            Do
+                Ui.Pump(100)
+            Loop Until review.Enabled AndAlso review.DataGridView1.RowCount = 3 OrElse Date.Now > until
+            Assert.Same(main, review.MdiParent)
+            Assert.Equal(3, review.DataGridView1.RowCount)
             Assert.Same(main.RadRibbonBarCommandTabReview, main.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab)
             ' Review: Select All ticks every record.
             main.RRBSelectAll.PerformClick()

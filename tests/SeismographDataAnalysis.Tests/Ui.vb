@@ -8,14 +8,16 @@ Public Module Ui
     ''' </summary>
     Public Function Answering(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
+        Dim answered As New HashSet(Of Form)
         Dim timer As New Timer With {.Interval = 150}
         AddHandler timer.Tick,
             Sub()
+                answered.RemoveWhere(Function(f) Not f.Visible)
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.Modal AndAlso f.Visible AndAlso Not f.Tag Is "answered" Then
+                    If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
                         seen.Add(f.Text & ": " & WindowText(f))
                         If answer Is Nothing OrElse Not answer(f) Then
-                            f.Tag = "answered"
+                            answered.Add(f)
                             If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
                         End If
                     End If
