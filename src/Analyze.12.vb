@@ -207,9 +207,9 @@ Partial Public Class Analyze
             ' The count written is always 1024, whatever range the loop below covers.
             NewV10Info = NewV10Info & CStr(1024) & vbCrLf
             Dim j As Integer = 512
-            ' Writes channels 1 to 4 from index 512 to the upper bound of Wave, four lines per
-            ' sample.
-            For K = j To Wave.GetUpperBound(1)
+            ' Writes channels 1 to 4 from index 513 (the first after the pre-trigger, where the
+            ' reader puts the first sample back) to the upper bound of Wave, four lines per sample.
+            For K = j + 1 To Wave.GetUpperBound(1)
                 NewV10Info = NewV10Info & Format(Wave(1, K), My.Settings.UnitsFormat) & vbCrLf
                 NewV10Info = NewV10Info & Format(Wave(2, K), My.Settings.UnitsFormat) & vbCrLf
                 NewV10Info = NewV10Info & Format(Wave(3, K), My.Settings.UnitsFormat) & vbCrLf

@@ -41,10 +41,10 @@ Partial Public Class Analyze
         ' Initialize setup
         HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "\" & "SDAV10.chm"
         ' Mono sizes a tool strip text box to its text when first laid out, so the boxes, empty
-        ' then, would vanish; each is kept at least 40 pixels wide.
+        ' then, would vanish; each is kept at least 50 pixels wide.
         For Each strip As ToolStrip In New ToolStrip() {WaveformToolStrip, ToolStripFFT, ToolStripCurves, ToolStripConvert, ToolStripResponse}
             For Each item As ToolStripItem In strip.Items
-                If TypeOf item Is ToolStripTextBox Then CType(item, ToolStripTextBox).TextBox.MinimumSize = New Size(40, 0)
+                If TypeOf item Is ToolStripTextBox Then CType(item, ToolStripTextBox).TextBox.MinimumSize = New Size(50, 0)
             Next
         Next
         ' Drawing origin starts at the margins, so print coordinates are relative to the margin

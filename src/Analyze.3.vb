@@ -155,7 +155,7 @@ Partial Public Class Analyze
             End Select
 
             With MainForm
-                .RRBColors.Enabled = True
+                .RRBSetColors.Enabled = True
                 .RRBAcoustic.Enabled = True
                 .RRBRadial.Enabled = True
                 .RRBVertical.Enabled = True
@@ -194,7 +194,7 @@ Partial Public Class Analyze
             UseFixedTimeMarks = True
 
             With MainForm
-                .RRBColors.Enabled = False
+                .RRBSetColors.Enabled = False
                 .RRBAcoustic.Enabled = False
                 .RRBRadial.Enabled = False
                 .RRBVertical.Enabled = False

@@ -115,21 +115,21 @@ Partial Public Class Analyze
                     Case 10
                         ReDim publicEvents.FFTDataArray(4, publicEvents.DisplayedWindowWidth)
                         For I = 0 To publicEvents.DisplayedWindowWidth            ' Extract Data from memory to array I = Loop Variable
-                            publicEvents.FFTDataArray(0, I) = publicEvents.Wave(0, I)                      ' FFT = Subroutine
-                            publicEvents.FFTDataArray(1, I) = publicEvents.Wave(1, I)                      ' Data Array of I Length F(x) Y = F(X) + 0i Form
-                            publicEvents.FFTDataArray(2, I) = publicEvents.Wave(2, I)                      ' Call FFT
-                            publicEvents.FFTDataArray(3, I) = publicEvents.Wave(3, I)
+                            publicEvents.FFTDataArray(0, I) = publicEvents.Wave(0, I + publicEvents.DisplayedWindowLeft)  ' FFT = Subroutine
+                            publicEvents.FFTDataArray(1, I) = publicEvents.Wave(1, I + publicEvents.DisplayedWindowLeft)  ' Data Array of I Length F(x) Y = F(X) + 0i Form
+                            publicEvents.FFTDataArray(2, I) = publicEvents.Wave(2, I + publicEvents.DisplayedWindowLeft)  ' Call FFT
+                            publicEvents.FFTDataArray(3, I) = publicEvents.Wave(3, I + publicEvents.DisplayedWindowLeft)
                         Next
                         publicEvents.FFT(publicEvents.DisplayedWindowWidth)                               ' FFTTCS
-                        ' Analysis is sized to the whole record but filled only over the first
-                        ' width + 1 indexes.
+                        ' Analysis is sized to the whole record but filled only over the displayed
+                        ' window, each sample at its own index.
                         ReDim publicEvents.Analysis(4, UBound(publicEvents.Wave, 2))
                         For I = 0 To publicEvents.DisplayedWindowWidth
-                            publicEvents.Analysis(0, I) = publicEvents.Wave(0, I)
-                            publicEvents.Analysis(1, I) = publicEvents.FFTDataArray(1, I)
-                            publicEvents.Analysis(2, I) = publicEvents.FFTDataArray(2, I)
-                            publicEvents.Analysis(3, I) = publicEvents.FFTDataArray(3, I)
-                            publicEvents.Analysis(4, I) = publicEvents.FFTDataArray(4, I)
+                            publicEvents.Analysis(0, I + publicEvents.DisplayedWindowLeft) = publicEvents.Wave(0, I + publicEvents.DisplayedWindowLeft)
+                            publicEvents.Analysis(1, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(1, I)
+                            publicEvents.Analysis(2, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(2, I)
+                            publicEvents.Analysis(3, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(3, I)
+                            publicEvents.Analysis(4, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(4, I)
                         Next
                     Case 61
                         ' FFT is called while Process_Type reads 1. The value 61 is restored

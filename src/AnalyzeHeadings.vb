@@ -57,7 +57,8 @@ Public Class AnalyzeHeadings
             sData = sData & publicEvents.Voltage & vbCrLf
             sData = sData & publicEvents.SN & vbCrLf
             sData = sData & 1024 & vbCrLf
-            For x = 512 To publicEvents.Wave.GetUpperBound(1)
+            ' The samples after the pre-trigger, index 513 on, where the reader puts them back.
+            For x = 513 To publicEvents.Wave.GetUpperBound(1)
                 sData = sData & Format(publicEvents.Wave(1, x), My.Settings.UnitsFormat) & vbCrLf
                 sData = sData & Format(publicEvents.Wave(2, x), My.Settings.UnitsFormat) & vbCrLf
                 sData = sData & Format(publicEvents.Wave(3, x), My.Settings.UnitsFormat) & vbCrLf

@@ -41,15 +41,15 @@ Partial Public Class Analyze_New
         'Perform FFT.
         FFT(DisplayedWindowWidth)
 
-        ' Sized to the whole record, but only the first DisplayedWindowWidth + 1 columns are
-        ' filled; the rest stay 0.
+        ' Sized to the whole record, but only the displayed window's columns are filled, each at
+        ' its sample's own index; the rest stay 0.
         ReDim Analysis(0 To 4, 0 To UBound(Wave, 2))
         For x = 0 To DisplayedWindowWidth
-            Analysis(0, x) = Wave(0, x) 'Start
-            Analysis(1, x) = FFTDataArray(1, x) 'Tran
-            Analysis(2, x) = FFTDataArray(2, x) 'Vert
-            Analysis(3, x) = FFTDataArray(3, x) 'Long
-            Analysis(4, x) = FFTDataArray(4, x) 'Air
+            Analysis(0, x + DisplayedWindowLeft) = Wave(0, x + DisplayedWindowLeft) 'Start
+            Analysis(1, x + DisplayedWindowLeft) = FFTDataArray(1, x) 'Tran
+            Analysis(2, x + DisplayedWindowLeft) = FFTDataArray(2, x) 'Vert
+            Analysis(3, x + DisplayedWindowLeft) = FFTDataArray(3, x) 'Long
+            Analysis(4, x + DisplayedWindowLeft) = FFTDataArray(4, x) 'Air
         Next x
 
         'Display waveform.

@@ -470,15 +470,15 @@ Partial Public Class MainForm
             publicEvents.FFTDataArray(3, I) = publicEvents.Wave(3, I + publicEvents.DisplayedWindowLeft)
         Next I
         publicEvents.FFT(publicEvents.DisplayedWindowWidth)
-        ' Analysis spans the whole record, but only the first DisplayedWindowWidth + 1 columns are
-        ' filled. The rest stay zero.
+        ' Analysis spans the whole record, but only the displayed window's columns are filled,
+        ' each at its sample's own index. The rest stay zero.
         ReDim publicEvents.Analysis(4, UBound(publicEvents.Wave, 2))
         For I As Integer = 0 To publicEvents.DisplayedWindowWidth
-            publicEvents.Analysis(0, I) = publicEvents.Wave(0, I)
-            publicEvents.Analysis(1, I) = publicEvents.FFTDataArray(1, I)
-            publicEvents.Analysis(2, I) = publicEvents.FFTDataArray(2, I)
-            publicEvents.Analysis(3, I) = publicEvents.FFTDataArray(3, I)
-            publicEvents.Analysis(4, I) = publicEvents.FFTDataArray(4, I)
+            publicEvents.Analysis(0, I + publicEvents.DisplayedWindowLeft) = publicEvents.Wave(0, I + publicEvents.DisplayedWindowLeft)
+            publicEvents.Analysis(1, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(1, I)
+            publicEvents.Analysis(2, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(2, I)
+            publicEvents.Analysis(3, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(3, I)
+            publicEvents.Analysis(4, I + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(4, I)
         Next I
         Analyze.DrawRecord()
         Analyze.DrawLocator()
@@ -580,6 +580,8 @@ Partial Public Class MainForm
     ''' </summary>
     Private Sub RRBAnalyze_Click(sender As Object, e As EventArgs) Handles RRBAnalyze.Click
         ReviewRecords.GetSelectedRecords()
+        ' GetSelectedRecords leaves Counter at -1 when no record is ticked.
+        If publicEvents.Counter < 0 Then Exit Sub
         If My.Settings.AnalysisForm = "New" Then
             Analyze_New.MdiParent = Me
             Analyze_New.Show()

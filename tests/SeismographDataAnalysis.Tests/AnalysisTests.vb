@@ -70,6 +70,7 @@ Public Class AnalysisTests
         Settings.DataPath = Folder
         Settings.AnalysisForm = "Old"
         Settings.MultiRecord = "1x1"
+        Settings.ReportLandscape = False
         Settings.Units = 0
         Main.Show()
         Ui.Pump(100)
@@ -168,7 +169,6 @@ Public Class AnalysisTests
         Assert.Equal(New Point(was.X + 20, was.Y + 15), box.Location)
     End Sub
 
-
     ''' <summary>Radial 0.50 in/s at 10 Hz for the first half second, then 0.20 in/s at 20 Hz.</summary>
     Private Shared Function TwoPart(ch As Integer, n As Integer) As Integer
         If ch <> 1 Or n <= 512 Or n > 1536 Then Return 0
@@ -221,7 +221,6 @@ Public Class AnalysisTests
         Assert.All(points, Sub(i) Assert.Equal(0.5F, publicEvents.CurvesAmplitude(1, i), 3))
     End Sub
 
-
     ''' <summary>Answers a file dialog with path typed into its file name box.</summary>
     Private Shared Function FileAnswer(path As String) As Func(Of Form, Boolean)
         Return Function(f)
@@ -263,7 +262,6 @@ Public Class AnalysisTests
         Assert.Equal(0.5F, publicEvents.MaxAmp(1))
         Assert.True(Analyze.RichTextBoxRecord2.Visible)
     End Sub
-
 
     ''' <summary>The value a gauge shows: the one value of its series.</summary>
     Private Shared Function GaugeValue(graph As Super2d3dGraphLibrary.Super2d3dGraph) As Single
@@ -346,14 +344,17 @@ Public Class AnalysisTests
         ' 0.40 in/s at 10 Hz on the radial channel, 0.40 in/s at 60 Hz on the vertical.
         MakeRecord("a.dtb", Function(ch, n) If((ch = 1 Or ch = 2) And n > 512 And n <= 1536, CInt(Math.Round(40 * Math.Sin(2 * Math.PI * If(ch = 1, 10, 60) * (n - 512) / 1024))), 0))
         OpenAnalyze("a.dtb")
+        ' From 0.05 s (sample 563): each result stays at its own sample, e.g. the crest at 640.
+        Analyze.WaveformTextBoxWindowFrom.Text = "0.05"
+        Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
         Main.RadMenuItemPonderation.PerformClick()
         Assert.Equal(10, publicEvents.Process_Type)
+        Assert.InRange(publicEvents.Analysis(1, 640), 0.36F, 0.44F)
         ' Weights: 1 between 5 and 30 Hz, 30 / f above, so 60 Hz is halved (the burst's edges
         ' add a little).
-        Assert.InRange(publicEvents.Xmax(1), 0.36F, 0.44F)
+        Assert.InRange(publicEvents.Xmax(1), 0.36F, 0.46F)
         Assert.InRange(publicEvents.Xmax(2), 0.17F, 0.24F)
     End Sub
-
 
     <Fact>
     Public Sub A14_HeadingsAreSavedIntoTheRecordAndReadBack()
@@ -377,13 +378,12 @@ Public Class AnalysisTests
         Assert.Equal("North Quarry" & vbLf & "Shot 17", Analyze.RichTextBoxHeadings.Text)
     End Sub
 
-
     Private Shared ReadOnly Prints As String = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
 
     ''' <summary>Runs work (answering its dialogs) and returns the PDF the PDF printer queue made of it.</summary>
     Private Shared Function Printed(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As String
         Dim before = IO.Directory.GetFiles(Prints)
-        For Each x In Ui.Answering(work, answer) : Console.WriteLine("seen " & x) : Next
+        Ui.Answering(work, answer)
         For i = 1 To 100
             Dim made = IO.Directory.GetFiles(Prints).Except(before).FirstOrDefault()
             If made IsNot Nothing Then
@@ -404,8 +404,7 @@ Public Class AnalysisTests
         AddHandler document.PrintPage, count
         AddHandler document.EndPrint, finish
         ' The preview is closed once its pages are made.
-        For Each x In Ui.Answering(work, Function(f) If(TypeOf f Is PrintPreviewDialog, Not done, answer IsNot Nothing AndAlso answer(f))) : Console.WriteLine("seen " & x) : Next
-        Console.WriteLine("pages " & pages & " done " & done)
+        Ui.Answering(work, Function(f) If(TypeOf f Is PrintPreviewDialog, Not done, answer IsNot Nothing AndAlso answer(f)))
         RemoveHandler document.PrintPage, count
         RemoveHandler document.EndPrint, finish
         Return pages
@@ -444,8 +443,16 @@ Public Class AnalysisTests
         Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), AddressOf WaveOnly))
         Dim pdf = Printed(Sub() Main.RRBAnalyzePrint.PerformClick(), AddressOf WaveOnly)
         Assert.Contains("/Count 2", pdf)
+        ' Page set-up: landscape chosen is kept for the next prints.
+        Ui.Answering(Sub() Main.RRBPageSetup.PerformClick(),
+                     Function(f)
+                         For Each radio In f.Controls.OfType(Of GroupBox)().SelectMany(Function(g) g.Controls.OfType(Of RadioButton)())
+                             If radio.Text.Replace("&", "") = "Landscape" Then radio.Checked = True
+                         Next
+                         Return False
+                     End Function)
+        Assert.True(Settings.ReportLandscape)
     End Sub
-
 
     <Fact>
     Public Sub A17_ImageOfTheShownRecordInEachFormat()
@@ -464,12 +471,10 @@ Public Class AnalysisTests
             ' The page drawn is the record shown, on the printer's paper plus both margins.
             Assert.EndsWith("b.dtb", publicEvents.Current_Waveform)
             Using picture = Drawing.Image.FromFile(file)
-                Console.WriteLine(item.Text & " " & picture.RawFormat.Guid.ToString() & " " & picture.Width & "x" & picture.Height)
                 Assert.Equal(paper + Settings.ReportMarginLeft + Settings.ReportMarginRight, picture.Width)
             End Using
         Next
     End Sub
-
 
     ''' <summary>Answers a file dialog with path and a question with No.</summary>
     Private Shared Function FileThenNo(path As String) As Func(Of Form, Boolean)
@@ -496,7 +501,6 @@ Public Class AnalysisTests
         Assert.Equal(1537 + 50, lines.Count(Function(l) l.Split(","c).Length = 5))
     End Sub
 
-
     <Fact>
     Public Sub A19_EnlargeStepsItsLocatorWithTheArrowKeys()
         MakeRecord("a.dtb", AddressOf Sine10)
@@ -519,7 +523,6 @@ Public Class AnalysisTests
         Assert.Contains("Time = 0.0254 Seconds", shown)
         Assert.Contains("Radial: 0.50", shown)
     End Sub
-
 
     ''' <summary>Whether the waveform picture shows any pixel of the colour.</summary>
     Private Shared Function Shows(colour As Color) As Boolean
@@ -562,7 +565,6 @@ Public Class AnalysisTests
         Ui.Answering(Sub() Main.RadMenuItemHeading.PerformClick())
         Assert.Equal(Settings.ReportHeadingsFont, Analyze.RichTextBoxHeadings.Font)
     End Sub
-
 
     ''' <summary>
     ''' Writes a bar-graph record (notes C §5.3.5): job 007, serial 1234, from 05/17/2024 08:00, one
@@ -629,7 +631,6 @@ Public Class AnalysisTests
                      End Function)
         Assert.Equal({"08:03 0.50", "08:07 0.30"}, peaks)
     End Sub
-
 
     <Fact>
     Public Sub FilterRoundTripKeepsEachSampleInPlace()

@@ -104,13 +104,23 @@ Public Class CommunicationTests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
-    ''' <summary>Answers a file dialog with the given file; other windows get the default answer.</summary>
+    ''' <summary>
+    ''' Answers a file dialog with the given file, once the dialog has settled (it fills its own name
+    ''' box first); other windows get the default answer.
+    ''' </summary>
     Private Shared Function SaveAs(file As String) As Func(Of Form, Boolean)
         Return Function(f)
-                   If f.GetType().Name = "DialogForm" Then
-                       All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                   End If
-                   Return False
+                   If f.GetType().Name <> "DialogForm" Then Return False
+                   f.Tag = "answered"
+                   Dim t As New Timer With {.Interval = 500}
+                   AddHandler t.Tick, Sub()
+                                          t.Stop()
+                                          Dim box = All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                          box.Text = file
+                                          f.AcceptButton.PerformClick()
+                                      End Sub
+                   t.Start()
+                   Return True
                End Function
     End Function
 

@@ -25,6 +25,7 @@ Public Class PreferencesTests
         ' The next open builds the dialog anew, as after a restart of the program.
         Global.Seismograph_Data_Analysis.My.MyProject.Forms.Preferences = Nothing
         Environment.CurrentDirectory = OldFolder
+        IO.Directory.Delete(Folder, True)
     End Sub
 
     ''' <summary>Clicks a ribbon button; when Preferences shows, runs work in it and closes it.</summary>
@@ -165,7 +166,8 @@ Public Class PreferencesTests
     Public Sub ColorBandsOkStoresTheBands()
         Ui.Answering(Sub() Global.Seismograph_Data_Analysis.My.MyProject.Forms.ColorBands.ShowDialog(),
             Function(f)
-                Dim bands = CType(f, ColorBands)
+                Dim bands = TryCast(f, ColorBands)
+                If bands Is Nothing Then Return False
                 bands.TextBoxAmp2.Text = "35"
                 bands.TextBoxHz5.Text = "70"
                 bands.OK_Button.PerformClick()

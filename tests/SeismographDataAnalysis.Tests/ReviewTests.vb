@@ -67,15 +67,23 @@ Public Class ReviewTests
     ''' </summary>
     Private Shared Function Choose(target As String) As Func(Of Form, Boolean)
         Return Function(f)
+                   ' Mono's file dialog lists the folder on a thread that fails if the dialog is
+                   ' closed before it is done, so a file dialog is given half a second.
+                   Dim later As New Timer With {.Interval = 1}
                    For Each c As Control In f.Controls
                        If c.GetType().Name = "FolderBrowserTreeView" Then
                            CType(c.GetType().GetField("parentDialog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c), FolderBrowserDialog).SelectedPath = target
                        ElseIf c.GetType() Is GetType(ComboBox) AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then
                            c.Text = target
+                           later.Interval = 500
                        End If
                    Next
                    Answered(f)
-                   If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
+                   AddHandler later.Tick, Sub()
+                                              later.Dispose()
+                                              If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
+                                          End Sub
+                   later.Start()
                    Return True
                End Function
     End Function

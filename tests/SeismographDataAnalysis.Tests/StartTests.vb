@@ -130,10 +130,10 @@ Public Class StartTests
             main.RRBAdvancedTerminal.PerformClick()
             Assert.Contains("AdvancedCommunication", forms())
             publicEvents.CaptureBuffer = "captured"
-            Dim seen = Ui.Answering(AddressOf main.RRBClearCapture.PerformClick)
+            Ui.Answering(AddressOf main.RRBClearCapture.PerformClick)
             Assert.Equal("", publicEvents.CaptureBuffer)
             ' Simple (Communication form): Preview Record asks for a highlighted record first.
-            seen = Ui.Answering(AddressOf main.RRBReviewRecord.PerformClick)
+            Dim seen = Ui.Answering(AddressOf main.RRBReviewRecord.PerformClick)
             Assert.Contains(seen, Function(w) w.Contains("Highlight a record"))
             ' Analyze: Analyze on the ticked records opens the analysis form chosen in Preferences.
             S.AnalysisForm = "Old"
@@ -145,6 +145,10 @@ Public Class StartTests
             Assert.Equal("2x2", S.MultiRecord)
             Assert.Equal(ElementVisibility.Collapsed, main.RadRibbonBarCommandTabABW.Visibility)
         Finally
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot main).ToList()
+                f.Close()
+            Next
+            Ui.Pump(100)
             main.Close()
         End Try
     End Sub
