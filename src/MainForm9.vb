@@ -839,8 +839,9 @@ Partial Public Class MainForm
             MsgBox("The curves analysis is not available for a dynamic cal test.", MsgBoxStyle.Information)
             Exit Sub
         End If
-        ' DrawRecord draws the curves analysis for process type 2.
-        publicEvents.Process_Type = 2
+        ' DrawRecord draws the curves analysis for process type 2, and for 62 after a comparison
+        ' (both records' curves).
+        If publicEvents.Process_Type = 60 Or publicEvents.Process_Type = 61 Then publicEvents.Process_Type = 62 Else publicEvents.Process_Type = 2
         Analyze.DrawRecord()
     End Sub
 

@@ -90,15 +90,14 @@ Public Class AnalysisTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Closing Analyze shows the review list again, so the others are closed after it.
+        ' Closing Analyze shows the review list again, so the windows are closed until none is left.
         Ui.Answering(Sub()
-                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name.StartsWith("Analyze")).ToList()
-                             f.Close()
+                         For i = 1 To 3
+                             For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).OrderBy(Function(x) Not x.Name.StartsWith("Analyze")).ToList()
+                                 f.Close()
+                             Next
+                             Ui.Pump(200)
                          Next
-                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).ToList()
-                             f.Close()
-                         Next
-                         Ui.Pump(200)
                      End Sub)
     End Sub
 
@@ -251,9 +250,11 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
-    Public Sub A7_CompareShowsTheSecondRecord()
+    Public Sub A7_CompareShowsTheSecondRecordAndBothRecordsCurves()
+        publicEvents.PopulateCurvesDatabase(New Seismograph_Data_Analysis.Curves())
         MakeRecord("a.dtb", AddressOf Sine10)
-        Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1536, 30, 0), number:="008")
+        ' The second record: 0.30 in/s on the transverse channel for half a second.
+        Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1024, 30, 0), number:="008")
         OpenAnalyze("a.dtb")
         Ui.Answering(Sub() Main.RadMenuItemCompare.PerformClick(), FileAnswer(second))
         Assert.Equal(60, publicEvents.Process_Type)
@@ -261,6 +262,11 @@ Public Class AnalysisTests
         Assert.Equal(0.3F, publicEvents.Analysis(3, 600), 3)
         Assert.Equal(0.5F, publicEvents.MaxAmp(1))
         Assert.True(Analyze.RichTextBoxRecord2.Visible)
+        ' Curves after a comparison take both records: the second's one half cycle is 0.30 in/s.
+        Main.RadMenuItemCurves.PerformClick()
+        Assert.Equal(62, publicEvents.Process_Type)
+        Assert.Equal(0.5F, publicEvents.CurvesAmplitude(1, 1), 3)
+        Assert.Equal(0.3F, publicEvents.CurvesSpecialAmplitude(3, 1), 3)
     End Sub
 
     ''' <summary>The value a gauge shows: the one value of its series.</summary>
@@ -384,12 +390,11 @@ Public Class AnalysisTests
     Private Shared Function Printed(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As String
         Dim before = IO.Directory.GetFiles(Prints)
         Ui.Answering(work, answer)
-        For i = 1 To 100
-            Dim made = IO.Directory.GetFiles(Prints).Except(before).FirstOrDefault()
-            If made IsNot Nothing Then
-                Threading.Thread.Sleep(500)
-                Return IO.File.ReadAllText(made, System.Text.Encoding.GetEncoding(28591))
-            End If
+        For i = 1 To 150
+            For Each made In IO.Directory.GetFiles(Prints).Except(before)
+                Dim pdf = IO.File.ReadAllText(made, System.Text.Encoding.GetEncoding(28591))
+                If pdf.Contains("%%EOF") Then Return pdf
+            Next
             Threading.Thread.Sleep(200)
         Next
         Return ""

@@ -115,9 +115,10 @@ Public Class CommunicationTests
                    Dim t As New Timer With {.Interval = 500}
                    AddHandler t.Tick, Sub()
                                           t.Stop()
-                                          Dim box = All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                          box.Text = file
-                                          f.AcceptButton.PerformClick()
+                                          f.BeginInvoke(Sub()
+                                                            All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                            f.AcceptButton.PerformClick()
+                                                        End Sub)
                                       End Sub
                    t.Start()
                    Return True
@@ -537,7 +538,7 @@ Public Class CommunicationTests
         StartUnit("wave")
         Dim a = Terminal()
         Dim file = Work & "terminal.txt"
-        Ui.Answering(Sub() Main.RRBSaveTerminal.PerformClick(), SaveAs(file))
+        Console.WriteLine(String.Join(vbLf, Ui.Answering(Sub() Main.RRBSaveTerminal.PerformClick(), SaveAs(file))))
         Assert.Equal(a.TextBox1.Text, IO.File.ReadAllText(file))
         Dim prints = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
         Dim before = IO.Directory.GetFiles(prints).Length

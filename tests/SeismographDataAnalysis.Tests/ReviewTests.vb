@@ -98,16 +98,15 @@ Public Class ReviewTests
                End Function
     End Function
 
-    ''' <summary>Marks f as answered until it is hidden: a dialog form is kept for its next showing.</summary>
+    ''' <summary>Marks f as answered until it closes: a dialog form is kept for its next showing.</summary>
     Private Shared Sub Answered(f As Form)
         f.Tag = "answered"
-        Dim unmark As EventHandler = Nothing
+        Dim unmark As FormClosedEventHandler = Nothing
         unmark = Sub()
-                     If f.Visible Then Return
                      f.Tag = Nothing
-                     RemoveHandler f.VisibleChanged, unmark
+                     RemoveHandler f.FormClosed, unmark
                  End Sub
-        AddHandler f.VisibleChanged, unmark
+        AddHandler f.FormClosed, unmark
     End Sub
 
     Private Shared Function ServerFolder(variable As String, fallback As String) As String
