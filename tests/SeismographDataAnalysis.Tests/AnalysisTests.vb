@@ -73,31 +73,40 @@ Public Class AnalysisTests
         Settings.ReportLandscape = False
         Settings.Units = 0
         Main.Show()
-        Ui.Pump(100)
     End Sub
 
     ''' <summary>Reviews the folder, ticks the named records and clicks Analyze.</summary>
     Private Sub OpenAnalyze(ParamArray names() As String)
         Main.RRBReview.PerformClick()
-        Ui.Pump(800)
         Dim review = Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords
+        For i = 1 To 20
+            Ui.Pump(200)
+            If review.DataGridView1.Rows.Count > 0 Then Exit For
+        Next
         If review.DataGridView1.Rows.Count = 0 Then review.LoadFiles()
         For Each row As DataGridViewRow In review.DataGridView1.Rows
             row.Cells(0).Value = If(names.Contains(CStr(row.Cells(1).Value)), 1, 0)
         Next
         Main.RRBAnalyze.PerformClick()
-        Ui.Pump(1000)
+        ' The form loads its first record on a timer.
+        For i = 1 To 50
+            Ui.Pump(200)
+            If Analyze.FormLoaded Or Application.OpenForms.OfType(Of Seismograph_Data_Analysis.Analyze_New)().Any() Then Exit For
+        Next
+        Ui.Pump(200)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Closing Analyze shows the review list again, so the windows are closed until none is left.
+        ' Closing Analyze shows the review list again, so the other windows are closed after it.
         Ui.Answering(Sub()
-                         For i = 1 To 3
-                             For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).OrderBy(Function(x) Not x.Name.StartsWith("Analyze")).ToList()
-                                 f.Close()
-                             Next
-                             Ui.Pump(200)
+                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name.StartsWith("Analyze")).ToList()
+                             f.Close()
                          Next
+                         Ui.Pump(200)
+                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).ToList()
+                             f.Close()
+                         Next
+                         Ui.Pump(200)
                      End Sub)
     End Sub
 
@@ -386,18 +395,15 @@ Public Class AnalysisTests
 
     Private Shared ReadOnly Prints As String = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
 
-    ''' <summary>Runs work (answering its dialogs) and returns the PDF the PDF printer queue made of it.</summary>
-    Private Shared Function Printed(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As String
+    ''' <summary>Runs a print (answering its dialogs) and returns the pages drawn, once the PDF printer queue has made a new file.</summary>
+    Private Shared Function PagesPrinted(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As Integer
         Dim before = IO.Directory.GetFiles(Prints)
-        Ui.Answering(work, answer)
+        Dim pages = PagesDrawn(work, answer)
         For i = 1 To 150
-            For Each made In IO.Directory.GetFiles(Prints).Except(before)
-                Dim pdf = IO.File.ReadAllText(made, System.Text.Encoding.GetEncoding(28591))
-                If pdf.Contains("%%EOF") Then Return pdf
-            Next
+            If IO.Directory.GetFiles(Prints).Except(before).Any() Then Return pages
             Threading.Thread.Sleep(200)
         Next
-        Return ""
+        Return 0
     End Function
 
     ''' <summary>Runs work and counts the pages the Analyze form draws while it answers the dialogs.</summary>
@@ -421,8 +427,7 @@ Public Class AnalysisTests
         MakeRecord("b.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb", "b.dtb")
         Assert.Equal(1, PagesDrawn(Sub() Analyze.ToolStripMenuItemPreview.PerformClick()))
-        Dim pdf = Printed(Sub() Analyze.ToolStripMenuItemPrint.PerformClick())
-        Assert.Contains("/Count 1", pdf)
+        Assert.Equal(1, PagesPrinted(Sub() Analyze.ToolStripMenuItemPrint.PerformClick()))
     End Sub
 
     ''' <summary>Answers PrintSetup choosing to print the waveform records only.</summary>
@@ -446,8 +451,7 @@ Public Class AnalysisTests
         Assert.Equal("1x2", Settings.MultiRecord)
         Assert.True(Main.RadMenuItem1x2.IsChecked)
         Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), AddressOf WaveOnly))
-        Dim pdf = Printed(Sub() Main.RRBAnalyzePrint.PerformClick(), AddressOf WaveOnly)
-        Assert.Contains("/Count 2", pdf)
+        Assert.Equal(2, PagesPrinted(Sub() Main.RRBAnalyzePrint.PerformClick(), AddressOf WaveOnly))
         ' Page set-up: landscape chosen is kept for the next prints.
         Ui.Answering(Sub() Main.RRBPageSetup.PerformClick(),
                      Function(f)

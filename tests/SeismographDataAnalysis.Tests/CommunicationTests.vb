@@ -11,6 +11,8 @@ Public Class CommunicationTests
     Private Unit As Process
     Private Port As Integer
     Private Records As String
+    ''' <summary>Windows an answer has already started on (Ui.Answering asks again while they stay open).</summary>
+    Private Shared ReadOnly Started As New HashSet(Of Form)
 
     Sub New()
         IO.Directory.CreateDirectory(Work & "data")
@@ -111,10 +113,11 @@ Public Class CommunicationTests
     Private Shared Function SaveAs(file As String) As Func(Of Form, Boolean)
         Return Function(f)
                    If f.GetType().Name <> "DialogForm" Then Return False
-                   f.Tag = "answered"
+                   If Not Started.Add(f) Then Return True
                    Dim t As New Timer With {.Interval = 500}
                    AddHandler t.Tick, Sub()
                                           t.Stop()
+                                          If Not f.Visible Then Return
                                           f.BeginInvoke(Sub()
                                                             All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                                             f.AcceptButton.PerformClick()
@@ -367,6 +370,7 @@ Public Class CommunicationTests
         Dim seen = Ui.Answering(Sub() Main.RRBUploadSetup.PerformClick(),
                                 Function(f)
                                     If TypeOf f Is SetupSeismograph Then
+                                        If Not Started.Add(f) Then Return True
                                         Dim s = CType(f, SetupSeismograph)
                                         s.RadioButtonBaud19200.Checked = True
                                         s.RadioButtonMMPS.Checked = True
@@ -382,7 +386,6 @@ Public Class CommunicationTests
                                         s.RadioButtonWrapOn.Checked = True
                                         s.TextBoxDate.Text = Format(day, "short date")
                                         s.TextBoxComment1.Text = "Quarry North"
-                                        f.Tag = "answered"
                                         f.BeginInvoke(Sub() s.ButtonProgram.PerformClick())
                                         Return True
                                     End If
@@ -466,7 +469,7 @@ Public Class CommunicationTests
         Assert.Contains("AUTO CALL OFF  REPORTED 0", Status())
     End Sub
 
-    <Fact(Skip:="hangs while the notepad stand-in window stays open")>
+    <Fact>
     Public Sub C12_CaptureIsShownInNotepadAndCleared()
         StartUnit("wave")
         ' A notepad that keeps a copy of the file it is given.
@@ -505,7 +508,7 @@ Public Class CommunicationTests
         Assert.Contains("EVENTS 0 ", Status())
     End Sub
 
-    <Fact(Skip:="fails under Mono (null reference in the summary grid)")>
+    <Fact>
     Public Sub C14_SummaryReviewShowsAndSavesTheEventList()
         StartUnit("wave")
         Terminal()
@@ -514,8 +517,8 @@ Public Class CommunicationTests
         Ui.Answering(Sub() Main.RRBReviewSummary.PerformClick(),
                      Function(f)
                          If TypeOf f Is SummaryReview Then
+                             If Not Started.Add(f) Then Return True
                              grid = Rows(CType(f, SummaryReview).DataGridView1)
-                             f.Tag = "answered"
                              f.BeginInvoke(Sub()
                                                CType(f, SummaryReview).ToolStripButtonSave.PerformClick()
                                                f.Close()
@@ -538,7 +541,7 @@ Public Class CommunicationTests
         StartUnit("wave")
         Dim a = Terminal()
         Dim file = Work & "terminal.txt"
-        Console.WriteLine(String.Join(vbLf, Ui.Answering(Sub() Main.RRBSaveTerminal.PerformClick(), SaveAs(file))))
+        Ui.Answering(Sub() Main.RRBSaveTerminal.PerformClick(), SaveAs(file))
         Assert.Equal(a.TextBox1.Text, IO.File.ReadAllText(file))
         Dim prints = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
         Dim before = IO.Directory.GetFiles(prints).Length

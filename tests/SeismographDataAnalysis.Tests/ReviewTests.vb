@@ -67,6 +67,7 @@ Public Class ReviewTests
     ''' </summary>
     Private Shared Function Choose(target As String) As Func(Of Form, Boolean)
         Return Function(f)
+                   If Not FirstAnswer(f) Then Return True
                    ' Mono's file dialog lists the folder on a thread that fails if the dialog is
                    ' closed before it is done, so a file dialog is given half a second.
                    Dim later As New Timer With {.Interval = 1}
@@ -78,7 +79,6 @@ Public Class ReviewTests
                            later.Interval = 500
                        End If
                    Next
-                   Answered(f)
                    AddHandler later.Tick, Sub()
                                               later.Dispose()
                                               If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.DialogResult = DialogResult.OK
@@ -92,14 +92,17 @@ Public Class ReviewTests
     Private Shared Function Answer(Of T As Form)(work As Action(Of T), Optional others As Func(Of Form, Boolean) = Nothing) As Func(Of Form, Boolean)
         Return Function(f)
                    If TypeOf f IsNot T Then Return others IsNot Nothing AndAlso others(f)
-                   Answered(f)
-                   f.BeginInvoke(Sub() work(CType(f, T)))
+                   If FirstAnswer(f) Then f.BeginInvoke(Sub() work(CType(f, T)))
                    Return True
                End Function
     End Function
 
-    ''' <summary>Marks f as answered until it closes: a dialog form is kept for its next showing.</summary>
-    Private Shared Sub Answered(f As Form)
+    ''' <summary>
+    ''' True the first time a showing of f is answered; f is marked until it closes, since a dialog
+    ''' form is kept for its next showing.
+    ''' </summary>
+    Private Shared Function FirstAnswer(f As Form) As Boolean
+        If f.Tag Is "answered" Then Return False
         f.Tag = "answered"
         Dim unmark As FormClosedEventHandler = Nothing
         unmark = Sub()
@@ -107,7 +110,8 @@ Public Class ReviewTests
                      RemoveHandler f.FormClosed, unmark
                  End Sub
         AddHandler f.FormClosed, unmark
-    End Sub
+        Return True
+    End Function
 
     Private Shared Function ServerFolder(variable As String, fallback As String) As String
         Return If(Environment.GetEnvironmentVariable(variable), fallback)
@@ -381,7 +385,7 @@ Public Class ReviewTests
         Assert.Contains("User Headings: " & vbLf & "Quarry North" & vbLf & "Blast 44", shown)
     End Sub
 
-    <Fact(Skip:="hangs in the print dialog under Xvfb")>
+    <Fact>
     Public Sub R11_PrintRecordsPrintsTheSelectedRecordsUnderTheLastHeading()
         Dim headings As New DataSet1
         headings.Headings.Rows.Add("North", "Quarry North" & vbCrLf & "Blast 44", 1234)
