@@ -112,7 +112,7 @@ Public Class PreferencesTests
             End Sub)
     End Sub
 
-    <Fact(Skip:="fails after other classes leave their settings in the same user.config")>
+    <Fact>
     Public Sub SettingsAreKeptAndShownOnTheNextOpen()
         S.EnableDTR = False
         S.FilterABW = False
