@@ -67,6 +67,9 @@ Partial Public Class ReviewRecords
         If Not Microsoft.VisualBasic.Right(My.Settings.DataPath, 1) = "\" Then
             My.Settings.DataPath = My.Settings.DataPath & "\"
         End If
+        ' Mono maps the "\" of a full path only, so a data folder given relative to the working
+        ' folder is made a full path.
+        My.Settings.DataPath = IO.Path.GetFullPath(My.Settings.DataPath)
         ' KeyPreview lets the form see Ctrl+Shift+F12 even while the grid has focus.
         Me.KeyPreview = True
         FormLoad = True

@@ -44,8 +44,9 @@ Partial Public Class ReviewRecords
         With ProgressDialog
             .ProgressBar1.Value = 0
             ' PerformStep runs once per record, LastMax + 1 times in all; the bar stops at
-            ' Maximum, so the extra step is absorbed.
-            .ProgressBar1.Maximum = LastMax
+            ' Maximum, so the extra step is absorbed. An empty folder gives LastMax = -1, which no
+            ' bar takes.
+            .ProgressBar1.Maximum = Max(LastMax, 0)
             .Show(Me)
         End With
         ReDim RecordGraph(LastMax)

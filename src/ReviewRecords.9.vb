@@ -65,9 +65,10 @@ Partial Public Class ReviewRecords
                 AccelIsZero = False
                 JustInformation = True
 
-                ' Any of bits 9 to 12 of SummaryOptionalData turns on the displacement columns.
-                ' For example, bit 9 is 2^9 = 512. Bits 13 to 16 do the same for acceleration.
-                For i = 9 To 12
+                ' Any of bits 8 to 11 of SummaryOptionalData (the displacement items of the
+                ' Preferences list) turns on the displacement columns. For example, bit 8 is 2^8 =
+                ' 256. Bits 12 to 15 do the same for acceleration.
+                For i = 8 To 11
                     If (2 ^ i) And My.Settings.SummaryOptionalData Then
                         JustInformation = False
                         DispIsZero = True
@@ -75,7 +76,7 @@ Partial Public Class ReviewRecords
                         Exit For
                     End If
                 Next i
-                For i = 13 To 16
+                For i = 12 To 15
                     If (2 ^ i) And My.Settings.SummaryOptionalData Then
                         JustInformation = False
                         AccelIsZero = True

@@ -14,6 +14,10 @@ Public Class SummaryReport
    ''' Slots 0 to 20. With at most 4 + 16 = 20 data columns, the header indices stay within 0 to 19.
    ''' </summary>
    Private SummaryColumnHeader(20) As String
+   ''' <summary>
+   ''' The Summary column each grid column shows: 0 to 3, then item i + 4 for each chosen item i.
+   ''' </summary>
+   Private SummaryColumn(20) As Integer
    Private CurrentSummaryIndex As Integer
    Private CurrentColumnIndex As Integer
    Private PageNumber As Integer
@@ -50,11 +54,15 @@ Public Class SummaryReport
       Dim AccUnits As String
       Dim DispUnits As String
       Dim i As Integer
-      ' Each set bit among the low 16 bits of SummaryOptionalData adds one column. Only the count
-      ' matters, and headers are assigned by position. For example, 5 (bits 0 and 2) gives 4 + 2 =
-      ' 6 columns.
+      ' Each set bit among the low 16 bits of SummaryOptionalData adds one column, showing Summary
+      ' column bit + 4. For example, 5 (bits 0 and 2) gives 4 + 2 = 6 columns, the last two
+      ' showing Summary columns 4 (R) and 6 (T).
+      For i = 0 To 3
+         SummaryColumn(i) = i
+      Next
       For i = 0 To 15
          If (2 ^ i) And My.Settings.SummaryOptionalData Then
+            SummaryColumn(DataGridView1.ColumnCount) = i + 4
             DataGridView1.ColumnCount += 1
          End If
       Next
@@ -104,7 +112,7 @@ Public Class SummaryReport
          ' When the loop finishes, i equals Columns.Count. The ColumnCount += 1 below therefore
          ' creates exactly column i, and that column becomes Notes.
          For i = 0 To (DataGridView1.Columns.Count - 1)
-            .Columns(i).HeaderText = SummaryColumnHeader(i)
+            .Columns(i).HeaderText = SummaryColumnHeader(SummaryColumn(i))
             .Columns(i).MinimumWidth = 2
             .Columns(i).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
          Next
@@ -139,13 +147,13 @@ Public Class SummaryReport
          ElseIf e.ColumnIndex = DataGridView1.Columns.Count - 2 Then
             e.Value = SummaryNotes(e.RowIndex)
          Else
-            e.Value = Summary(e.RowIndex, e.ColumnIndex)
+            e.Value = Summary(e.RowIndex, SummaryColumn(e.ColumnIndex))
          End If
       Else
          If e.ColumnIndex = DataGridView1.Columns.Count - 1 Then
             e.Value = SummaryNotes(e.RowIndex)
          Else
-            e.Value = Summary(e.RowIndex, e.ColumnIndex)
+            e.Value = Summary(e.RowIndex, SummaryColumn(e.ColumnIndex))
          End If
       End If
    End Sub
@@ -227,7 +235,7 @@ Public Class SummaryReport
          ElseIf c = NotesColumn() Then
             e.Graphics.DrawString("Notes", My.Settings.SummaryColumnsFont, myBrush, X, Y)
          Else
-            e.Graphics.DrawString(SummaryColumnHeader(c), _
+            e.Graphics.DrawString(SummaryColumnHeader(SummaryColumn(c)), _
                                   My.Settings.SummaryColumnsFont, _
                                   myBrush, X, Y)
          End If
@@ -253,7 +261,7 @@ Public Class SummaryReport
                End Try
                My.Application.DoEvents()
             ElseIf c <> NotesColumn() Then
-               e.Graphics.DrawString(Summary(r, c), My.Settings.SummaryDataFont, myBrush, X, Y)
+               e.Graphics.DrawString(Summary(r, SummaryColumn(c)), My.Settings.SummaryDataFont, myBrush, X, Y)
             Else
                formatString.Alignment = StringAlignment.Near
                e.Graphics.DrawString(SummaryNotes(r), My.Settings.SummaryDataFont, myBrush, X, Y, formatString)
@@ -477,7 +485,7 @@ Public Class SummaryReport
                   ElseIf c = NotesColumn() Then
                      g.DrawString("Notes", My.Settings.SummaryColumnsFont, myBrush, X, Y)
                   Else
-                     g.DrawString(SummaryColumnHeader(c), _
+                     g.DrawString(SummaryColumnHeader(SummaryColumn(c)), _
                                            My.Settings.SummaryColumnsFont, _
                                            myBrush, X, Y)
                   End If
@@ -505,7 +513,7 @@ Public Class SummaryReport
                         If SummaryThumbnails(r) IsNot Nothing Then g.DrawImage(SummaryThumbnails(r), pt)
                         My.Application.DoEvents()
                      ElseIf c <> NotesColumn() Then
-                        g.DrawString(Summary(r, c), My.Settings.SummaryDataFont, myBrush, X, Y)
+                        g.DrawString(Summary(r, SummaryColumn(c)), My.Settings.SummaryDataFont, myBrush, X, Y)
                      Else
                         formatString.Alignment = StringAlignment.Near
                         g.DrawString(SummaryNotes(r), My.Settings.SummaryDataFont, myBrush, X, Y, formatString)

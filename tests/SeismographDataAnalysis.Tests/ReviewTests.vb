@@ -9,6 +9,8 @@ Public Class ReviewTests
     Private ReadOnly Settings As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "reviewtests" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
     Private ReadOnly StartFolder As String = Environment.CurrentDirectory
+    ' The settings the tests change, put back afterwards since the settings are saved.
+    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve"}.ToDictionary(Function(n) n, Function(n) Settings(n))
     Private Const Wave1 = "1234202406031435001.dtb", Wave2 = "1234202406040912002.dtb", Wave3 = "1234202406051648003.dtb"
     Private Const Bar1 = "1234202406100800001.bar", Bar2 = "1234202406110730002.bar"
 
@@ -30,6 +32,10 @@ Public Class ReviewTests
             f.Close()
         Next
         Ui.Pump(100)
+        For Each setting In Saved
+            Settings(setting.Key) = setting.Value
+        Next
+        Settings.Save()
         Environment.CurrentDirectory = StartFolder
         IO.Directory.Delete(Folder, True)
     End Sub
@@ -49,12 +55,14 @@ Public Class ReviewTests
         Return review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = name)
     End Function
 
-    ''' <summary>Ticks exactly the named records, as clicks in the Select column do.</summary>
-    Private Shared Sub Tick(review As ReviewRecords, ParamArray names() As String)
-        For Each r As DataGridViewRow In review.DataGridView1.Rows
-            r.Cells(0).Value = If(names.Contains(CStr(r.Cells(1).Value)), 1, 0)
+    ''' <summary>Ticks exactly the named records as a user can: highlights them, Select Highlighted.</summary>
+    Private Sub Tick(review As ReviewRecords, ParamArray names() As String)
+        Main.RRBClearAll.PerformClick()
+        review.DataGridView1.ClearSelection()
+        For Each name In names
+            Row(review, name).Selected = True
         Next
-        review.GetSelectedRecords()
+        Main.RRBSelectHighlighted.PerformClick()
     End Sub
 
     Private Shared Function Texts(r As DataGridViewRow) As String()
@@ -243,6 +251,8 @@ Public Class ReviewTests
             IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
         Next
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
+        ' Of the optional items of Preferences: serial number (item 5) and sensor gain (item 7).
+        Settings.SummaryOptionalData = 2 ^ 5 + 2 ^ 7
         Dim review = OpenReview()
         Main.RRBSelectAll.PerformClick()
         Dim cells As New List(Of String())
@@ -259,9 +269,9 @@ Public Class ReviewTests
                                          report.Close()
                                      End Sub, Choose(Folder & "summary.tiff")))
 
-        ' Record, date, peak, air and notes columns; the summary-only record is left out.
+        ' Record, date, peak, air, serial number, gain and notes; the summary-only record is left out.
         Assert.Equal(45, cells.Count)
-        Assert.Equal({Wave1 & vbLf & "001" & vbLf, "06/03/2024" & vbLf & "14:35" & vbLf, "0.30" & vbLf & "15.0" & vbLf, "120" & vbLf & "5.0" & vbLf, ""}, cells(0))
+        Assert.Equal({Wave1 & vbLf & "001" & vbLf, "06/03/2024" & vbLf & "14:35" & vbLf, "0.30" & vbLf & "15.0" & vbLf, "120" & vbLf & "5.0" & vbLf, vbLf & "1234" & vbLf, vbLf & "x1" & vbLf, ""}, cells(0))
         Assert.Equal("124", cells(43)(3))
         Dim csv = IO.File.ReadAllText(IO.Directory.GetFiles(Folder & "excel").Single())
         Assert.Contains("Notes", csv)
@@ -297,8 +307,7 @@ Public Class ReviewTests
         Ui.Answering(Sub() Main.RRBSaveasText.PerformClick(),
                      Function(f)
                          If TypeOf f IsNot DuplicateFileDialog Then Return Choose(Folder & "text")(f)
-                         f.Tag = "answered"
-                         CType(f, DuplicateFileDialog).BottonSkip.PerformClick()
+                         If FirstAnswer(f) Then CType(f, DuplicateFileDialog).BottonSkip.PerformClick()
                          Return True
                      End Function)
 
@@ -385,7 +394,7 @@ Public Class ReviewTests
         Assert.Contains("User Headings: " & vbLf & "Quarry North" & vbLf & "Blast 44", shown)
     End Sub
 
-    <Fact(Skip:="hangs in the print dialog under Xvfb")>
+    <Fact>
     Public Sub R11_PrintRecordsPrintsTheSelectedRecordsUnderTheLastHeading()
         Dim headings As New DataSet1
         headings.Headings.Rows.Add("North", "Quarry North" & vbCrLf & "Blast 44", 1234)
@@ -494,6 +503,17 @@ Public Class ReviewTests
                                            Assert.InRange(hz(channel, record, k), expected.Item4 - 0.6, expected.Item4 + 0.6)
                                        End Sub)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub DataFolderRelativeToTheWorkingFolderIsFound()
+        ' The setting's default, "data\", names a folder of the working folder.
+        IO.Directory.CreateDirectory(Folder & "data")
+        IO.File.Move(Folder & Wave1, Folder & "data/" & Wave1)
+        Settings.DataPath = "data\"
+        Dim review = OpenReview()
+        Assert.Equal({Wave1}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+        Assert.Equal("0.30", Row(review, Wave1).Cells(5).Value)
     End Sub
 
 End Class
