@@ -90,7 +90,7 @@ Partial Public Class AutoReceive
         Try
             Dim VFTemplate As New Curves
             Dim CurveRow As DataRow = Nothing
-            VFTemplate.ReadXml(My.Application.Info.DirectoryPath + "\VFCurves.xml")
+            VFTemplate.ReadXml("VFCurves.xml")
             ListBoxCurves.Items.Clear()
             For Each CurveRow In VFTemplate.Titles.Rows
                 ListBoxCurves.Items.Add(CurveRow("Criteria"))

@@ -133,7 +133,7 @@ Partial Module publicEvents
                 ' example, p = 512, PreTrigger = 256 and SampleRate = 1024 give 0.2500000.
                 TextFile &= Format((p - PreTrigger) / SampleRate, "0.0000000")
                 Select Case Process_Type
-                    Case 0, 100, 200 'Single Shot or Combined Seismic and Acoustic Records or Single Shot HiRes or Acoustic Combined Records
+                    Case 0, 60, 100, 200 'Single Shot or Combined Seismic and Acoustic Records or Single Shot HiRes or Acoustic Combined Records; 60 is the first record of a comparison
                         For i = 0 To 3
                             If My.Settings.ShowAcoustic And Left(Order(i), 1) = "A" Then
                                 ' A zero sample is written as 0 in every unit, so Log10 is never

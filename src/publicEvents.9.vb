@@ -61,7 +61,7 @@ Partial Module publicEvents
         Dim pagesetupL As System.Drawing.Printing.PageSettings = doctoprint.DefaultPageSettings
         Dim PrintableAreaY As Integer
         Dim PrintableAreaX As Integer
-        Dim Numbertoprint As Integer
+        Dim Numbertoprint As Integer = 2 ' a comparison (type 62) prints both records' curves
         Dim MySize As System.Drawing.SizeF
         Dim TempHeight As Single
         Dim LineArrayResults() As String

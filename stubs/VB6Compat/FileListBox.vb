@@ -42,7 +42,9 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             If mPath = "" Then Exit Sub
             Dim folder As String = mPath.Replace("\"c, IO.Path.DirectorySeparatorChar)
             If Not Directory.Exists(folder) Then Exit Sub
-            Dim globs = mPattern.Split(";"c).Select(Function(p) "^" & Regex.Escape(If(p.Trim() = "*.*", "*", p.Trim())).Replace("\*", ".*").Replace("\?", ".") & "$").ToArray()
+            ' As on Windows, a three-letter extension also matches longer ones ("*.dts" lists .dtsx).
+            Dim globs = mPattern.Split(";"c).Select(Function(p) "^" & Regex.Escape(If(p.Trim() = "*.*", "*", p.Trim())).Replace("\*", ".*").Replace("\?", ".") &
+                                                        If(Regex.IsMatch(p.Trim(), "^\*\.\w{3}$"), "\w*", "") & "$").ToArray()
             Dim names = Directory.GetFiles(folder).Select(Function(f) IO.Path.GetFileName(f)).
                 Where(Function(n) globs.Any(Function(g) Regex.IsMatch(n, g, RegexOptions.IgnoreCase))).
                 OrderBy(Function(n) n, StringComparer.OrdinalIgnoreCase).ToArray()

@@ -198,8 +198,7 @@ Public Class AnalysisTests
         Assert.Equal(0.2F, publicEvents.MaxAmpRange(1), 3)
         Assert.Equal(0.5F, publicEvents.MaxAmp(1))
         ' The radial trace is drawn in its colour.
-        Dim image = CType(Analyze.PictureBoxWaveform.Image, Bitmap), radial = Settings.ColorRadial.ToArgb()
-        Assert.True(Enumerable.Range(0, image.Width).Any(Function(x) Enumerable.Range(0, image.Height).Any(Function(y) image.GetPixel(x, y).ToArgb() = radial)))
+        Assert.True(Shows(Settings.ColorRadial))
     End Sub
 
     <Fact>
@@ -409,19 +408,22 @@ Public Class AnalysisTests
     ''' <summary>Runs work and counts the pages the Analyze form draws while it answers the dialogs.</summary>
     Private Shared Function PagesDrawn(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As Integer
         Dim pages = 0, done = False
+        Dim start As Drawing.Printing.PrintEventHandler = Sub() pages = 0
         Dim count As Drawing.Printing.PrintPageEventHandler = Sub() pages += 1
         Dim finish As Drawing.Printing.PrintEventHandler = Sub() done = True
         Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+        AddHandler document.BeginPrint, start
         AddHandler document.PrintPage, count
         AddHandler document.EndPrint, finish
-        ' The preview is closed once its pages are made.
+        ' The preview is closed once its pages are made (a preview may make them more than once).
         Ui.Answering(work, Function(f) If(TypeOf f Is PrintPreviewDialog, Not done, answer IsNot Nothing AndAlso answer(f)))
+        RemoveHandler document.BeginPrint, start
         RemoveHandler document.PrintPage, count
         RemoveHandler document.EndPrint, finish
         Return pages
     End Function
 
-    <Fact(Skip:="the printed PDF is not yet checked reliably under CUPS")>
+    <Fact>
     Public Sub A15_PrintAndPreviewOneRecord()
         MakeRecord("a.dtb", AddressOf Sine10)
         MakeRecord("b.dtb", AddressOf Sine10)
@@ -444,7 +446,7 @@ Public Class AnalysisTests
     <Fact>
     Public Sub A16_PageSetupRecordsPerPageAndMultiRecordPrint()
         For Each name In {"a.dtb", "b.dtb", "c.dtb"} : MakeRecord(name, AddressOf Sine10) : Next
-        IO.File.Copy("/work/main/stubs/Seismograph/records/bar/1234202406100800001.bar", Folder & "d.bar")
+        MakeBar("d.bar", {5, 10, 50})
         OpenAnalyze("a.dtb", "b.dtb", "c.dtb", "d.bar")
         ' Three waveform records two to a page make two pages.
         Main.RadMenuItem1x2.PerformClick()
@@ -508,9 +510,16 @@ Public Class AnalysisTests
         Assert.Contains("-0.5000000,0,0.0000000,0.0000000,0.0000000", lines)
         ' Samples 0 to 1536 of the window, then the 50 calibration samples.
         Assert.Equal(1537 + 50, lines.Count(Function(l) l.Split(","c).Length = 5))
+        ' Compared with a record of 0.30 in/s transverse, both records' rows are saved.
+        Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1024, 30, 0))
+        Ui.Answering(Sub() Main.RadMenuItemCompare.PerformClick(), FileAnswer(second))
+        Ui.Answering(Sub() Analyze.ToolStripMenuItemText.PerformClick(), FileThenNo(Folder & "b.txt"))
+        lines = IO.File.ReadAllLines(Folder & "b.txt")
+        Assert.Contains("0.0253906,0,0.5000000,0.0000000,0.0000000", lines)
+        Assert.Contains("0.0253906,0,0.00,0.00,0.30", lines)
     End Sub
 
-    <Fact(Skip:="Review reloads its files from a timer while Enlarge opens (progress bar maximum -1)")>
+    <Fact>
     Public Sub A19_EnlargeStepsItsLocatorWithTheArrowKeys()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
