@@ -8,7 +8,7 @@ Public Class AutoReceiveTests
     Private ReadOnly Root As String = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(AutoReceiveTests).Assembly.Location), "../../../../../"))
     Private ReadOnly Id As String = Guid.NewGuid().ToString("N").Substring(0, 8)
     Private ReadOnly Work As String = "/tmp/autoreceive" & Id & "/"
-    Private ReadOnly RunDir As String = "/tmp/sda-run"
+    Private ReadOnly RunDir As String = If(Environment.GetEnvironmentVariable("RUN_DIR"), "/tmp/sda-run")
     Private Unit As Process
 
     Sub New()

@@ -7,12 +7,15 @@ Public Class CommunicationTests
     Private ReadOnly Settings As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
     Private ReadOnly Main As MainForm = Forms.MainForm
     Private ReadOnly Work As String = IO.Path.Combine(IO.Path.GetTempPath(), "comm" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
+    ''' <summary>Where files are saved through a file dialog: Mono's dialog fails once the folder it last used is gone.</summary>
+    Private Shared ReadOnly Saved As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "comm-saved")).FullName & "/"
     Private ReadOnly Latin As Text.Encoding = Text.Encoding.GetEncoding(28591)
     Private Unit As Process
     Private Port As Integer
     Private Records As String
+    Private Link As String
     ''' <summary>Windows an answer has already started on (Ui.Answering asks again while they stay open).</summary>
-    Private Shared ReadOnly Started As New HashSet(Of Form)
+    Private ReadOnly Started As New HashSet(Of Form)
 
     Sub New()
         IO.Directory.CreateDirectory(Work & "data")
@@ -33,6 +36,7 @@ Public Class CommunicationTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Unit IsNot Nothing AndAlso Not Unit.HasExited Then Unit.Kill()
+        If Link IsNot Nothing Then IO.File.Delete(Link)
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot Main).ToList()
             f.Close()
         Next
@@ -46,20 +50,23 @@ Public Class CommunicationTests
     End Sub
 
     ''' <summary>
-    ''' Starts the stand-in with a copy of its records/KIND, on a free TCP port (a RemoteAccess row
-    ''' points at it) and on the pty linked as COM3 in the working folder.
+    ''' Starts the stand-in with a copy of its records/KIND (or of the tests' data/KIND), on a free
+    ''' TCP port (a RemoteAccess row points at it) and on the pty linked as COM3 in the working folder.
     ''' </summary>
     Private Sub StartUnit(kind As String)
         Dim root = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CommunicationTests).Assembly.Location), "../../../../../"))
         Records = Work & "unit/"
         IO.Directory.CreateDirectory(Records)
-        For Each f In IO.Directory.GetFiles(root & "stubs/Seismograph/records/" & kind)
+        Dim source = root & "stubs/Seismograph/records/" & kind
+        If Not IO.Directory.Exists(source) Then source = root & "tests/SeismographDataAnalysis.Tests/data/" & kind
+        For Each f In IO.Directory.GetFiles(source)
             IO.File.Copy(f, Records & IO.Path.GetFileName(f))
         Next
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start() : Port = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
         Dim exe = root & "stubs/Seismograph/bin/Release/net48/SeismographStandIn.exe"
-        Dim args = """" & exe & """ --records " & Records & " --tcp " & Port & " --pty " & Environment.CurrentDirectory & "/COM3"
+        Link = Environment.CurrentDirectory & "/COM3"
+        Dim args = """" & exe & """ --records " & Records & " --tcp " & Port & " --pty " & Link
         Unit = Process.Start(New ProcessStartInfo("mono", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         While Not Unit.StandardOutput.ReadLine().StartsWith("listening") : End While
         Station("Stand-in", "127.0.0.1", Port)
@@ -106,22 +113,19 @@ Public Class CommunicationTests
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
-    ''' <summary>
-    ''' Answers a file dialog with the given file, once the dialog has settled (it fills its own name
-    ''' box first); other windows get the default answer.
-    ''' </summary>
-    Private Shared Function SaveAs(file As String) As Func(Of Form, Boolean)
+    ''' <summary>Answers a file dialog with the given file; other windows get the default answer.</summary>
+    Private Function SaveAs(file As String) As Func(Of Form, Boolean)
         Return Function(f)
                    If f.GetType().Name <> "DialogForm" Then Return False
                    If Not Started.Add(f) Then Return True
-                   Dim t As New Timer With {.Interval = 500}
+                   ' The dialog fills its name box after it shows, so the name is typed a moment later.
+                   Dim t As New Timer With {.Interval = 400}
                    AddHandler t.Tick, Sub()
                                           t.Stop()
-                                          If Not f.Visible Then Return
-                                          f.BeginInvoke(Sub()
-                                                            All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                                            f.AcceptButton.PerformClick()
-                                                        End Sub)
+                                          If f.Visible Then f.BeginInvoke(Sub()
+                                                                              All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                                              f.AcceptButton.PerformClick()
+                                                                          End Sub)
                                       End Sub
                    t.Start()
                    Return True
@@ -367,7 +371,7 @@ Public Class CommunicationTests
     Public Sub C9_SetupAndClockAreProgrammedAsSet()
         StartUnit("wave")
         Dim day = #3/4/2025#
-        Dim seen = Ui.Answering(Sub() Main.RRBUploadSetup.PerformClick(),
+        Ui.Answering(Sub() Main.RRBUploadSetup.PerformClick(),
                                 Function(f)
                                     If TypeOf f Is SetupSeismograph Then
                                         If Not Started.Add(f) Then Return True
@@ -469,7 +473,7 @@ Public Class CommunicationTests
         Assert.Contains("AUTO CALL OFF  REPORTED 0", Status())
     End Sub
 
-    <Fact(Skip:="hangs while the notepad stand-in window stays open")>
+    <Fact>
     Public Sub C12_CaptureIsShownInNotepadAndCleared()
         StartUnit("wave")
         ' A notepad that keeps a copy of the file it is given.
@@ -508,11 +512,12 @@ Public Class CommunicationTests
         Assert.Contains("EVENTS 0 ", Status())
     End Sub
 
-    <Fact(Skip:="fails under Mono (null reference in the summary grid)")>
+    <Fact>
     Public Sub C14_SummaryReviewShowsAndSavesTheEventList()
         StartUnit("wave")
         Terminal()
-        Dim file = Work & "summary.txt"
+        Dim file = Saved & "summary.txt"
+        IO.File.Delete(file)
         Dim grid As String() = Nothing
         Ui.Answering(Sub() Main.RRBReviewSummary.PerformClick(),
                      Function(f)
@@ -540,7 +545,10 @@ Public Class CommunicationTests
     Public Sub C15_TerminalTextIsSavedAndPrinted()
         StartUnit("wave")
         Dim a = Terminal()
-        Dim file = Work & "terminal.txt"
+        Dim file = Saved & "terminal.txt"
+        IO.File.Delete(file)
+        ' Mono's dialog saves only from a folder that exists (it may open on a missing Desktop).
+        a.SaveFileDialog1.InitialDirectory = Saved
         Ui.Answering(Sub() Main.RRBSaveTerminal.PerformClick(), SaveAs(file))
         Assert.Equal(a.TextBox1.Text, IO.File.ReadAllText(file))
         Dim prints = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
@@ -579,7 +587,7 @@ Public Class CommunicationTests
         Assert.Contains("not available", seen.Last())
     End Sub
 
-    <Fact(Skip:="fails in the CI run: the port settings are not read back")>
+    <Fact>
     Public Sub C19_CommunicationSetupKeepsThePortSettings()
         ' Preferences closes only when its boxes validate (the response timeout is at least 6 s).
         Settings.ResponseTimeout = 12
@@ -587,6 +595,8 @@ Public Class CommunicationTests
         Ui.Answering(Sub() Main.RRBCommunicationSetup.PerformClick(),
                      Function(f)
                          If TypeOf f Is Preferences Then
+                             ' Its Load is still running while it asks for folders.
+                             If Application.OpenForms.Cast(Of Form)().Any(Function(o) o IsNot f AndAlso o.Modal AndAlso o.Visible) Then Return True
                              Dim p = CType(f, Preferences)
                              tab = p.PreferencesTab.SelectedTab.Name
                              p.Baud19200.PerformClick()
@@ -617,6 +627,15 @@ Public Class CommunicationTests
         l.Stop()
         Assert.Contains("The seismograph did not respond.", seen.Last())
         Assert.False(Forms.Communication.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub RecordInConflictWithItsPeakIsReported()
+        ' The record's header gives a radial peak of 1 count; its waveform goes higher.
+        StartUnit("communication")
+        Dim a = Terminal()
+        Ui.Answering(Sub() a.ButtonAll.PerformClick())
+        Assert.Contains("Downloading Event 001" & vbCrLf & "The event record data are in conflict with the reported peak values.", a.TextBox1.Text)
     End Sub
 
     <Fact>

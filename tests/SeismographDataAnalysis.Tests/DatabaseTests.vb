@@ -55,6 +55,7 @@ Public Class DatabaseTests
 
     ' Answers CDCAccess with the stand-in's login and runs work in the tool window it opens.
     Private Function LogIn(Of T As Form)(work As Action(Of T)) As Func(Of Form, Boolean)
+        Dim started As New HashSet(Of Form)   ' the tool window is asked again while it stays open
         Return Function(f)
                    If TypeOf f Is CDCAccess Then
                        Dim access = CType(f, CDCAccess)
@@ -63,7 +64,7 @@ Public Class DatabaseTests
                        Return False
                    End If
                    If TypeOf f Is T Then
-                       f.Tag = "answered"
+                       If Not started.Add(f) Then Return True
                        f.BeginInvoke(Sub()
                                          Try
                                              work(CType(f, T))
@@ -77,7 +78,7 @@ Public Class DatabaseTests
                    End If
                    Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                    If yes Is Nothing Then Return False
-                   f.Tag = "answered"   ' "Are you sure?": Yes
+                   ' "Are you sure?": Yes
                    yes.PerformClick()
                    Return True
                End Function
@@ -122,7 +123,7 @@ Public Class DatabaseTests
     ' D1: Ctrl+Shift+F12 in Review; the client, login, station and the ticked records' Data and Images
     ' rows land in ClientData and are deleted again. Peaks from the records' headers (notes E C.3):
     ' 001 radial 25 counts/100 = 0.25 at 100/10 = 10.0 Hz, ..., air 2*10/100 = 0.2 -> 20 log10(0.2/2e-7) = 120 dB.
-    <Fact(Skip:="hangs: saving the stations inserts a row that is already there (Mono grid)")>
+    <Fact>
     Public Sub D1RemoteClientDataStoresAndDeletesClientStationAndRecords()
         Dim review = OpenReview()
         Forms.MainForm.RRBSelectAll.PerformClick()
@@ -132,7 +133,6 @@ Public Class DatabaseTests
                 AddRow(rcd.DataGridViewClients, "DBT1", "Test Client")
                 rcd.ButtonSaveClients.PerformClick()
             End Sub))
-        Forms.CDCAccess.Tag = Nothing   ' opened again: the saved client is listed
         Ui.Answering(Sub() CtrlShiftF12(review), LogIn(Of RemoteClientData)(
             Sub(rcd)
                 ClickRow(rcd.DataGridViewClients, "DBT1")
@@ -170,19 +170,20 @@ Public Class DatabaseTests
         IO.Directory.CreateDirectory(FtpDir & "/dbt2/ts2")
         Dim review = OpenReview()
         Forms.MainForm.RRBSelectAll.PerformClick()
+        Dim upload = LogIn(Of ClientDataImages)(Sub(cdi)
+                                                    ClickRow(cdi.DataGridView1, "DBT2", "TS2")
+                                                    cdi.Button1.PerformClick()
+                                                End Sub)
+        Dim started = False
         Dim print = Function(f As Form)
-                        If TypeOf f Is PrintRecords Then
-                            f.Tag = "answered"
-                            f.BeginInvoke(Sub()
-                                              CtrlShiftF12(f)
-                                              f.Close()
-                                          End Sub)
-                            Return True
-                        End If
-                        Return LogIn(Of ClientDataImages)(Sub(cdi)
-                                                                ClickRow(cdi.DataGridView1, "DBT2", "TS2")
-                                                                cdi.Button1.PerformClick()
-                                                            End Sub)(f)
+                        If TypeOf f IsNot PrintRecords Then Return upload(f)
+                        If started Then Return True   ' asked again while it stays open
+                        started = True
+                        f.BeginInvoke(Sub()
+                                          CtrlShiftF12(f)
+                                          f.Close()
+                                      End Sub)
+                        Return True
                     End Function
         Ui.Answering(Sub() Forms.MainForm.RRBPrintSetup.PerformClick(), print)
         Dim pages = IO.Directory.GetFiles(FtpDir & "/dbt2/ts2").Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f)
@@ -224,19 +225,20 @@ Public Class DatabaseTests
     ' is checked, shots and stations are listed, and a Measurements row holds its peaks and page.
     ' Header of record 001: SN 0x04D2 = 1234, seismic trigger 50/100 = 0.5 in/s, air trigger byte 50 ->
     ' 20 log10(2*50/100/2e-7) = 133.98 dB; peaks as in D1; the page is a TIFF ("II*").
-    <Fact(Skip:="hangs when the eBlast login row is left from an earlier run")>
+    <Fact>
     Public Sub D4PreviewRecordSendsTheRecordToEBlast()
         Sql("eBlast", "INSERT INTO BlastLogin VALUES ('DBT4', 'blaster', 'pw'); INSERT INTO LogData VALUES ('DBT4', 17, '2024-06-03 14:00:00.000'); " &
             "INSERT INTO Seismographs (ClientID, StationID, Location, LatD) VALUES ('DBT4', 'ST4', 'North wall', 41)")
         Forms.MainForm.Show()
         Decompression(Folder & "1234202406031435001.dtb", True)
         CalibrationDate = "01/15/2024"
-        Dim lists As String = ""
+        Dim lists As String = "", started = False
         Ui.Answering(Sub() Forms.PreviewRecord.ShowDialog(),
                      Function(f)
                          If Not TypeOf f Is PreviewRecord Then Return False
+                         If started Then Return True   ' asked again while it stays open
+                         started = True
                          Dim pr = CType(f, PreviewRecord)
-                         f.Tag = "answered"
                          f.BeginInvoke(Sub()
                                            pr.TextBoxeBlastServer.Text = "127.0.0.1"
                                            pr.TextBoxeBlastDatabase.Text = "eBlast"

@@ -115,8 +115,8 @@ Public Class SimulationTests
             Dim rows = File.ReadAllLines(Directory.GetFiles(excel, "*.csv").Single())
             Assert.Contains(rows, Function(r) r.StartsWith("Hole,Row,Deck,Holes/Delay,Peak,R,V,T,VS"))
             Assert.Contains(rows, Function(r) r.StartsWith("53,0,0,1,"))
-            ' Printing goes to the default queue (CUPS PDF, files in /tmp/sda-run/prints).
-            Dim prints = "/tmp/sda-run/prints"
+            ' Printing goes to the default queue (CUPS PDF, files in PRINT_DIR).
+            Dim prints = If(Environment.GetEnvironmentVariable("PRINT_DIR"), "/tmp/sda-run/prints")
             Dim count = If(Directory.Exists(prints), Directory.GetFiles(prints).Length, 0)
             Ui.Answering(Sub() results.ToolStripButtonPrint.PerformClick(), Function(f)
                                                                                f.DialogResult = DialogResult.OK
