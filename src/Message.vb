@@ -30,7 +30,7 @@ Public Class Message
         Me.Close()
     End Sub
 
-    Private Sub SaveShowSetting()
+    Protected Overridable Sub SaveShowSetting()
         If Not CheckBoxDoNotShow.Checked Then Exit Sub
         Select Case publicEvents.MessageType
             Case "SeisSetup"
