@@ -49,6 +49,71 @@ Public Class PreferencesTests
         Return CType(grid.DataSource, DataTable)
     End Function
 
+    ''' <summary>
+    ''' Answers a Yes/No box with Yes and a file dialog with file, leaves Preferences open and notes
+    ''' the text of any other window in others.
+    ''' </summary>
+    Private Shared Function Choose(file As String, others As List(Of String)) As Func(Of Form, Boolean)
+        Dim answered As New HashSet(Of Form)
+        Return Function(f)
+                   If TypeOf f Is Preferences Then Return True
+                   Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                   If yes IsNot Nothing Then yes.PerformClick() : Return True
+                   Dim name = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If name Is Nothing Then others.Add(Ui.WindowText(f)) : Return False
+                   If Not answered.Add(f) Then Return True
+                   ' Mono's file dialog fills its name box and lists the folder after it shows: the
+                   ' name is typed half a second later.
+                   Dim later As New Timer With {.Interval = 500}
+                   AddHandler later.Tick, Sub()
+                                              later.Dispose()
+                                              name.Text = file
+                                              f.AcceptButton.PerformClick()
+                                          End Sub
+                   later.Start()
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>The rows of a table read back from an XML file, a row's cells joined by "|".</summary>
+    Private Shared Function Rows(data As DataSet, file As String, table As String, Optional cells As Integer = 99) As String()
+        data.ReadXml(file)
+        Return data.Tables(table).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Take(cells).Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture).Replace(vbCr, "").Replace(vbLf, "/")))).ToArray()
+    End Function
+
+    ' P3: the four "Convert" buttons read data/preferences/Old.mdb, an Access 2000 file holding the
+    ' tables of the old databases, and write the XML files the program reads.
+    <Fact>
+    Public Sub ConvertersWriteTheOldAccessTablesAsXml()
+        Dim old = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(PreferencesTests).Assembly.Location), "../../../data/preferences/Old.mdb")
+        For Each name In {"Headings.mdb", "VFCurves.mdb", "Phones.mdb", "SpecialGains.mdb"}
+            IO.File.Copy(old, Folder & name)
+        Next
+        Dim others As New List(Of String)
+        InPreferences(Main.RRBHeadings,
+            Sub(p)
+                Ui.Answering(AddressOf p.ButtonConvertHeadings.PerformClick, Choose(Folder & "Headings.mdb", others))
+                p.PreferencesTab.SelectedTab = p.VFCurves
+                Ui.Answering(AddressOf p.ButtonConvertCurves.PerformClick, Choose("", others))
+                p.PreferencesTab.SelectedTab = p.RemoteAccess
+                Ui.Answering(AddressOf p.ButtonConvertRemote.PerformClick, Choose(Folder & "Phones.mdb", others))
+                p.PreferencesTab.SelectedTab = p.Gains
+                Ui.Answering(AddressOf p.ButtonConvertGains.PerformClick, Choose(Folder & "SpecialGains.mdb", others))
+            End Sub)
+        ' Only the file dialogs and the curves converter's question showed: no error message.
+        Assert.Empty(others)
+        Assert.Equal(Folder & "Headings.xml", S.HeadingsPath)
+        Assert.Equal({"Bridge|River crossing/Pier 2/Pile driving/Client B/East bank/Unit 0456|",
+                      "Quarry|North pit/Bench 3/Shot 12/Client A/Site office/Unit 1234|"}, Rows(New DataSet1, S.HeadingsPath, "Headings"))
+        Assert.Equal({"2|DIN|DIN 4150 Line 1|1|100|1", "1|USBM|USBM RI 8507|1|100|0"}, Rows(New Curves, Folder & "VFCurves.xml", "Titles"))
+        Assert.Equal({"1|1|0.75", "1|40|2", "2|10|5"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 1 Curves"))
+        Assert.Equal({"1|2.5|1.25", "2|50|15"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 2 Curves"))
+        Assert.Equal({"2|100|20"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 3 Curves"))
+        Assert.Equal(Folder & "Phones.xml", S.RemotePath)
+        Assert.Equal({"Bridge|5559876|1|BR|19200", "Quarry|5551234|2|QY|9600"}, Rows(New Remote, S.RemotePath, "RemoteData", 5))
+        Assert.Equal({"0123|2.25", "0456|1.5"}, Rows(New Gains, Folder & "Gains.XML", "GainsTable"))
+    End Sub
+
     <Fact>
     Public Sub EachPreferencesButtonOpensItsTab()
         Dim pages As New List(Of String)
