@@ -117,17 +117,7 @@ Public Class CommunicationTests
     Private Function SaveAs(file As String) As Func(Of Form, Boolean)
         Return Function(f)
                    If f.GetType().Name <> "DialogForm" Then Return False
-                   If Not Started.Add(f) Then Return True
-                   ' The dialog fills its name box after it shows, so the name is typed a moment later.
-                   Dim t As New Timer With {.Interval = 400}
-                   AddHandler t.Tick, Sub()
-                                          t.Stop()
-                                          If f.Visible Then f.BeginInvoke(Sub()
-                                                                              All(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                                                              f.AcceptButton.PerformClick()
-                                                                          End Sub)
-                                      End Sub
-                   t.Start()
+                   If Started.Add(f) Then Ui.TypeFileName(f, file)
                    Return True
                End Function
     End Function

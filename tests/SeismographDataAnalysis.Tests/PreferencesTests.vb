@@ -59,18 +59,8 @@ Public Class PreferencesTests
                    If TypeOf f Is Preferences Then Return True
                    Dim yes = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                    If yes IsNot Nothing Then yes.PerformClick() : Return True
-                   Dim name = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                   If name Is Nothing Then others.Add(Ui.WindowText(f)) : Return False
-                   If Not answered.Add(f) Then Return True
-                   ' Mono's file dialog fills its name box and lists the folder after it shows: the
-                   ' name is typed half a second later.
-                   Dim later As New Timer With {.Interval = 500}
-                   AddHandler later.Tick, Sub()
-                                              later.Dispose()
-                                              name.Text = file
-                                              f.AcceptButton.PerformClick()
-                                          End Sub
-                   later.Start()
+                   If f.GetType().Name <> "DialogForm" Then others.Add(Ui.WindowText(f)) : Return False
+                   If answered.Add(f) Then Ui.TypeFileName(f, file)
                    Return True
                End Function
     End Function

@@ -41,6 +41,21 @@ Public Module Ui
         Return String.Join(" ", texts)
     End Function
 
+    ''' <summary>
+    ''' Types file into a file dialog's name box and accepts it half a second later: Mono's dialog
+    ''' fills its name box and lists its folder after it shows.
+    ''' </summary>
+    Public Sub TypeFileName(dialog As Form, file As String)
+        Dim later As New Timer With {.Interval = 500}
+        AddHandler later.Tick, Sub()
+                                   later.Dispose()
+                                   If Not dialog.Visible Then Return
+                                   dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                   dialog.AcceptButton.PerformClick()
+                               End Sub
+        later.Start()
+    End Sub
+
     ''' <summary>Lets the window message loop run for a while (timers, painting, Activated).</summary>
     Public Sub Pump(Optional milliseconds As Integer = 300)
         Dim until = Date.Now.AddMilliseconds(milliseconds)
