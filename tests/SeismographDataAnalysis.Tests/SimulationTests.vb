@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports Seismograph_Data_Analysis
 
 ' S1-S6: blast simulation on the ABW tab. The tab needs a valid Alpha-Blast code, which is not made
@@ -289,12 +288,9 @@ Public Class SimulationTests
         Next
     End Function
 
-    ' Xvfb has no window manager to activate a window; raise Activated as a click on it would.
     Private Function Activated(Of T As Form)() As T
-        Dim f = Application.OpenForms.OfType(Of T)().Single()
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
         Ui.Pump(300)
-        Return f
+        Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
     Private Sub WaitForSimulation()
