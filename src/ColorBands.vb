@@ -75,6 +75,30 @@ Public Class ColorBands
         Exit Sub
     End Sub
 
+    Private Sub ButtonHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim message As String
+
+        message = "This form is used to specify colors and value bands for displaying simulation results.  There are six bands.  "
+        message = message & "The Displayed Color column shows the colors associated with each band.  To change the color, click the band and "
+        message = message & "select another color from the color dialog." & Chr(10) & Chr(10)
+        message = message & "The Amplitude Threshold % of Maximum column sets the value for when the color is used.  The first band has no value because "
+        message = message & "the color for this band is shown whenever the relative amplitude is less than the percentage value for band 2.  The band 2 color "
+        message = message & "is used whenever the relative amplitude is equal to or greater than the band 2 percentage, but less than the band 3 percentage.  "
+        message = message & "The other bands follow the same logic." & Chr(10) & Chr(10)
+        message = message & "The Frequency Threshold column sets the frequency limit for when the color is used.  The last band has no frequency value because "
+        message = message & "the color for this band is shown whenever the frequency is greater than the threshold value for band 5.  The band 5 color "
+        message = message & "is used whenever the frequency is equal to or less than the band 5 threshold, but greater than the band 4 threshold.  "
+        message = message & "The other bands follow the same logic." & Chr(10) & Chr(10)
+        message = message & "The H/L Threshold % of Maximum column sets the value for when the color is used.  The first band has no value because "
+        message = message & "the color for this band is shown whenever the relative H/L ratio is less than the percentage value for band 2.  The band 2 color "
+        message = message & "is used whenever the relative H/L ratio is equal to or greater than the band 2 percentage, but less than the band 3 percentage.  "
+        message = message & "The other bands follow the same logic." & Chr(10) & Chr(10)
+
+        MsgBox(message, vbInformation + vbOKOnly)
+        Exit Sub
+
+    End Sub
+
     ''' <summary>
     ''' Shared by all six colour boxes. They are read-only, so double-clicking is the only way to
     ''' change a colour.

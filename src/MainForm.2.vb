@@ -502,6 +502,10 @@ Partial Public Class MainForm
 
     End Sub
 
+    Private Sub RadButtonElement1_Click(sender As System.Object, e As System.EventArgs)
+
+    End Sub
+
     Private Sub RRBChart_Click(sender As System.Object, e As System.EventArgs) Handles RRBChart.Click
 
         ReviewRecords.GetGraphData()

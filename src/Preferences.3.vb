@@ -2,6 +2,9 @@ Partial Public Class Preferences
     Inherits System.Windows.Forms.Form
 
 #Region "Preferences"
+    Private Sub TextBoxComPort_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        IntegerValue(e.KeyCode)
+    End Sub
     ''' <summary>
     ''' The six fixed buttons write the rate straight into settings; Other only moves focus to the
     ''' text box.

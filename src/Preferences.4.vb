@@ -313,9 +313,21 @@ Partial Public Class Preferences
         MsgBox(msg, MsgBoxStyle.Information)
     End Sub
 
+    Private Sub WhatisLatency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        msg = "When a command is sent from the computer to the seismograph, there will be an amount of time required for the seismograph to send a response.  The latency"
+        msg &= " values specifies the number of seconds the program will wait for a response to a command.  A value of 1 second is normally sufficient when the seismograph"
+        msg &= " is directly connected to the computer.  A value of 2 seconds may be needed for some remote connections."
+        MsgBox(msg, MsgBoxStyle.Information)
+    End Sub
+
 
     Private Sub WhatisDTR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WhatisDTR.Click
         msg = "Cecking DTR (Data Terminal Ready) will prevent the seismograph from triggering when it is connected directly to the computer."
+        MsgBox(msg, MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub WhatisShowVS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        msg = "If checked, the vector sum will automatically be displayed with the wave form record. It is suggested that this remain unchecked as the vector sum is rarely used and can be added as needed."
         MsgBox(msg, MsgBoxStyle.Information)
     End Sub
 

@@ -257,6 +257,14 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
         Cursor = Cursors.Default
     End Sub
 
+    Private Sub WhatisLatency_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+        Cursor = Cursors.Help
+    End Sub
+
+    Private Sub WhatisLatency_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+        Cursor = Cursors.Default
+    End Sub
+
 
     Private Sub WhatisDTR_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles WhatisDTR.MouseHover
         Cursor = Cursors.Help
@@ -301,6 +309,33 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
         End Try
     End Sub
 
+
+    Private Sub PictureBoxGeneralHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Select Case PreferencesTab.SelectedTab.Name
+            Case "General"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "105")
+            Case "Communications"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "110")
+            Case "Velocity-Frequency Curves"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "115")
+            Case "Headings"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "120")
+            Case "Colors"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "125")
+            Case "Remote Phone Numbers"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "130")
+            Case "Summary Report"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "135")
+            Case "Logo"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "140")
+            Case "Alpha-Blast Signature Analysis"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "145")
+            Case "Special Seismograph Gains"
+                Help.ShowHelp(Me, "SDAV10.chm", HelpNavigator.TopicId, "150")
+        End Select
+
+    End Sub
 
     Private Sub SaveHeadings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveHeadings.Click
         Try
