@@ -306,6 +306,7 @@ Partial Class RemoteClientData
         'RadioButtonNone
         '
         Me.RadioButtonNone.AutoSize = True
+        Me.RadioButtonNone.Checked = True
         Me.RadioButtonNone.Location = New System.Drawing.Point(202, 572)
         Me.RadioButtonNone.Name = "RadioButtonNone"
         Me.RadioButtonNone.Size = New System.Drawing.Size(51, 17)

@@ -551,8 +551,9 @@ DoneSending:
     Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonCurves.CheckedChanged, RadioButtonFFT.CheckedChanged, RadioButtonNone.CheckedChanged
         ' The setting stores the radio button's Text. "None", "FFT" and "Curves" must stay equal
         ' to the strings compared in Load and CreateImage. Setting Checked in Load also fires this
-        ' handler.
-        My.Settings.RemoteImageAnalysis = sender.text.ToString
+        ' handler. The designer's check of None fires it too, before the button has its text, which
+        ' would clear the stored choice: only a window that exists stores it.
+        If IsHandleCreated Then My.Settings.RemoteImageAnalysis = sender.text.ToString
     End Sub
 
     Private Sub ListBoxCurves_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBoxCurves.SelectedIndexChanged
