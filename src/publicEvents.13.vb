@@ -46,11 +46,14 @@ Partial Module publicEvents
         Dim RectArea As System.Drawing.RectangleF
         Dim PageSettingsLocal As System.Drawing.Printing.PageSettings
 
-        ' Portrait takes the paper (the printable area plus both hard margins; Mono leaves the
-        ' printable area empty) less the margins. Landscape swaps the paper height and width.
+        ' Portrait takes the printable area less the margins, adding back both hard margins.
+        ' Landscape swaps the paper height and width instead. Mono leaves PrintableArea empty, so
+        ' the area is the paper less both hard margins.
         If PageSetup.Landscape = False Then
-            BorderBottom = CInt(PageSetup.PaperSize.Height - PageSetup.Margins.Top - PageSetup.Margins.Bottom)
-            BorderRight = CInt(PageSetup.PaperSize.Width - PageSetup.Margins.Left - PageSetup.Margins.Right)
+            RectArea = New System.Drawing.RectangleF(0, 0, PageSetup.PaperSize.Width - 2 * PageSetup.HardMarginX, PageSetup.PaperSize.Height - 2 * PageSetup.HardMarginY)
+            BorderBottom = CInt(RectArea.Height - PageSetup.Margins.Top - PageSetup.Margins.Bottom + 2 * PageSetup.HardMarginY)
+            RectArea = New System.Drawing.RectangleF(0, 0, PageSetup.PaperSize.Width - 2 * PageSetup.HardMarginX, PageSetup.PaperSize.Height - 2 * PageSetup.HardMarginY)
+            BorderRight = CInt(RectArea.Width - PageSetup.Margins.Left - PageSetup.Margins.Right + 2 * PageSetup.HardMarginX)
             HorDivision = CInt(BorderRight / 2)
         Else
             BorderRight = PageSetup.PaperSize.Height - PageSetup.Margins.Left - PageSetup.Margins.Right
