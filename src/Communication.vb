@@ -383,9 +383,11 @@ Public Class Communication
                 End If
                 ProgressDialog.Close()
                 GetGo(FindInstrument.Stream)
-                ' The preview opens only when GetEvent left Status as "OK".
+                ' The preview opens only when GetEvent left Status as "OK". The print routine
+                ' draws the record as a bar graph or a waveform by the name in its list.
                 If Status = "OK" Then
                     CalibrationDate = CalibrationDateSeis
+                    PrintSelectedRecords = {If(OperatingMode = "Wave", "temp.dtb", "temp.bar")}
                     PreviewRecord.ShowDialog()
                 End If
             End If

@@ -120,11 +120,9 @@ Partial Module publicEvents
 
 						Exit Do
 					Else
-						' Bar graph: the record is complete; its date is read from its header.
+						' Bar graph: the record is complete; it is read whole (its date, and its bars for a preview).
 						My.Computer.FileSystem.WriteAllBytes("temp.bar", System.Text.Encoding.GetEncoding(28591).GetBytes(Buffer), False)
-						JustInformation = True
 						Decompresssum_Bar("temp.bar")
-						JustInformation = False
 						My.Computer.FileSystem.DeleteFile("temp.bar")
 						Status = "OK"
 						Found = True
