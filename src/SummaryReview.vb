@@ -249,10 +249,10 @@ Public Class SummaryReview
             .InitialDirectory = My.Settings.DataPath
             .DefaultExt = ".txt"
             .OverwritePrompt = True
-            .FileName = publicEvents.SN & " Summary Data"
+            .FileName = publicEvents.SerialNumber & " Summary Data"
         End With
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then      'If Save button is chosen
-            sData = "Summary Download - Serial Number " & publicEvents.SN & ControlChars.CrLf
+            sData = "Summary Download - Serial Number " & publicEvents.SerialNumber & ControlChars.CrLf
             For Each col As DataGridViewColumn In DataGridView1.Columns
                 ' The last header ends the line instead of taking a comma, so each line has one
                 ' field per column.
