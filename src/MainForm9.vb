@@ -711,10 +711,21 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The program holds no seismograph command for these jobs (clear log, manual trigger, reset,
-    ''' serial number, sensor gain, time log), so none is sent.
+    ''' serial number, time log), so none is sent.
     ''' </summary>
-    Private Sub UnitCommandNotAvailable(sender As Object, e As EventArgs) Handles RRBClearLog.Click, RRBManualTrigger.Click, RRBResetSeismograph.Click, RRBUploadSN.Click, RadMenuItemX1.Click, RadMenuItemX2.Click, RadMenuItemX4.Click, RadMenuItemX8.Click
+    Private Sub UnitCommandNotAvailable(sender As Object, e As EventArgs) Handles RRBClearLog.Click, RRBManualTrigger.Click, RRBResetSeismograph.Click, RRBUploadSN.Click
         MsgBox("This seismograph command is not available in this program.", MsgBoxStyle.Information)
+    End Sub
+
+    ''' <summary>
+    ''' The sensor gain is the first field of the setup's V2 line: the unit's setup opens as Upload
+    ''' Setup opens it, with this gain chosen, and the user programs it with the setup.
+    ''' </summary>
+    Private Sub RadMenuItemGain_Click(sender As Object, e As EventArgs) Handles RadMenuItemX1.Click, RadMenuItemX2.Click, RadMenuItemX4.Click, RadMenuItemX8.Click
+        Dim choose As EventHandler = Sub() CType(SetupSeismograph.PanelGain.Controls("RadioButton" & sender.Text), RadioButton).Checked = True
+        AddHandler SetupSeismograph.Load, choose
+        RRBUploadSetup_Click(sender, e)
+        RemoveHandler SetupSeismograph.Load, choose
     End Sub
 
     Private Sub RRBTimeLog_Click(sender As Object, e As EventArgs) Handles RRBTimeLog.Click
