@@ -338,7 +338,9 @@ Public Class CommunicationTests
         Main.RRBHangUp.PerformClick()
         WaitFor(Function() a.TextBox1.Text.Contains("ATH"), 3000)
         Ui.Pump(300)
-        Assert.Equal(vbCrLf & "OK" & vbCrLf & "ATH" & vbCr & vbCrLf & "OK" & vbCrLf, a.TextBox1.Text)
+        ' "+++" CR, then "ATH0" CR (the stand-in answers the CR as the unit, between them).
+        Assert.StartsWith(vbCrLf & "OK" & vbCrLf & vbCr, a.TextBox1.Text)
+        Assert.EndsWith("ATH0" & vbCr & vbCrLf & "OK" & vbCrLf, a.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -528,6 +530,7 @@ Public Class CommunicationTests
         Assert.Equal(3, grid.Length)
         Dim text = IO.File.ReadAllLines(file)
         Assert.Equal(5, text.Length)
+        Assert.Equal("Summary Download - Serial Number 1234", text(0))
         Assert.Equal(grid(0).Replace("|", ","), text(2))
     End Sub
 
@@ -644,6 +647,40 @@ Public Class CommunicationTests
                                 End Function)
         Assert.Contains("Could not verify record checksum", seen.Last())
         Assert.False(Forms.PreviewRecord.Visible)
+    End Sub
+
+    ' ---- issues 26 and 28 ---------------------------------------------------------------------
+
+    <Fact>
+    Public Sub PreviewOfABarRecordDrawsItsBars()
+        StartUnit("bar")
+        Dim g = RemoteContact().DataGridView1
+        g.ClearSelection()
+        g.CurrentCell = g.Rows(1).Cells(1)
+        g.Rows(1).Selected = True
+        Dim shown As String = Nothing
+        Ui.Answering(Sub() Main.RRBReviewRecord.PerformClick(),
+                     Function(f)
+                         If TypeOf f Is PreviewRecord Then shown = Format(publicEvents.BarStartDateTime, "yyyy-MM-dd HH:mm") & " " & publicEvents.Bar_Data(1, 1) & " " & (CType(f, PreviewRecord).PictureBox1.Image IsNot Nothing)
+                         Return False
+                     End Function)
+        Assert.Equal("2024-06-10 08:00 0.23 True", shown)
+    End Sub
+
+    <Fact>
+    Public Sub SensorGainX4IsProgrammedWithTheSetup()
+        StartUnit("wave")
+        Ui.Answering(Sub() Main.RadMenuItemX4.PerformClick(),
+                     Function(f)
+                         If TypeOf f Is SetupSeismograph Then
+                             If Started.Add(f) Then f.BeginInvoke(Sub() CType(f, SetupSeismograph).ButtonProgram.PerformClick())
+                             Return True
+                         End If
+                         ' X4 is not the gain the unit has now (X1).
+                         If Ui.WindowText(f).StartsWith("The selected gain") Then f.DialogResult = DialogResult.Yes : Return True
+                         Return False
+                     End Function)
+        Assert.Matches("SETUP 2 [^\r]+ V2\r\n", Status())
     End Sub
 
 End Class
