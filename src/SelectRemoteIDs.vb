@@ -31,9 +31,10 @@ Public Class SelectRemoteIDs
 
         DataGridViewClients.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         DataGridViewStations.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+        Failed = False
         LoadDataFromDB()
-        ' LoadDataFromDB sets Failed on any error. Stopping here keeps CurrentRow from being read
-        ' off an empty grid.
+        ' LoadDataFromDB sets Failed on any error of this login (the form is reused, so it is
+        ' cleared first). Stopping here keeps CurrentRow from being read off an empty grid.
         If Failed Then
             Me.Close()
             Exit Sub
