@@ -609,10 +609,10 @@ Public Class SummaryReport
                   .Cells(XL_Row, 1).Value = Lines(r)
                   XL_Row += 1
                Next
-               .Columns.Range("A1:A" & r - 1).Font.Name = My.Settings.SummaryHeaderFont.Name
-               .Columns.Range("A1:A" & r - 1).Font.Size = My.Settings.SummaryHeaderFont.Size
-               .Columns.Range("A1:A" & r - 1).Font.Bold = My.Settings.SummaryHeaderFont.Bold
-               .Columns.Range("A1:A" & r - 1).Font.Color = My.Settings.SummaryHeadingsColor.ToKnownColor
+               .Columns.Range("A1:A" & r).Font.Name = My.Settings.SummaryHeaderFont.Name
+               .Columns.Range("A1:A" & r).Font.Size = My.Settings.SummaryHeaderFont.Size
+               .Columns.Range("A1:A" & r).Font.Bold = My.Settings.SummaryHeaderFont.Bold
+               .Columns.Range("A1:A" & r).Font.Color = My.Settings.SummaryHeadingsColor.ToKnownColor
             End If
             ProgressDialog.ProgressBar1.PerformStep()
             My.Application.DoEvents()
