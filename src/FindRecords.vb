@@ -167,7 +167,7 @@ Public Class FindRecords
         Me.TextBox1.Clear()
         ' Uses the current limit, including any change made through TextBoxMaxRecords.
         ReDim FilesFound(My.Settings.MaxFindRecords - 1)
-        Dim strTypeFiles As String() = New String() {"*.dta", "*.dtb", "*.dte", "*.dts", "*.dtsx"}
+        Dim strTypeFiles As String() = New String() {"*.dta", "*.dtb", "*.dte", "*.dts", "*.dtsx", "*.bar"}
 
         'get the directory paths
         Dim strDirectories As String()
