@@ -19,8 +19,8 @@ Partial Public Class ReviewRecords
             UseStoredHeadings = True
             Current_Waveform = CStr(Me.DataGridView1.CurrentRow.Cells(1).Value)
             ' Names ending in "bar" or "mbr" are histogram records and are read by
-            ' Decompresssum_Bar. All other records are read by Decompression. Column 12 holds the
-            ' file reference.
+            ' Decompresssum_Bar, merged ones ("mbr") by LoadMergedBar. All other records are read
+            ' by Decompression. Column 12 holds the file reference.
             If Strings.Right(Current_Waveform, 3) <> "bar" _
             And Strings.Right(Current_Waveform, 3) <> "mbr" Then
                 Decompression(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value), True)
@@ -69,7 +69,7 @@ Partial Public Class ReviewRecords
 
                 End If
             Else
-                Decompresssum_Bar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
+                If Strings.Right(Current_Waveform, 3) = "mbr" Then LoadMergedBar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value)) Else Decompresssum_Bar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
                 TestString = LCase(Current_Waveform) & " (Properties)" & vbLf & vbLf
                 TestString = TestString & "Record Number: " & Job_Number & vbLf
                 TestString = TestString & "Range: " & JobStartDateTime & " - " & _
