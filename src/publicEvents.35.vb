@@ -3,6 +3,9 @@ Partial Module publicEvents
 
     Public Sub LoadMergedBar(ByVal FilePath As String)
         'Read a Merged BAR File and created Stale variables
+        ' A merged record's peaks and end time come from all its readings, so it is read whole
+        ' even when only its summary is asked for.
+        JustInformation = False
         'Reset Bar Values
         Bar_AirMb = 0
         Bar_Seis = 0
@@ -141,9 +144,9 @@ Partial Module publicEvents
 
                 'Air Multiplier
                 If ByteBuffer(I + 35) < 128 Then
-                    Bar_AirMb = ((2 * (256.0 * ByteBuffer(I + 17) + ByteBuffer(I + 18))) / 100)
+                    Bar_AirMb = Math.Max(Bar_AirMb, ((2 * (256.0 * ByteBuffer(I + 17) + ByteBuffer(I + 18))) / 100))
                 Else
-                    Bar_AirMb = ((4 * (256.0 * ByteBuffer(I + 17) + ByteBuffer(I + 18))) / 100)
+                    Bar_AirMb = Math.Max(Bar_AirMb, ((4 * (256.0 * ByteBuffer(I + 17) + ByteBuffer(I + 18))) / 100))
                 End If
 
                 'Seis Multiplier
@@ -175,8 +178,6 @@ Partial Module publicEvents
                 If Bar_Interval = 0 Then Bar_Interval = 1
                 SN = 256 * ByteBuffer(I + 44) + ByteBuffer(I + 45)
                 Bar_Samples = 256 * ByteBuffer(I + 46) + ByteBuffer(I + 47)
-                ' With JustInformation set, loading stops after the first header. Only header
-                ' fields are filled, Counter stays 0 and the arrays are not trimmed.
                 If JustInformation = True Then Exit Sub
 
                 Dim Secs As Long
