@@ -259,4 +259,15 @@ Public Class DatabaseTests
                      Sql("eBlast", "SELECT ClientID, LogID, StationID, SeisType, SN, SeisTrig, round(AirTrig, 2), CalDate, Rad, RadHz, Ver, VerHz, Tra, TraHz, Air, AirHz, Location, LatD, hex(substr(Image, 1, 3)) FROM Measurements WHERE ClientID = 'DBT4'"))
     End Sub
 
+    ' D3: after a login with a wrong password, the corrected login opens the window again.
+    <Fact>
+    Public Sub D3SelectRemoteIDsOpensAgainAfterAFailedLogin()
+        D3SelectRemoteIDsKeepsTheChosenClientAndStation()   ' leaves AutoReceive on its Upload tab
+        Dim auto = Forms.AutoReceive
+        auto.TextBoxDataPassword.Text = "wrong"
+        Assert.Contains(Ui.Answering(Sub() auto.ButtonOpenConnection.PerformClick()), Function(s) s.Contains("Connect to database failed"))
+        auto.TextBoxDataPassword.Text = "sda"
+        Assert.Contains(Ui.Answering(Sub() auto.ButtonOpenConnection.PerformClick()), Function(s) s.StartsWith("Select Remote IDs:"))
+    End Sub
+
 End Class

@@ -10,7 +10,7 @@ Public Class ReviewTests
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "reviewtests" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
     Private ReadOnly StartFolder As String = Environment.CurrentDirectory
     ' The settings the tests change, put back afterwards since the settings are saved.
-    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve"}.ToDictionary(Function(n) n, Function(n) Settings(n))
+    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve", "LoadGraphics", "SearchBar"}.ToDictionary(Function(n) n, Function(n) Settings(n))
     Private Const Wave1 = "1234202406031435001.dtb", Wave2 = "1234202406040912002.dtb", Wave3 = "1234202406051648003.dtb"
     Private Const Bar1 = "1234202406100800001.bar", Bar2 = "1234202406110730002.bar"
 
@@ -514,6 +514,59 @@ Public Class ReviewTests
         Dim review = OpenReview()
         Assert.Equal({Wave1}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
         Assert.Equal("0.30", Row(review, Wave1).Cells(5).Value)
+    End Sub
+
+    ' R3, R12: a merged record of 001 (its air peak raised to 50 counts = 1.0 mb = 134 dB) and 002
+    ' (124 dB), listed with Load Graphics off, then its properties.
+    <Fact>
+    Public Sub R3_R12_MergedRecordShowsItsOwnPeaksDatesAndSerialNumber()
+        Dim first = IO.File.ReadAllBytes(Folder & Bar1)
+        first(24) = 50 : first(56) = 50   ' header air peak, first sample's air
+        Dim v10 = Text.Encoding.ASCII.GetBytes("V10" & vbCrLf)
+        IO.File.WriteAllBytes(Folder & "merged.mbr", v10.Concat(first.Take(6 + 50 + 30 * 5)).Concat(v10).Concat(IO.File.ReadAllBytes(Folder & Bar2).Take(6 + 50 + 45 * 5)).ToArray())
+        Settings.LoadGraphics = False
+        Dim review = OpenReview()
+        Assert.Equal({"merged.mbr", "000", "2024-06-10 08:00", "08:00 - 08:15", "0.40", "134"}, Texts(Row(review, "merged.mbr")).Skip(1).Take(6))
+        review.DataGridView1.CurrentCell = Row(review, "merged.mbr").Cells(1)
+        Dim shown = String.Join(vbLf, Ui.Answering(Sub() Main.RRBProperties.PerformClick()))
+        For Each line In {"Range: 06/10/2024 08:00:00 - 06/11/2024 08:15:00", "Acoustic: 134 dBL", "Seismic (PPV): 0.40 in/sec", "Serial Number: 1234"}
+            Assert.Contains(line, shown)
+        Next
+    End Sub
+
+    ' R4: Find with Bar Graph ticked finds the bar records of 10 and 11 June.
+    <Fact>
+    Public Sub R4_FindWithBarGraphTickedFindsTheBarRecords()
+        Dim review = OpenReview()
+        Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+            Answer(Of FindRecords)(Sub(find)
+                                       find.TextBoxFolder.Text = Folder
+                                       find.CheckBoxBargraph.Checked = True
+                                       find.RadioButtonDateFrom.Checked = True
+                                       find.TextBoxDateFrom.Text = "2024-06-10"
+                                       find.TextBoxDateTo.Text = "2024-06-11"
+                                       find.ButtonStart.PerformClick()
+                                       find.Close()   ' left open when nothing is found
+                                   End Sub))
+        Ui.Pump(300)
+        Assert.Equal({Bar1, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
+    ' R5: Excel takes the report under its one-line heading.
+    <Fact>
+    Public Sub R5_ExcelTakesTheReportUnderAOneLineHeading()
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
+        Settings.LastUsedHeading = "Quarry North"
+        Dim review = OpenReview()
+        Tick(review, Wave1)
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         report.ToolStripButtonExcel.PerformClick()
+                                         report.Close()
+                                     End Sub))
+        Dim csv = IO.File.ReadAllLines(IO.Directory.GetFiles(Folder & "excel").Single())
+        Assert.StartsWith("Quarry North,", csv(0))
+        Assert.Contains(csv, Function(l) l.Contains(Wave1))
     End Sub
 
 End Class
