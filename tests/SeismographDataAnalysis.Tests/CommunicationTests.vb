@@ -10,6 +10,7 @@ Public Class CommunicationTests
     ''' <summary>Where files are saved through a file dialog: Mono's dialog fails once the folder it last used is gone.</summary>
     Private Shared ReadOnly Saved As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "comm-saved")).FullName & "/"
     Private ReadOnly Latin As Text.Encoding = Text.Encoding.GetEncoding(28591)
+    Private ReadOnly StartFolder As String = Environment.CurrentDirectory
     Private Unit As Process
     Private Port As Integer
     Private Records As String
@@ -41,6 +42,7 @@ Public Class CommunicationTests
             f.Close()
         Next
         Ui.Pump(200)
+        Environment.CurrentDirectory = StartFolder
         ' Dialogs are hidden, not disposed, when they close: the next test gets new ones.
         For Each fi In Forms.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim f = TryCast(fi.GetValue(Forms), Form)
@@ -235,6 +237,23 @@ Public Class CommunicationTests
         Assert.Equal({"1234202406051648003.dtb|003|" & #6/5/2024 4:48:00 PM# & "|16:48|0.18|116",
                       "1234202406031435001.dtb|001|" & #6/3/2024 2:35:00 PM# & "|14:35|0.30|120"}, Rows(c.DataGridViewRecords))
         Assert.Equal({1, 0, 1}, c.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells(6).Value)))
+    End Sub
+
+    <Fact>
+    Public Sub C4_RecordsAlreadyInTheDataFolderAreReplacedOnAskingAndListedOnce()
+        StartUnit("wave")
+        For Each f In IO.Directory.GetFiles(Records)
+            IO.File.Copy(f, Work & "data/" & IO.Path.GetFileName(f))
+        Next
+        ' The setting's default, "data\", names a folder of the working folder.
+        Environment.CurrentDirectory = Work
+        Settings.DataPath = "data\"
+        Dim c = RemoteContact()
+        c.DataGridView1.Rows(0).Cells(0).Value = 1
+        c.DataGridView1.Rows(2).Cells(0).Value = 1
+        Dim seen = Ui.Answering(Sub() Main.RRBDownloadSelected.PerformClick())
+        Assert.Equal(2, seen.Where(Function(s) s.StartsWith("Duplicate File")).Count())
+        Assert.Equal(3, c.DataGridViewRecords.RowCount)
     End Sub
 
     <Fact>

@@ -506,6 +506,14 @@ Public Class ReviewTests
     End Sub
 
     <Fact>
+    Public Sub RecordNamedInCapitalsIsReviewed()
+        ' The advanced download names a file by the File Code as typed, e.g. QRY002.dtb.
+        IO.File.Move(Folder & Wave2, Folder & "QRY002.dtb")
+        Dim review = OpenReview()
+        Assert.Equal("0.40", Row(review, "qry002.dtb").Cells(5).Value)
+    End Sub
+
+    <Fact>
     Public Sub DataFolderRelativeToTheWorkingFolderIsFound()
         ' The setting's default, "data\", names a folder of the working folder.
         IO.Directory.CreateDirectory(Folder & "data")
