@@ -472,12 +472,9 @@ Public Class ReviewTests
 
     <Fact>
     Public Sub R14_CombineCurvesPlotsTheRecordsAgainstTheCurve()
-        Dim curves As Data.DataSet = New Curves
-        curves.Tables("Titles").Rows.Add(1, "Test curve", "Test curve", 1, 100, 0)
-        curves.Tables("Set 1 Curves").Rows.Add(1, 1, 0.75)
-        curves.Tables("Set 1 Curves").Rows.Add(1, 100, 2)
-        curves.WriteXml("VFCurves.xml")
-        Settings.SelectedCurve = "Test curve"
+        ' The curves file ships with the program; a first start puts it in the working folder.
+        IO.File.Copy(IO.Path.Combine(StartFolder, "VFCurves.xml"), "VFCurves.xml")
+        Settings.SelectedCurve = "OSM CFR 30"
         Dim review = OpenReview()
         Tick(review, Wave1, Wave2)
         Dim shown As Boolean
