@@ -158,8 +158,8 @@ Partial Public Class Analyze
             ' with 100 on each side at DPI 2 gives (850 + 200) x 2 = 2100 pixels. SetResolution
             ' uses DPI x 96, so DPI acts as a multiple of screen resolution.
             Dim Bitmap = New System.Drawing.Bitmap(
-                   CInt(((pagesettings.PaperSize.Width + pagesettings.Margins.Left + pagesettings.Margins.Right) * My.Settings.DPI)),
-                   CInt(((pagesettings.PaperSize.Height + pagesettings.Margins.Top + pagesettings.Margins.Bottom) * My.Settings.DPI)))
+                   CInt(((If(pagesettings.Landscape, pagesettings.PaperSize.Height, pagesettings.PaperSize.Width) + pagesettings.Margins.Left + pagesettings.Margins.Right) * My.Settings.DPI)),
+                   CInt(((If(pagesettings.Landscape, pagesettings.PaperSize.Width, pagesettings.PaperSize.Height) + pagesettings.Margins.Top + pagesettings.Margins.Bottom) * My.Settings.DPI)))
 
             ' Make the resolution match the graphics context.
             Bitmap.SetResolution(My.Settings.DPI * 96.0, My.Settings.DPI * 96.0)

@@ -252,6 +252,8 @@ Partial Public Class Analyze
             If Process_Type >= 60 Then
                 Process_Type = 0
             End If
+            ' A filter belongs to the record it was applied to; the next record loads unfiltered.
+            IsFiltered = False : AcousticFilterFrom = 0 : AcousticFilterTo = 0 : SeismicFilterFrom = 0 : SeismicFilterTo = 0
             GetRecord()
         End If
     End Sub

@@ -19,7 +19,7 @@ Partial Public Class Analyze
                 RichTextBoxRecord.Text &= "Date: " & Format(RecordDate, "short date") & vbCrLf
                 RichTextBoxRecord.Text &= "Time: " & Format(RecordDate, "HH:mm") & vbLf
 
-                If My.Settings.ShowAcoustic = True Then RichTextBoxRecord.Text += GetAcousticValues("Wave") + vbCrLf
+                If My.Settings.ShowAcoustic = True Then RichTextBoxRecord.Text += GetAcousticRangeValues() + vbCrLf
                 ' Peak time is relative to the trigger, e.g. pointer 1536, PreTrigger 512,
                 ' SampleRate 1024 gives 1.0000 sec; peaks before the trigger show negative.
                 If My.Settings.ShowRadial = True Then RichTextBoxRecord.Text &= "Radial: " & Format(MaxAmpRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(1), "0.0") & " Hz (" & Format((PeakPointerRange(1) - PreTrigger) / SampleRate, "0.0000") & " sec)" & vbCrLf

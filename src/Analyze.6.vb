@@ -95,7 +95,7 @@ Partial Public Class Analyze
                     Case 1
                         ' ReDim bounds are inclusive, so width + 1 samples are copied and the
                         ' sample at DisplayedWindowRight is included.
-                        ReDim publicEvents.FFTDataArray(3, publicEvents.DisplayedWindowWidth)
+                        ReDim publicEvents.FFTDataArray(4, publicEvents.DisplayedWindowWidth)
 
                         For J = 0 To 3
                             For R = 0 To publicEvents.DisplayedWindowWidth
@@ -135,7 +135,7 @@ Partial Public Class Analyze
                         ' FFT is called while Process_Type reads 1. The value 61 is restored
                         ' before the second FFT call.
                         publicEvents.Process_Type = 1
-                        ReDim publicEvents.FFTDataArray(3, publicEvents.DisplayedWindowWidth)
+                        ReDim publicEvents.FFTDataArray(4, publicEvents.DisplayedWindowWidth)
 
                         For J = 0 To 3
                             For R = 0 To publicEvents.DisplayedWindowWidth
@@ -161,13 +161,13 @@ Partial Public Class Analyze
                 End Select
 
                 DrawRecord()
+                HScrollLocator.Value = TempLocator
                 DrawLocator()
 
-                ' The boxes are refilled from Window_Left, Window_Right and the scroll bar as they
-                ' stand after the redraw. Window times show two decimals and the locator shows
-                ' four.
-                WaveformTextBoxWindowFrom.Text = Format((publicEvents.Window_Left - publicEvents.PreTrigger) / publicEvents.SampleRate, "0.00")
-                WaveformTextBoxWindowTo.Text = Format((publicEvents.Window_Right - publicEvents.PreTrigger) / publicEvents.SampleRate, "0.00")
+                ' The boxes are refilled from the window shown and the scroll bar as they stand
+                ' after the redraw. Window times show two decimals and the locator shows four.
+                WaveformTextBoxWindowFrom.Text = Format((publicEvents.DisplayedWindowLeft - publicEvents.PreTrigger) / publicEvents.SampleRate, "0.00")
+                WaveformTextBoxWindowTo.Text = Format((publicEvents.DisplayedWindowRight - publicEvents.PreTrigger) / publicEvents.SampleRate, "0.00")
                 WaveformTextBoxLocator.Text = Format((HScrollLocator.Value - publicEvents.PreTrigger) / publicEvents.SampleRate, "0.0000")
             Else
                 'Seismic Value Entered

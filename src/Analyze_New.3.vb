@@ -289,7 +289,7 @@ Partial Public Class Analyze_New
             PictureBoxCals.Image = cbmp
             DrawBarLocator()
             TextBoxRecordData.Text = LCase(My.Computer.FileSystem.GetName(Current_Waveform)) + vbCrLf
-            TextBoxRecordData.Text &= "Record Number: " & EventNumber + vbCrLf
+            TextBoxRecordData.Text &= "Record Number: " & Job_Number + vbCrLf
             TextBoxRecordData.Text &= "Range: " & JobStartDateTime & " - " & JobEndDateTime & vbCrLf
             TextBoxRecordData.Text += GetAcousticValues("Bar") + vbCrLf
             TextBoxRecordData.Text &= "Seismic (PPV): " & Format(Bar_Seis, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbCrLf

@@ -262,7 +262,7 @@ Partial Module publicEvents
     Public Xmax(4) As Single 'Maximum information from PPV*FV
     Public XmaxHz(3) As Single 'Frequency of Max
     Public XmaxRange(4) As Single 'Zoomed Maximum
-    Public XmaxHzRange(3) As Single 'Zoomed Hertz
+    Public XmaxHzRange(4) As Single 'Zoomed Hertz
 
     'Signature Variables
     Public ECoordinate(0) As Single 'From Distance Selection Setup

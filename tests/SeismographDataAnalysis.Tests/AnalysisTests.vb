@@ -72,6 +72,7 @@ Public Class AnalysisTests
         Settings.MultiRecord = "1x1"
         Settings.ReportLandscape = False
         Settings.Units = 0
+        Settings.ShowVS = False
         Main.Show()
     End Sub
 
@@ -214,7 +215,6 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub A5_CurvesPlotEachHalfCycleAgainstTheChosenCriterion()
-        publicEvents.PopulateCurvesDatabase(New Seismograph_Data_Analysis.Curves())
         Settings.SelectedCurve = "OSM CFR 30"
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
@@ -243,23 +243,13 @@ Public Class AnalysisTests
         MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Sin(2 * Math.PI * 10 * (n - 512) / 1024) + 20 * Math.Sin(2 * Math.PI * 100 * (n - 512) / 1024))), 0))
         OpenAnalyze("a.dtb")
         Assert.InRange(publicEvents.MaxAmp(1), 0.6F, 0.7F)
-        Ui.Answering(Sub() Main.RadMenuItemFilter.PerformClick(),
-                     Function(f)
-                         Dim filter = TryCast(f, Seismograph_Data_Analysis.Filter)
-                         If filter Is Nothing Then Return False
-                         If filter.TextBoxLowPassSeismic.Text = "30" Then Return True
-                         filter.RadioButtonLowPass.Checked = True
-                         filter.TextBoxLowPassSeismic.Text = "30"
-                         filter.BeginInvoke(New Action(AddressOf filter.ButtonAccept.PerformClick))
-                         Return True
-                     End Function)
+        Ui.Answering(Sub() Main.RadMenuItemFilter.PerformClick(), LowPass30())
         Assert.InRange(publicEvents.MaxAmp(1), 0.48F, 0.53F)
         Assert.Contains("Seismic Low Pass: 30 Hz", Analyze.RichTextBoxInformation.Text)
     End Sub
 
     <Fact>
     Public Sub A7_CompareShowsTheSecondRecordAndBothRecordsCurves()
-        publicEvents.PopulateCurvesDatabase(New Seismograph_Data_Analysis.Curves())
         MakeRecord("a.dtb", AddressOf Sine10)
         ' The second record: 0.30 in/s on the transverse channel for half a second.
         Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 3 And n > 512 And n <= 1024, 30, 0), number:="008")
@@ -691,6 +681,92 @@ Public Class AnalysisTests
         Ui.Pump(100)
         Assert.Equal(512, publicEvents.PreTrigger)
         Assert.Equal("-0.50", Analyze.WaveformTextBoxWindowFrom.Text)
+    End Sub
+
+    ' Issue 27: each run gives the record's own values, with no crash. The curves (A5, A7) come
+    ' from the curves file that ships with the program (the tests run in the program's folder).
+
+    ''' <summary>Answers the Filter dialog with a 30 Hz seismic low pass (the form keeps its boxes).</summary>
+    Private Shared Function LowPass30() As Func(Of Form, Boolean)
+        Dim done = False
+        Return Function(f)
+                   Dim filter = TryCast(f, Seismograph_Data_Analysis.Filter)
+                   If filter Is Nothing Then Return False
+                   If done Then Return True
+                   done = True
+                   filter.RadioButtonLowPass.Checked = True
+                   filter.TextBoxLowPassSeismic.Text = "30"
+                   filter.BeginInvoke(New Action(AddressOf filter.ButtonAccept.PerformClick))
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub A6_AFilterStaysWithItsRecordAndApplyKeepsTheFFT()
+        ' Record b: 0.30 in/s at 60 Hz on the vertical channel, above the low pass used on a.
+        MakeRecord("a.dtb", AddressOf Sine10)
+        MakeRecord("b.dtb", Function(ch, n) If(ch = 2 And n > 512 And n <= 1536, CInt(Math.Round(30 * Math.Sin(2 * Math.PI * 60 * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb", "b.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemFilter.PerformClick(), LowPass30())
+        Main.RadMenuItemFFT.PerformClick()
+        Assert.Empty(Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick()))
+        Analyze.NumericUpDownRecords.Value = 2
+        Ui.Pump(100)
+        Assert.Equal(60.0F, publicEvents.Hzmax(2))
+        Assert.Empty(Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick()))
+    End Sub
+
+    <Fact>
+    Public Sub A7_CompareKeepsTheFirstRecordsAcousticLine()
+        ' Record a has no air pressure, record b 0.60 mb (30 counts): 130 dBL.
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Dim second = MakeRecord("b.dtb", Function(ch, n) If(ch = 0 And n > 512 And n <= 1024, 30, 0))
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemCompare.PerformClick(), FileAnswer(second))
+        Assert.Contains("Acoustic: <100 dBL", Analyze.RichTextBoxRecord.Text)
+        Assert.Contains("Acoustic: 130 dBL", Analyze.RichTextBoxRecord2.Text)
+    End Sub
+
+    <Fact>
+    Public Sub A2_ApplyMovesTheLocatorAndShowsTheWindowApplied()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Analyze.WaveformTextBoxWindowFrom.Text = "0"
+        Analyze.WaveformTextBoxWindowTo.Text = "0.5"
+        Analyze.WaveformTextBoxLocator.Text = "0.0254"
+        Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
+        ' 0.0254 s after the trigger is sample 538, the crest of the radial sine.
+        Assert.Equal(538, Analyze.HScrollLocator.Value)
+        Assert.Contains("Radial: 0.50", Analyze.TextBoxLocatorData.Text)
+        Assert.Equal({"0.00", "0.50"}, {Analyze.WaveformTextBoxWindowFrom.Text, Analyze.WaveformTextBoxWindowTo.Text})
+    End Sub
+
+    <Fact>
+    Public Sub A17_ImageOfAVectorSumDisplacementOnALandscapePage()
+        Settings.ReportLandscape = True
+        Settings.ShowVS = True
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemDisplacement.PerformClick()
+        Dim file = Folder & "a.png"
+        Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
+        ' The page is turned: the paper's height across, plus both margins.
+        Dim paper = New Drawing.Printing.PrintDocument().DefaultPageSettings.PaperSize.Height
+        Using picture = Drawing.Image.FromFile(file)
+            Assert.Equal(paper + Settings.ReportMarginLeft + Settings.ReportMarginRight, picture.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A1_AnalyzeNewShowsABarRecordsOwnNumber()
+        MakeRecord("a.dtb", AddressOf Sine10, number:="008")
+        MakeBar("d.bar", {5, 10, 50})
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb", "d.bar")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        form.NumericUpDownRecords.Value = 2
+        Ui.Pump(200)
+        Assert.Contains("Record Number: 007", form.TextBoxRecordData.Text)
     End Sub
 
 End Class
