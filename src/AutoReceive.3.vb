@@ -28,7 +28,8 @@ Partial Public Class AutoReceive
         End Try
 
         My.Settings.Save()
-        ' Overwrites the whole record file with the current dataset.
+        ' Overwrites the whole record file with the current dataset, a record just added or edited included.
+        RecordsBindingSource.EndEdit()
         Dim fs As New System.IO.StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")
         fs.Write(dsAutoReceive.GetXml.ToString)
         fs.Flush()

@@ -517,6 +517,8 @@ Partial Public Class AutoReceive
     ''' </summary>
     Sub SaveData()
         Try
+            ' A record just added or edited is written too.
+            RecordsBindingSource.EndEdit()
             Dim Writer As New StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")
             ' GetXml writes the data without a schema, and the file is replaced each time.
             Writer.Write(dsAutoReceive.GetXml.ToString)

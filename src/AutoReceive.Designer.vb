@@ -204,6 +204,15 @@ Partial Class AutoReceive
             Me.CheckBoxCreateImages, "CreateImage", Me.CheckBox1, "AppendEvent", Me.CheckBoxUpload, "UploadImage", Me.CheckBoxUploadData, "UploadData", _
             Me.CheckBoxHeadings, "SaveHeading", Me.RadioButtonNone, "None", Me.RadioButtonFFT, "FFT", Me.RadioButtonCurves, "Curve")
         BindRecords("SelectedItem", Me.ListBox1, "ImageType")
+        ' A ListBox raises no SelectedItemChanged, and Mono writes an OnPropertyChanged binding only on
+        ' that event: the type picked is written when the selection changes.
+        AddHandler Me.ListBox1.SelectedIndexChanged, Sub() Me.ListBox1.DataBindings(0).WriteValue()
+        ' Add makes the new record (last until saved) the one the boxes show, as on Windows; Mono's
+        ' BindingSource.AddNew leaves the position where it was.
+        AddHandler Me.BindingNavigatorAddNewItem.Click, Sub() Me.RecordsBindingSource.MoveLast()
+        ' A record whose serial number changes moves in the sorted list; the boxes follow it, as on
+        ' Windows (Mono's position stays at the old index, on another record).
+        AddHandler Me.RecordsBindingSource.ListChanged, Sub(s, e) If e.ListChangedType = System.ComponentModel.ListChangedType.ItemMoved AndAlso e.OldIndex = Me.RecordsBindingSource.Position Then Me.RecordsBindingSource.Position = e.NewIndex
         '
         'Communications: folders, TCP and serial listening, serial SMS modem, activation
         '
