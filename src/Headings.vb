@@ -21,6 +21,9 @@ Public Class Headings
     ''' </summary>
     Private Sub HeadingsBindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HeadingsBindingNavigatorSaveItem.Click
         Try
+            ' The navigator's buttons write the row being typed too (ending it while the grid leaves a
+            ' row makes Mono's sorted grid lose its current cell).
+            If TypeOf sender Is ToolStripButton Then HeadingsDataGridView.EndEdit() : HeadingsBindingSource.EndEdit()
             Dim sw As New System.IO.StreamWriter(My.Settings.HeadingsPath)
             sw.Write(dsHeadings.GetXml.ToString)
             sw.Flush()
@@ -60,14 +63,15 @@ Public Class Headings
         ' DataMember "Headings" still picks the table.
         HeadingsBindingSource.DataSource = dsHeadings
         HeadingsBindingSource.Sort = "Code ASC"
-        If My.Settings.LastUsedHeading.Length > 0 Then
+        If Len(My.Settings.LastUsedHeading) > 0 Then
             ' Find returns -1 when no row holds that heading.
             HeadingsBindingSource.Position = HeadingsBindingSource.Find("Heading", My.Settings.LastUsedHeading)
         End If
     End Sub
 
     Private Sub HeadingsDataGridView_RowLeave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles HeadingsDataGridView.RowLeave
-        ' Saving on each row change keeps the file current without pressing Save.
-        HeadingsBindingNavigatorSaveItem_Click(sender, e)
+        ' Saving on each row change keeps the file current without pressing Save. Only a row the user
+        ' leaves: Mono leaves the row also when Load clears the table, which saved an empty file.
+        If HeadingsDataGridView.ContainsFocus Then HeadingsBindingNavigatorSaveItem_Click(sender, e)
     End Sub
 End Class

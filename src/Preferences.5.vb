@@ -339,6 +339,9 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
 
     Private Sub SaveHeadings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveHeadings.Click
         Try
+            ' The row being typed is written too.
+            HeadingDataGridView.EndEdit()
+            BindingContext(HeadingDataGridView.DataSource).EndCurrentEdit()
             Dim Writer As New StreamWriter(My.Settings.HeadingsPath)
             Writer.Write(dsHeadings.GetXml.ToString)
             Writer.Flush()

@@ -13,7 +13,7 @@ Public Class StoreHeadings
             Exit Sub
         End Try
 
-        If My.Settings.LastUsedHeading.Length > 0 Then
+        If Len(My.Settings.LastUsedHeading) > 0 Then
             HeadingsBindingSource.Position = HeadingsBindingSource.Find("Heading", My.Settings.LastUsedHeading)
 
         End If
