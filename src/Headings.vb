@@ -9,9 +9,9 @@ Public Class Headings
     End Sub
     Private Sub ButtonSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSelect.Click
         ' Cells(1) is the Heading column because of the grid's column order, so reordering columns
-        ' changes the value returned. A current row must exist.
-        publicEvents.RecordHeadings = HeadingsDataGridView.CurrentRow.Cells(1).Value
-        My.Settings.LastUsedHeading = HeadingsDataGridView.CurrentRow.Cells(1).Value
+        ' changes the value returned. A current row must exist; a blank one gives an empty heading.
+        publicEvents.RecordHeadings = HeadingsDataGridView.CurrentRow.Cells(1).FormattedValue
+        My.Settings.LastUsedHeading = HeadingsDataGridView.CurrentRow.Cells(1).FormattedValue
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -63,7 +63,7 @@ Public Class Headings
         ' DataMember "Headings" still picks the table.
         HeadingsBindingSource.DataSource = dsHeadings
         HeadingsBindingSource.Sort = "Code ASC"
-        If Len(My.Settings.LastUsedHeading) > 0 Then
+        If My.Settings.LastUsedHeading.Length > 0 Then
             ' Find returns -1 when no row holds that heading.
             HeadingsBindingSource.Position = HeadingsBindingSource.Find("Heading", My.Settings.LastUsedHeading)
         End If

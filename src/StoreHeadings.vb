@@ -13,7 +13,7 @@ Public Class StoreHeadings
             Exit Sub
         End Try
 
-        If Len(My.Settings.LastUsedHeading) > 0 Then
+        If My.Settings.LastUsedHeading.Length > 0 Then
             HeadingsBindingSource.Position = HeadingsBindingSource.Find("Heading", My.Settings.LastUsedHeading)
 
         End If
@@ -32,10 +32,10 @@ Public Class StoreHeadings
 
         End Try
 
-        ' Cells(1) is the Heading column.
-        My.Settings.LastUsedHeading = HeadingsDataGridView.CurrentRow.Cells(1).Value
+        ' Cells(1) is the Heading column; a blank row gives an empty heading.
+        My.Settings.LastUsedHeading = HeadingsDataGridView.CurrentRow.Cells(1).FormattedValue
 
-        RichTextBoxHeadings.Text = HeadingsDataGridView.CurrentRow.Cells(1).Value
+        RichTextBoxHeadings.Text = HeadingsDataGridView.CurrentRow.Cells(1).FormattedValue
 
     End Sub
 

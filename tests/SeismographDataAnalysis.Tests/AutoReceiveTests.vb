@@ -280,4 +280,63 @@ Public Class AutoReceiveTests
         If logged Is Nothing Then Assert.DoesNotContain("Valid Data", form.TextBoxLog.Text) Else Assert.Contains(logged, form.TextBoxLog.Text)
     End Sub
 
+    ' AR1: units added and edited in the boxes are stored as typed.
+    <Fact>
+    Public Sub UnitsAddedAndEditedAreStoredAsTyped()
+        Dim form = Open()
+        form.TabControl2.SelectedTab = form.TabPage4
+        form.TextBoxSN.Text = "4321"
+        form.ListBox1.SelectedItem = "png"
+        form.BindingNavigatorAddNewItem.PerformClick()
+        form.TextBoxSN.Text = "1234"
+        form.TextBoxDescription.Text = "Pit"
+        form.ListBox1.SelectedItem = "bmp"
+        form.ToolStripButtonSave.PerformClick()
+        ' Unit 1234 is first; a new serial number moves it last, and the boxes stay on it.
+        form.BindingNavigatorMoveFirstItem.PerformClick()
+        form.TextBoxSN.Text = "9000"
+        form.TextBoxDescription.Text = "Pit east"
+        form.ListBox1.SelectedItem = "gif"
+        form.ToolStripButtonSave.PerformClick()
+        Dim saved As New AutoReceiveDataSet
+        saved.ReadXml(Work & "data/AutoReceive.xml")
+        Assert.Equal({"4321||png", "9000|Pit east|gif"}, saved.Tables("Records").Rows.Cast(Of DataRow).Select(Function(r) r("SN") & "|" & r("Description") & "|" & r("ImageType")).OrderBy(Function(r) r).ToArray())
+    End Sub
+
+    ' The Headings dialog, from the Headings tab: a heading added with its navigator is saved and
+    ' shown on the next open (beside any blank row Mono's grid adds of its own).
+    <Fact>
+    Public Sub HeadingAddedInTheHeadingsDialogIsKept()
+        Settings.HeadingsPath = Work & "headings.xml"
+        IO.File.WriteAllText(Settings.HeadingsPath, "<DataSet1 xmlns=""http://tempuri.org/DataSet1.xsd""><Headings><Code>A</Code><Heading>First</Heading></Headings></DataSet1>")
+        Dim form = Open()
+        form.TabControl2.SelectedTab = form.TabPage6
+        Dim shown As String() = Nothing
+        For Each pass In {1, 2}
+            Ui.Answering(AddressOf form.ButtonGetHeadings.PerformClick,
+                Function(f)
+                    Dim dialog = TryCast(f, Headings)
+                    If dialog Is Nothing OrElse dialog.Tag IsNot Nothing Then Return dialog IsNot Nothing
+                    dialog.Tag = pass
+                    Dim grid = dialog.HeadingsDataGridView
+                    shown = dialog.HeadingsBindingSource.List.Cast(Of DataRowView).Where(Function(r) Not IsDBNull(r("Code"))).Select(Function(r) $"{r("Code")}|{r("Heading")}").ToArray()
+                    If pass = 1 Then
+                        ' The row added is the last; each cell is typed and left, the last one is not.
+                        dialog.BindingNavigatorAddNewItem.PerformClick()
+                        Dim added = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) r.DataBoundItem Is dialog.HeadingsBindingSource(dialog.HeadingsBindingSource.Count - 1))
+                        For Each cell In {0, 1}
+                            grid.CurrentCell = added.Cells(cell)
+                            grid.BeginEdit(True)
+                            grid.EditingControl.Text = {"B", "Second"}(cell)
+                        Next
+                        dialog.HeadingsBindingNavigatorSaveItem.PerformClick()
+                    End If
+                    dialog.ButtonSelect.PerformClick()
+                    Return True
+                End Function)
+            Global.Seismograph_Data_Analysis.My.MyProject.Forms.Headings.Tag = Nothing
+        Next
+        Assert.Equal({"A|First", "B|Second"}, shown)
+    End Sub
+
 End Class

@@ -232,4 +232,20 @@ Public Class PreferencesTests
         Assert.Equal(70, S.ColorBand5Hz)
     End Sub
 
+    ' P1: a heading typed into the grid's new row, its last cell still being typed, is saved.
+    <Fact>
+    Public Sub HeadingTypedInTheNewRowIsSaved()
+        InPreferences(Main.RRBHeadings,
+            Sub(p)
+                Dim grid = p.HeadingDataGridView
+                For Each cell In {0, 1}
+                    grid.CurrentCell = grid.Rows(If(cell = 0, grid.NewRowIndex, grid.CurrentCell.RowIndex)).Cells(cell)
+                    grid.BeginEdit(True)
+                    grid.EditingControl.Text = {"Quarry", "North pit"}(cell)
+                Next
+                p.ButtonSaveHeadings.PerformClick()
+            End Sub)
+        Assert.Contains("Quarry|North pit|", Rows(New DataSet1, S.HeadingsPath, "Headings"))
+    End Sub
+
 End Class
