@@ -8,7 +8,10 @@
  *   its size or a folder's contents. This wraps stat, lstat and opendir: only when the call fails
  *   with ENOENT or ENOTDIR, it is tried again with '\' read as '/' and each part of the path
  *   matched against its folder's entries in any case, as Mono's open does. access is left as it
- *   is: Mono's own mapping asks it whether a name needs mapping at all.
+ *   is: Mono's own mapping asks it whether a name needs mapping at all. Mono creates a file opened
+ *   for writing (O_CREAT) by the name as given, so open with O_CREAT on a name that does not exist
+ *   opens an existing file matching it in any case, as Windows does, and creates the name only
+ *   when none matches.
  * Build and use:
  *   gcc -shared -fPIC -O2 -o libptyhelper.so ptyhelper.c -ldl
  *   LD_PRELOAD=/path/to/libptyhelper.so mono SeismographDataAnalysis.exe
@@ -17,12 +20,14 @@
 #include <dirent.h>
 #include <dlfcn.h>
 #include <errno.h>
+#include <fcntl.h>
 #include <limits.h>
 #include <stdarg.h>
 #include <string.h>
 #include <strings.h>
 #include <sys/ioctl.h>
 #include <sys/stat.h>
+#include <unistd.h>
 
 int ioctl(int fd, unsigned long req, ...)
 {
@@ -108,4 +113,19 @@ DIR *opendir(const char *p)
         real_opendir = (DIR * (*)(const char *)) dlsym(RTLD_NEXT, "opendir");
     DIR *d = real_opendir(p);
     return !d && windows_path(p, m) ? real_opendir(m) : d;
+}
+
+int open(const char *p, int flags, ...)
+{
+    static int (*real)(const char *, int, ...) = 0;
+    char m[PATH_MAX];
+    va_list ap;
+    va_start(ap, flags);
+    int mode = flags & O_CREAT || (flags & O_TMPFILE) == O_TMPFILE ? va_arg(ap, int) : 0;
+    va_end(ap);
+    if (!real)
+        real = (int (*)(const char *, int, ...))dlsym(RTLD_NEXT, "open");
+    if (flags & O_CREAT && access(p, F_OK) == -1 && windows_path(p, m))
+        p = m;
+    return real(p, flags, mode);
 }

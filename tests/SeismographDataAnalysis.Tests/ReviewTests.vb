@@ -395,6 +395,22 @@ Public Class ReviewTests
     End Sub
 
     <Fact>
+    Public Sub R10_StoredHeadingGoesIntoARecordNamedInCapitals()
+        ' Review lists names in lower case; as on Windows, the write finds the file in its own case.
+        IO.File.Move(Folder & Wave2, Folder & "GE_001.dtb")
+        Dim review = OpenReview()
+        Tick(review, "ge_001.dtb")
+        Ui.Answering(Sub() Main.RRBStoreHeadings.PerformClick(),
+                     Answer(Of StoreHeadings)(Sub(store)
+                                                  store.RichTextBoxHeadings.Text = "Quarry North"
+                                                  store.ToolStripButtonStore.PerformClick()
+                                              End Sub))
+        Assert.EndsWith("#V10Comments" & "Quarry North" & vbCr, IO.File.ReadAllText(Folder & "GE_001.dtb"))
+        ' Under the preload helper File.Exists finds any case, so the folder's own names are read.
+        Assert.DoesNotContain(Folder & "ge_001.dtb", IO.Directory.GetFiles(Folder))
+    End Sub
+
+    <Fact>
     Public Sub R11_PrintRecordsPrintsTheSelectedRecordsUnderTheLastHeading()
         Dim headings As New DataSet1
         headings.Headings.Rows.Add("North", "Quarry North" & vbCrLf & "Blast 44", 1234)
