@@ -53,9 +53,9 @@ Public Class Headings
 
     Private Sub Headings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            ' Clearing first stops a reload from merging with old rows. A missing or unreadable
-            ' file leaves the table empty.
-            dsHeadings.Clear()
+            ' A new set stops a reload from merging with old rows and leaves the bound table alone
+            ' (emptied, Mono's grid adds a blank row to it). A missing or unreadable file leaves it empty.
+            dsHeadings = New DataSet1
             dsHeadings.ReadXml(My.Settings.HeadingsPath)
         Catch ex As Exception
         End Try
@@ -71,7 +71,7 @@ Public Class Headings
 
     Private Sub HeadingsDataGridView_RowLeave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles HeadingsDataGridView.RowLeave
         ' Saving on each row change keeps the file current without pressing Save. Only a row the user
-        ' leaves: Mono leaves the row also when Load clears the table, which saved an empty file.
+        ' leaves: Mono leaves the row also as Load rebinds the grid.
         If HeadingsDataGridView.ContainsFocus Then HeadingsBindingNavigatorSaveItem_Click(sender, e)
     End Sub
 End Class

@@ -248,4 +248,29 @@ Public Class PreferencesTests
         Assert.Contains("Quarry|North pit|", Rows(New DataSet1, S.HeadingsPath, "Headings"))
     End Sub
 
+    ' P1: the Headings dialog opened three times, as the program opens it, with clicks in its grid and
+    ' closed from the grid, keeps every heading of the file, one added to the file in between too.
+    <Fact>
+    Public Sub HeadingsDialogOpenedAgainKeepsEveryHeading()
+        IO.File.WriteAllText(S.HeadingsPath, "<DataSet1 xmlns=""http://tempuri.org/DataSet1.xsd""><Headings><Code>A</Code><Heading>Alpha</Heading></Headings><Headings><Code>B</Code><Heading>Bravo</Heading></Headings></DataSet1>")
+        For Each added In {"", "<Headings><Code>C</Code><Heading>Charlie</Heading></Headings>", ""}
+            IO.File.WriteAllText(S.HeadingsPath, IO.File.ReadAllText(S.HeadingsPath).Replace("</DataSet1>", added & "</DataSet1>"))
+            Dim done = False
+            Ui.Answering(Sub() Global.Seismograph_Data_Analysis.My.MyProject.Forms.Headings.ShowDialog(),
+                Function(f)
+                    Dim dialog = TryCast(f, Headings)
+                    If dialog Is Nothing OrElse done Then Return dialog IsNot Nothing
+                    done = True
+                    Dim grid = dialog.HeadingsDataGridView
+                    grid.Focus()
+                    For Each row In grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+                        grid.CurrentCell = row.Cells(0)
+                    Next
+                    dialog.Close()
+                    Return True
+                End Function)
+        Next
+        Assert.Equal({"A|Alpha|", "B|Bravo|", "C|Charlie|"}, Rows(New DataSet1, S.HeadingsPath, "Headings"))
+    End Sub
+
 End Class
