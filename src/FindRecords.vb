@@ -168,6 +168,8 @@ Public Class FindRecords
         ' Uses the current limit, including any change made through TextBoxMaxRecords.
         ReDim FilesFound(My.Settings.MaxFindRecords - 1)
         Dim strTypeFiles As String() = New String() {"*.dta", "*.dtb", "*.dte", "*.dts", "*.dtsx", "*.bar"}
+        If Not Me.CheckBoxBargraph.Checked Then ReDim Preserve strTypeFiles(4)
+        If Not Me.CheckBoxWaveform.Checked Then strTypeFiles = New String() {"*.bar"}
 
         'get the directory paths
         Dim strDirectories As String()

@@ -10,7 +10,7 @@ Public Class ReviewTests
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "reviewtests" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
     Private ReadOnly StartFolder As String = Environment.CurrentDirectory
     ' The settings the tests change, put back afterwards since the settings are saved.
-    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve", "LoadGraphics", "SearchBar"}.ToDictionary(Function(n) n, Function(n) Settings(n))
+    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve", "LoadGraphics", "SearchBar", "SearchWave"}.ToDictionary(Function(n) n, Function(n) Settings(n))
     Private Const Wave1 = "1234202406031435001.dtb", Wave2 = "1234202406040912002.dtb", Wave3 = "1234202406051648003.dtb"
     Private Const Bar1 = "1234202406100800001.bar", Bar2 = "1234202406110730002.bar"
 
@@ -240,6 +240,23 @@ Public Class ReviewTests
         Assert.Same(review, Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords)
         Assert.Equal({Wave2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
         Assert.Equal("0.40", Row(review, Wave2).Cells(5).Value)
+    End Sub
+
+    ' R4: Find searches only the record types ticked.
+    <Fact>
+    Public Sub R4_FindSearchesOnlyTheTickedRecordTypes()
+        Dim review = OpenReview()
+        For Each bar In {True, False}
+            Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+                Answer(Of FindRecords)(Sub(find)
+                                           find.TextBoxFolder.Text = Folder
+                                           find.CheckBoxBargraph.Checked = bar
+                                           find.CheckBoxWaveform.Checked = Not bar
+                                           find.ButtonStart.PerformClick()
+                                       End Sub))
+            Ui.Pump(300)
+            Assert.Equal(If(bar, {Bar1, Bar2}, {Wave1, Wave2, Wave3}), review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+        Next
     End Sub
 
     <Fact>
