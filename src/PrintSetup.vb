@@ -76,7 +76,6 @@ Public Class PrintSetup
         End If
 
 
-        DialogResult = Windows.Forms.DialogResult.OK
         Dim NumberSelected As Integer = 0
         publicEvents.SingleRecord = False
         Select Case publicEvents.PrintWhat
@@ -142,6 +141,7 @@ Public Class PrintSetup
                 Next
         End Select
 
+        DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 

@@ -455,6 +455,28 @@ Public Class AnalysisTests
         Assert.True(Settings.ReportLandscape)
     End Sub
 
+    ' A16: Selected with no record ticked gives its message, and neither prints nor previews.
+    <Fact>
+    Public Sub A16_PrintSetupWithNoRecordTickedPrintsNothing()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Dim noneTicked = Function(f As Form)
+                             Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
+                             If setup Is Nothing Then Return False
+                             If Not setup.RadioButtonPrintSelected.Checked Then
+                                 setup.RadioButtonPrintSelected.Checked = True
+                                 setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
+                             ElseIf Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Modal AndAlso x.Visible) = 1 Then
+                                 ' The message is answered and the dialog still open.
+                                 setup.BeginInvoke(New Action(AddressOf setup.Cancel_Button.PerformClick))
+                             End If
+                             Return True
+                         End Function
+        For Each button In {Main.RRBAnalyzePrint, Main.RRBPreview}
+            Assert.Equal(0, PagesDrawn(Sub() button.PerformClick(), noneTicked))
+        Next
+    End Sub
+
     <Fact>
     Public Sub A17_ImageOfTheShownRecordInEachFormat()
         MakeRecord("a.dtb", AddressOf Sine10)
