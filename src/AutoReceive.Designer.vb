@@ -211,8 +211,14 @@ Partial Class AutoReceive
         ' BindingSource.AddNew leaves the position where it was.
         AddHandler Me.BindingNavigatorAddNewItem.Click, Sub() Me.RecordsBindingSource.MoveLast()
         ' A record whose serial number changes moves in the sorted list; the boxes follow it, as on
-        ' Windows (Mono's position stays at the old index, on another record).
-        AddHandler Me.RecordsBindingSource.ListChanged, Sub(s, e) If e.ListChangedType = System.ComponentModel.ListChangedType.ItemMoved AndAlso e.OldIndex = Me.RecordsBindingSource.Position Then Me.RecordsBindingSource.Position = e.NewIndex
+        ' Windows (Mono's position stays at the old index, on another record). A new record moves so
+        ' when saved and is then reported added at its new index, on which Mono's position steps on
+        ' to the next record: the boxes go back to it.
+        Dim Moved As Integer = -1
+        AddHandler Me.RecordsBindingSource.ListChanged, Sub(s, e)
+                                                            If e.ListChangedType = System.ComponentModel.ListChangedType.ItemMoved AndAlso e.OldIndex = Me.RecordsBindingSource.Position Then Me.RecordsBindingSource.Position = e.NewIndex : Moved = e.NewIndex
+                                                            If e.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded AndAlso e.NewIndex = Moved Then Moved = -1 : Me.RecordsBindingSource.Position = e.NewIndex
+                                                        End Sub
         '
         'Communications: folders, TCP and serial listening, serial SMS modem, activation
         '

@@ -292,8 +292,8 @@ Public Class AutoReceiveTests
         form.TextBoxDescription.Text = "Pit"
         form.ListBox1.SelectedItem = "bmp"
         form.ToolStripButtonSave.PerformClick()
-        ' Unit 1234 is first; a new serial number moves it last, and the boxes stay on it.
-        form.BindingNavigatorMoveFirstItem.PerformClick()
+        ' Saved, unit 1234 moves first and the boxes stay on it; a new serial number moves it last, and they stay on it.
+        Assert.Equal("1234", form.TextBoxSN.Text)
         form.TextBoxSN.Text = "9000"
         form.TextBoxDescription.Text = "Pit east"
         form.ListBox1.SelectedItem = "gif"
