@@ -580,8 +580,8 @@ Partial Public Class AutoReceive
                         ' With no column list, the twelve values must match the Data table's
                         ' column order. The readings are sent as formatted text.
                         command = New SqlCommand("INSERT INTO Data VALUES (@ClientID, @StationID, @Event, @RecordDate, @Radial, @RadialHz, @Vertical, @VerticalHz, @Transverse, @TransverseHz, @Acoustic, @AcousticHz)", conn)
-                        command.Parameters.AddWithValue("@ClientID", TextBoxClientID.Text)
-                        command.Parameters.AddWithValue("@StationID", TextBoxStationID.Text)
+                        command.Parameters.AddWithValue("@ClientID", dr("ClientID"))
+                        command.Parameters.AddWithValue("@StationID", dr("StationID"))
                         command.Parameters.AddWithValue("@Event", DownloadEvent)
                         ' The date is sent as text in the current culture's format, so the server
                         ' must accept that format.
@@ -601,8 +601,8 @@ Partial Public Class AutoReceive
                         ' The two inserts are not in one transaction. If this one fails, the Data
                         ' row stays.
                         command = New SqlCommand("INSERT INTO Images VALUES (@ClientID, @StationID, @Event, @RecordDate, @Image)", conn)
-                        command.Parameters.AddWithValue("@ClientID", TextBoxClientID.Text)
-                        command.Parameters.AddWithValue("@StationID", TextBoxStationID.Text)
+                        command.Parameters.AddWithValue("@ClientID", dr("ClientID"))
+                        command.Parameters.AddWithValue("@StationID", dr("StationID"))
                         command.Parameters.AddWithValue("@Event", DownloadEvent)
                         command.Parameters.AddWithValue("@RecordDate", CStr(publicEvents.RecordDate))
                         command.Parameters.Add("@Image", SqlDbType.Image, uploadImage.Length).Value = uploadImage

@@ -172,7 +172,8 @@ Public Class AutoReceiveTests
         Dim ftp = RunDir & "/ftp/ar" & Id
         IO.Directory.CreateDirectory(ftp)
         IO.Directory.CreateDirectory(Work & "images")
-        IO.File.WriteAllText(Work & "data/AutoReceive.xml", "<AutoReceiveDataSet xmlns=""http://tempuri.org/DataSet2.xsd""><Records><SN>1234</SN><DataFolder>" & Work & "data\</DataFolder><Description>Quarry</Description>" &
+        ' Unit 1000, another station of the client, is on screen while 1234 calls.
+        IO.File.WriteAllText(Work & "data/AutoReceive.xml", "<AutoReceiveDataSet xmlns=""http://tempuri.org/DataSet2.xsd""><Records><SN>1000</SN><ClientID>AR" & Id & "</ClientID><StationID>Pit</StationID></Records><Records><SN>1234</SN><DataFolder>" & Work & "data\</DataFolder><Description>Quarry</Description>" &
             "<SendSMS>true</SendSMS><SMSAddresses>sms" & Id & "@example.com</SMSAddresses><SendEmail>true</SendEmail><EmailAddresses>ops" & Id & "@example.com</EmailAddresses>" &
             "<CreateImage>true</CreateImage><ImageFolder>" & Work & "images\</ImageFolder><EmailImage>true</EmailImage><UploadImage>true</UploadImage><Server>ftp://127.0.0.1:2121</Server>" &
             "<UserName>ftpuser</UserName><Password>ftppass</Password><RemoteFolder>ar" & Id & "</RemoteFolder><UploadData>true</UploadData><DataServer>127.0.0.1</DataServer><DataUser>sda</DataUser>" &
