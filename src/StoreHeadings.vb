@@ -4,7 +4,7 @@ Public Class StoreHeadings
     Private Sub StoreHeadings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Try
-            dsHeadings.Clear()
+            dsHeadings = New DataSet1
             dsHeadings.ReadXml(My.Settings.HeadingsPath)
             HeadingsBindingSource.DataSource = dsHeadings
             HeadingsBindingSource.Sort = "Code ASC"

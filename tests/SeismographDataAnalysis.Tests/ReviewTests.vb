@@ -427,6 +427,28 @@ Public Class ReviewTests
         Assert.DoesNotContain(Folder & "ge_001.dtb", IO.Directory.GetFiles(Folder))
     End Sub
 
+    ' R10: Store Headings opened three times, a heading clicked and selected each time, leaves
+    ' Headings.xml holding just its headings.
+    <Fact>
+    Public Sub R10_StoreHeadingsOpenedAgainKeepsTheHeadingsFile()
+        Dim headings As New DataSet1
+        headings.Headings.Rows.Add("A", "Alpha", 1)
+        headings.Headings.Rows.Add("B", "Bravo", 2)
+        IO.File.WriteAllText(Settings.HeadingsPath, headings.GetXml())
+        For Each code In {"B", "A", "B"}
+            Ui.Answering(Sub() Main.RRBStoreHeadings.PerformClick(),
+                         Answer(Of StoreHeadings)(Sub(store)
+                                                      Dim grid = store.HeadingsDataGridView
+                                                      grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) Equals(r.Cells(0).Value, code)).Cells(1)
+                                                      store.ButtonSelect.PerformClick()
+                                                      store.Close()
+                                                  End Sub))
+        Next
+        Dim read As New DataSet1
+        read.ReadXml(Settings.HeadingsPath)
+        Assert.Equal({"A|Alpha", "B|Bravo"}, read.Headings.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Take(2))).ToArray())
+    End Sub
+
     <Fact>
     Public Sub R11_PrintRecordsPrintsTheSelectedRecordsUnderTheLastHeading()
         Dim headings As New DataSet1
