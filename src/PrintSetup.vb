@@ -119,9 +119,9 @@ Public Class PrintSetup
                 Next
             Case Else
                 For Each row As DataGridViewRow In DataGridViewRecords.Rows
-                    ' Unticked rows hold the 0 that LoadGrid adds, and ticked rows take the
-                    ' column's TrueValue of "1".
-                    If row.Cells(0).Value = 1 Then
+                    ' Unticked rows hold the 0 that LoadGrid adds (or False once unticked), and ticked
+                    ' rows the column's TrueValue of "1" (Boolean True under Mono).
+                    If row.Cells(0).Value = True Then
                         NumberSelected += 1
                     End If
                 Next
@@ -134,7 +134,7 @@ Public Class PrintSetup
                 ReDim publicEvents.PrintSelectedRecords(NumberSelected - 1)
                 NumberSelected = 0
                 For Each row As DataGridViewRow In DataGridViewRecords.Rows
-                    If row.Cells(0).Value = 1 Then
+                    If row.Cells(0).Value = True Then
                         publicEvents.PrintSelectedRecords(NumberSelected) = row.Cells(1).Value
                         NumberSelected += 1
                     End If

@@ -477,6 +477,42 @@ Public Class AnalysisTests
         Next
     End Sub
 
+    ' A16: Selected with two records ticked by clicking their check cells prints and previews those two only.
+    <Fact>
+    Public Sub A16_PrintSetupPrintsTheTickedRecordsOnly()
+        For Each n In {"001", "002", "003"} : MakeRecord(n & ".dtb", AddressOf Sine10, number:=n) : Next
+        OpenAnalyze("001.dtb", "002.dtb", "003.dtb")
+        Dim ticked = Function(f As Form)
+                         Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
+                         If setup Is Nothing Then Return False
+                         If Not setup.RadioButtonPrintSelected.Checked Then
+                             setup.RadioButtonPrintSelected.Checked = True
+                             For Each row In {1, 2}
+                                 Dim cell = setup.DataGridViewRecords.GetCellDisplayRectangle(0, row, False)
+                                 For Each name In {"MouseDown", "MouseUp", "MouseClick"}
+                                     Mouse(setup.DataGridViewRecords, name, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2)
+                                 Next
+                             Next
+                             setup.OK_Button.Focus()
+                             setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
+                         ElseIf Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Modal AndAlso x.Visible) = 1 Then
+                             ' The ticks were not counted: the message is answered and the dialog still open.
+                             setup.BeginInvoke(New Action(AddressOf setup.Cancel_Button.PerformClick))
+                         End If
+                         Return True
+                     End Function
+        Dim printed As New List(Of String)
+        Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+        Dim page As Drawing.Printing.PrintPageEventHandler = Sub() printed.Add(publicEvents.EventNumber)
+        AddHandler document.PrintPage, page
+        Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), ticked))
+        Assert.Equal({"002", "003"}, printed.Distinct())
+        printed.Clear()
+        Assert.Equal(2, PagesPrinted(Sub() Main.RRBAnalyzePrint.PerformClick(), ticked))
+        RemoveHandler document.PrintPage, page
+        Assert.Equal({"002", "003"}, printed)
+    End Sub
+
     <Fact>
     Public Sub A17_ImageOfTheShownRecordInEachFormat()
         MakeRecord("a.dtb", AddressOf Sine10)
