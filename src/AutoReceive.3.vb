@@ -19,6 +19,7 @@ Partial Public Class AutoReceive
         ' Mono validates every box of the window before it closes (Windows only the active one), so
         ' an empty image folder on a hidden page would keep the window open: it closes anyway.
         e.Cancel = False
+        IsActive = False
         Try
             tcpListen.Stop()
             My.Settings.TCPListenPort = TextBoxTCPListenPort.Text
@@ -230,7 +231,7 @@ Partial Public Class AutoReceive
             ButtonActivate.Text = "AutoReceive is Active" & Chr(13) & "Click to Inactivate"
             TextBoxLog.AppendText("Waiting for Connections." & vbCrLf)
             ' This polling loop runs on the UI thread. DoEvents lets a second click reach the Else
-            ' branch and clear IsActive, which is the only way out of the loop.
+            ' branch and clear IsActive (closing the window clears it too), the only way out of the loop.
             While True
                 If NOT IsActive Then Exit While
                 My.Application.DoEvents()

@@ -143,6 +143,26 @@ Public Class AutoReceiveTests
         Assert.StartsWith("AutoReceive is Inactive", form.ButtonActivate.Text)
     End Sub
 
+    ' AR1: closing the window while it listens ends the listening (the Activate click returns), and
+    ' the main window goes on. Still listening 5 s after, the loop is ended from outside.
+    <Fact>
+    Public Sub ClosingTheWindowWhileActiveEndsListening()
+        Dim form = Open()
+        Dim ticks = 0
+        Dim timer As New Timer With {.Interval = 250}
+        AddHandler timer.Tick, Sub()
+                                   ticks += 1
+                                   If ticks = 1 Then form.Close()
+                                   If ticks = 20 Then GetType(AutoReceive).GetField("IsActive", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, False)
+                               End Sub
+        timer.Start()
+        form.TabControl1.SelectedTab = form.Communications
+        form.ButtonActivate.PerformClick()
+        timer.Stop()
+        Assert.Equal(1, ticks)
+        Assert.True(Open().Visible)
+    End Sub
+
     ' AR2
     <Fact>
     Public Sub CallInSavesEachNewEventNamedFromItsOwnDateAndLogsIt()
