@@ -233,6 +233,9 @@ Partial Public Class AutoReceive
             ' This polling loop runs on the UI thread. DoEvents lets a second click reach the Else
             ' branch and clear IsActive (closing the window clears it too), the only way out of the loop.
             While True
+                ' The main window closed in here: its quit message never reaches the program's message
+                ' loop, so Auto Receive closes as its own window does and the program ends.
+                If Application.OpenForms("MainForm") Is Nothing Then Close() : End
                 If NOT IsActive Then Exit While
                 My.Application.DoEvents()
                 Try
