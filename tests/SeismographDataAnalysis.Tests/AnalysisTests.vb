@@ -455,25 +455,38 @@ Public Class AnalysisTests
         Assert.True(Settings.ReportLandscape)
     End Sub
 
+    ''' <summary>
+    ''' Answers Print Setup with Selected and the given rows ticked by clicking their check cells, then OK;
+    ''' left open after the message (nothing counted as ticked), it is cancelled.
+    ''' </summary>
+    Private Shared Function SelectedInPrintSetup(ParamArray rows As Integer()) As Func(Of Form, Boolean)
+        Return Function(f As Form)
+                   Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
+                   If setup Is Nothing Then Return False
+                   If Not setup.RadioButtonPrintSelected.Checked Then
+                       setup.RadioButtonPrintSelected.Checked = True
+                       For Each row In rows
+                           Dim cell = setup.DataGridViewRecords.GetCellDisplayRectangle(0, row, False)
+                           For Each name In {"MouseDown", "MouseUp", "MouseClick"}
+                               Mouse(setup.DataGridViewRecords, name, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2)
+                           Next
+                       Next
+                       setup.OK_Button.Focus()
+                       setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
+                   ElseIf Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Modal AndAlso x.Visible) = 1 Then
+                       setup.BeginInvoke(New Action(AddressOf setup.Cancel_Button.PerformClick))
+                   End If
+                   Return True
+               End Function
+    End Function
+
     ' A16: Selected with no record ticked gives its message, and neither prints nor previews.
     <Fact>
     Public Sub A16_PrintSetupWithNoRecordTickedPrintsNothing()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
-        Dim noneTicked = Function(f As Form)
-                             Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
-                             If setup Is Nothing Then Return False
-                             If Not setup.RadioButtonPrintSelected.Checked Then
-                                 setup.RadioButtonPrintSelected.Checked = True
-                                 setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
-                             ElseIf Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Modal AndAlso x.Visible) = 1 Then
-                                 ' The message is answered and the dialog still open.
-                                 setup.BeginInvoke(New Action(AddressOf setup.Cancel_Button.PerformClick))
-                             End If
-                             Return True
-                         End Function
         For Each button In {Main.RRBAnalyzePrint, Main.RRBPreview}
-            Assert.Equal(0, PagesDrawn(Sub() button.PerformClick(), noneTicked))
+            Assert.Equal(0, PagesDrawn(Sub() button.PerformClick(), SelectedInPrintSetup()))
         Next
     End Sub
 
@@ -482,33 +495,14 @@ Public Class AnalysisTests
     Public Sub A16_PrintSetupPrintsTheTickedRecordsOnly()
         For Each n In {"001", "002", "003"} : MakeRecord(n & ".dtb", AddressOf Sine10, number:=n) : Next
         OpenAnalyze("001.dtb", "002.dtb", "003.dtb")
-        Dim ticked = Function(f As Form)
-                         Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
-                         If setup Is Nothing Then Return False
-                         If Not setup.RadioButtonPrintSelected.Checked Then
-                             setup.RadioButtonPrintSelected.Checked = True
-                             For Each row In {1, 2}
-                                 Dim cell = setup.DataGridViewRecords.GetCellDisplayRectangle(0, row, False)
-                                 For Each name In {"MouseDown", "MouseUp", "MouseClick"}
-                                     Mouse(setup.DataGridViewRecords, name, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2)
-                                 Next
-                             Next
-                             setup.OK_Button.Focus()
-                             setup.BeginInvoke(New Action(AddressOf setup.OK_Button.PerformClick))
-                         ElseIf Application.OpenForms.Cast(Of Form)().Count(Function(x) x.Modal AndAlso x.Visible) = 1 Then
-                             ' The ticks were not counted: the message is answered and the dialog still open.
-                             setup.BeginInvoke(New Action(AddressOf setup.Cancel_Button.PerformClick))
-                         End If
-                         Return True
-                     End Function
         Dim printed As New List(Of String)
         Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
         Dim page As Drawing.Printing.PrintPageEventHandler = Sub() printed.Add(publicEvents.EventNumber)
         AddHandler document.PrintPage, page
-        Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), ticked))
+        Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), SelectedInPrintSetup(1, 2)))
         Assert.Equal({"002", "003"}, printed.Distinct())
         printed.Clear()
-        Assert.Equal(2, PagesPrinted(Sub() Main.RRBAnalyzePrint.PerformClick(), ticked))
+        Assert.Equal(2, PagesPrinted(Sub() Main.RRBAnalyzePrint.PerformClick(), SelectedInPrintSetup(1, 2)))
         RemoveHandler document.PrintPage, page
         Assert.Equal({"002", "003"}, printed)
     End Sub
