@@ -16,7 +16,7 @@ Partial Public Class Analyze
         SingleRecord = True
         IsPreview = False
         PrintDialog1.Document = docToPrint
-        If PrintDialog1.ShowDialog() = DialogResult.OK Then docToPrint.Print()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then docToPrint.PrintController = New Printing.StandardPrintController : docToPrint.Print()
         SingleRecord = False
     End Sub
 #End Region

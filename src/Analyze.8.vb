@@ -286,6 +286,7 @@ Partial Public Class Analyze
         IsPreview = False
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
         DisplayedWindowRight = SavedDisplayedWindowRight

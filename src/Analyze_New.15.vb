@@ -177,6 +177,7 @@ Partial Public Class Analyze_New
 
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
         SingleRecord = False

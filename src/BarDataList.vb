@@ -155,6 +155,7 @@ Public Class BarDataList
         PrintDialog1.Document = docToPrint
         Dim result As DialogResult = PrintDialog1.ShowDialog()
         If result = DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub

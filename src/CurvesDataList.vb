@@ -192,6 +192,7 @@ Public Class CurvesDataList
         PrintDialog1.Document = docToPrint
         result = PrintDialog1.ShowDialog()
         If result = Windows.Forms.DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub

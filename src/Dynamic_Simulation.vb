@@ -538,7 +538,7 @@ Public Class Dynamic_Simulation
 
     Private Sub ButtonPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPrint.Click
         PrintDialog1.Document = docToPrint
-        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then docToPrint.Print()
+        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then docToPrint.PrintController = New Printing.StandardPrintController : docToPrint.Print()
     End Sub
 
     Private Sub ButtonAnimate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonAnimate.Click

@@ -216,6 +216,7 @@ Public Class ShowSignatures
 
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
 

@@ -255,6 +255,7 @@ Partial Public Class ShowSimulations
         PageNumber = 0
         PrintDialog1.Document = docToPrint
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub

@@ -206,6 +206,7 @@ Public Class SummaryReview
         PrintDialog1.Document = docToPrint
         Dim result As DialogResult = PrintDialog1.ShowDialog()
         If result = DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub

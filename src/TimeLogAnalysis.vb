@@ -113,6 +113,7 @@ Public Class TimeLogAnalysis
         PrintDialog1.Document = docToPrint
         Dim dr As Windows.Forms.DialogResult = PrintDialog1.ShowDialog()
         If dr = Windows.Forms.DialogResult.OK Then
+            docToPrint.PrintController = New Printing.StandardPrintController
             docToPrint.Print()
         End If
     End Sub
