@@ -422,6 +422,16 @@ Public Class AnalysisTests
         Assert.Equal(1, PagesPrinted(Sub() Analyze.ToolStripMenuItemPrint.PerformClick()))
     End Sub
 
+    ' A15: a Preview after a Print on the same window previews and sends nothing more to the printer
+    ' (A15 above previews first, and the preview puts back the document's own print controller).
+    <Fact>
+    Public Sub A15_PreviewAfterAPrintPrintsNothingMore()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Assert.Equal(1, PagesPrinted(Sub() Analyze.ToolStripMenuItemPrint.PerformClick()))
+        Assert.Equal(0, PagesPrinted(Sub() Analyze.ToolStripMenuItemPreview.PerformClick()))
+    End Sub
+
     ''' <summary>Answers PrintSetup choosing to print the waveform records only.</summary>
     Private Shared Function WaveOnly(f As Form) As Boolean
         Dim setup = TryCast(f, Seismograph_Data_Analysis.PrintSetup)
