@@ -14,7 +14,8 @@ Public Class CurvesDataList
         Dim I As Integer
         '
         docToPrint.OriginAtMargins = True
-        Me.Text = Me.Text & " - " & Current_Waveform
+        ' The default instance is opened again for each list, so the title is set whole, not appended to.
+        Me.Text = "Curves Data List - " & Current_Waveform
         With docToPrint.DefaultPageSettings
             .Margins.Left = 100
             .Margins.Right = 100
@@ -29,7 +30,10 @@ Public Class CurvesDataList
         ' FormattedValue below reuses it in the printout and the file.
         DataGridViewV.Columns(1).DefaultCellStyle.Format = My.Settings.UnitsFormat
         DataGridViewT.Columns(1).DefaultCellStyle.Format = My.Settings.UnitsFormat
-        'populate data grids
+        'populate data grids; clearing first means they hold only the rows of this load
+        DataGridViewR.Rows.Clear()
+        DataGridViewV.Rows.Clear()
+        DataGridViewT.Rows.Clear()
         For I = 2 To UBound(CurvesAmplitude, 2)
             If CurvesAnalysis(1, I) > 0 Then
                 DataGridViewR.Rows.Add(CurvesAnalysis(1, I), CurvesAmplitude(1, I))

@@ -228,6 +228,22 @@ Public Class AnalysisTests
         Assert.All(points, Sub(i) Assert.Equal(0.5F, publicEvents.CurvesAmplitude(1, i), 3))
     End Sub
 
+    <Fact>
+    Public Sub A5_CurvesDataListOpenedTwiceListsEachRowOnce()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim list = Global.Seismograph_Data_Analysis.My.MyProject.Forms.CurvesDataList
+        form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
+        Ui.Answering(Sub() Mouse(form.LabelCurvesListResults, "Click", 0, 0))
+        Dim once = list.DataGridViewR.Rows.Count
+        Ui.Answering(Sub() Mouse(form.LabelCurvesListResults, "Click", 0, 0))
+        Assert.InRange(once, 17, 20)
+        Assert.Equal(once, list.DataGridViewR.Rows.Count)
+        Assert.Equal("Curves Data List - " & publicEvents.Current_Waveform, list.Text)
+    End Sub
+
     ''' <summary>Answers a file dialog with path typed into its file name box.</summary>
     Private Shared Function FileAnswer(path As String) As Func(Of Form, Boolean)
         Return Function(f)
