@@ -37,6 +37,19 @@ Partial Public Class Analyze
         ReviewRecords.DataGridView1.Focus()
     End Sub
 
+    ' Mono lays out no hidden anchored control, and takes every control's distances to the form's
+    ' edges afresh from where it stands: a tool strip or the Auto Animate box hidden while the
+    ' window was maximised or resized kept its old place and showed under or over the analysis
+    ' graph. On each resize they are put at their distances to the right and bottom edges as loaded.
+    Private LoadedGaps As New Dictionary(Of Control, Size)
+
+    Private Sub Analyze_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        For Each c As Control In LoadedGaps.Keys
+            If (c.Anchor And AnchorStyles.Left) = 0 Then c.Left = ClientSize.Width - LoadedGaps(c).Width - c.Width Else c.Width = ClientSize.Width - LoadedGaps(c).Width - c.Left
+            c.Top = ClientSize.Height - LoadedGaps(c).Height - c.Height
+        Next
+    End Sub
+
     Private Sub Analyze_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Initialize setup
         HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "\" & "SDAV10.chm"
@@ -46,6 +59,9 @@ Partial Public Class Analyze
             For Each item As ToolStripItem In strip.Items
                 If TypeOf item Is ToolStripTextBox Then CType(item, ToolStripTextBox).TextBox.MinimumSize = New Size(50, 0)
             Next
+        Next
+        For Each c As Control In New Control() {ToolStripFFT, ToolStripCurves, ToolStripConvert, ToolStripResponse, GroupBoxAnimate}
+            LoadedGaps(c) = ClientSize - New Size(c.Right, c.Bottom)
         Next
         ' Drawing origin starts at the margins, so print coordinates are relative to the margin
         ' box.

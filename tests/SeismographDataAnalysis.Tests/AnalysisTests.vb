@@ -214,6 +214,16 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub A4_FFTToolsShowBetweenTheWaveformAndTheAnalysisGraphWhenMaximised()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Assert.Equal(FormWindowState.Maximized, Analyze.WindowState)
+        Main.RadMenuItemFFT.PerformClick()
+        ' In the gap between the waveform and the analysis graph (the designer overlaps the graph 2 pixels).
+        Assert.InRange(Analyze.ToolStripFFT.Top, Analyze.PanelWaveform.Bottom, Analyze.PanelAnalysis.Top - Analyze.ToolStripFFT.Height + 2)
+    End Sub
+
+    <Fact>
     Public Sub A5_CurvesPlotEachHalfCycleAgainstTheChosenCriterion()
         Settings.SelectedCurve = "OSM CFR 30"
         MakeRecord("a.dtb", AddressOf Sine10)
