@@ -375,8 +375,9 @@ Partial Public Class Analyze
 
                     ' This runs only after the scale, damping and frequency have all passed their
                     ' checks and been stored.
-                    ResponseWaveform()
+                    If PublicEvents.Process_Type = 5 Then ResponseSpectra() Else ResponseWaveform()
                     DrawRecord()
+                    If PublicEvents.Process_Type = 5 Then ShowResponseSpectra()
 
                 End If
             End If

@@ -345,6 +345,7 @@ Partial Public Class Analyze
         'Shows response spectrum specific toolstrip buttons
         ResponseToolStripTextBoxDamping.Text = My.Settings.Damping
         ResponseToolStripTextBoxFrequency.Text = My.Settings.NaturalFrequency
+        ResponseToolStripTextBoxScale.Text = Format(ConvertScale, My.Settings.UnitsFormat)
         ToolStripResponse.Visible = True
 
         Dim ctr As Integer

@@ -355,6 +355,20 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub A11_ResponseSpectraApplyRecomputesTheSpectraWithTheNewDamping()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemResponseSpectra.PerformClick())
+        Dim peak = publicEvents.Hzamp(1)
+        Analyze.ResponseToolStripTextBoxDamping.Text = "20"
+        Ui.Answering(Sub() Analyze.ResponseToolStripButtonApply.PerformClick())
+        ' The spectra stay, and a more damped oscillator responds less.
+        Assert.Equal(5, publicEvents.Process_Type)
+        Assert.Equal(10.0F, publicEvents.Hzmax(1))
+        Assert.InRange(publicEvents.Hzamp(1), 0.0F, peak * 0.9F)
+    End Sub
+
+    <Fact>
     Public Sub A12_ResponseWaveformRespondsOnTheShakenChannel()
         MakeRecord("a.dtb", AddressOf Sine10)
         Settings.NaturalFrequency = 10
