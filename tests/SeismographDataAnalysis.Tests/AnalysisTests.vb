@@ -435,13 +435,18 @@ Public Class AnalysisTests
         Return 0
     End Function
 
+    ''' <summary>The Analyze form's own print document.</summary>
+    Private Shared Function AnalyzeDocument() As Drawing.Printing.PrintDocument
+        Return CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+    End Function
+
     ''' <summary>Runs work and counts the pages the Analyze form draws while it answers the dialogs.</summary>
     Private Shared Function PagesDrawn(work As Action, Optional answer As Func(Of Form, Boolean) = Nothing) As Integer
         Dim pages = 0, done = False
         Dim start As Drawing.Printing.PrintEventHandler = Sub() pages = 0
         Dim count As Drawing.Printing.PrintPageEventHandler = Sub() pages += 1
         Dim finish As Drawing.Printing.PrintEventHandler = Sub() done = True
-        Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+        Dim document = AnalyzeDocument()
         AddHandler document.BeginPrint, start
         AddHandler document.PrintPage, count
         AddHandler document.EndPrint, finish
@@ -546,7 +551,7 @@ Public Class AnalysisTests
         For Each n In {"001", "002", "003"} : MakeRecord(n & ".dtb", AddressOf Sine10, number:=n) : Next
         OpenAnalyze("001.dtb", "002.dtb", "003.dtb")
         Dim printed As New List(Of String)
-        Dim document = CType(GetType(Seismograph_Data_Analysis.Analyze).GetProperty("docToPrint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Analyze), Drawing.Printing.PrintDocument)
+        Dim document = AnalyzeDocument()
         Dim page As Drawing.Printing.PrintPageEventHandler = Sub() printed.Add(publicEvents.EventNumber)
         AddHandler document.PrintPage, page
         Assert.Equal(2, PagesDrawn(Sub() Main.RRBPreview.PerformClick(), SelectedInPrintSetup(1, 2)))
