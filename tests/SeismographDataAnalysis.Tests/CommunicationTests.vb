@@ -501,7 +501,8 @@ Public Class CommunicationTests
             Environment.SetEnvironmentVariable("PATH", path)
         End Try
         Dim shown = IO.File.ReadAllText(Work & "shown.txt")
-        Assert.Contains("V#" & vbCr & "V#" & vbCr & "1.00" & vbCr & "OK", shown)
+        ' The line end of the unit's previous answer may come in after the command is sent.
+        Assert.Matches("V#\r\s*V#\r1\.00\rOK", shown)
         Assert.Contains("YX" & vbCr & "YX " & Hex(1234).PadLeft(4, "0"c) & " 003", shown)
         Assert.False(IO.File.Exists("capture.txt"))
         Dim seen = Ui.Answering(Sub()
