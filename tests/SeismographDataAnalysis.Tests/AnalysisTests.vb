@@ -254,6 +254,24 @@ Public Class AnalysisTests
         Assert.Equal("Curves Data List - " & publicEvents.Current_Waveform, list.Text)
     End Sub
 
+    <Fact>
+    Public Sub A5_CurvesDataListGridsShowTheirRows()
+        ' A sine on each channel: 10, 20 and 30 Hz.
+        MakeRecord("a.dtb", Function(ch, n) If(n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Sin(2 * Math.PI * 10 * ch * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemCurves.PerformClick()
+        Dim shown As New List(Of Integer)
+        Ui.Answering(Sub() Analyze.CurvesButtonList.PerformClick(),
+                     Function(f)
+                         Dim list = TryCast(f, Seismograph_Data_Analysis.CurvesDataList)
+                         If list IsNot Nothing Then shown.AddRange({list.DataGridViewR, list.DataGridViewV, list.DataGridViewT}.Select(Function(g) g.DisplayedRowCount(False)))
+                         Return False
+                     End Function)
+        ' Each grid fills the window below its label and shows at least ten of its rows.
+        Assert.Equal(3, shown.Count)
+        Assert.All(shown, Sub(count) Assert.InRange(count, 10, 100))
+    End Sub
+
     ''' <summary>Answers a file dialog with path typed into its file name box.</summary>
     Private Shared Function FileAnswer(path As String) As Func(Of Form, Boolean)
         Return Function(f)
