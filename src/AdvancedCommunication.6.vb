@@ -181,6 +181,7 @@ Partial Public Class AdvancedCommunication
         stream.Flush()
         Start = DateAndTime.Timer
         Do
+            count = 0
             Do
                 If dataflag() Then
                     ' Has there been an event?
@@ -199,9 +200,10 @@ Partial Public Class AdvancedCommunication
             If Not dataflag() Then
                 ' After 3 quiet seconds, another CR is sent until the file reaches 1,000,000
                 ' bytes.
-                If My.Computer.FileSystem.GetFileInfo("c:\temp\4245.dump").Length < 1000000 Then
+                If count > 0 AndAlso My.Computer.FileSystem.GetFileInfo("c:\temp\4245.dump").Length < 1000000 Then
                     stream.Write(SendData, 0, UBound(SendData) + 1) 'issue the command
                     stream.Flush()
+                    Start = DateAndTime.Timer
                 Else
                     Exit Do
                 End If
