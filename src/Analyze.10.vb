@@ -34,7 +34,9 @@ Partial Public Class Analyze
         SF.Alignment = StringAlignment.Center
         Dim yUnits As Integer = Center
         Dim yUnitsMax As Integer = GraphTop + 0.5 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
-        g.DrawString(Criteria_row.Item("Title"), New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size / Fontscale, FontStyle.Bold), b, yUnits, yUnitsMax, SF)
+        Using TitleFont As New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size / Fontscale, FontStyle.Bold)
+            g.DrawString(Criteria_row.Item("Title"), TitleFont, b, yUnits, yUnitsMax, SF)
+        End Using
         yUnitsMax += 1.25 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
         Dim Count As Integer = 0
         If My.Settings.ShowRadial Then Count += 1
@@ -45,10 +47,10 @@ Partial Public Class Analyze
             If My.Settings.ShowVertical Then Count += 1
             If My.Settings.ShowTransverse Then Count += 1
         End If
-        ' With no channel enabled, Count is zero and the division fails. The / yields a Double
+        ' With no channel enabled, Count is taken as one for the division. The / yields a Double
         ' that is rounded to Integer, so a width of 900 gives 300 per column for three channels,
         ' or 150 for two-sensor records with six columns.
-        Dim ColumnWidth As Integer = (PrintAreaWidth / Count)
+        Dim ColumnWidth As Integer = (PrintAreaWidth / Math.Max(Count, 1))
         Dim p As New Pen(Color.Black, 1.0F)
         Dim PaneCount As Integer = 0
         Dim FontTitle As New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
@@ -121,6 +123,9 @@ Partial Public Class Analyze
             Next
         End If
         g.DrawString("Frequency (Hz)", FontTitle, b, Center, GraphBottom, SF)
+        FontTitle.Dispose()
+        p.Dispose()
+        b.Dispose()
     End Sub
 
     Private Sub CurvesButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CurvesButtonApply.Click
