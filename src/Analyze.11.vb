@@ -110,7 +110,7 @@ Partial Public Class Analyze
             MaxFreq = My.Settings.EndFFTHz * HzFactor
             For i = MinFreq To MaxFreq
                 TabSpot = TabSpot + 1
-                ProgressDialog.ProgressBar1.Value = 100 * i / (My.Settings.EndFFTHz * HzFactor)
+                ProgressDialog.ProgressBar1.Value = Min(100, 100 * i / (My.Settings.EndFFTHz * HzFactor))
                 ' DoEvents lets the progress bar repaint during a long save. It also lets other
                 ' form events run before the save finishes.
                 My.Application.DoEvents()
@@ -167,7 +167,7 @@ Partial Public Class Analyze
             Next i
             For i = MinFreq To MaxFreq
                 TabSpot = TabSpot + 1
-                ProgressDialog.ProgressBar1.Value = 100 * i / (My.Settings.EndFFTHz * HzFactor)
+                ProgressDialog.ProgressBar1.Value = Min(100, 100 * i / (My.Settings.EndFFTHz * HzFactor))
                 My.Application.DoEvents()
                 TextFile = TextFile & Format(i / HzFactor, "0.00")
                 For j = 1 To 3
@@ -331,6 +331,10 @@ Partial Public Class Analyze
         End If
 
 
+        FontText.Dispose()
+        brush1.Dispose()
+        gPen1.Dispose()
+        sf.Dispose()
     End Sub
 
     ''' <summary>
@@ -375,6 +379,10 @@ Partial Public Class Analyze
         End If
 
 
+        FontText.Dispose()
+        brush1.Dispose()
+        gPen1.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
