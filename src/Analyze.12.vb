@@ -59,16 +59,18 @@ Partial Public Class Analyze
         CalValue = MaxCal - MinCal
         LastPoint.X = PictureBoxCals.Width / 2
         LastPoint.Y = CSng(TraceZero - ChannelSpacing)
-        ' The OK band is 0.47 to 0.53, that is 0.5 ± 0.03, whatever the Units setting.
-        If CalValue >= 0.47 And CalValue <= 0.53 Then
+        ' The OK band is 0.47 to 0.53, that is 0.5 ± 0.03, scaled by CalSensitivity / 0.5 for the Units setting.
+        Dim CalBand As Single = CalSensitivity / 0.5
+        If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
             gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
         Else
-            If CalValue < 0.47 Then
+            If CalValue < 0.47 * CalBand Then
                 gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             Else
                 gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             End If
         End If
+        CType(i, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -117,15 +119,17 @@ Partial Public Class Analyze
         CalValue = MaxCal - MinCal
         LastPoint.X = PictureBoxCals.Width / 2
         LastPoint.Y = CSng(TraceZero - ChannelSpacing)
-        If CalValue >= 0.47 And CalValue <= 0.53 Then
+        Dim CalBand As Single = CalSensitivity / 0.5
+        If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
             gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
         Else
-            If CalValue < 0.47 Then
+            If CalValue < 0.47 * CalBand Then
                 gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             Else
                 gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             End If
         End If
+        CType(i, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
     End Sub
 
     Public Sub ConversionAmplitudes(ByVal gfx As Graphics, ByVal Trace As Integer, ByVal TraceColor As Color, ByVal ChannelSpacing As Single, ByVal TraceZero As Single)
@@ -146,7 +150,7 @@ Partial Public Class Analyze
                     ' The Xmax(0) > 0 test keeps Log10 away from zero and negative values.
                     ' Example: 0.002 / 0.0000002 = 10000, and 20 × 4 = 80 dBL.
                     gfx.DrawString(Format(20 * Math.Log10(Xmax(Trace) / 0.0000002), "0") & " dBL", CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
-                Else
+                ElseIf My.Settings.AirUnits = 0 Then
                     gfx.DrawString("0 dBL", CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
                 End If
                 If My.Settings.AirUnits = 1 Then 'MB
@@ -166,6 +170,7 @@ Partial Public Class Analyze
                 gfx.DrawString(Format(Xmax(Trace), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
             End If
         End If
+        CType(i, Font).Dispose() : textBrush.Dispose() : calPen.Dispose() : stringFormat.Dispose()
     End Sub
 
 
