@@ -147,10 +147,15 @@ Partial Public Class Analyze
         Next
 
         ' Extends the trace across any trailing run of repeated samples.
-        e.DrawLine(TracePen, pt1.X, pt1.Y, Point0.X, Point0.Y)
+        e.DrawLine(TracePen, pt1.X, pt1.Y, Point0.X, pt1.Y)
 
         e.DrawString(TraceText, LabelFont, TextBrush, 1,
         TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+
+        LabelFont.Dispose()
+        TextBrush.Dispose()
+        TracePen.Dispose()
+        TraceText_Format.Dispose()
 
     End Sub
 End Class
