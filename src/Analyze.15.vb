@@ -20,5 +20,7 @@ Partial Public Class Analyze
             ' pre-trigger ticks read negative.
             e.DrawString(Format(((i - publicEvents.PreTrigger) / publicEvents.SampleRate), "0.00"), MinorTickFont, Brushes.Black, MinorTickPoint.X, MinorTickPoint.Y, MinorTickStringFormat)
         Next
+        CType(MinorTickFont, Font).Dispose()
+        MinorTickStringFormat.Dispose()
     End Sub
 End Class
