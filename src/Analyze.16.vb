@@ -32,19 +32,19 @@ Partial Public Class Analyze
                 If Analysis(ArrayIndex, XPeakPointerRange(ArrayIndex)) > 0 Then
                     ' The star is raised by half its own height so the glyph centres on the peak;
                     ' drawFormat centres it horizontally.
-                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) - DisplayedWindowLeft) / DisplayedWindowWidth * GraphEnd), _
+                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) / Window_Right) * GraphEnd * PictureBoxWaveform.Width / PanelWaveform.Width), _
                                       -(e.MeasureString("*", My.Settings.ReportGraphFont).Height) / 2 - ChannelSpacing * Analysis(ArrayIndex, _
                                         XPeakPointerRange(ArrayIndex)) / TraceScaleY + TraceZero, drawFormat)
                 Else
-                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) - (0 - DisplayedWindowLeft)) / DisplayedWindowWidth * GraphEnd), _
+                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) / Window_Right) * GraphEnd * PictureBoxWaveform.Width / PanelWaveform.Width), _
                                 -ChannelSpacing * Analysis(ArrayIndex, XPeakPointerRange(ArrayIndex)) / TraceScaleY + TraceZero, drawFormat)
                 End If
             Else
                 If Analysis(ArrayIndex, XPeakPointerRange(ArrayIndex)) < 0 Then
-                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) - (0 - DisplayedWindowLeft)) / DisplayedWindowWidth * GraphEnd), _
+                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) / Window_Right) * GraphEnd * PictureBoxWaveform.Width / PanelWaveform.Width), _
                                            ChannelSpacing + TraceZero, drawFormat)
                 Else
-                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) - (0 - DisplayedWindowLeft)) / DisplayedWindowWidth * GraphEnd), _
+                    e.DrawString("*", My.Settings.ReportGraphFont, PeakTextBrush, ((XPeakPointerRange(ArrayIndex) / Window_Right) * GraphEnd * PictureBoxWaveform.Width / PanelWaveform.Width), _
                                        -ChannelSpacing + TraceZero - e.MeasureString("*", My.Settings.ReportGraphFont).Height / 2, drawFormat)
                 End If
             End If
@@ -112,9 +112,13 @@ Partial Public Class Analyze
             End Try 'getLine
         Next TextLine
         ' Finishes the last flat run, which the loop leaves undrawn when trailing samples repeat.
-        e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, PrintPoint.Y)
+        e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, PreviousGraphPoint.Y)
         ' The label sits one text height above the zero line at the left edge.
         e.DrawString(TraceText, GraphFont, PeakTextBrush, 1, TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+        DirectCast(GraphFont, System.Drawing.Font).Dispose()
+        PeakTextBrush.Dispose()
+        PartialGraphline.Dispose()
+        drawFormat.Dispose()
 
     End Sub
 
