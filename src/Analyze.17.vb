@@ -338,7 +338,7 @@ Partial Public Class Analyze
     Private Sub ConvertToolStripButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConvertToolStripButtonApply.Click
 
         ' Show warning if parameters not within range
-        If CSng(ConvertToolStripTextBoxScale.Text) <= 0 Then
+        If Not IsNumeric(ConvertToolStripTextBoxScale.Text) OrElse CSng(ConvertToolStripTextBoxScale.Text) <= 0 Then
             MsgBox("The analysis Scale is invalid.", MsgBoxStyle.Exclamation)
             Return
         Else
@@ -353,19 +353,19 @@ Partial Public Class Analyze
     Private Sub ResponseToolStripButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResponseToolStripButtonApply.Click
 
         ' Show warning if parameters not within range
-        If CSng(ResponseToolStripTextBoxScale.Text) <= 0 And PublicEvents.Process_Type = 51 Then
+        If Not IsNumeric(ResponseToolStripTextBoxScale.Text) OrElse CSng(ResponseToolStripTextBoxScale.Text) <= 0 And PublicEvents.Process_Type = 51 Then
             MsgBox("The analysis Scale is invalid.", MsgBoxStyle.Exclamation)
             Return
         Else
             PublicEvents.ConvertScale = CSng(ResponseToolStripTextBoxScale.Text)
             ' Show warning if parameters not within range
-            If CInt(ResponseToolStripTextBoxDamping.Text) < 2 Or CInt(ResponseToolStripTextBoxDamping.Text) > 50 Then
+            If Not IsNumeric(ResponseToolStripTextBoxDamping.Text) OrElse (CInt(ResponseToolStripTextBoxDamping.Text) < 2 Or CInt(ResponseToolStripTextBoxDamping.Text) > 50) Then
                 MsgBox("The damping value is invalid.", MsgBoxStyle.Exclamation)
                 Return
             Else
                 My.Settings.Damping = CInt(ResponseToolStripTextBoxDamping.Text)
                 ' Show warning if parameters not within range
-                If CInt(ResponseToolStripTextBoxFrequency.Text) < 2 Or (CInt(ResponseToolStripTextBoxFrequency.Text) > 50 And PublicEvents.Process_Type = 5) Then
+                If Not IsNumeric(ResponseToolStripTextBoxFrequency.Text) OrElse (CInt(ResponseToolStripTextBoxFrequency.Text) < 2 Or (CInt(ResponseToolStripTextBoxFrequency.Text) > 50 And PublicEvents.Process_Type = 5)) Then
                     MsgBox("The natural frequency value is invalid.", MsgBoxStyle.Exclamation)
                     Return
                 Else
