@@ -122,8 +122,8 @@ Partial Public Class Analyze
 
             ' The save branch is chosen from the selected record's name, while the dialog above
             ' used finf. NumericUpDownRecords is 1-based, hence the minus 1. The three-character
-            ' comparison here is case-sensitive, unlike the LCase checks on finf.
-            If Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3) <> "bar" And Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3) <> "mbr" Then
+            ' comparison here ignores case, like the LCase checks on finf.
+            If LCase(Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3)) <> "bar" And LCase(Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3)) <> "mbr" Then
 
                 With ProgressDialog
                     .ProgressBar1.Style = ProgressBarStyle.Continuous
@@ -138,10 +138,10 @@ Partial Public Class Analyze
 
                     TextFile = "Alpha-Blast V10 Simulation Data File" & vbCrLf & vbCrLf
                     SaveCommonRecordData()
-                    ' Exit Sub returns before the progress dialog is closed, the cursor is reset
-                    ' and the Notepad prompt is shown. The Exit Select exits in the other cases
+                    ' Exit Sub closes the progress dialog and resets the cursor, then returns
+                    ' before the Notepad prompt is shown. The Exit Select exits in the other cases
                     ' still reach those steps below.
-                    If StopProcess Then Exit Sub
+                    If StopProcess Then ProgressDialog.Close() : Cursor = Cursors.Default : Exit Sub
 
                     SaveWaveformData(SaveFileDialog1.FileName)
                 Else
@@ -325,10 +325,10 @@ Partial Public Class Analyze
 
                             TextFile &= "Waveform #1" & vbCrLf
                             ' Process_Type is temporarily 2 for the first waveform and is set back
-                            ' to 62 before the second. An exit in between leaves it at 2.
+                            ' to 62 before the second. An exit in between also sets it back to 62.
                             Process_Type = 2
                             SaveCommonRecordData()
-                            If StopProcess Then Exit Select
+                            If StopProcess Then Process_Type = 62 : Exit Select
 
                             TextFile &= "Frequency Range: " & My.Settings.StartCurvesHz & " to " & My.Settings.EndCurvesHz & " Hz" & vbCrLf & vbCrLf
                             My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, TextFile, False)
@@ -339,7 +339,7 @@ Partial Public Class Analyze
                             For ctr As Integer = 0 To 3
                                 ' Exit Select here also skips all of Waveform #2, whereas the
                                 ' second loop only leaves its For.
-                                If StopProcess Then Exit Select
+                                If StopProcess Then Process_Type = 62 : Exit Select
 
                                 If Microsoft.VisualBasic.Left(Order(ctr), 1) = "R" And My.Settings.ShowRadial Then
                                     SaveCurvesData(1)
