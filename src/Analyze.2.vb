@@ -129,8 +129,10 @@ Partial Public Class Analyze
             .Landscape = My.Settings.ReportLandscape
         End With
 
-        ' The button font only mirrors the saved FFTPower setting here; the Checked state is not
-        ' set.
+        ' The button font and Checked state mirror the saved FFTPower setting here.
+        RemoveHandler FFTButtonPower.CheckedChanged, AddressOf FFTButtonPower_CheckedChanged
+        FFTButtonPower.Checked = My.Settings.FFTPower
+        AddHandler FFTButtonPower.CheckedChanged, AddressOf FFTButtonPower_CheckedChanged
         If My.Settings.FFTPower Then
             FFTButtonPower.Font = New Font(FFTButtonPower.Font.Name, FFTButtonPower.Font.Size, FontStyle.Bold)
         Else
