@@ -243,9 +243,9 @@ Partial Public Class Analyze
                 .Text += "Data Status: Okay" & vbNewLine
             End If
 
-            ' This test is case-sensitive: only names whose last character is a lowercase "r",
+            ' This test ignores case: only names whose last character is "r" or "R",
             ' such as ".bar" or ".mbr", show bar parameters.
-            If Microsoft.VisualBasic.Right(Current_Waveform, 1) = "r" Then
+            If LCase(Microsoft.VisualBasic.Right(Current_Waveform, 1)) = "r" Then
                 ' Saves the text built so far, before the scales and status notes below are
                 ' appended.
                 BarInformation = .Text
