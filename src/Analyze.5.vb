@@ -246,6 +246,7 @@ Partial Public Class Analyze
         ' below for the analysis image.
         PictureBoxWaveform.Image = WaveImage
         g.Dispose()
+        s.Dispose()
         PictureBoxCals.Image = CalImage
         gCal.Dispose()
 
@@ -261,9 +262,12 @@ Partial Public Class Analyze
                 textFormat.Alignment = StringAlignment.Center
                 Dim drawFont As Font = New Font("Arial", 20)
 
-                g.DrawString("No Analysis to Display", New Font("Arial", 20, FontStyle.Bold), New SolidBrush(Color.Black), PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, textFormat)
+                Using boldFont As New Font("Arial", 20, FontStyle.Bold), blackBrush As New SolidBrush(Color.Black)
+                    g.DrawString("No Analysis to Display", boldFont, blackBrush, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, textFormat)
+                End Using
                 PictureBoxAnalysis.Image = Img
                 g.Dispose()
+                drawFont.Dispose()
 
             Case 1, 31, 41, 61
                 Call DrawFFTAnalysis()
@@ -437,6 +441,8 @@ Partial Public Class Analyze
                 End If
                 Counter = Counter + 1
             Loop
+            brush.Dispose()
+            TextFont.Dispose()
 
             Frames = 0
             If My.Settings.ShowBarAcoustic Then Frames += 1
@@ -473,9 +479,12 @@ Partial Public Class Analyze
             ' Reset to Center because the end-label branch left the format at Near.
             tf.Alignment = StringAlignment.Center
             drawFont = New Font("Arial", 20)
-            g.DrawString("No Analysis to Display", New Font("Arial", 20, FontStyle.Bold), New SolidBrush(Color.Black), PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, tf)
+            Using boldFont As New Font("Arial", 20, FontStyle.Bold), blackBrush As New SolidBrush(Color.Black)
+                g.DrawString("No Analysis to Display", boldFont, blackBrush, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, tf)
+            End Using
             PictureBoxAnalysis.Image = Img
             g.Dispose()
+            drawFont.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
