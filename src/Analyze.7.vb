@@ -39,7 +39,9 @@ Partial Public Class Analyze
             e.DrawLine(Pens.Black, LocatorX, 0, LocatorX, PictureBoxWaveform.Height)
 
             ' Attach it to the control
+            Dim OldImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = MyBitmap
+            If (OldImage IsNot Nothing AndAlso OldImage IsNot WaveImage) Then OldImage.Dispose()
 
             ' Dispose of the graphics object
             e.Dispose()
@@ -189,7 +191,7 @@ Partial Public Class Analyze
                     End Try
                 Next
                 If (My.Settings.ShowVS) Then
-                    TextBoxLocatorData.Text &= "Vector Sum: " & Format(Analysis(4, HScrollLocator.Value), My.Settings.DisplacementUnitsFormat) & " " & My.Settings.UnitsLabel & vbCrLf
+                    TextBoxLocatorData.Text &= "Vector Sum: " & Format(Analysis(4, HScrollLocator.Value), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbCrLf
                 End If
         End Select
     End Sub
