@@ -23,6 +23,8 @@ Partial Public Class Analyze
 
 #Region " Private Variables "
 
+    Private MagnifyCursor As Cursor
+
 #End Region
 
 #Region " Waveform Drawing "
@@ -59,7 +61,9 @@ Partial Public Class Analyze
             ' with StartX 40, LocatorX 760, SDiff 30 s and GraphSeconds 120 s, x = 40 + 720·0.25 =
             ' 220.
             MyRecord.DrawLine(Pens.Black, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), 0, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), PictureBoxWaveform.Height)
+            Dim OldBarImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = MyBarRecord
+            If OldBarImage IsNot Nothing AndAlso OldBarImage IsNot WaveImage Then OldBarImage.Dispose()
             MyRecord.Dispose()
         Catch ex As Exception
         End Try
@@ -96,7 +100,7 @@ Partial Public Class Analyze
 
     Private Sub PictureBoxWaveform_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxWaveform.MouseDown
         ' Bar and mbr records have their window set elsewhere, so zooming is refused here.
-        If Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "bar" Or Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "mbr" Then
+        If LCase(Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3)) = "bar" Or LCase(Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3)) = "mbr" Then
             MsgBox("Use Modify Bar Parameters to change the display window size.", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -155,7 +159,8 @@ Partial Public Class Analyze
 
     Private Sub PictureBoxWaveform_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBoxWaveform.MouseEnter
         ' The cursor is loaded from an embedded resource under the form type's namespace.
-        Cursor = New Cursor(Me.GetType(), "MAGNIFY.CUR")
+        If MagnifyCursor Is Nothing Then MagnifyCursor = New Cursor(Me.GetType(), "MAGNIFY.CUR")
+        Cursor = MagnifyCursor
     End Sub
 
     Private Sub PictureBoxWaveform_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBoxWaveform.MouseLeave
@@ -163,7 +168,7 @@ Partial Public Class Analyze
     End Sub
 
     Private Sub PanelWaveform_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles PanelWaveform.Scroll
-        If Not Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "bar" And Not Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "mbr" Then
+        If Not LCase(Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3)) = "bar" And Not LCase(Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3)) = "mbr" Then
             ' This is the inverse of the mapping in MouseDown. The scroll fraction times the
             ' hidden span gives the first visible sample, and the width stays fixed.
             DisplayedWindowLeft = (PanelWaveform.HorizontalScroll.Value / (PanelWaveform.HorizontalScroll.Maximum - PanelWaveform.HorizontalScroll.LargeChange + 1)) * ((Samples - 50) - DisplayedWindowWidth)
@@ -279,9 +284,11 @@ Partial Public Class Analyze
     Public Sub PrintRecords()
         RecordCounter = 0
         SelectRecordsPerPage()
-        ' PrintWaveRoutine overwrites DisplayedWindowRight for each record, so the screen value is
-        ' put back after printing.
+        ' PrintWaveRoutine overwrites the displayed window and the shared buffers for each record,
+        ' so the screen values are put back and the record reloaded after printing.
         Dim SavedDisplayedWindowRight As Long = DisplayedWindowRight
+        Dim SavedDisplayedWindowLeft As Long = DisplayedWindowLeft
+        Dim SavedDisplayedWindowWidth As Long = DisplayedWindowWidth
         RecordHeadings = RichTextBoxHeadings.Text
         IsPreview = False
         PrintDialog1.Document = docToPrint
@@ -290,6 +297,9 @@ Partial Public Class Analyze
             docToPrint.Print()
         End If
         DisplayedWindowRight = SavedDisplayedWindowRight
+        DisplayedWindowLeft = SavedDisplayedWindowLeft
+        DisplayedWindowWidth = SavedDisplayedWindowWidth
+        GetRecord()
     End Sub
 
     Private Sub doctoprint_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
@@ -339,7 +349,7 @@ Partial Public Class Analyze
                             MultiPageX = x
                             MultiPageY = y
                             If RecordCounter <= UBound(PrintSelectedRecords) Then
-                                If Not Strings.Right(PrintSelectedRecords(RecordCounter), 3) = "bar" And Not Strings.Right(PrintSelectedRecords(RecordCounter), 3) = "mbr" Then
+                                If Not LCase(Strings.Right(PrintSelectedRecords(RecordCounter), 3)) = "bar" And Not LCase(Strings.Right(PrintSelectedRecords(RecordCounter), 3)) = "mbr" Then
                                     PrintWaveRoutine(RecordCounter, e)
                                 Else
                                     PrintBarRoutine(RecordCounter, e)
@@ -360,7 +370,7 @@ Partial Public Class Analyze
                             MultiPageX = y
                             MultiPageY = x
                             If RecordCounter <= UBound(PrintSelectedRecords) Then
-                                If Not Strings.Right(PrintSelectedRecords(RecordCounter), 3) = "bar" And Not Strings.Right(PrintSelectedRecords(RecordCounter), 3) = "mbr" Then
+                                If Not LCase(Strings.Right(PrintSelectedRecords(RecordCounter), 3)) = "bar" And Not LCase(Strings.Right(PrintSelectedRecords(RecordCounter), 3)) = "mbr" Then
                                     PrintWaveRoutine(RecordCounter, e)
                                 Else
                                     PrintBarRoutine(RecordCounter, e)
@@ -401,6 +411,7 @@ Partial Public Class Analyze
         Dim a As Integer
         Dim z As Integer
         Dim b As Integer, c As Integer, d As Integer
+        Dim SavedProcessType As Integer = Process_Type
         Wave = Nothing
         Decompression(PrintSelectedRecords(RecordCounter), True)
         If ManualRecordTime = True Then
@@ -435,8 +446,8 @@ Partial Public Class Analyze
             Case 3
                 Displacement()
             Case 31
-                ' Process_Type is overwritten here, so the later records in the same run take Case
-                ' 1.
+                ' Process_Type is overwritten here and put back once the record has been
+                ' printed.
                 Process_Type = 1
                 ReDim FFTDataArray(UBound(Wave, 1), UBound(Wave, 2))
                 For x = 0 To DisplayedWindowWidth
@@ -464,6 +475,7 @@ Partial Public Class Analyze
                 ResponseSpectra()
         End Select
         DoPrint(e, RecordCounter, docToPrint, Me)
+        Process_Type = SavedProcessType
     End Sub
 
     Private Sub PrintBarRoutine(ByVal RecordCounter As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
