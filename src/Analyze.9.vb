@@ -37,8 +37,11 @@ Partial Public Class Analyze
         ' Passes the bitmap height minus one text line as GraphBottom, which reserves the bottom
         ' row for the "Frequency (Hz)" label. The width less one "O" leaves a right margin.
         DoPrintFFT(0, PictureBoxAnalysis.Height - g.MeasureString("I", My.Settings.ReportGraphFont).Height, g, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Width - g.MeasureString("O", My.Settings.ReportGraphFont).Width, 1)
+        g.Dispose()
 
+        Dim OldImage As Image = PictureBoxAnalysis.Image
         PictureBoxAnalysis.Image = b
+        If OldImage IsNot Nothing Then OldImage.Dispose()
 
     End Sub
 
@@ -86,6 +89,7 @@ Partial Public Class Analyze
         ' 800-pixel print width and 4 graphs give 200 pixels per column.
         Dim GraphWidth As Integer = PrintAreaWidth / NumGraphs
 
+        PenBlack.Dispose()
         PenBlack = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
         Dim GraphLeft As Integer = 0
         ' ReportTop is never assigned, so it stays 0 and the layout starts at the top of the
@@ -220,9 +224,15 @@ Partial Public Class Analyze
 
         End If
 
+        FontFrequency.Dispose()
         FontFrequency = New Font(My.Settings.ReportGraphFont.FontFamily, 7, My.Settings.ReportGraphFont.Style)
 
         g.DrawString("Frequency (Hz)", FontFrequency, BrushBlack, Center, GraphBottom, PrintFormat)
+
+        FontFrequency.Dispose()
+        PenBlack.Dispose()
+        BrushBlack.Dispose()
+        PrintFormat.Dispose()
 
     End Sub
 
@@ -320,7 +330,7 @@ Partial Public Class Analyze
 
             ' NumericUpDownRecords counts from 1 and SelectedRecords from 0, hence the minus one.
             ' Entries ending in "bar" or "mbr" use the bar locator.
-            If Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3) = "bar" Or Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3) = "mbr" Then
+            If LCase(Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3)) = "bar" Or LCase(Microsoft.VisualBasic.Right(SelectedRecords(CInt(NumericUpDownRecords.Value - 1)), 3)) = "mbr" Then
                 DrawBarLocator()
             Else
                 DrawLocator()
