@@ -253,9 +253,12 @@ Public Class Analyze_Enlarge
 
                 MyFormat.Alignment = StringAlignment.Center
                 ReportFont = New Font("Arial", 20, FontStyle.Regular)
-                g.DrawString("No Analysis to Display", New Font("Arial", 20, FontStyle.Bold), New SolidBrush(Color.Black), PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, MyFormat)
+                Using BoldFont As New Font("Arial", 20, FontStyle.Bold), BlackBrush As New SolidBrush(Color.Black)
+                    g.DrawString("No Analysis to Display", BoldFont, BlackBrush, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, MyFormat)
+                End Using
                 PictureBoxAnalysis.Image = Image0
                 g.Dispose()
+                ReportFont.Dispose()
             Case 1
                 DrawFFTAnalysis()
             Case 2
@@ -386,9 +389,12 @@ Public Class Analyze_Enlarge
             End If
         Next Sample
         'get the last trace to the end of the screen
-        e.DrawLine(MyPen, TraceLast.X, TraceLast.Y, TraceNow.X, TraceNow.Y)
+        e.DrawLine(MyPen, TraceLast.X, TraceLast.Y, TraceNow.X, TraceLast.Y)
         ' The channel label is drawn just above the zero line, at the left edge.
         e.DrawString(TraceText, MyFont, MyBrush, GraphStart + 1, TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+        MyFont.Dispose()
+        MyBrush.Dispose()
+        MyPen.Dispose()
     End Sub
     Private Sub DrawFFTAnalysis()
         Dim MyImage As Image = New Bitmap(PictureBoxAnalysis.Width, PictureBoxAnalysis.Height)
@@ -398,6 +404,7 @@ Public Class Analyze_Enlarge
         ' cut by one character so the last panel fits.
         DoPrintFFT(0, PictureBoxAnalysis.Height - g.MeasureString("I", My.Settings.ReportGraphFont).Height, g, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Width - g.MeasureString("O", My.Settings.ReportGraphFont).Width, 1)
         PictureBoxAnalysis.Image = MyImage
+        g.Dispose()
     End Sub
     Private Sub DoPrintFFT(ByVal GraphTop As Integer, _
                   ByVal GraphBottom As Integer, _
@@ -579,6 +586,7 @@ Public Class Analyze_Enlarge
         g.Clear(Color.White)
         DoPrintCurves(0, PictureBoxAnalysis.Height - g.MeasureString("I", My.Settings.ReportGraphFont).Height, g, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Width - g.MeasureString("O", My.Settings.ReportGraphFont).Width, 1)
         PictureBoxAnalysis.Image = MyImage
+        g.Dispose()
     End Sub
     Private Sub DoPrintCurves(ByVal GraphTop As Integer, _
                               ByVal GraphBottom As Integer, _
@@ -633,8 +641,8 @@ Public Class Analyze_Enlarge
         End If
         'Set the space for the individual graphs in the print area
         Dim SpaceBetweenReports As Integer
-        ' As in DoPrintFFT, at least one ground channel must be shown, or the Integer assignment
-        ' overflows.
+        ' With no ground channel shown there are no panels to draw, only the title.
+        If NumberofWaves = 0 Then Exit Sub
         SpaceBetweenReports = PrintAreaWidth / NumberofWaves
 
         MyPen = New Pen(Color.Black, 1)
@@ -730,15 +738,17 @@ Public Class Analyze_Enlarge
         ' Drawing errors are swallowed so the text readout below still updates.
         Try
             Dim LocatorBitmap As Object = New Bitmap(PictureBoxWaveform.Width, PictureBoxWaveform.Height)
-            Dim LocatorGraphic As Graphics = Graphics.FromImage(LocatorBitmap)
-            LocatorGraphic.DrawImage(WaveImage, New Point(0, 0))
-            Dim LocatorSpot As Single
-            ' For example, width 609, a window of 0..1023 and locator 512 put the line at x ≈
-            ' 304.8.
-            LocatorSpot = PictureBoxWaveform.Width * ((locator - DisplayedWindowLeft) / (DisplayedWindowRight - DisplayedWindowLeft))
-            LocatorGraphic.DrawLine(Pens.Black, LocatorSpot, 0, LocatorSpot, PictureBoxWaveform.Height)
+            Using LocatorGraphic As Graphics = Graphics.FromImage(LocatorBitmap)
+                LocatorGraphic.DrawImage(WaveImage, New Point(0, 0))
+                Dim LocatorSpot As Single
+                ' For example, width 609, a window of 0..1023 and locator 512 put the line at x ≈
+                ' 304.8.
+                LocatorSpot = PictureBoxWaveform.Width * ((locator - DisplayedWindowLeft) / (DisplayedWindowRight - DisplayedWindowLeft))
+                LocatorGraphic.DrawLine(Pens.Black, LocatorSpot, 0, LocatorSpot, PictureBoxWaveform.Height)
+            End Using
+            Dim OldImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = LocatorBitmap
-            LocatorGraphic.Dispose()
+            If OldImage IsNot Nothing AndAlso OldImage IsNot WaveImage Then OldImage.Dispose()
         Catch ex As Exception
 
         End Try
