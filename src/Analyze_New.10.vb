@@ -56,12 +56,16 @@ Partial Public Class Analyze_New
             If My.Settings.ShowVertical = True Then iNumber += 1
             If My.Settings.ShowTransverse = True Then iNumber += 1
         End If
-        If iNumber = 0 Then Exit Sub
+        If iNumber = 0 Then
+            PP.Dispose() : tfont.Dispose() : PB.Dispose() : DrawFormatCenter.Dispose()
+            Exit Sub
+        End If
         ' Layout depends on this count matching the panels drawn below. Types 31, 41, 131 and 141
         ' add a second panel for R, V and T only, and type 61 adds one for all four. With 3
         ' channels enabled and type 31, that is 6 panels. The check above is needed because a zero
         ' count would make the width division fail.
         printtowidth = PrintAreaWidth / iNumber
+        PP.Dispose()
         PP = New System.Drawing.Pen(Color.Black, 1)
 
 
@@ -194,8 +198,10 @@ Partial Public Class Analyze_New
 
         ' This replaces the bold font. The axis label is always 7 pt, whatever FontScale is, and
         ' it is centred on Center at GraphBottom.
+        tfont.Dispose()
         tfont = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, 7, My.Settings.ReportGraphFont.Style)
         g.DrawString("Frequency (Hz)", tfont, PB, Center, GraphBottom, DrawFormatCenter)
+        PP.Dispose() : tfont.Dispose() : PB.Dispose() : DrawFormatCenter.Dispose()
 
     End Sub
 
@@ -204,8 +210,10 @@ Partial Public Class Analyze_New
 
     Private Sub ButtonFFTApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFFTApply.Click
         Dim StartEndValues(1) As Single
-        StartEndValues(0) = CType(FFTTextBoxFrom.Text, Single)
-        StartEndValues(1) = CType(FFTTextBoxTo.Text, Single)
+        If IsNumeric(FFTTextBoxFrom.Text) And IsNumeric(FFTTextBoxTo.Text) Then
+            StartEndValues(0) = CType(FFTTextBoxFrom.Text, Single)
+            StartEndValues(1) = CType(FFTTextBoxTo.Text, Single)
+        End If
 
         'Check For Valid Values
         If StartEndValues(0) >= 1 And StartEndValues(1) > 0 And StartEndValues(1) > StartEndValues(0) And StartEndValues(1) <= SampleRate / 2 Then
