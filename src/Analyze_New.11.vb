@@ -207,7 +207,10 @@ Partial Public Class Analyze_New
         ' Height and width are trimmed by one character so the bottom and right axis labels fit
         ' inside the image.
         DoPrintCurves(0, PictureBoxAnalysis.Height - g.MeasureString("I", My.Settings.ReportGraphFont).Height, g, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Width - g.MeasureString("O", My.Settings.ReportGraphFont).Width, 1)
+        g.Dispose()
+        Dim oldImage As Image = PictureBoxAnalysis.Image
         PictureBoxAnalysis.Image = image
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         If Process_Type < 100 Then
             Process_Type = 2
             TabControlAnalysis.SelectedTab = TabPageCurves
