@@ -10,8 +10,8 @@ Partial Public Class Analyze_New
         ' 1 ... 1/2 SampleRate
         ' end > start
         Dim TempArray(1) As Single
-        TempArray(0) = CSng(Me.CurvesTextBoxFrom.Text)
-        TempArray(1) = CSng(Me.CurvesTextBoxTo.Text)
+        Single.TryParse(Me.CurvesTextBoxFrom.Text, TempArray(0))
+        Single.TryParse(Me.CurvesTextBoxTo.Text, TempArray(1))
         ' Example: with a SampleRate of 1024 the highest allowed end is 512 Hz. Both values are
         ' stored as whole numbers, so 10.4 to 200.6 is saved as 10 to 201.
         If TempArray(0) >= 1 And TempArray(1) > 0 And TempArray(1) > TempArray(0) And TempArray(1) <= SampleRate / 2 Then
@@ -203,16 +203,17 @@ Partial Public Class Analyze_New
         DisplayedWindowRight = Window_Right
         DisplayedWindowWidth = CInt(DisplayedWindowRight - DisplayedWindowLeft)
 
+        Dim PreProcess_Type As Integer = Process_Type
         Select Case Process_Type
             Case 1, 101
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 ' The loop runs from 0 to the width inclusive, so it copies width + 1 samples from
                 ' each of channels 0 to 3.
                 For C As Integer = 0 To CInt(DisplayedWindowWidth)
-                    FFTDataArray(0, C) = CSng(Wave(0, C))
-                    FFTDataArray(1, C) = CSng(Wave(1, C))
-                    FFTDataArray(2, C) = CSng(Wave(2, C))
-                    FFTDataArray(3, C) = CSng(Wave(3, C))
+                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
                 Next
                 FFT(CInt(DisplayedWindowWidth))
             Case 2, 102 'Waveform Curves
@@ -221,7 +222,7 @@ Partial Public Class Analyze_New
                 Displacement()
             Case 31, 131
                 ' Types 31/131 are changed to the plain FFT type, keeping the 100-offset. The
-                ' change lasts, so later records in the same run take the Case 1/101 path.
+                ' original type is put back after the record is printed.
                 If Process_Type < 100 Then
                     Process_Type = 1
                 Else
@@ -229,10 +230,10 @@ Partial Public Class Analyze_New
                 End If
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 For C As Integer = 0 To DisplayedWindowWidth
-                    FFTDataArray(0, C) = CSng(Wave(0, C))
-                    FFTDataArray(1, C) = CSng(Wave(1, C))
-                    FFTDataArray(2, C) = CSng(Wave(2, C))
-                    FFTDataArray(3, C) = CSng(Wave(3, C))
+                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
                 Next
                 FFT(CInt(DisplayedWindowWidth))
                 Displacement()
@@ -246,10 +247,10 @@ Partial Public Class Analyze_New
                 End If
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 For C As Integer = 0 To DisplayedWindowWidth
-                    FFTDataArray(0, C) = CSng(Wave(0, C))
-                    FFTDataArray(1, C) = CSng(Wave(1, C))
-                    FFTDataArray(2, C) = CSng(Wave(2, C))
-                    FFTDataArray(3, C) = CSng(Wave(3, C))
+                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
                 Next
                 FFT(CInt(DisplayedWindowWidth))
                 Acceleration()
@@ -257,6 +258,7 @@ Partial Public Class Analyze_New
             Case 5, 105 'Sound Pressure
         End Select
         DoPrint(e, RecordCounter, docToPrint, Me)
+        Process_Type = PreProcess_Type
     End Sub
     Private Sub PrintBarRoutine(ByVal RecordCounter As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Decompresssum_Bar(PrintSelectedRecords(RecordCounter))
