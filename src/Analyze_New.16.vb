@@ -93,6 +93,7 @@ Partial Public Class Analyze_New
             'Clean the backgound of all Graphics, ...
             theGraphic = Graphics.FromImage(publicEvents.GlobalImage)
             theGraphic.Clear(Color.White)
+            theGraphic.Dispose()
             publicEvents.MultiPageX = 0
             publicEvents.MultiPageY = 0
         End If
@@ -152,6 +153,7 @@ Partial Public Class Analyze_New
             RecordCounter = 0
 
             'ReportPreview To Image Starts here...
+            Try
             Do
                 ' Only the folder of the path picked in the dialog is kept. Each image is named
                 ' after the selected record at RecordCounter, which is why the dialog's file name
@@ -203,6 +205,7 @@ Partial Public Class Analyze_New
                 img.SetResolution(My.Settings.DPI * 96, My.Settings.DPI * 96)
 
                 theGraphic = Graphics.FromImage(img) 'create new graphic from the new bitmap
+                Try
                 ' A new Bitmap starts fully transparent, so clearing to white keeps formats
                 ' without alpha, such as JPEG and BMP, from coming out with a black background.
                 theGraphic.Clear(Color.White)
@@ -235,13 +238,19 @@ Partial Public Class Analyze_New
                     Case "WMF"
                         img.Save(FileName, System.Drawing.Imaging.ImageFormat.Wmf)
                 End Select
+                Finally
+                    theGraphic.Dispose()
+                    img.Dispose()
+                End Try
 
 
                 PageSetup = Nothing
                 ProgressDialog.ProgressBar1.Value = RecordCounter
 
             Loop Until RecordCounter = 0
+            Finally
             ProgressDialog.Close()
+            End Try
 
         End With
 
@@ -311,10 +320,10 @@ Partial Public Class Analyze_New
             If Not IsNumeric(TextBoxHighPassSeismic.Text) Then publicEvents.SeismicFilterFrom = 0 Else publicEvents.SeismicFilterFrom = CInt(TextBoxHighPassSeismic.Text)
             If Not IsNumeric(TextBoxHighPassAcoustic.Text) Then publicEvents.AcousticFilterFrom = 0 Else publicEvents.AcousticFilterFrom = CInt(TextBoxHighPassAcoustic.Text)
 
-            ' Both bounds at 0 means the boxes were cleared. DoFilter runs with zero bounds, the
+            ' No bound above 0 means the boxes were cleared. DoFilter runs with no cutoff, the
             ' record is reloaded and redrawn, and IsFiltered is reset, which is how the filter is
             ' removed.
-            If publicEvents.SeismicFilterFrom = 0 And publicEvents.AcousticFilterFrom = 0 Then
+            If publicEvents.SeismicFilterFrom <= 0 And publicEvents.AcousticFilterFrom <= 0 Then
                 DoFilter()
                 GetRecord()
                 DrawRecord()
@@ -364,6 +373,10 @@ Partial Public Class Analyze_New
             End If
             If publicEvents.AcousticFilterFrom = 0 And publicEvents.AcousticFilterTo > 0 Or publicEvents.AcousticFilterFrom > 0 And publicEvents.AcousticFilterTo = 0 Then
                 MsgBox("To use an acoustic band pass filter, both values must be entered.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+            If publicEvents.SeismicFilterTo > 0 And publicEvents.SeismicFilterFrom > publicEvents.SeismicFilterTo Or publicEvents.AcousticFilterTo > 0 And publicEvents.AcousticFilterFrom > publicEvents.AcousticFilterTo Then
+                MsgBox("For a band pass filter, the first value cannot be higher than the second.", MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
 
