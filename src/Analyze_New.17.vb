@@ -77,10 +77,11 @@ Partial Public Class Analyze_New
             XmaxHz(0) = GetLocatorFrequency(0, XPeakPointer(0)) : XmaxHz(1) = GetLocatorFrequency(1, XPeakPointer(1)) : XmaxHz(2) = GetLocatorFrequency(2, XPeakPointer(2)) : XmaxHz(3) = GetLocatorFrequency(3, XPeakPointer(3))
         End If
 
-        ' With no cutoff set on either band, 100 is taken off Process_Type, so 101 would become 1.
-        ' The animate handler treats values above 99 as filtered.
+        ' With no cutoff set on either band, 100 is taken off a filtered Process_Type, so 101
+        ' would become 1; 61 has no filtered form and stays. The animate handler treats values
+        ' above 99 as filtered.
         If SeismicFilterFrom > 0 Or SeismicFilterTo > 0 Or AcousticFilterFrom > 0 Or AcousticFilterTo > 0 Then
-        Else
+        ElseIf Process_Type > 99 Then
             Process_Type = Process_Type - 100
         End If
 
