@@ -213,7 +213,7 @@ Partial Public Class Analyze_New
 
     Private Sub LabelProperties2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LabelProperties2.Click
 
-        ' Any exception ends the handler without showing a message.
+        ' Any exception ends the handler and shows its message.
         Try
 
             Dim Properties As String
@@ -233,10 +233,10 @@ Partial Public Class Analyze_New
 
                 ' Peak time is measured from the trigger, so pre-trigger samples count as negative
                 ' time. Example: pointer 1536, pre-trigger 512, rate 1024 gives 1.0000 sec.
-                If My.Settings.ShowRadial = True Then Properties += "Radial: " & Format(Xmax(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(1), "0.0") & " Hz (" & Format((XPeakPointer(1) - PreTrigger) / SampleRate, "0.0000") & " sec)" & vbCrLf
-                If My.Settings.ShowVertical = True Then Properties += "Vertical: " & Format(Xmax(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(2), "0.0") & " Hz (" & Format((XPeakPointer(2) - PreTrigger) / SampleRate, "0.0000") & " sec)" & vbCrLf
-                If My.Settings.ShowTransverse = True Then Properties += "Transverse: " & Format(Xmax(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(3), "0.0") & " Hz (" & Format((XPeakPointer(3) - PreTrigger) / SampleRate, "0.0000") & " sec)" & vbCrLf
-                If My.Settings.ShowVS = True Then Properties += "Vector Sum: " & Format(Xmax(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format((XPeakPointer(4) - PreTrigger) / SampleRate, "0.0000") & " sec)" & vbCrLf
+                If My.Settings.ShowRadial = True Then Properties += "Radial: " & Format(Xmax(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(1), "0.0") & " Hz (" & Format((XPeakPointer(1) - PreTrigger) / SampleRate2, "0.0000") & " sec)" & vbCrLf
+                If My.Settings.ShowVertical = True Then Properties += "Vertical: " & Format(Xmax(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(2), "0.0") & " Hz (" & Format((XPeakPointer(2) - PreTrigger) / SampleRate2, "0.0000") & " sec)" & vbCrLf
+                If My.Settings.ShowTransverse = True Then Properties += "Transverse: " & Format(Xmax(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHz(3), "0.0") & " Hz (" & Format((XPeakPointer(3) - PreTrigger) / SampleRate2, "0.0000") & " sec)" & vbCrLf
+                If My.Settings.ShowVS = True Then Properties += "Vector Sum: " & Format(Xmax(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format((XPeakPointer(4) - PreTrigger) / SampleRate2, "0.0000") & " sec)" & vbCrLf
 
                 Properties = Properties & "Sample Rate: " & Format(SampleRate2, "0") & vbCrLf
                 ' A 50-sample record shows its length with two decimals and no pre-trigger line.
@@ -373,6 +373,7 @@ Partial Public Class Analyze_New
             MsgBox(Properties, vbInformation, "Second Record Prperties")
 
         Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation)
         End Try
 
     End Sub
