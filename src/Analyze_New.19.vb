@@ -59,7 +59,7 @@ Partial Public Class Analyze_New
             Try
 
                 'X position of point
-                TempPoint.X = (((i - publicEvents.Window_Left) / publicEvents.DisplayedWindowWidth) * Me.PictureBoxWaveform.Width)
+                TempPoint.X = (((i - publicEvents.Window_Left) / publicEvents.DisplayedWindowWidth) * GraphEnd)
 
                 'Y position of point
 
@@ -132,9 +132,13 @@ Partial Public Class Analyze_New
         Next
 
         'Draw last point
-        e.DrawLine(Pen, LastPoint.X, LastPoint.Y, TempPoint.X, TempPoint.Y)
+        e.DrawLine(Pen, LastPoint.X, LastPoint.Y, TempPoint.X, LastPoint.Y)
         ' The label goes at the left edge, one text height above the zero line.
         e.DrawString(TraceText, TextFont, TextBrush, 1, TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+        CType(TextFont, Font).Dispose()
+        TextBrush.Dispose()
+        Pen.Dispose()
+        StrFormat.Dispose()
 
     End Sub
 End Class
