@@ -77,6 +77,7 @@ Partial Public Class Analyze_New
 
     Sub DrawBarRecord()
         Try
+            Dim OldWaveImage As Image = WaveImage
             WaveImage = New Bitmap(PictureBoxWaveform.Width, PictureBoxWaveform.Height)
             g = Graphics.FromImage(WaveImage)
             g.Clear(Color.White)
@@ -251,8 +252,11 @@ Partial Public Class Analyze_New
                 DrawBarSeismic(BarYoffset, 2, GraphXOffSet, GraphXWidth, g, BarHeight)
             End If
 
+            Dim OldShownImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = WaveImage
             g.Dispose()
+            If OldShownImage IsNot Nothing AndAlso OldShownImage IsNot OldWaveImage Then OldShownImage.Dispose()
+            If OldWaveImage IsNot Nothing AndAlso OldWaveImage IsNot PictureBoxWaveform.BackgroundImage Then OldWaveImage.Dispose()
 
             ' The bar view has no frequency analysis, so the analysis picture is reset to a
             ' placeholder.
@@ -261,9 +265,17 @@ Partial Public Class Analyze_New
             g.Clear(Color.White)
             MyFormat.Alignment = StringAlignment.Center
             Dim MyFont As New Font("Arial", 20, FontStyle.Regular)
-            g.DrawString("No Analysis to Display", New Font("Arial", 20, FontStyle.Bold), New System.Drawing.SolidBrush(Color.Black), PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, MyFormat)
+            Dim BoldFont As New Font("Arial", 20, FontStyle.Bold)
+            g.DrawString("No Analysis to Display", BoldFont, Brush, PictureBoxAnalysis.Width / 2, PictureBoxAnalysis.Height / 2, MyFormat)
+            Dim OldAnalysisImage As Image = PictureBoxAnalysis.Image
             PictureBoxAnalysis.Image = EmptyImage
             g.Dispose()
+            If OldAnalysisImage IsNot Nothing Then OldAnalysisImage.Dispose()
+            BoldFont.Dispose()
+            MyFont.Dispose()
+            Font.Dispose()
+            Brush.Dispose()
+            MyFormat.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -287,14 +299,17 @@ Partial Public Class Analyze_New
             ' so each locator move starts from the chart without an older line.
             Dim WaveImage As Object = New Bitmap(PictureBoxWaveform.Width, PictureBoxWaveform.Height)
             Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(WaveImage)
-            Dim MyFont As Font = PictureBoxWaveform.Font
+            Dim MyFont As New Font("Arial", 7, FontStyle.Regular)
             GraphXOffSet = g.MeasureString("TTTTT", MyFont).Width
             Dim GraphXWidth As Integer = PictureBoxWaveform.Width - g.MeasureString("TTTTT", MyFont).Width
             g.DrawImage(Me.WaveImage, New Point(0, 0))
 
             g.DrawLine(Pens.Black, CInt(GraphXOffSet + ((GraphXWidth - GraphXOffSet) * x) / GraphSeconds), 0, CInt(GraphXOffSet + ((GraphXWidth - GraphXOffSet) * x) / GraphSeconds), PictureBoxWaveform.Height)
+            Dim OldImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = WaveImage
             g.Dispose()
+            MyFont.Dispose()
+            If OldImage IsNot Nothing AndAlso OldImage IsNot Me.WaveImage Then OldImage.Dispose()
 
         Catch ex As Exception
         End Try
@@ -475,6 +490,21 @@ Partial Public Class Analyze_New
                     End If
                 End If
             Next j
+
+            Dim lastIndex As Integer = ChannelWave.GetUpperBound(0)
+            If counter > 1 Then
+                SetRepeatBitsNeeded(counter, i, Buffer, b)
+                SetValueBitsNeeded(Abs(delta(lastIndex)), i, Buffer, b)
+            Else
+                i -= 1
+                checkBit(i, Buffer, b)
+                If delta(lastIndex) < 0 Then
+                    b(Buffer) += 2 ^ i
+                End If
+                i -= 1
+                checkBit(i, Buffer, b)
+                SetValueBitsNeeded(Abs(delta(lastIndex)), i, Buffer, b)
+            End If
 
             ' Keeps bytes up to and including the partly filled one. Append is set, so the four
             ' channels follow each other in the file, after anything already there.
