@@ -286,7 +286,10 @@ Partial Public Class Analyze_New
             Dim cbmp As New Bitmap(PictureBoxCals.Width, PictureBoxCals.Height)
             Dim cgraph As Graphics = Graphics.FromImage(cbmp)
             cgraph.Clear(Color.White)
+            cgraph.Dispose()
+            Dim oldCalsImage As Image = PictureBoxCals.Image
             PictureBoxCals.Image = cbmp
+            If oldCalsImage IsNot Nothing Then oldCalsImage.Dispose()
             DrawBarLocator()
             TextBoxRecordData.Text = LCase(My.Computer.FileSystem.GetName(Current_Waveform)) + vbCrLf
             TextBoxRecordData.Text &= "Record Number: " & Job_Number + vbCrLf
