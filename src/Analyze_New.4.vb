@@ -21,11 +21,11 @@ Partial Public Class Analyze_New
                     For i = 1 To (publicEvents.Samples - 50)
                         If Math.Abs(publicEvents.Wave(k, i)) > publicEvents.SeisScale Then
                             ' Samples 1 to 512 count as pre-trigger and only mark Status; a later
-                            ' sample appends "Conflict" and ends the scan of that channel.
+                            ' sample sets "Conflict" and ends the scan of that channel.
                             If i < 513 Then
                                 publicEvents.Status = "Pre-Trigger "
                             Else
-                                publicEvents.Status = publicEvents.Status + "Conflict"
+                                publicEvents.Status = "Conflict"
                                 Exit For
                             End If
                         End If
@@ -44,7 +44,7 @@ Partial Public Class Analyze_New
                         If j < 513 Then
                             publicEvents.Status = "Pre-Trigger "
                         Else
-                            publicEvents.Status = publicEvents.Status + "Conflict"
+                            publicEvents.Status = "Conflict"
                             Exit For
                         End If
                     End If
@@ -82,7 +82,7 @@ Partial Public Class Analyze_New
 
     Private Sub ShowRecordSummary()
         ' Any exception, including finf being Nothing or an unreadable record file, ends the
-        ' method and no box is shown.
+        ' method and its message is shown instead of the summary.
         Try
             Dim Summary As String
             If Microsoft.VisualBasic.LCase$(finf.Extension) <> ".bar" And Microsoft.VisualBasic.LCase$(finf.Extension) <> ".mbr" Then
@@ -195,8 +195,8 @@ Partial Public Class Analyze_New
                 Summary = Summary & "Type: Waveform" & vbCrLf
             End If
 
-            ' Status is matched exactly, so a status with extra text, such as a trailing space,
-            ' shows as Okay and gets no extra line below.
+            ' Status is matched exactly, so a status with extra text shows as Okay; only the
+            ' pre-trigger check below ignores surrounding spaces.
             If publicEvents.Status = "Data Overwritten" Then
                 Summary = Summary & "Data Status: Overwritten - Summary Only" & vbCrLf
             ElseIf publicEvents.Status = "Bad Record" Then
@@ -204,7 +204,7 @@ Partial Public Class Analyze_New
             Else
                 Summary = Summary & "Data Status: Okay" & vbCrLf
             End If
-            If publicEvents.Status = "Pre-Trigger" Then
+            If Trim$(publicEvents.Status) = "Pre-Trigger" Then
                 Summary = Summary & "There are values in the pre-trigger that are higher than the peak amplitudes" & vbCrLf
             ElseIf publicEvents.Status = "Conflict" Then
                 Summary = Summary & "There are values in the record that are higher than the peak amplitudes" & vbCrLf
@@ -233,6 +233,7 @@ Partial Public Class Analyze_New
 
             MsgBox(Summary, MsgBoxStyle.Information, "Record Prperties")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Record Properties")
         End Try
     End Sub
 
