@@ -467,6 +467,8 @@ Partial Public Class Analyze_New
         End Select
 
 
+        sFont.Dispose()
+
         ' WaveImage keeps the finished bitmap; only the Graphics drawing on it is disposed next.
         WaveImage = PictureBoxWaveform.Image
         ' g is a shared field, and after this Dispose it is used again only once reassigned to the
@@ -491,9 +493,10 @@ Partial Public Class Analyze_New
                 g.Clear(Color.White) ' clear background
                 CenterFormat = New StringFormat ' center the text
                 CenterFormat.Alignment = StringAlignment.Center
-                TextLabelFont = New Font("Arial", 20, FontStyle.Regular)
+                TextLabelFont = New Font("Arial", 20, FontStyle.Bold)
 
-                g.DrawString("No Analysis to Display", New Font("Arial", 20, FontStyle.Bold), New SolidBrush(Color.Black), CSng(PictureBoxAnalysis.Width / 2), CSng(PictureBoxAnalysis.Height / 2), CenterFormat)
+                g.DrawString("No Analysis to Display", TextLabelFont, Brushes.Black, CSng(PictureBoxAnalysis.Width / 2), CSng(PictureBoxAnalysis.Height / 2), CenterFormat)
+                TextLabelFont.Dispose()
                 PictureBoxAnalysis.Image = bob2 ' put this bitmap on the display
 
                 g.Dispose()
