@@ -121,9 +121,13 @@ Partial Public Class Analyze_New
             End If
 
         Next i
-        e.DrawLine(MyPen, Point2.X, Point2.Y, NewPoint.X, NewPoint.Y)
+        e.DrawLine(MyPen, Point2.X, Point2.Y, NewPoint.X, Point2.Y)
         ' The label sits one text height above the zero line.
         e.DrawString(TraceText, MyFont, MyBrush, 1, TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+        CType(MyFont, Font).Dispose()
+        MyBrush.Dispose()
+        MyPen.Dispose()
+        NewFormat.Dispose()
     End Sub
 
 
