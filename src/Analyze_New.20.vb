@@ -79,9 +79,9 @@ Partial Public Class Analyze_New
             If Math.Abs(Analysis(Trace, Samples2 - 50 + m)) / CalPulse < 1 Then
                 p2.Y = TraceZero + Analysis(Trace, Samples2 - 50 + m) / CalPulse * ChannelSpacing
             ElseIf Analysis(Trace, Samples2 - 50 + m) < 0 Then
-                p2.Y = TraceZero + ChannelSpacing
-            Else
                 p2.Y = TraceZero - ChannelSpacing
+            Else
+                p2.Y = TraceZero + ChannelSpacing
             End If
             gfx.DrawLine(TracePen, p1.X, p1.Y, p2.X, p2.Y)
             p1 = p2

@@ -62,6 +62,11 @@ Partial Public Class Analyze_New
             End If
         End If
 
+        Font.Dispose()
+        TraceBrush.Dispose()
+        TracePen.Dispose()
+        StringFormat.Dispose()
+
     End Sub
 
     Public Sub SeismicCalibration(ByVal gfx As Graphics, ByVal Trace As Integer, ByVal TraceColor As Color, ByVal ChannelSpacing As Single, ByVal TraceZero As Single)
@@ -100,9 +105,9 @@ Partial Public Class Analyze_New
                 Point2.Y = CInt(TraceZero + Wave(Trace, CInt(Samples - 50 + Index)) / Range * ChannelSpacing)
             Else
                 If Wave(Trace, CInt(Samples - 50 + Index)) < 0 Then
-                    Point2.Y = CInt(TraceZero + ChannelSpacing)
-                Else
                     Point2.Y = CInt(TraceZero - ChannelSpacing)
+                Else
+                    Point2.Y = CInt(TraceZero + ChannelSpacing)
                 End If
             End If
 
@@ -134,6 +139,11 @@ Partial Public Class Analyze_New
                 gfx.DrawString("Cal " & Format(Cal, My.Settings.UnitsFormat & " HI"), Font, TraceBrush, Point1.X, Point1.Y, StringFormat)
             End If
         End If
+
+        Font.Dispose()
+        TraceBrush.Dispose()
+        TracePen.Dispose()
+        StringFormat.Dispose()
 
     End Sub
 
@@ -175,7 +185,11 @@ Partial Public Class Analyze_New
             Dim penrect As New Pen(Color.Black, 1)
             penrect.DashStyle = Drawing2D.DashStyle.Dash
             g.DrawRectangle(penrect, New Rectangle(topLeft.X, topLeft.Y, e.X - topLeft.X, e.Y - topLeft.Y))
+            penrect.Dispose()
+            g.Dispose()
+            Dim oldImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = MyImage
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBoxWaveform.BackgroundImage AndAlso oldImage IsNot WaveImage Then oldImage.Dispose()
             PictureBoxWaveform.Refresh()
         End If
     End Sub
