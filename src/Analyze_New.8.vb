@@ -13,7 +13,7 @@ Partial Public Class Analyze_New
             ' markers never build up.
             Dim bitmap As Object = New Bitmap(PictureBoxWaveform.Width, _
                                               PictureBoxWaveform.Height)
-            Dim g As Graphics = Graphics.FromImage(bitmap)
+            Using g As Graphics = Graphics.FromImage(bitmap)
 
             Dim x As Single
 
@@ -25,10 +25,12 @@ Partial Public Class Analyze_New
                                             (Window_Right - Window_Left))
             g.DrawLine(Pens.Black, x, 0, x, PictureBoxWaveform.Height)
 
+            Dim oldImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = bitmap
+            If oldImage IsNot Nothing AndAlso oldImage IsNot WaveImage Then oldImage.Dispose()
 
 
-            g.Dispose()
+            End Using
 
         Catch ex As Exception
 
@@ -241,7 +243,7 @@ Partial Public Class Analyze_New
                     End Try
                 Next
 
-                If My.Settings.ShowVS Then TextBoxLocatorData.Text &= "Vector Sum: " & Format(Analysis(4, locator), My.Settings.DisplacementUnitsFormat) & " " & My.Settings.UnitsLabel & vbCrLf
+                If My.Settings.ShowVS Then TextBoxLocatorData.Text &= "Vector Sum: " & Format(Analysis(4, locator), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbCrLf
 
         End Select
 
