@@ -199,7 +199,11 @@ Partial Public Class Analyze_New
         ' report font.
         DoPrintFFT(0, CInt(PictureBoxAnalysis.Height - g.MeasureString("I", My.Settings.ReportGraphFont).Height), g, CInt(PictureBoxAnalysis.Width / 2), CInt(PictureBoxAnalysis.Width - g.MeasureString("O", My.Settings.ReportGraphFont).Width), 1)
 
+        g.Dispose()
+
+        Dim OldImage As Image = PictureBoxAnalysis.Image
         PictureBoxAnalysis.Image = MyImage
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         ' Types below 100, including 31, 41 and 61, show on the FFT tab, and all others show on
         ' the Filter tab.
         If Process_Type < 100 Then
