@@ -36,6 +36,9 @@ Partial Public Class Analyze_New
 
         Next
 
+        fnt.Dispose()
+        SF.Dispose()
+
     End Sub
 
 #End Region
