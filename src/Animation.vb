@@ -123,6 +123,7 @@ Public Class Animation
         ' only.
         DoSimulations(0)
         DrawSimulation()
+        g.Dispose()
         PictureBoxHoles.Image = MyBitmap
         Cursor = Cursors.Default
     End Sub
@@ -154,6 +155,7 @@ Public Class Animation
         MyGraphLoc.X = 0
         MyGraphLoc.Y = MyGraphLoc.Y + g.MeasureString("I", My.Settings.ReportHeadingsFont).Height
 
+        drawFont.Dispose()
         drawFont = New Font("Arial", 7, FontStyle.Regular)
         g.DrawString("Time in Seconds", drawFont, Brushes.Black, (MyBorder + PictureBoxSignature.Width / 2) / 2, PictureBoxSignature.Height - 1.5 * g.MeasureString("I", drawFont).Height, MyStr)
         g.DrawString("Frequency in Hz", drawFont, Brushes.Black, (MyBorder + PictureBoxSignature.Width / 2 + PictureBoxSignature.Width) / 2, PictureBoxSignature.Height - 1.5 * g.MeasureString("I", drawFont).Height, MyStr)
@@ -184,6 +186,7 @@ Public Class Animation
             End With
 
             For i = 0 To 2
+                MyPen.Dispose()
                 If i = 0 Then 'radial
                     g.DrawString("Radial - " & Format(SignatureAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorRadial)
@@ -194,7 +197,7 @@ Public Class Animation
                     g.DrawString("Transverse - " & Format(SignatureAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorTransverse)
                 End If
-                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + Signature(j, i, SignatureWindow_Left) / SignatureMaximum(j) * Y1 / 2.3)
+                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + Signature(j, i, SignatureWindow_Left) / SignatureMaximum(j) * Y1 / 2.8)
                 FirstPass = True
                 MyY = 999
                 For n = SignatureWindow_Left To SignatureWindow_Right
@@ -281,6 +284,9 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
             g.DrawString(My.Settings.ABWFilterEnd, drawFont, Brushes.Black, MyBorder + (i + 3) * LineLength + SpaceLength, MyShiftY, MyStr)
             g.DrawLine(MyPen, MyBorder + (i + 3) * LineLength, MyShiftY, MyBorder + (i + 3) * LineLength + SpaceLength, MyShiftY)
         Next
+        MyPen.Dispose()
+        drawFont.Dispose()
+        g.Dispose()
         PictureBoxSignature.Image = MyBitmap
 
     End Sub
@@ -312,6 +318,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
         MyGraphLoc.X = 0
         MyGraphLoc.Y = MyGraphLoc.Y + g.MeasureString("I", My.Settings.ReportHeadingsFont).Height
 
+        drawFont.Dispose()
         drawFont = New Font("Arial", 7, FontStyle.Regular)
         g.DrawString("Time in Seconds", drawFont, Brushes.Black, (MyBorder + PictureBoxSimulation.Width / 2) / 2, PictureBoxSimulation.Height - 1.5 * g.MeasureString("I", drawFont).Height, MyStr)
         g.DrawString("Frequency in Hz", drawFont, Brushes.Black, (MyBorder + PictureBoxSimulation.Width / 2 + PictureBoxSimulation.Width) / 2, PictureBoxSimulation.Height - 1.5 * g.MeasureString("I", drawFont).Height, MyStr)
@@ -338,6 +345,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
             End With
 
             For i = 0 To 2
+                MyPen.Dispose()
                 If i = 0 Then 'radial
                     g.DrawString("Radial - " & Format(MySimulationAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorRadial)
@@ -348,7 +356,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                     g.DrawString("Transverse - " & Format(MySimulationAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorTransverse)
                 End If
-                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + Signature(j, i, SignatureWindow_Left) / MySimulationMaximum(j) * Y1 / 2.3)
+                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + MySimulation(j, i, 0) / MySimulationMaximum(j) * Y1 / 2.8)
                 FirstPass = True
                 MyY = 999
                 ' Simulation traces span the whole window from 0 to SimulationWindow, whereas the
@@ -424,6 +432,9 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
             g.DrawString(My.Settings.ABWFilterEnd, drawFont, Brushes.Black, MyBorder + (i + 3) * LineLength + SpaceLength, MyShiftY, MyStr)
             g.DrawLine(MyPen, MyBorder + (i + 3) * LineLength, MyShiftY, MyBorder + (i + 3) * LineLength + SpaceLength, MyShiftY)
         Next
+        MyPen.Dispose()
+        drawFont.Dispose()
+        g.Dispose()
         PictureBoxSimulation.Image = MyBitmap
 
     End Sub
@@ -601,6 +612,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
     Private Sub ButtonAnimate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAnimate.Click
         Dim i, j As Integer
         AutoAnimate = True
+        msg = ""
         Dim MyPicture As System.Drawing.Image = PictureBoxHoles.Image
         Dim g As Graphics = Graphics.FromImage(MyPicture)
         ' Steps through every whole time from 0 to MaxTime, marking the holes that fire at each
@@ -629,6 +641,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 Exit For
             End If
         Next
+        g.Dispose()
         AutoAnimate = False
     End Sub
 
@@ -657,8 +670,8 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
         MyPicture = PictureBoxHoles.Image
         g = Graphics.FromImage(MyPicture)
 
-        ' Ends as the sorted position of the last firing before the chosen time, or -1 if there is
-        ' none.
+        ' Ends as the sorted position of the last firing at or before the chosen time, or -1 if
+        ' there is none.
         LastTime = -1
         For x = 0 To UBound(MyTiming)
             If MyTiming(x) = NumericUpDownTiming.Value Then
@@ -669,7 +682,8 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 PictureBoxHoles.Image = MyPicture
                 ' Includes the matching hole, whose sorted position is one past the earlier
                 ' firings.
-                DoSimulations(LastTime + 1)
+                LastTime = LastTime + 1
+                DoSimulations(LastTime)
                 DrawSimulation()
             ElseIf MyTiming(x) < NumericUpDownTiming.Value Then
                 LastTime = LastTime + 1
@@ -687,6 +701,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
             DrawSimulation()
             PictureBoxHoles.Image = MyPicture
         End If
+        g.Dispose()
     End Sub
 
     Private Sub Animation_SizeChanged(sender As System.Object, e As System.EventArgs) Handles Me.SizeChanged
