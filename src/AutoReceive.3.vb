@@ -339,7 +339,7 @@ Partial Public Class AutoReceive
                         ' Example: first 10 and last 12 gives 3 events.
                         DataCount = DataLast - DataFirst + 1
                     Else
-                        DataCount = 340 - DataLast + DataFirst
+                        DataCount = 340 - DataFirst + DataLast + 1
                     End If
                 End If
                 DownloadCounter = 0

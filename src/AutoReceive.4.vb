@@ -105,6 +105,8 @@ Partial Public Class AutoReceive
         ' The first request uses DataFirst, so the first record received is numbered DataFirst
         ' plus the count already downloaded.
         Dim EvtFirst As Integer = DataFirst + DownloadCounter
+        If EvtFirst > 340 Then EvtFirst -= 340
+        Dim OverwrittenLogged As Boolean = False
         bcd = ""
 
         TimeOut = True
@@ -119,14 +121,15 @@ Partial Public Class AutoReceive
                 bcd = bcd & System.Text.Encoding.GetEncoding(28591).GetString(rData, 0, BytesToRead)
                 ' Overwritten data is only logged and the wait continues, while "NO EVENT" ends
                 ' the session at once.
-                If InStr(bcd, "OVERWRITTEN") > 0 Then
-                    SetText("Data Overwritten" & vbCrLf)
-                    Status = "Overwritten"
-                ElseIf InStr(bcd, "NO EVENT") > 0 Then
+                If InStr(bcd, "NO EVENT") > 0 Then
                     SetText("No event in memory." & vbCrLf)
                     Status = "No Event"
                     EndAutoReceive(DataSN, Auto_SMSText, Auto_EmailBody, Auto_EmailAttachment)
                     Exit Sub
+                ElseIf InStr(bcd, "OVERWRITTEN") > 0 And Not OverwrittenLogged Then
+                    SetText("Data Overwritten" & vbCrLf)
+                    Status = "Overwritten"
+                    OverwrittenLogged = True
                 End If
                 ' A record is complete only when "OK" and a carriage return follow the last "#";
                 ' "#" alone may still be mid-transfer.
@@ -162,8 +165,8 @@ Partial Public Class AutoReceive
             SetText("Event Downloaded" & vbCrLf & vbCrLf)
             DownloadCounter += 1
             EvtFirst = DataFirst + DownloadCounter
-            ' A computed event number above 340 is sent as 001.
-            If EvtFirst > 340 Then EvtFirst = 1
+            ' A computed event number above 340 wraps back to the start of memory.
+            If EvtFirst > 340 Then EvtFirst -= 340
             ' After DataCount events the session is closed and DownloadCounter is reset.
             If DownloadCounter = DataCount Then
                 'Logout & Disconnect
