@@ -201,6 +201,7 @@ Partial Public Class AutoReceive
 
         Dim MSG As New System.Net.Mail.MailMessage
         Dim MailS As System.Net.Mail.SmtpClient
+        Try
         MSG.From = New System.Net.Mail.MailAddress(TextBoxEmailSender.Text)
         MSG.Subject = "AutoReceive Test Email"
         MSG.Body = "Test"
@@ -218,7 +219,6 @@ Partial Public Class AutoReceive
             End If
         End If
 
-        Try
             MailS.Send(MSG)
             ' Send blocks until the server accepts the message, so this is only reached after a
             ' successful handoff.
@@ -275,7 +275,8 @@ Partial Public Class AutoReceive
         My.Settings.EmailRecipient = TextBoxEmailRecipient.Text
         My.Settings.EmailPassword = TextBoxEmailPassword.Text
         My.Settings.EmailUserName = TextBoxEmailUserName.Text
-        My.Settings.EmailPort = CInt(TextBoxEmailPort.Text)
+        Dim EmailPort As Integer
+        If Integer.TryParse(TextBoxEmailPort.Text, EmailPort) Then My.Settings.EmailPort = EmailPort
         My.Settings.UseAuthentication = CheckBoxUseAuthentication.Checked
     End Sub
 
