@@ -61,6 +61,7 @@ Partial Public Class Analyze
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         docToPrint.PrintController = Controller
         With docToPrint.DefaultPageSettings.Margins

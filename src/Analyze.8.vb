@@ -270,6 +270,7 @@ Partial Public Class Analyze
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         docToPrint.PrintController = Controller
         ' Undo the shift once the dialog closes, so that repeated previews do not keep moving the

@@ -63,7 +63,7 @@ Partial Public Class Analyze_New
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         docToPrint.PrintController = Controller
         docToPrint.DefaultPageSettings.Margins.Left = CInt(docToPrint.DefaultPageSettings.Margins.Left - docToPrint.DefaultPageSettings.HardMarginX)

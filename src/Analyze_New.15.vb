@@ -430,6 +430,7 @@ Partial Public Class Analyze_New
 
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         docToPrint.PrintController = Controller
 

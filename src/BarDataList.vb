@@ -53,9 +53,9 @@ Public Class BarDataList
 
         If My.Settings.AirUnits = ePressureUnits.db Then
             ' A dB threshold is turned back into the stored unit as 2e-7 * 10^(dB/20), the inverse
-            ' of the dB display below. For example, 120 dB gives 0.2. The result is rounded to two
-            ' decimals before the comparison, so any threshold under about 88 dB becomes 0.
-            AirThreshold = Format(2.0E-07 * 10 ^ (publicEvents.BarAirThreshold / 20), "0.00")
+            ' of the dB display below. For example, 120 dB gives 0.2. The result is compared
+            ' without rounding.
+            AirThreshold = 2.0E-07 * 10 ^ (publicEvents.BarAirThreshold / 20)
         ElseIf My.Settings.AirUnits = ePressureUnits.psi Then
             AirThreshold = publicEvents.BarAirThreshold
         ElseIf My.Settings.AirUnits = ePressureUnits.Pa Then
@@ -163,12 +163,13 @@ Public Class BarDataList
     Private Sub ToolStripButtonPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPreview.Click
         PageNumber = 0
         CurrentRow = 0
-        ' If the preview dialog fails, the error is dropped and the form stays open.
+        ' If the preview dialog fails, the error is shown and the form stays open.
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -199,7 +200,7 @@ Public Class BarDataList
         If My.Settings.ShowBarVS Then ColCount += 1
 
         ' The printable width is split evenly between the shown tables.
-        ColWidth = Width / ColCount
+        If ColCount > 0 Then ColWidth = Width / ColCount
 
         publicEvents.DrawLogo(e, e.Graphics, docToPrint)
         Dim fmt As New StringFormat()
@@ -214,6 +215,7 @@ Public Class BarDataList
         CurrentHeight += e.Graphics.MeasureString("A", TitleFont).Height
 
         currentwidth = 0
+        TitleFont.Dispose()
         TitleFont = New Font("Arial", 8)
         e.Graphics.DrawString("Data Range: " & publicEvents.BarStartDateTime & " to " & publicEvents.BarEndDateTime, TitleFont, Brushes.Black, currentwidth, CurrentHeight, fmt)
         CurrentHeight += e.Graphics.MeasureString("A", TitleFont).Height
@@ -306,8 +308,8 @@ Public Class BarDataList
             If My.Settings.ShowBarVS AndAlso DataGridViewVS.RowCount > 0 Then RowHeight = DataGridViewVS.Rows(0).Height
 
             ' The page breaks when there is no room for this row plus one more, which keeps the
-            ' footer line at Height clear.
-            If CurrentHeight + (2 * RowHeight) < Height Then
+            ' footer line at Height clear, unless this row is the last.
+            If CurrentHeight + (2 * RowHeight) < Height OrElse i = MaxRowCount - 1 Then
                 CurrentHeight += RowHeight
             Else
                 PageNumber += 1
@@ -334,6 +336,7 @@ Public Class BarDataList
             PageNumber = 0
             CurrentRow = 0
         End If
+        TitleFont.Dispose()
     End Sub
 
     ''' <summary>

@@ -357,7 +357,7 @@ Public Class SummaryReport
          PrintPreviewDialog1.WindowState = FormWindowState.Maximized
          PrintPreviewDialog1.ShowDialog()
       Catch ex As Exception
-
+         MessageBox.Show(ex.Message)
       End Try
       With docToPrint.DefaultPageSettings.Margins
          .Left -= docToPrint.DefaultPageSettings.HardMarginX
