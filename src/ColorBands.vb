@@ -5,6 +5,22 @@ Public Class ColorBands
     ''' any other way discards the edits.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        ' Check every threshold box converts before anything is written back.
+        For Each box As Windows.Forms.TextBox In New Windows.Forms.TextBox() {TextBoxAmp1, TextBoxAmp2, TextBoxAmp3, TextBoxAmp4, TextBoxAmp5, _
+            TextBoxHz1, TextBoxHz2, TextBoxHz3, TextBoxHz4, TextBoxHz5, TextBoxHL1, TextBoxHL2, TextBoxHL3, TextBoxHL4, TextBoxHL5}
+            Try
+                Dim value As Integer = CInt(box.Text)
+            Catch ex As InvalidCastException
+                MsgBox("Each threshold must be a whole number.", vbExclamation + vbOKOnly)
+                box.Focus()
+                Exit Sub
+            Catch ex As OverflowException
+                MsgBox("Each threshold must be a whole number.", vbExclamation + vbOKOnly)
+                box.Focus()
+                Exit Sub
+            End Try
+        Next
+
         ' Each colour is kept only in its box's BackColor, so that property is the value written
         ' back.
         My.Settings.ColorBand1 = TextBoxColor1.BackColor
@@ -14,8 +30,8 @@ Public Class ColorBands
         My.Settings.ColorBand5 = TextBoxColor5.BackColor
         My.Settings.ColorBand6 = TextBoxColor6.BackColor
 
-        ' CInt throws on an empty or non-numeric box and rounds halves to even, so "2.5" stores 2
-        ' and "3.5" stores 4. A throw here leaves the six colours above already assigned.
+        ' CInt rounds halves to even, so "2.5" stores 2 and "3.5" stores 4. Every box was checked
+        ' above, so these conversions do not throw.
         My.Settings.ColorBand1Amp() = CInt(TextBoxAmp1.Text)
         My.Settings.ColorBand2Amp() = CInt(TextBoxAmp2.Text)
         My.Settings.ColorBand3Amp() = CInt(TextBoxAmp3.Text)
