@@ -232,8 +232,7 @@ Partial Public Class Analyze
     Public Sub PageSetup()
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        ' A new PrinterSettings uses the default printer.
-        PageSetupDialog1.PrinterSettings = New PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog() = DialogResult.OK Then
             Dim ps As PageSettings = PageSetupDialog1.PageSettings
             docToPrint.DefaultPageSettings = PageSetupDialog1.PageSettings

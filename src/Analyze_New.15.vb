@@ -319,8 +319,7 @@ Partial Public Class Analyze_New
     Private Sub ToolStripButtonPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPageSetup.Click
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        ' A new PrinterSettings targets the default printer.
-        PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' On OK, the page settings go to the document, and the margins and orientation are
             ' copied into My.Settings.

@@ -47,6 +47,7 @@ Public Class CombineCurves
         ' curve is not in the list, nothing gets selected and no graph appears until the user
         ' picks one.
         ListBoxCurves.SelectedItem = My.Settings.SelectedCurve
+        If ListBoxCurves.SelectedIndex < 0 Then Me.Cursor = Cursors.Default
 
     End Sub
 
@@ -172,7 +173,7 @@ Public Class CombineCurves
         ' if the user makes a change in the page setup dialog that 
         ' affects the PrinterSettings object (like changing the printer)
         ' those changes will not be reflected in our PrintDocument.
-        PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
 
         If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             'we want to updated the pagesetting only if user clicks OK
@@ -210,11 +211,11 @@ Public Class CombineCurves
             PrintPreviewDialog1.ShowDialog()
 
         Catch ex As Exception
-            ' Do nothing.
+            MsgBox(ex.Message)
         End Try
 
         With docToPrint.DefaultPageSettings.Margins
-            ' This runs even if the preview fails, because the Try above swallows the error.
+            ' This runs even if the preview fails, because the Try above catches the error.
             .Left = .Left - docToPrint.DefaultPageSettings.HardMarginX
             .Right = .Right + docToPrint.DefaultPageSettings.HardMarginX
         End With
@@ -322,6 +323,7 @@ Public Class CombineCurves
 
         'if mypage Is nothing then we are not printing, but saving to an image file
         If p Is Nothing Then
+            If GlobalImage IsNot Nothing Then CType(GlobalImage, Image).Dispose()
             GlobalImage = New Bitmap(RectangleWidth, RectangleHeight1)
             'create an image to save to disk
             e = Graphics.FromImage(CType(GlobalImage, Image))
@@ -516,9 +518,16 @@ Public Class CombineCurves
             gr = Graphics.FromImage(bmp)
             BoxRectangle = New Rectangle(3, 3, PictureBox1.Width, PictureBox1.Height)
             gr.DrawImage(GlobalImage, BoxRectangle)
+            gr.Dispose()
+            e.Dispose()
+            Dim OldImage As Image = PictureBox1.Image
             PictureBox1.Image = bmp
+            If OldImage IsNot Nothing Then OldImage.Dispose()
         End If
 
+        SolidBrush1.Dispose()
+        StringFormat1.Dispose()
+        FontHeadings.Dispose()
         Me.Cursor = Cursors.Default
 
     End Sub
@@ -589,6 +598,7 @@ Public Class CombineCurves
 
 
             Dim p As System.Drawing.Printing.PrintPageEventArgs, bmGIF As Bitmap, g As Graphics
+            Try
 
             With docToPrint.DefaultPageSettings
                 p = Nothing
@@ -635,7 +645,11 @@ Public Class CombineCurves
                         bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Wmf)
                 End Select
             End With
-            ProgressDialog.Close()
+            Finally
+                If g IsNot Nothing Then g.Dispose()
+                If bmGIF IsNot Nothing Then bmGIF.Dispose()
+                ProgressDialog.Close()
+            End Try
         End If
 
 

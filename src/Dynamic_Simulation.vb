@@ -743,8 +743,7 @@ Public Class Dynamic_Simulation
     Private Sub ToolStripButtonPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPageSetup.Click
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        ' A fresh PrinterSettings points the dialog at the default printer.
-        PageSetupDialog1.PrinterSettings = New Drawing.Printing.PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             With PageSetupDialog1.PageSettings
                 docToPrint.DefaultPageSettings = PageSetupDialog1.PageSettings

@@ -182,7 +182,7 @@ Public Class ShowSignatures
 
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings()
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
 
         Dim result As DialogResult = PageSetupDialog1.ShowDialog()
 

@@ -498,8 +498,7 @@ Partial Public Class ShowSimulations
         ' set defaults here
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        ' A new PrinterSettings starts from the system default printer.
-        PageSetupDialog1.PrinterSettings = New Printing.PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             newsettings = PageSetupDialog1.PageSettings
             ' update printing settings

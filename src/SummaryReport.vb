@@ -326,7 +326,7 @@ Public Class SummaryReport
    Private Sub PageSetupStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPageSetup.Click
       PageSetupDialog1.Document = docToPrint
       PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-      PageSetupDialog1.PrinterSettings = New Printing.PrinterSettings
+      PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
       If PageSetupDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
          With PageSetupDialog1.PageSettings
             docToPrint.DefaultPageSettings = PageSetupDialog1.PageSettings
