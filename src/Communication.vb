@@ -54,14 +54,14 @@ Public Class Communication
             LoadFolderFiles(Me)
             DataGridViewRecords.Sort(DataGridViewRecords.Columns(2), System.ComponentModel.ListSortDirection.Descending)
             DataGridViewRecords.ClearSelection()
-            DataGridViewRecords.CurrentCell = DataGridViewRecords.Item(0, 0)
+            If DataGridViewRecords.RowCount > 0 Then DataGridViewRecords.CurrentCell = DataGridViewRecords.Item(0, 0)
         ElseIf FileListBox1.Items.Count > 0 And Not CheckBoxShowRecordData.Checked Then
             ' Only the file name goes into column 0 and the other cells stay empty. LoadGrid then
             ' matches no folder row, so every record shows as not downloaded.
             For I = 0 To FileListBox1.Items.Count - 1
                 Me.DataGridViewRecords.Rows.Add(New Object() {FileListBox1.Items(I)})
             Next I
-            DataGridViewRecords.Sort(DataGridViewRecords.Columns(1), System.ComponentModel.ListSortDirection.Descending)
+            DataGridViewRecords.Sort(DataGridViewRecords.Columns(0), System.ComponentModel.ListSortDirection.Descending)
             DataGridViewRecords.ClearSelection()
         Else
             DataGridViewRecords.Rows.Clear()
@@ -197,7 +197,7 @@ Public Class Communication
                 LoadFolderFiles(Me)
                 DataGridViewRecords.Sort(DataGridViewRecords.Columns(2), System.ComponentModel.ListSortDirection.Descending)
                 DataGridViewRecords.ClearSelection()
-                DataGridViewRecords.CurrentCell = DataGridViewRecords.Item(0, 0)
+                If DataGridViewRecords.RowCount > 0 Then DataGridViewRecords.CurrentCell = DataGridViewRecords.Item(0, 0)
                 ' The grid is reloaded so the Downloaded column is recomputed against the new
                 ' folder. This also clears all ticks.
                 LoadGrid()
@@ -205,7 +205,7 @@ Public Class Communication
                 For I = 0 To FileListBox1.Items.Count - 1
                     Me.DataGridViewRecords.Rows.Add(New Object() {FileListBox1.Items(I)})
                 Next I
-                DataGridViewRecords.Sort(DataGridViewRecords.Columns(1), System.ComponentModel.ListSortDirection.Descending)
+                DataGridViewRecords.Sort(DataGridViewRecords.Columns(0), System.ComponentModel.ListSortDirection.Descending)
                 DataGridViewRecords.ClearSelection()
                 LoadGrid()
             Else
@@ -278,6 +278,7 @@ Public Class Communication
             Else
                 MsgBox("Highlight a record to select it for review.", vbInformation)
             End If
+            Timer1.Enabled = True
         Else
             Wave = Nothing
             With ProgressDialog
@@ -296,6 +297,8 @@ Public Class Communication
             ActivateSeismograph(0, FindInstrument.Stream)
             If Not Found Then
                 ProgressDialog.Close()
+                MainForm.Cursor = Cursors.Default
+                Timer1.Enabled = True
                 Exit Sub
             End If
 
@@ -311,6 +314,7 @@ Public Class Communication
                 End If
                 GetGo(FindInstrument.Stream)
                 MainForm.Cursor = Cursors.Default
+                Timer1.Enabled = True
                 Exit Sub
             End If
 
@@ -325,6 +329,7 @@ Public Class Communication
                 ProgressDialog.Close()
                 GetGo(FindInstrument.Stream)
                 MainForm.Cursor = Cursors.Default
+                Timer1.Enabled = True
                 Exit Sub
             End If
 
@@ -344,6 +349,7 @@ Public Class Communication
                     ProgressDialog.Close()
                     GetGo(FindInstrument.Stream)
                     MainForm.Cursor = Cursors.Default
+                    Timer1.Enabled = True
                     Exit Sub
                 End If
             End If
