@@ -94,6 +94,7 @@ Public Class CurvesDataList
         e.Graphics.DrawString("Curves Analysis Data List - " + My.Computer.FileSystem.GetName(Current_Waveform), FontToUse, Brushes.Black, XToPrint, YToPrint, _sf)
         sizeF = e.Graphics.MeasureString("A", FontToUse)
         YToPrint += 2 * sizeF.Height
+        FontToUse.Dispose()
         FontToUse = New Font("Arial", 8, FontStyle.Bold)
         e.Graphics.DrawString("Radial", FontToUse, Brushes.Black, 0, YToPrint)
         e.Graphics.DrawString("Vertical", FontToUse, Brushes.Black, XOffsetV, YToPrint)
@@ -124,6 +125,7 @@ Public Class CurvesDataList
         m = Math.Max(DataGridViewR.RowCount, DataGridViewV.RowCount)
         m = Math.Max(m, DataGridViewT.RowCount)
 
+        FontToUse.Dispose()
         FontToUse = New Font("Arial", 8, FontStyle.Regular)
         ' Only the page number is drawn with _sf. Far alignment puts its right edge at PageWidth.
         _sf.Alignment = StringAlignment.Far
@@ -156,9 +158,9 @@ Public Class CurvesDataList
                 Next
             End If
 
-            ' Row i has already been drawn, so printing resumes at i + 1 on the next page. A row
-            ' is kept on this page only if two more row heights still fit above PageHight.
-            If Not YToPrint + 2 * DataGridViewR.Rows.Item(0).Height < PageHight Then
+            ' Row i has already been drawn, so printing resumes at i + 1 on the next page. Unless
+            ' row i is the last, a new page starts when two more row heights no longer fit above PageHight.
+            If i < m - 1 AndAlso Not YToPrint + 2 * DataGridViewR.Rows.Item(0).Height < PageHight Then
                 ' no room left: save this row and end page
                 PageNumber = PageNumber + 1
                 CurrentRow = i + 1
@@ -185,6 +187,8 @@ Public Class CurvesDataList
             PageNumber = 0
             CurrentRow = 0
         End If
+        FontToUse.Dispose()
+        _sf.Dispose()
     End Sub
 
 
@@ -209,6 +213,7 @@ Public Class CurvesDataList
             PrintPreviewDialog1.WindowState = Windows.Forms.FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
