@@ -12,7 +12,7 @@ Public Class DialModem
         ' reordering columns changes what is read here.
         publicEvents.ModemPort = CInt(RemoteDataDataGridView.CurrentRow.Cells(2).Value)
         ' A port number above 255 switches the connection to TCP.
-        If publicEvents.ModemPort > 255 Then publicEvents.UseTCP = True
+        publicEvents.UseTCP = (publicEvents.ModemPort > 255)
         publicEvents.ModemName = CStr(RemoteDataDataGridView.CurrentRow.Cells(0).Value)
         My.Settings.LastUsedModem = publicEvents.ModemName
         publicEvents.ModemNumber = CStr(RemoteDataDataGridView.CurrentRow.Cells(1).Value)
