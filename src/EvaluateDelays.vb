@@ -2,8 +2,8 @@ Imports System.ComponentModel
 
 Public Class EvaluateDelays
     ''' <summary>
-    ''' Combination count set by GetMemory and read by the memory check in Accept. It is only as
-    ''' current as the last validated box.
+    ''' Combination count set by GetMemory and read by the memory check in Accept, which calls
+    ''' GetMemory first, since the ending boxes have no validator.
     ''' </summary>
     Dim Calculations As Long
 
@@ -153,6 +153,7 @@ Public Class EvaluateDelays
     End Sub
 
     Private Sub ButtonAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAccept.Click
+        If BackgroundWorker1.IsBusy Then Exit Sub
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -176,6 +177,10 @@ Public Class EvaluateDelays
             MsgBox(ex.Message & vbCrLf & vbCrLf & "Check the data in the grid.", MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
+        If Not IsNumeric(TextBoxEndHoleDelay.Text) Or Not IsNumeric(TextBoxEndRowDelay.Text) Or Not IsNumeric(TextBoxEndDeckDelay.Text) Then
+            MsgBox("The ending delays must be numeric values.", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         If CInt(TextBoxStartHoleDelay.Text) > CInt(TextBoxEndHoleDelay.Text) Then
             MsgBox("The starting hole delay cannot be greater than the ending hole delay.", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -195,17 +200,17 @@ Public Class EvaluateDelays
             TextBoxEndRowDelay.Text = 0
             TextBoxRowResolution.Text = 1
         End If
-        If CInt(TextBoxStartDeckDelay.Text) > CInt(TextBoxEndDeckDelay.Text) Then
+        If CInt(TextBoxDecks.Text) > 0 AndAlso CInt(TextBoxStartDeckDelay.Text) > CInt(TextBoxEndDeckDelay.Text) Then
             MsgBox("The starting deck delay cannot be greater than the ending deck delay.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-        ' This reset comes after the deck start/end check, so the check still sees the values the
-        ' user typed.
+        ' With no decks the deck start/end check above is skipped and the deck range is reset here.
         If CInt(TextBoxDecks.Text) = 0 Then
             TextBoxStartDeckDelay.Text = 0
             TextBoxEndDeckDelay.Text = 0
             TextBoxDeckResolution.Text = 1
         End If
+        GetMemory()
         'If high probablity of 'Out of Memory' exception in Many2d3dgraph, don't allow
         If ((SignaturePath.GetUpperBound(0) + 1) * Calculations) * 0.317 > My.Computer.Info.AvailablePhysicalMemory / 1000000 Then
             ' Both sides are in MB, because bytes are divided by 1,000,000 as in GetMemory.
@@ -271,6 +276,7 @@ Public Class EvaluateDelays
         ' This handler runs on the UI thread, so resetting the cursor and showing forms is done
         ' here rather than in DoWork.
         If Not e.Error Is Nothing Then
+            Me.Cursor = Cursors.Default
             MessageBox.Show(e.Error.Message)
         ElseIf Status = "Canceled" Then
             Me.Cursor = Cursors.Default
