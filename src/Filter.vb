@@ -68,7 +68,7 @@ Public Class Filter
 
             ' With both channels at 0 there is nothing to filter, so at least one value is
             ' required.
-            If SeismicFilterFrom = 0 And AcousticFilterFrom = 0 Then
+            If SeismicFilterFrom <= 0 And AcousticFilterFrom <= 0 Then
                 MsgBox("To use a high pass filter, at least one of the values must be entered.", MsgBoxStyle.Exclamation)
                 Exit Sub
             ElseIf SeismicFilterFrom > 0 And AcousticFilterFrom > 0 Then
@@ -138,6 +138,12 @@ Public Class Filter
                     Exit Sub
                 ElseIf (AcousticFilterFrom = 0 And AcousticFilterTo > 0) Or (AcousticFilterFrom > 0 And AcousticFilterTo = 0) Then
                     MsgBox("To use an acoustic band pass filter, both values must be entered.", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                ElseIf SeismicFilterTo > 0 And SeismicFilterFrom > SeismicFilterTo Then
+                    MsgBox("For a seismic band pass filter, the first value cannot be higher than the second.", MsgBoxStyle.Exclamation)
+                    Exit Sub
+                ElseIf AcousticFilterTo > 0 And AcousticFilterFrom > AcousticFilterTo Then
+                    MsgBox("For an acoustic band pass filter, the first value cannot be higher than the second.", MsgBoxStyle.Exclamation)
                     Exit Sub
                 ElseIf AcousticFilterFrom > 0 And AcousticFilterTo > 0 And SeismicFilterFrom > 0 And SeismicFilterTo > 0 Then
                     If MsgBox("You have chosen to use a " & SeismicFilterFrom & " to " & SeismicFilterTo & " hertz seismic band pass filter and a " & AcousticFilterFrom & " to " & AcousticFilterTo & " hertz acoustic band pass filter.  Is this correct?  " & msg, MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
