@@ -105,16 +105,19 @@ Public Class GraphMeasurements
                     sf.AddToolTip(d & " " & Format(GraphMeasurementsData(2, i), "0.0000"))
                     sf.AddValue(GraphMeasurementsData(2, i))
                     Super2d3dGraph1.YAxisTitle = "Radial"
+                    Super2d3dGraph1.YAxisNumericFormat = "0.0000"
                 ElseIf ToolStripMenuItemVertical.Checked Then
                     Max = System.Math.Max(Max, GraphMeasurementsData(3, i))
                     sf.AddToolTip(d & " " & Format(GraphMeasurementsData(3, i), "0.0000"))
                     sf.AddValue(GraphMeasurementsData(3, i))
                     Super2d3dGraph1.YAxisTitle = "Vertical"
+                    Super2d3dGraph1.YAxisNumericFormat = "0.0000"
                 ElseIf ToolStripMenuItemTransverse.Checked Then
                     Max = System.Math.Max(Max, GraphMeasurementsData(4, i))
                     sf.AddToolTip(d & " " & Format(GraphMeasurementsData(4, i), "0.0000"))
                     sf.AddValue(GraphMeasurementsData(4, i))
                     Super2d3dGraph1.YAxisTitle = "Transverse"
+                    Super2d3dGraph1.YAxisNumericFormat = "0.0000"
                 End If
             End With
         Next
