@@ -110,20 +110,20 @@ Public Class ImportTiming
         End If
 
         'import data to the tabular events
-        I = 0
-        ' Capacity is fixed at indices 1 to 5000. A longer file throws inside the read loop and is
-        ' reported by the catch.
-        ReDim ECoordinate(5000)
-        ReDim NCoordinate(5000)
-        ReDim Timing(1, 5000)
-        ReDim ChargeSize(5000)
-        ReDim Confinement(5000)
-
+        Try
         Using MyReader As New TextFieldParser(TextBoxFile.Text)
+            I = 0
+            ' Capacity is fixed at indices 1 to 5000. A longer file throws inside the read loop and
+            ' is reported by the catch.
+            ReDim ECoordinate(5000)
+            ReDim NCoordinate(5000)
+            ReDim Timing(1, 5000)
+            ReDim ChargeSize(5000)
+            ReDim Confinement(5000)
+
             MyReader.TextFieldType = FieldType.Delimited
             MyReader.SetDelimiters(",")
 
-            Try
                 While Not MyReader.EndOfData
                     Dim currentRow As String() = MyReader.ReadFields()
                     Dim fieldcount As Integer
@@ -149,11 +149,11 @@ Public Class ImportTiming
                         fieldcount = fieldcount + 1
                     Next
                 End While
-            Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Critical)
-                Exit Sub
-            End Try
         End Using
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
 
         ReDim Preserve ECoordinate(I)
         ReDim Preserve NCoordinate(I)
