@@ -252,8 +252,10 @@ Partial Public Class MainForm
 
             publicEvents.Process_Type = 61
 
+            ReDim publicEvents.FFTDataArray(4, publicEvents.DisplayedWindowWidth)
+
             For C = 0 To 3
-                For X = 0 To publicEvents.DisplayedWindowWidth
+                For X = 0 To Math.Min(publicEvents.DisplayedWindowWidth, publicEvents.Analysis.GetUpperBound(1) - publicEvents.DisplayedWindowLeft)
                     publicEvents.FFTDataArray(C, X) = publicEvents.Analysis(C, X + publicEvents.DisplayedWindowLeft)
                 Next X
             Next C
@@ -271,7 +273,7 @@ Partial Public Class MainForm
             publicEvents.XPeakPointer(2) = 0
             publicEvents.XPeakPointer(3) = 0
 
-            For X = 0 To publicEvents.DisplayedWindowWidth
+            For X = 0 To Math.Min(publicEvents.DisplayedWindowWidth, publicEvents.Analysis.GetUpperBound(1) - publicEvents.DisplayedWindowLeft)
 
                 publicEvents.Analysis(0, X + publicEvents.DisplayedWindowLeft) = publicEvents.FFTDataArray(0, X)
                 If Math.Abs(publicEvents.Analysis(0, X + publicEvents.DisplayedWindowLeft)) > publicEvents.Xmax(0) Then
