@@ -76,6 +76,7 @@ Partial Public Class MainForm
         Application.DoEvents()
 
         If StopProcess = True Then
+            SerialPort1.Close()
             ProgressDialog.Close()
             Exit Sub
         End If
@@ -87,11 +88,13 @@ Partial Public Class MainForm
                 Application.DoEvents()
 
                 If StopProcess = True Then
+                    SerialPort1.Close()
                     ProgressDialog.Close()
                     Exit Sub
                 End If
 
                 If Found = False Then
+                    SerialPort1.Close()
                     ProgressDialog.Close()
                     MsgBox("The seismograph did not respond using any com port and baud rate.", MsgBoxStyle.Information)
                     Exit Sub
@@ -119,6 +122,8 @@ Partial Public Class MainForm
 
             If Found = False Then
                 MsgBox("Could not activate programming mode - memory clear canceled.", MsgBoxStyle.Exclamation)
+                SerialPort1.Close()
+                ProgressDialog.Close()
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
@@ -156,7 +161,7 @@ Partial Public Class MainForm
                 ' Buffer accumulates across reads, so a prompt split between two reads still
                 ' matches.
                 Buffer = Buffer & System.Text.Encoding.GetEncoding(28591).GetString(bytes, 0, bytecount)
-                CaptureBuffer = CaptureBuffer & Buffer
+                CaptureBuffer = CaptureBuffer & System.Text.Encoding.GetEncoding(28591).GetString(bytes, 0, bytecount)
             End If
 
             ' The "SELECT" prompt is answered with a Tab after a short pause. The result message
