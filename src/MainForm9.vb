@@ -70,6 +70,7 @@ Partial Public Class MainForm
         ' pattern follows each instrument command below.
         If publicEvents.StopProcess = True Then ' In case instrument was found and the operator clicked the "CANCEL" button
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
 
@@ -79,16 +80,19 @@ Partial Public Class MainForm
                 My.Application.DoEvents()
                 If publicEvents.StopProcess = True Then
                     ProgressDialog.Close()
+                    SerialPort1.Close()
                     Exit Sub
                 End If
 
                 If publicEvents.Found = False Then
                     ProgressDialog.Close()
+                    SerialPort1.Close()
                     MsgBox("The seismograph did not respond using any com port and baud rate.", MsgBoxStyle.Information)
                     Exit Sub
                 End If
             Else
                 ProgressDialog.Close()
+                SerialPort1.Close()
                 Exit Sub
             End If
         End If
@@ -102,11 +106,13 @@ Partial Public Class MainForm
             My.Application.DoEvents()
             If publicEvents.StopProcess Then
                 ProgressDialog.Close()
+                SerialPort1.Close()
                 Exit Sub
             End If
             If publicEvents.Found = False Then ' Instrument did not respond
                 MsgBox("The program could not determine the operating mode.  Please try to connect again.", MsgBoxStyle.Exclamation)
                 ProgressDialog.Close()
+                SerialPort1.Close()
                 Exit Sub
             End If
         End If
@@ -115,6 +121,7 @@ Partial Public Class MainForm
         My.Application.DoEvents()
         If publicEvents.StopProcess = True Then  ' Cancel Button clicked
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
         ' GetGo is sent before leaving here, as on the success path.
@@ -122,6 +129,7 @@ Partial Public Class MainForm
             MsgBox("Communication failed.  Please try again.", MsgBoxStyle.Exclamation)
             publicEvents.GetGo(stream)
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
 
@@ -129,12 +137,14 @@ Partial Public Class MainForm
         My.Application.DoEvents()
         If publicEvents.StopProcess Then ' The cancel button was clicked
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
         If publicEvents.Found = False Then
             MsgBox("Communication failed.  Please try again.", MsgBoxStyle.Exclamation)
             publicEvents.GetGo(stream)
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
 
@@ -142,12 +152,14 @@ Partial Public Class MainForm
         My.Application.DoEvents()
         If publicEvents.StopProcess = True Then ' Cancel Button clicked
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
         ' A negative gain means the instrument did not report it.
         If publicEvents.TransducerGain < 0 Then
             MsgBox("The transducer gain could not be determined.  Try to connect again.", MsgBoxStyle.Exclamation)
             ProgressDialog.Close()
+            SerialPort1.Close()
             Exit Sub
         End If
 
@@ -277,6 +289,7 @@ Partial Public Class MainForm
                 ReDim Preserve publicEvents.NCoordinate(publicEvents.Counter), publicEvents.ECoordinate(publicEvents.Counter), publicEvents.Timing(1, publicEvents.Counter), publicEvents.ChargeSize(publicEvents.Counter)
                 FileClose(1)
             Else
+                FileClose(1)
                 MsgBox("This file is not of the proper format.", MsgBoxStyle.Exclamation, "ABW File")
                 Exit Sub
             End If
