@@ -154,16 +154,28 @@ Partial Public Class Preferences
     End Sub
 
     Private Sub Preferences_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' CInt and CDbl throw on empty or non-numeric text; an exception here stops the handler
-        ' before Save, so none of the choices below are stored.
-        My.Settings.ABWFilterStart = CInt(TextBoxFilterFrom.Text)
-        My.Settings.ABWFilterEnd = CInt(TextBoxFilterTo.Text)
+        ' CInt and CDbl throw on empty or non-numeric text; such a value is skipped and the stored
+        ' setting is kept, so the choices below are still saved.
+        Try
+            My.Settings.ABWFilterStart = CInt(TextBoxFilterFrom.Text)
+        Catch ex As Exception
+        End Try
+        Try
+            My.Settings.ABWFilterEnd = CInt(TextBoxFilterTo.Text)
+        Catch ex As Exception
+        End Try
 
 
-        My.Settings.HLPivot = CInt(TextBoxHLPivot.Text)
+        Try
+            My.Settings.HLPivot = CInt(TextBoxHLPivot.Text)
+        Catch ex As Exception
+        End Try
         ' Resolution is divided by the 96 dpi Windows baseline, so 144 is stored as 1.5 and 120 as
         ' 1.25.
-        My.Settings.DPI = CDbl(TextBoxResolution.Text) / 96
+        Try
+            My.Settings.DPI = CDbl(TextBoxResolution.Text) / 96
+        Catch ex As Exception
+        End Try
         ' Only in/sec is tested; any other state saves mm/sec. Inch displacement uses five
         ' decimals, millimetre four.
         If RadioButtonIPS.Checked Then
