@@ -57,6 +57,7 @@ Partial Public Class Preferences
                         HeadingDataGridView.DataSource = dsHeadings.Tables(0)
                         TextBoxHeadings.Text = My.Settings.HeadingsPath
                     Catch exc As Exception
+                        MsgBox(exc.Message, MsgBoxStyle.Exclamation)
                     End Try
 
                 End If
@@ -117,6 +118,7 @@ Partial Public Class Preferences
                         RemoteDataDataGridView.DataSource = dsRemote.Tables(0)
                         TextBoxRemote.Text = My.Settings.RemotePath
                     Catch exc As Exception
+                        MsgBox(exc.Message, MsgBoxStyle.Exclamation)
                     End Try
                 End If
             End With
@@ -145,6 +147,7 @@ Partial Public Class Preferences
                 GainsDataGridView.DataSource = dsGains.Tables(0)
 
             Catch exc As Exception
+                MsgBox(exc.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End Try
@@ -171,8 +174,8 @@ Partial Public Class Preferences
 
                 RecordsBindingSource.DataSource = dsAdvanced.Records
 
-            Catch
-
+            Catch exc As Exception
+                MsgBox(exc.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End Try
@@ -181,7 +184,7 @@ Partial Public Class Preferences
         SetupGeneral()
         SetupCommunications()
 
-        PictureBoxColor.BackColor = My.Settings.ColorAcoustic
+        PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorAcoustic, My.Settings.ColorAcoustic2)
         RadioButtonAcoustic.Checked = True
 
         For i = 0 To 15
@@ -353,15 +356,15 @@ Partial Public Class Preferences
 
 
         If Sname = "RadioButtonAcoustic" Then
-            PictureBoxColor.BackColor = My.Settings.ColorAcoustic
+            PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorAcoustic, My.Settings.ColorAcoustic2)
         ElseIf Sname = "RadioButtonRadial" Then
-            PictureBoxColor.BackColor = My.Settings.ColorRadial
+            PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorRadial, My.Settings.ColorRadial2)
         ElseIf Sname = "RadioButtonVertical" Then
-            PictureBoxColor.BackColor = My.Settings.ColorVertical
+            PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorVertical, My.Settings.ColorVertical2)
         ElseIf Sname = "RadioButtonTransverse" Then
-            PictureBoxColor.BackColor = My.Settings.ColorTransverse
+            PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorTransverse, My.Settings.ColorTransverse2)
         ElseIf Sname = "RadioButtonVS" Then
-            PictureBoxColor.BackColor = My.Settings.ColorVS
+            PictureBoxColor.BackColor = IIf(Process_Type < 60 Or Process_Type > 69, My.Settings.ColorVS, My.Settings.ColorVS2)
         ElseIf Sname = "RadioButtonBarAcoustic" Then
             PictureBoxColor.BackColor = My.Settings.ColorBarAcoustic
         ElseIf Sname = "RadioButtonBarSeismic" Then
@@ -474,6 +477,11 @@ Partial Public Class Preferences
             End If
 
         Next i
+    End Sub
+
+    Private Sub CheckedListBoxSummary_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles CheckedListBoxSummary.ItemCheck
+        ' The new check state is applied only after this event, so the mask is rebuilt afterwards.
+        Me.BeginInvoke(New EventHandler(AddressOf CheckedListBoxSummary_SelectedIndexChanged), sender, EventArgs.Empty)
     End Sub
 
 End Class
