@@ -28,7 +28,9 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             My.Settings.LogoPath = OpenFileDialog1.FileName
+            Dim OldLogo As Image = MyLogo
             MyLogo = New Drawing.Bitmap(My.Settings.LogoPath)
+            If OldLogo IsNot Nothing Then OldLogo.Dispose()
             If My.Settings.Units = 0 Then
                 Label8.Text = "Width (in)"
                 Label9.Text = "Height (in)"
@@ -40,8 +42,8 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
                 TextBoxLogoWidth.Text = Format(2.54 * MyLogo.Width / 100, "0.0")
                 TextBoxLogoHeight.Text = Format(2.54 * MyLogo.Height / 100, "0.0")
             End If
-            My.Settings.LogoWidth = CInt(CDbl(TextBoxLogoWidth.Text) * 100)
-            My.Settings.LogoHeight = CInt(CDbl(TextBoxLogoHeight.Text) * 100)
+            My.Settings.LogoWidth = MyLogo.Width
+            My.Settings.LogoHeight = MyLogo.Height
             Select Case My.Settings.LogoPosition
                 Case "Top Left"
                     RadioButtonTopLeft.Checked = True
@@ -67,8 +69,8 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
 
     Private Sub ButtonLogoApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles ButtonLogoApply.Click
-        My.Settings.LogoWidth = CInt(CDbl(TextBoxLogoWidth.Text) * 100)
-        My.Settings.LogoHeight = CInt(CDbl(TextBoxLogoHeight.Text) * 100)
+        My.Settings.LogoWidth = CInt(CDbl(TextBoxLogoWidth.Text) * 100 / If(My.Settings.Units = 0, 1, 2.54))
+        My.Settings.LogoHeight = CInt(CDbl(TextBoxLogoHeight.Text) * 100 / If(My.Settings.Units = 0, 1, 2.54))
 
         PositionLogo()
     End Sub
@@ -106,11 +108,17 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
                 Case "Bottom Right"
                     MyGraph.DrawImage(MyLogo, PictureBoxLogo.Width - My.Settings.LogoWidth, PictureBoxLogo.Height - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
 
+                Case RadioButtonManual.Text
+                    MyGraph.DrawImage(MyLogo, My.Settings.LogoHorizontal, My.Settings.LogoVertical, My.Settings.LogoWidth, My.Settings.LogoHeight)
+
                 Case Else
                     MyGraph.DrawImage(MyLogo, 0, 0, My.Settings.LogoWidth, My.Settings.LogoHeight)
 
             End Select
+            MyGraph.Dispose()
+            Dim OldPic As Image = PictureBoxLogo.Image
             PictureBoxLogo.Image = NewPic
+            If OldPic IsNot Nothing AndAlso OldPic IsNot MyLogo Then OldPic.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -205,6 +213,7 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
     End Sub
 
     Private Sub ListBoxComPort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBoxComPort.Click
+        If ListBoxComPort.SelectedItem Is Nothing Then Exit Sub
         My.Settings.DefaultComPort = CStr(CInt(Microsoft.VisualBasic.Right(CStr(ListBoxComPort.SelectedItem), Len(ListBoxComPort.SelectedItem) - InStr(CStr(ListBoxComPort.SelectedItem), "COM") - 2)))
     End Sub
 
@@ -281,8 +290,8 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
 
     Private Sub ButtonApplyManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApplyManual.Click
         Try
-            My.Settings.LogoHorizontal = CInt(100 * CDbl(TextBoxLogoHorizontal.Text))
-            My.Settings.LogoVertical = CInt(100 * CDbl(TextBoxLogoVertical.Text))
+            My.Settings.LogoHorizontal = CInt(100 * CDbl(TextBoxLogoHorizontal.Text) / If(My.Settings.Units = 0, 1, 2.54))
+            My.Settings.LogoVertical = CInt(100 * CDbl(TextBoxLogoVertical.Text) / If(My.Settings.Units = 0, 1, 2.54))
             If My.Settings.Units = 0 Then
                 TextBoxLogoHorizontal.Text = Format(My.Settings.LogoHorizontal / 100, "0.00")
                 TextBoxLogoVertical.Text = Format(My.Settings.LogoVertical / 100, "0.00")
@@ -342,12 +351,14 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
             ' The row being typed is written too.
             HeadingDataGridView.EndEdit()
             BindingContext(HeadingDataGridView.DataSource).EndCurrentEdit()
-            Dim Writer As New StreamWriter(My.Settings.HeadingsPath)
-            Writer.Write(dsHeadings.GetXml.ToString)
-            Writer.Flush()
-            Writer.Close()
+            Using Writer As New StreamWriter(My.Settings.HeadingsPath)
+                Writer.Write(dsHeadings.GetXml.ToString)
+                Writer.Flush()
+                Writer.Close()
+            End Using
         Catch ex As Exception
-
+            MsgBox("There was a problem saving the headings.  The error is" & vbLf & vbLf & ex.Message, _
+                   MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -365,17 +376,21 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
         End With
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             My.Settings.HeadingsPath = SaveFileDialog1.FileName
-            wr = Xml.XmlWriter.Create(My.Settings.HeadingsPath)
             Try
 
                 dsHeadings.Clear()
+                wr = Xml.XmlWriter.Create(My.Settings.HeadingsPath)
+                Using wr
+                    dsHeadings.WriteXml(wr)
+                    wr.Close()
+                End Using
                 Using reader As Xml.XmlReader = Xml.XmlReader.Create(My.Settings.HeadingsPath, New Xml.XmlReaderSettings With {.DtdProcessing = Xml.DtdProcessing.Ignore, .XmlResolver = Nothing})
                     dsHeadings.ReadXml(reader)
                 End Using
                 HeadingDataGridView.DataSource = dsHeadings.Tables(0)
-                wr.Close()
             Catch ex As Exception
-
+                MsgBox("There was a problem creating the new Headings XML data file.  The error is" & vbLf & vbLf & ex.Message, _
+                       MsgBoxStyle.Critical)
             End Try
 
         End If
