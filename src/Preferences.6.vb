@@ -25,9 +25,12 @@ Partial Public Class Preferences
             Dim db As DAO.DBEngine = Nothing
             db = New DAO.DBEngine
 
+            Dim mdbfile As DAO.Database = Nothing
+            Dim myrs As DAO.Recordset = Nothing
+
             Try
-                Dim mdbfile As DAO.Database = db.OpenDatabase(OpenFileDialog1.FileName)
-                Dim myrs As DAO.Recordset = mdbfile.OpenRecordset("SELECT * FROM [Auto Headings] ORDER BY Code")
+                mdbfile = db.OpenDatabase(OpenFileDialog1.FileName)
+                myrs = mdbfile.OpenRecordset("SELECT * FROM [Auto Headings] ORDER BY Code")
                 If Not myrs.EOF Then
 
                     ' The dataset is cleared only when the table has rows. An empty table leaves
@@ -54,8 +57,10 @@ Partial Public Class Preferences
                 End If
 
                 myrs.Close()
+                myrs = Nothing
 
                 mdbfile.Close()
+                mdbfile = Nothing
 
                 ' The dataset is written and then read back, so the grid shows exactly what the
                 ' file holds.
@@ -88,6 +93,8 @@ Partial Public Class Preferences
 
             Catch ex As Exception
 
+                If myrs IsNot Nothing Then myrs.Close()
+                If mdbfile IsNot Nothing Then mdbfile.Close()
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
 
             End Try
@@ -99,10 +106,11 @@ Partial Public Class Preferences
     Private Sub ButtonSaveCurves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSaveCurves.Click
         ' This is a relative path, so it resolves against the current working directory, as do
         ' VFCurves.mdb and every ReadXml of VFCurves.xml.
-        Dim xmlOut = New System.IO.StreamWriter("VFCurves.xml")
-        xmlOut.Write(dsCurves.GetXml.ToString)
-        xmlOut.Flush()
-        xmlOut.Close()
+        Using xmlOut As New System.IO.StreamWriter("VFCurves.xml")
+            xmlOut.Write(dsCurves.GetXml.ToString)
+            xmlOut.Flush()
+            xmlOut.Close()
+        End Using
     End Sub
 
     Private Sub ButtonConvertCurves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConvertCurves.Click
@@ -115,17 +123,19 @@ Partial Public Class Preferences
             Exit Sub
         End If
 
-        ' VFCurves.xml is emptied here, before the database is opened.
-        sw = XmlWriter.Create(strXMLWrite)
-        sw.Close()
-
         Dim db As DAO.DBEngine = Nothing
         db = New DAO.DBEngine
-        Dim mdbfile As DAO.Database = db.OpenDatabase("VFCurves.mdb")
-
-        dsCurves.Clear()
+        Dim mdbfile As DAO.Database = Nothing
 
         Try
+
+            mdbfile = db.OpenDatabase("VFCurves.mdb")
+
+            ' VFCurves.xml is emptied here, once the database is open.
+            sw = XmlWriter.Create(strXMLWrite)
+            sw.Close()
+
+            dsCurves.Clear()
 
             ' The Titles columns are copied in the order Index, Criteria, Title, Start, End,
             ' Units. RowEnter reads cells 0 to 5 in this same order.
@@ -223,11 +233,13 @@ Partial Public Class Preferences
             myrs.Close()
 
             mdbfile.Close()
+            mdbfile = Nothing
 
-            Dim xmlOut = New System.IO.StreamWriter(strXMLWrite.ToString)
-            xmlOut.Write(dsCurves.GetXml.ToString)
-            xmlOut.Flush()
-            xmlOut.Close()
+            Using xmlOut As New System.IO.StreamWriter(strXMLWrite.ToString)
+                xmlOut.Write(dsCurves.GetXml.ToString)
+                xmlOut.Flush()
+                xmlOut.Close()
+            End Using
 
             Try
 
@@ -247,7 +259,8 @@ Partial Public Class Preferences
 
         Catch ex As Exception
 
-            mdbfile.Close()
+            If mdbfile IsNot Nothing Then mdbfile.Close()
+            MsgBox("There was a problem converting the curves database.  The error is" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
@@ -303,7 +316,11 @@ Partial Public Class Preferences
         ' and Criteria_End at the right. With Criteria_End = 100, width 400 and f = 10, X = 0.5 *
         ' 400 = 200. If no rows match this index, RawData(0) throws, the exception is swallowed in
         ' RowEnter, and the old image stays.
-        PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        If RawData(0).Item(1) > 0 Then
+            PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        Else
+            PicturePoint1.X = 0
+        End If
 
         ' Log10(0) is negative infinity, so a zero first amplitude leaves Y at its previous value.
         ' That is 0 for set 1, or the last point of the previous set for sets 2 and 3.
@@ -333,7 +350,11 @@ Partial Public Class Preferences
         '---data set 2---
         RawData = dsCurves.Tables("Set 2 Curves").Select("Index = " & Criteria_Index, "Frequency ASC")
 
-        PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        If RawData(0).Item(1) > 0 Then
+            PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        Else
+            PicturePoint1.X = 0
+        End If
 
         If RawData(0).Item(2) > 0 Then
             PicturePoint1.Y = (1 - Math.Log10(Factor * 100 * RawData(0).Item(2)) / Math.Log10(1000)) * PictureBoxCurves.Height
@@ -356,7 +377,11 @@ Partial Public Class Preferences
         '---data set 3---
         RawData = dsCurves.Tables("Set 3 Curves").Select("Index = " & Criteria_Index, "Frequency ASC")
 
-        PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        If RawData(0).Item(1) > 0 Then
+            PicturePoint1.X = Math.Log10(RawData(0).Item(1)) / Math.Log10(publicEvents.Criteria_End) * PictureBoxCurves.Width
+        Else
+            PicturePoint1.X = 0
+        End If
 
         If RawData(0).Item(2) > 0 Then
             PicturePoint1.Y = (1 - Math.Log10(Factor * 100 * RawData(0).Item(2)) / Math.Log10(1000)) * PictureBoxCurves.Height
@@ -382,8 +407,13 @@ Partial Public Class Preferences
         NewTextSize = b.MeasureString(My.Settings.SelectedCurve, FontData)
         b.DrawString(My.Settings.SelectedCurve, FontData, Brushes.Black, (PictureBoxCurves.Width - NewTextSize.Width) / 2, 0)
 
+        FontData.Dispose()
+        b.Dispose()
+
         '---show the result in the picture box---
+        Dim OldImage As Image = PictureBoxCurves.Image
         PictureBoxCurves.Image = bmp
+        If OldImage IsNot Nothing Then OldImage.Dispose()
 
     End Sub
 
