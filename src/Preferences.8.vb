@@ -9,7 +9,12 @@ Partial Public Class Preferences
             ' If the dialog is cancelled, nothing is copied and the settings stay as they were.
             If .ShowDialog() = DialogResult.OK Then
                 'copy the headings file to the folder
-                File.Copy(My.Settings.HeadingsPath, .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.HeadingsPath))
+                Try
+                    File.Copy(My.Settings.HeadingsPath, .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.HeadingsPath))
+                Catch ex As IOException
+                    MsgBox("The Headings file could not be copied to the selected folder.  The error is" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
+                    Exit Sub
+                End Try
                 ' Runs only after File.Copy returns, so a failed copy leaves the setting pointing
                 ' at the old file.
                 My.Settings.HeadingsPath = .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.HeadingsPath)
@@ -35,7 +40,12 @@ Partial Public Class Preferences
             .ShowNewFolderButton = True
             If .ShowDialog() = DialogResult.OK Then
                 'copy the remote access file to the folder
-                File.Copy(My.Settings.RemotePath, .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.RemotePath))
+                Try
+                    File.Copy(My.Settings.RemotePath, .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.RemotePath))
+                Catch ex As IOException
+                    MsgBox("The Remote Access file could not be copied to the selected folder.  The error is" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
+                    Exit Sub
+                End Try
                 My.Settings.RemotePath = .SelectedPath & "\" & My.Computer.FileSystem.GetName(My.Settings.RemotePath)
                 TextBoxRemote.Text = My.Settings.RemotePath
                 Try
