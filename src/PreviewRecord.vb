@@ -95,9 +95,12 @@ Public Class PreviewRecord
         g.Clear(Color.White)
         DrawLogo(e, g, docToPrint)
         DoPrint(e, 0, docToPrint, Me)
-        g.DrawImage(GlobalImage, New Rectangle(docToPrintSettings.Margins.Left, docToPrintSettings.Margins.Top, docToPrintSettings.PaperSize.Width - docToPrintSettings.Margins.Right - docToPrintSettings.Margins.Left, docToPrintSettings.PaperSize.Height - docToPrintSettings.Margins.Bottom - docToPrintSettings.Margins.Top))
+        g.DrawImage(GlobalImage, New Rectangle(docToPrintSettings.Margins.Left, docToPrintSettings.Margins.Top, bmp.Width - docToPrintSettings.Margins.Right - docToPrintSettings.Margins.Left, bmp.Height - docToPrintSettings.Margins.Bottom - docToPrintSettings.Margins.Top))
+        g.Dispose()
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = bmp
         PictureBoxPrintImage.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         docToPrintSettings = Nothing
         Process_Type = 0
     End Sub
@@ -263,6 +266,8 @@ Public Class PreviewRecord
                 If Not read.HasRows Then
                     ProgressDialog.Close()
                     MsgBox("The supplied credentials were not found in the eBlast database.  Please check the entries.", MsgBoxStyle.Information)
+                    read.Close()
+                    conn.Close()
                     Exit Sub
                 Else
                     read.Read()
