@@ -121,6 +121,7 @@ Public Class PrintRecords
             Next
 
             ListBoxCurves.SelectedItem = My.Settings.SelectedCurve ' and Select the last used curve
+            CheckBoxCurves.Enabled = True
 
         Catch ex As Exception
             ' If the curves file cannot be read, the saved curve choice is cleared.
@@ -132,7 +133,6 @@ Public Class PrintRecords
 
         'set printing check box state
         CheckBoxCurves.Checked = My.Settings.IncludeCurves
-        CheckBoxCurves.Enabled = True
         CheckBoxAcoustic.Checked = My.Settings.ShowAcoustic
         CheckBoxRadial.Checked = My.Settings.ShowRadial
         CheckBoxVertical.Checked = My.Settings.ShowVertical
@@ -377,10 +377,9 @@ Public Class PrintRecords
     Private Sub PageSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPageSetup.Click
         Dim MarginsTextBD As PageSettings
         PageSetupDialog1.Document = docToPrint
-        ' The dialog edits the document's own page settings. A new PrinterSettings starts from the
-        ' default printer.
+        ' The dialog edits the document's own page and printer settings.
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        PageSetupDialog1.PrinterSettings = New PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             MarginsTextBD = PageSetupDialog1.PageSettings
             docToPrint.DefaultPageSettings = PageSetupDialog1.PageSettings
@@ -426,12 +425,13 @@ Public Class PrintRecords
             .Right = .Right - docToPrint.DefaultPageSettings.HardMarginX
         End With
 
-        ' Errors from the preview are swallowed so the margin restore below always runs.
+        ' Errors from the preview are caught and shown so the margin restore below always runs.
         Try
             PrintPreviewDialog1.Document = docToPrint
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
         ' Undo the shift above so the stored page settings and later prints keep the user's
@@ -519,6 +519,7 @@ Public Class PrintRecords
         ' HandlePrint called without page arguments leaves RecordCounter advanced while records
         ' remain and sets it back to 0 after the last one, so the loop ends when the counter
         ' returns to 0.
+        Try
         Do
             Dim SaveImageName As String
             With FolderBrowserDialog1
@@ -598,12 +599,16 @@ Public Class PrintRecords
             End Select
 
 
+            g.Dispose()
+            bmp.Dispose()
             d = Nothing
             ProgressDialog.ProgressBar1.Value = RecordCounter 'update progress bar
 
         Loop While RecordCounter <> 0
 
-        ProgressDialog.Close()
+        Finally
+            ProgressDialog.Close()
+        End Try
 
     End Sub
 
@@ -689,7 +694,7 @@ Public Class PrintRecords
                 Case 2
                     My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text / 0.0145, Single)
                 Case 3
-                    My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text * 100, Single)
+                    My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text / 100, Single)
             End Select
         Catch ex As Exception
         End Try
