@@ -129,6 +129,7 @@ Public Class PrintSetup
                 ' place.
                 If NumberSelected = 0 Then
                     MsgBox("There are no records selected.", MsgBoxStyle.Information)
+                    DialogResult = Windows.Forms.DialogResult.None
                     Exit Sub
                 End If
                 ReDim publicEvents.PrintSelectedRecords(NumberSelected - 1)
