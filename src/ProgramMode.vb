@@ -6,6 +6,8 @@ Option Explicit On
 ''' </summary>
 Public Class ProgramMode
 
+    Private savedMode As String
+
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' SetMode runs while the form is still open, after the radio handlers have already written
         ' the chosen level to My.Settings.
@@ -15,8 +17,9 @@ Public Class ProgramMode
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
-        ' The radio handlers have already written My.Settings.ProgramMode, and this path does not
-        ' put back the earlier value.
+        ' The radio handlers have already written My.Settings.ProgramMode, so this path puts back
+        ' the value read on load.
+        My.Settings.ProgramMode = savedMode
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -27,6 +30,7 @@ Public Class ProgramMode
         ' TextBox1. Any value other than these three strings changes nothing, so the designer
         ' default, Basic, stays checked.
         s = My.Settings.ProgramMode
+        savedMode = s
         If s = "Basic" Then
             RadioButtonBasic.Checked = True
         ElseIf s = "Intermediate" Then
