@@ -103,13 +103,15 @@ Public Class RemoteClientData
             RadioButtonCurves.Enabled = False
         End Try
         ' This block runs last, so it decides the final choice. Any setting other than None or FFT
-        ' selects Curves here.
+        ' selects Curves here while Curves is enabled, otherwise None.
         If My.Settings.RemoteImageAnalysis = "None" Then
             RadioButtonNone.Checked = True
         ElseIf My.Settings.RemoteImageAnalysis = "FFT" Then
             RadioButtonFFT.Checked = True
-        Else
+        ElseIf RadioButtonCurves.Enabled Then
             RadioButtonCurves.Checked = True
+        Else
+            RadioButtonNone.Checked = True
         End If
 
     End Sub
@@ -174,6 +176,7 @@ Public Class RemoteClientData
             ' Column 0 is read-only because DataGridViewStations_RowEnter fills it with CurrentID.
             Me.DataGridViewStations.Columns(0).ReadOnly = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
@@ -271,22 +274,24 @@ Public Class RemoteClientData
                 ' The client row is deleted first, then its Login, Stations, Data and Images rows.
                 ' Each statement runs on its own.
                 cmdC = New SqlClient.SqlCommand("DELETE FROM Clients WHERE ClientID = @ClientID", conn)
-                cmdC.Parameters.AddWithValue("@ClientID", CurrentID & "")
+                cmdC.Parameters.AddWithValue("@ClientID", e.Row.Cells(0).Value & "")
                 If conn.State = ConnectionState.Closed Then conn.Open()
                 cmdC.ExecuteNonQuery()
                 cmdC = New SqlClient.SqlCommand("DELETE FROM Login WHERE ClientID = @ClientID", conn)
-                cmdC.Parameters.AddWithValue("@ClientID", CurrentID & "")
+                cmdC.Parameters.AddWithValue("@ClientID", e.Row.Cells(0).Value & "")
                 cmdC.ExecuteNonQuery()
                 cmdC = New SqlClient.SqlCommand("DELETE FROM Stations WHERE ClientID = @ClientID", conn)
-                cmdC.Parameters.AddWithValue("@ClientID", CurrentID & "")
+                cmdC.Parameters.AddWithValue("@ClientID", e.Row.Cells(0).Value & "")
                 cmdC.ExecuteNonQuery()
                 cmdC = New SqlClient.SqlCommand("DELETE FROM Data WHERE ClientID = @ClientID", conn)
-                cmdC.Parameters.AddWithValue("@ClientID", CurrentID & "")
+                cmdC.Parameters.AddWithValue("@ClientID", e.Row.Cells(0).Value & "")
                 cmdC.ExecuteNonQuery()
                 cmdC = New SqlClient.SqlCommand("DELETE FROM Images WHERE ClientID = @ClientID", conn)
-                cmdC.Parameters.AddWithValue("@ClientID", CurrentID & "")
+                cmdC.Parameters.AddWithValue("@ClientID", e.Row.Cells(0).Value & "")
                 cmdC.ExecuteNonQuery()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                e.Cancel = True
             End Try
         End If
     End Sub
@@ -455,7 +460,7 @@ DoneSending:
             If sender Is DataGridViewClients Then DataGridViewClients_UserDeletingRow(sender, args)
             If sender Is DataGridViewStations Then DataGridViewStations_UserDeletingRow(sender, args)
             If sender Is DataGridViewData Then DataGridViewData_UserDeletingRow(sender, args)
-            If args.Cancel Then row.Selected = False
+            If args.Cancel AndAlso row.DataGridView IsNot Nothing Then row.Selected = False
         Next
     End Sub
 
@@ -545,6 +550,9 @@ DoneSending:
         ReportImage.Save(ImageStream, ImageFormat.Jpeg)
         ' uploadImage is replaced on every call, so it must be created before each Images insert.
         uploadImage = ImageStream.ToArray()
+        ImageStream.Dispose()
+        ImageGraphics.Dispose()
+        ReportImage.Dispose()
     End Sub
 
 
@@ -572,10 +580,12 @@ DoneSending:
 
         ' The station name is read before the update, and its Data and Images rows are removed by
         ' that name.
-        Dim StationToDelete As String = Me.DataGridViewStations.CurrentRow.Cells(1).Value
+        Dim StationToDelete As String = e.Row.Cells(1).Value
         Dim cmd As SqlClient.SqlCommand
 
         Try
+            CType(e.Row.DataBoundItem, DataRowView).Row.Delete()
+            e.Cancel = True
             daStations.Update(dtStations)
             cmd = New SqlClient.SqlCommand("DELETE FROM Data WHERE ClientID = @ClientID AND StationName = @StationName", conn)
             cmd.Parameters.AddWithValue("@ClientID", CurrentID & "")
