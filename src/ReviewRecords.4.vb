@@ -63,6 +63,8 @@ Partial Public Class ReviewRecords
                 LoadFiles()
             Else
                 StatusStrip1.Items(0).Text = "Records Shown: 0"
+                publicEvents.NumberSelected = 0
+                StatusStrip1.Items(1).Text = "Records Selected: " & CStr(publicEvents.NumberSelected)
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
                 End If
                 TextBoxNotes.Text = ""
@@ -116,6 +118,8 @@ Partial Public Class ReviewRecords
             End If
         End If
 
+        g.Dispose()
+        drawFont.Dispose()
         RecordGraph(ArrayIndex) = PictureBoxReview.Image
 
     End Sub
@@ -152,6 +156,7 @@ Partial Public Class ReviewRecords
             DrawBarTraces(g, PictureBoxImage)
         End If
 
+        g.Dispose()
         RecordImage(ArrayIndex) = PictureBoxImage.Image
     End Sub
 
@@ -196,6 +201,7 @@ Partial Public Class ReviewRecords
                 TextBoxNotes.Text &= vbLf & vbLf & OtherNotes(rowIndex)
             End If
         End If
+        drawFont.Dispose()
 
     End Sub
 
@@ -232,7 +238,7 @@ Partial Public Class ReviewRecords
             For i = 1 To UBound(publicEvents.Wave, 2) - 50
                 If Math.Abs(publicEvents.Wave(j, i)) > sum Then
                     If i < 513 Then
-                        publicEvents.Status = "Pre-Trigger "
+                        If InStr(publicEvents.Status, "Pre-Trigger") = 0 Then publicEvents.Status = "Pre-Trigger " & publicEvents.Status
                     Else
                         publicEvents.Status = publicEvents.Status & "Conflict"
                         Exit For
@@ -261,7 +267,7 @@ Partial Public Class ReviewRecords
         For i = 1 To UBound(publicEvents.Wave, 2) - 50
             If Math.Abs(publicEvents.Wave(0, i)) > mb Then
                 If i < 513 Then
-                    publicEvents.Status = "Pre-Trigger "
+                    If InStr(publicEvents.Status, "Pre-Trigger") = 0 Then publicEvents.Status = "Pre-Trigger " & publicEvents.Status
                 Else
                     publicEvents.Status = publicEvents.Status & "Conflict"
                     Exit For
@@ -333,6 +339,7 @@ Partial Public Class ReviewRecords
             ' This extends the last level to the final plotted X.
             g.DrawLine(pen, OldPoint.X, OldPoint.Y, NewPoint.X, OldPoint.Y)
         Next j   '(each channel)
+        pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -408,6 +415,7 @@ Partial Public Class ReviewRecords
                 End If
             Next i
         Next j
+        pen.Dispose()
     End Sub
 
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
@@ -450,7 +458,14 @@ Partial Public Class ReviewRecords
             If RecordGraph(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)) Is Nothing _
             And InStr(CStr(DataGridView1.Rows(e.RowIndex).Cells(10).Value), "Summary") = 0 Then
                 PictureBoxReview.Image = Nothing
-                publicEvents.Decompression(publicEvents.FullPath(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)), True)
+                If Microsoft.VisualBasic.Right(publicEvents.Current_Waveform, 1) <> "r" Then
+                    publicEvents.Decompression(publicEvents.FullPath(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)), True)
+                ElseIf Microsoft.VisualBasic.Right(publicEvents.Current_Waveform, 3) = "bar" Then
+                    publicEvents.Decompresssum_Bar(publicEvents.FullPath(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)))
+                ElseIf Microsoft.VisualBasic.Right(publicEvents.Current_Waveform, 3) = "mbr" Then
+                    publicEvents.LoadMergedBar(publicEvents.FullPath(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)))
+                    publicEvents.Job_Number = "000"
+                End If
                 LoadGraphic(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value))
             End If
             If My.Settings.ViewThumbnails And RecordImage(CInt(DataGridView1.Rows(e.RowIndex).Cells(12).Value)) Is Nothing _
