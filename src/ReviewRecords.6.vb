@@ -8,7 +8,7 @@ Partial Public Class ReviewRecords
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Writes the ticked grid rows to a new workbook in Sheet1. Rows 1 to 3 hold the title, data
+    ''' Writes the ticked grid rows to a new workbook in its first sheet. Rows 1 to 3 hold the title, data
     ''' folder and sort order, row 4 the headings, and data starts at row 5.
     ''' </summary>
     Public Sub SendReviewtoExcel()
@@ -20,7 +20,7 @@ Partial Public Class ReviewRecords
 
         exapp.Visible = False
         Dim excelworkbook As Excel.Workbook = exapp.Workbooks.Add
-        Dim excelWorksheet As Excel.Worksheet = excelworkbook.Sheets("Sheet1")
+        Dim excelWorksheet As Excel.Worksheet = excelworkbook.Sheets(1)
 
         Dim EndingCy As Excel.Range
 
@@ -59,7 +59,7 @@ Partial Public Class ReviewRecords
         End If
 
 
-        Select Case DataGridView1.SortedColumn.Index
+        Select Case If(DataGridView1.SortedColumn Is Nothing, -1, DataGridView1.SortedColumn.Index)
             Case 1
                 excelWorksheet.Cells(3, 1).Value = "Sorted by File Name - " & sort
             Case 2
@@ -117,9 +117,12 @@ Partial Public Class ReviewRecords
                     Me.Cursor = Cursors.Default
                     ProgressDialog.Close()
                     Me.Enabled = True
+                    excelworkbook.Close(False)
+                    exapp.Quit()
                     exapp = Nothing
                     excelworkbook = Nothing
                     excelWorksheet = Nothing
+                    GC.Collect()
                     Exit Sub
                 End If
                 Counter = Counter + 1

@@ -22,7 +22,7 @@ Partial Public Class ShowSimulations
             objXL = New Microsoft.Office.Interop.Excel.Application
             objXL.Visible = False
             wb = objXL.Workbooks.Add
-            ws = wb.Sheets("Sheet1")
+            ws = wb.Sheets(1)
             Me.Cursor = Cursors.WaitCursor
             ProgressDialog.TopMost = True
             ProgressDialog.Show(Me)

@@ -588,7 +588,7 @@ Public Class SummaryReport
       Dim xlapp As New Excel.Application
       xlapp.Visible = False
       Dim xlwkbk As Excel.Workbook = xlapp.Workbooks.Add
-      Dim xlsht As Excel.Worksheet = CType(xlwkbk.Sheets("Sheet1"), Excel.Worksheet)
+      Dim xlsht As Excel.Worksheet = CType(xlwkbk.Sheets(1), Excel.Worksheet)
       Me.Cursor = Cursors.WaitCursor
       ProgressDialog.TopMost = True
       ProgressDialog.Show(Me)

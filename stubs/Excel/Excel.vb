@@ -8,6 +8,12 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Application
         Private mVisible As Boolean
         Public ReadOnly Property Workbooks As New Workbooks(Me)
+        Public Property DisplayAlerts As Boolean = True
+
+        ' Ends the hidden program: its workbooks are closed unsaved.
+        Public Sub Quit()
+            Workbooks.List.Clear()
+        End Sub
 
         Public Property Visible As Boolean
             Get
@@ -53,6 +59,11 @@ Namespace Microsoft.Office.Interop.Excel
             For i As Integer = 1 To 3
                 Sheets.List.Add(New Worksheet("Sheet" & i))
             Next
+        End Sub
+
+        ' Closes the workbook without writing it.
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
+            Application.Workbooks.List.Remove(Me)
         End Sub
 
         ' One CSV file per worksheet that holds cells.
