@@ -32,8 +32,7 @@ Partial Public Class ReviewRecords
         xlapp.Visible = False
 
         Excelbook = xlapp.Workbooks.Add
-        ' This lookup by name assumes the new workbook's first sheet is called "Sheet1".
-        Excelsheet = Excelbook.Sheets("Sheet1")
+        Excelsheet = Excelbook.Sheets(1)
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -216,6 +215,8 @@ Partial Public Class ReviewRecords
                         Me.Cursor = Cursors.Default
                         ProgressDialog.Close()
                         Me.Enabled = True
+                        Excelbook.Close(False)
+                        xlapp.Quit()
                         xlapp = Nothing
                         Excelbook = Nothing
                         Excelsheet = Nothing
