@@ -112,7 +112,7 @@ Partial Public Class ReviewRecords
 
 
                 If InStr(R.Cells.Item(1).Value, "\") = 0 Then
-                    Summary(Summary_Counter, 0) = R.Cells.Item(1).Value
+                    Summary(Summary_Counter, 0) = Summary(Summary_Counter, 0) & R.Cells.Item(1).Value
                 Else
                     ' When the loop ends, k is the position of the last backslash. The InStr test
                     ' above guarantees that one exists.
@@ -121,14 +121,14 @@ Partial Public Class ReviewRecords
                     Next k
                     If k <= 25 Then
 
-                        Summary(Summary_Counter, 0) = R.Cells.Item(1).Value
+                        Summary(Summary_Counter, 0) = Summary(Summary_Counter, 0) & R.Cells.Item(1).Value
 
                     Else
 
                         ' For example, with a 40-character path whose last "\" is at position 30,
                         ' this gives the first 20 characters, then "...", then the last 11
                         ' characters, which are "\" and the file name.
-                        Summary(Summary_Counter, 0) = Microsoft.VisualBasic.Left(R.Cells.Item(1).Value, 20) & "..." & Microsoft.VisualBasic.Right(R.Cells.Item(1).Value, (Len(R.Cells.Item(1).Value) - k) + 1)
+                        Summary(Summary_Counter, 0) = Summary(Summary_Counter, 0) & Microsoft.VisualBasic.Left(R.Cells.Item(1).Value, 20) & "..." & Microsoft.VisualBasic.Right(R.Cells.Item(1).Value, (Len(R.Cells.Item(1).Value) - k) + 1)
 
                     End If
                 End If
@@ -186,7 +186,7 @@ Partial Public Class ReviewRecords
                         Summary(Summary_Counter, 2) = Format(Xmax2, My.Settings.UnitsFormat) & Chr(10) & Format(XmaxHz2, "0.0") & Chr(10)
                         ' The air frequency is appended under the overpressure value that is
                         ' already in column 3.
-                        Summary(Summary_Counter, 3) = Summary(Summary_Counter, 3) & Chr(10) & Format(XmaxHz(1), "0.0") & Chr(10)
+                        Summary(Summary_Counter, 3) = Summary(Summary_Counter, 3) & Chr(10) & Format(MaxHz(0), "0.0") & Chr(10)
                         Summary(Summary_Counter, 4) = Format(Xmax(1), My.Settings.UnitsFormat) & Chr(10) & Format(XmaxHz(1), "0.0") & Chr(10)
                         Summary(Summary_Counter, 5) = Format(Xmax(2), My.Settings.UnitsFormat) & Chr(10) & Format(XmaxHz(2), "0.0") & Chr(10)
                         Summary(Summary_Counter, 6) = Format(Xmax(3), My.Settings.UnitsFormat) & Chr(10) & Format(XmaxHz(3), "0.0") & Chr(10)
@@ -230,6 +230,13 @@ Partial Public Class ReviewRecords
                         Displacement()
                         Xmax2 = Math.Max(Xmax(1), Xmax(2))
                         Xmax2 = Math.Max(Xmax2, Xmax(3))
+                        If Xmax2 = Xmax(1) Then
+                            XmaxHz2 = XmaxHz(1)
+                        ElseIf Xmax2 = Xmax(2) Then
+                            XmaxHz2 = XmaxHz(2)
+                        Else
+                            XmaxHz2 = XmaxHz(3)
+                        End If
 
                     Else
                         Xmax(1) = 0
@@ -257,6 +264,13 @@ Partial Public Class ReviewRecords
                         Acceleration()
                         Xmax2 = Math.Max(Xmax(1), Xmax(2))
                         Xmax2 = Math.Max(Xmax2, Xmax(3))
+                        If Xmax2 = Xmax(1) Then
+                            XmaxHz2 = XmaxHz(1)
+                        ElseIf Xmax2 = Xmax(2) Then
+                            XmaxHz2 = XmaxHz(2)
+                        Else
+                            XmaxHz2 = XmaxHz(3)
+                        End If
 
                     Else
                         Xmax(1) = 0
