@@ -17,6 +17,7 @@ Public Class SelectRemoteIDs
     Private Sub ButtonAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAccept.Click
         ' Client ID is column 0 of Clients and station ID is column 1 of Stations, so both depend
         ' on the column order SELECT * returns.
+        If DataGridViewClients.CurrentRow Is Nothing OrElse DataGridViewStations.CurrentRow Is Nothing Then Exit Sub
         My.Settings.RemoteClientID = DataGridViewClients.CurrentRow.Cells(0).Value
         My.Settings.RemoteStationID = DataGridViewStations.CurrentRow.Cells(1).Value
         Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -42,7 +43,9 @@ Public Class SelectRemoteIDs
 
         PopulateDataGridViewClients()
         'Select the ClientID associated with the current row
-        CurrentID = DataGridViewClients.CurrentRow.Cells(0).Value
+        If DataGridViewClients.CurrentRow IsNot Nothing Then
+            CurrentID = DataGridViewClients.CurrentRow.Cells(0).Value
+        End If
 
         'Select Stations for the current client
         Dim sql = "SELECT * FROM Stations WHERE ClientID = @ClientID"
@@ -112,7 +115,7 @@ Public Class SelectRemoteIDs
             ' Associate the DataGridView with the Stations BindingSource
             DataGridViewStations.DataSource = bsStations
         Catch ex As Exception
-
+            MessageBox.Show("Load stations encounters error!" & ex.Message)
         End Try
 
     End Sub
