@@ -152,7 +152,7 @@ Public Class SelectSignatures
                         For CounterSample As Long = 0 To MaxSampleTime * 1024
                             ' At 2048 per second, index 2*n falls at time n/1024, the same as the
                             ' 1024 grid.
-                            Signature(WaveCounter, Counter, CounterSample) = Wave(Counter + 1, 2 * CounterSample) ' half sampling rate
+                            Signature(WaveCounter, Counter, CounterSample) = Wave(Counter + 1, CounterSample * SampleRate \ 1024) ' reduce to 1024 per second
                         Next CounterSample
 
                     Else ' Need to fill in
@@ -162,13 +162,14 @@ Public Class SelectSignatures
                         ' sample.
                         Dim CounterX As Integer = 1024 / SampleRate
                         Dim X As Long = 0, F As Single
-                        For CounterSample As Long = 0 To MaxSampleTime * SampleRate
+                        For CounterSample As Long = 0 To MaxSampleTime * SampleRate - 1
                             F = (Wave(Counter + 1, CounterSample + 1) - Wave(Counter + 1, CounterSample)) / CounterX
                             For counter2 As Integer = 1 To CounterX
                                 Signature(WaveCounter, Counter, X) = Wave(Counter + 1, CounterSample) + F * (counter2 - 1)
                                 X += 1
                             Next counter2
                         Next CounterSample
+                        Signature(WaveCounter, Counter, X) = Wave(Counter + 1, MaxSampleTime * SampleRate)
 
                     End If
                 Next Counter
