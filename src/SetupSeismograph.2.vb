@@ -50,9 +50,9 @@ Partial Public Class SetupSeismograph
 
         Select Case My.Settings.SetupBaud
             Case 38400
-                RadioButtonBaud38400.Checked = True
+                RadioButtonBaud38400.Checked = RadioButtonBaud38400.Enabled
             Case 19200
-                RadioButtonBaud19200.Checked = True
+                RadioButtonBaud19200.Checked = RadioButtonBaud19200.Enabled
             Case 9600
                 RadioButtonBaud9600.Checked = True
             Case 4800
@@ -79,8 +79,7 @@ Partial Public Class SetupSeismograph
         End If
 
         NumericUpDownTriggerAir.Value = My.Settings.SetupAirTrigger
-        ' With the timer off, the hour controls keep their designer values rather than the saved
-        ' hours.
+        ' With the timer off, the hour controls still show the saved hours but are disabled.
         If My.Settings.SetupTimer Then ' Timer used
             RadioButtonTimerOn.Checked = True
             NumericUpDownHourOn.Enabled = True
@@ -90,7 +89,9 @@ Partial Public Class SetupSeismograph
         Else
             RadioButtonTimerOff.Checked = True
             NumericUpDownHourOn.Enabled = False
+            NumericUpDownHourOn.Value = My.Settings.SetupTimerOn
             NumericUpDownHourOff.Enabled = False
+            NumericUpDownHourOff.Value = My.Settings.SetupTimerOff
         End If
 
         ' Air trigger display mbar/dB
@@ -343,8 +344,8 @@ Partial Public Class SetupSeismograph
                     NumericUpDownSampleRate.Value = 1
             End Select
         Else ' Must be Minimate Pro4
-            ' Load still checks one of these if the saved baud is 38400 or 19200, because the baud
-            ' Select runs after this.
+            ' Load leaves these unchecked even if the saved baud is 38400 or 19200, because the
+            ' baud Select runs after this and checks only enabled buttons.
             RadioButtonBaud38400.Enabled = False
             RadioButtonBaud19200.Enabled = False
             NumericUpDownRecordTime.Maximum = 12
