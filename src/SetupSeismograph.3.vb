@@ -84,7 +84,7 @@ Partial Public Class SetupSeismograph
 
         ' Found is checked again because the loop also exits after the last failed try.
         If Found = False Then
-            MsgBox("The seismograph did not respond.", MsgBoxStyle.YesNo)
+            MsgBox("The seismograph did not respond.", MsgBoxStyle.OkOnly)
             ProgressDialog.Close()
             Exit Sub
         End If
