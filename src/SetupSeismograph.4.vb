@@ -169,7 +169,7 @@ Partial Public Class SetupSeismograph
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
 
         'record time
-        publicEvents.SendData(0) = Asc(Str(NumericUpDownRecordTime.Value))
+        publicEvents.SendData(0) = Asc(Trim(Str(NumericUpDownRecordTime.Value)))
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
 
         publicEvents.Buffer = ""
@@ -184,7 +184,7 @@ Partial Public Class SetupSeismograph
             ' Code page 28591 (ISO-8859-1) maps each byte to one character, so raw reply bytes
             ' reach the capture buffer unchanged.
             publicEvents.CaptureBuffer &= System.Text.Encoding.GetEncoding(28591).GetString(data, 0, Count)
-        Loop While (DateAndTime.Timer - publicEvents.Start <= 3)
+        Loop While ((DateAndTime.Timer - publicEvents.Start + 86400) Mod 86400 <= 3)
 
         ' First of three progress steps, after the first settings group.
         ProgressDialog.ProgressBar1.PerformStep()
@@ -284,7 +284,7 @@ Partial Public Class SetupSeismograph
             My.Application.DoEvents()
             Count = publicEvents.streamform.stream.Read(data, 0, data.Length)
             publicEvents.CaptureBuffer &= System.Text.Encoding.GetEncoding(28591).GetString(data, 0, Count)
-        Loop While (DateAndTime.Timer - publicEvents.Start <= 3)
+        Loop While ((DateAndTime.Timer - publicEvents.Start + 86400) Mod 86400 <= 3)
 
         ProgressDialog.ProgressBar1.PerformStep()
 
@@ -366,7 +366,7 @@ Partial Public Class SetupSeismograph
             My.Application.DoEvents()
             Count = publicEvents.streamform.stream.Read(data, 0, data.Length)
             publicEvents.CaptureBuffer &= System.Text.Encoding.GetEncoding(28591).GetString(data, 0, Count)
-        Loop While (DateAndTime.Timer - publicEvents.Start <= 3)
+        Loop While ((DateAndTime.Timer - publicEvents.Start + 86400) Mod 86400 <= 3)
 
         AdvancedCommunication.TextBox1.AppendText("The programming is finished." & vbCrLf)
         Me.Close()
