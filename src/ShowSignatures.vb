@@ -149,6 +149,7 @@ Public Class ShowSignatures
                 If StopProcess Then
                     Me.Cursor = Cursors.Default
                     ProgressDialog.Close()
+                    Timer1.Enabled = False
                     Exit Sub
                 End If
             Next
@@ -159,7 +160,10 @@ Public Class ShowSignatures
             ' Passing Nothing for the page arguments only works because DoLogo is False, so
             ' DrawLogo is not called.
             Call DrawSignatures(Nothing, graphicsDisplay, PictureBox1.Height, PictureBox1.Width, PictureBox1.Width / 2, 10, 0, False)
+            graphicsDisplay.Dispose()
+            Dim OldImage As Image = PictureBox1.Image
             PictureBox1.Image = MyImage
+            If OldImage IsNot Nothing Then OldImage.Dispose()
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             ProgressDialog.Close()
@@ -167,6 +171,7 @@ Public Class ShowSignatures
         End Try
         Me.Cursor = Cursors.Default
         ProgressDialog.Close()
+        Timer1.Enabled = False
 
         'Make sure to display the actual window indexes from sample set back to times
         WaveformTextBoxWindowFrom.Text = Format(SignatureWindow_Left / 1024.0#, "0.0")
@@ -366,7 +371,7 @@ Public Class ShowSignatures
                         Draw = True
                         'Set the Y screen point according to the height of the form, minus the offset created for text
                         'Vertical data can be positive or negative, and the screen must reflect that - this is called the mapping function of the screen
-                        SignalPoint.Y = AxisCaptionOffset + ((Signature(geophoneY, channelZ, AnalysisTime) / SignatureMaximum(geophoneY)) * (VerticalDistance / 2 - g.MeasureString("I", Font).Height))
+                        SignalPoint.Y = AxisCaptionOffset - ((Signature(geophoneY, channelZ, AnalysisTime) / SignatureMaximum(geophoneY)) * (VerticalDistance / 2 - g.MeasureString("I", Font).Height))
                         Deflection = Signature(geophoneY, channelZ, AnalysisTime)
                     ElseIf Signature(geophoneY, channelZ, AnalysisTime) = Deflection Then
                         'No draw this is just a repeated point - saves time and memory
@@ -424,7 +429,7 @@ Public Class ShowSignatures
                 End If
 
                 'Take the vertical top of last offset and add to the new Y, set the starting point also
-                UpscaleFactor = FFTduration / SampleRate
+                UpscaleFactor = FFTduration / 1024
                 FFTPointOfChange = New Point(marginLeft + HorizontalAxisGeo, AxisCaptionOffset)
                 FFTPoint = New Point(marginLeft + HorizontalAxisGeo, VerticalOffset + AxisCaptionOffset)
 
@@ -568,6 +573,9 @@ Public Class ShowSignatures
                     MyBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Wmf)
                 End If
             End With
+            ScreenDisplay.Dispose()
+            MyGraphic.Dispose()
+            MyBitmap.Dispose()
         End If
     End Sub
 
