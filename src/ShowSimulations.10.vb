@@ -1,6 +1,8 @@
 Partial Public Class ShowSimulations
     Inherits System.Windows.Forms.Form
 
+    Private ColouringRows As Boolean
+
 #Region "Display"
 
     ' Purpose:  Select what is to be displayed from what is available
@@ -178,6 +180,8 @@ Partial Public Class ShowSimulations
         ' Counter steps with x, so grid row Counter is taken to be item x of ValuesBindingSource
         ' in the same order.
         Counter = -1
+        ColouringRows = True
+        Try
         For x = 0 To ValuesBindingSource.Count - 1
             ' DoEvents keeps the form responding while every row is coloured cell by cell, but
             ' other events can run in the middle of this loop.
@@ -195,6 +199,9 @@ Partial Public Class ShowSimulations
                 DataGridViewColors.Rows(Counter).Cells(y).Style.BackColor = GetHLColor(DataGridViewColors.Rows(Counter).Cells(y).Value)
             Next
         Next
+        Finally
+            ColouringRows = False
+        End Try
         DataGridViewColors.Refresh()
         DataGridViewColors.Visible = True
         DataGridViewColors.BringToFront()
@@ -206,6 +213,7 @@ Partial Public Class ShowSimulations
 
     ' Purpose: Handle the Apply button being pressed.
     Private Sub ButtonApplyFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApplyFilter.Click
+        If ColouringRows Then Exit Sub
         FilterString = ""
         ' A bound that cannot be converted throws here. The message box shows the error, the
         ' filter panel stays open and no grid is redrawn.
@@ -288,6 +296,7 @@ Partial Public Class ShowSimulations
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         ' DoAnalysis runs only when the dialog returns OK. Cancelling leaves the display as it
         ' was.
+        If ColouringRows Then Exit Sub
         If ShowSimFields.ShowDialog = Windows.Forms.DialogResult.OK Then
             DoAnalysis()
         End If
