@@ -127,6 +127,12 @@ Partial Public Class ShowSimulations
         End If
     End Sub
 
+    Private Sub ReplaceImage(ByVal pb As System.Windows.Forms.PictureBox, ByVal img As Image)
+        Dim old As Image = pb.Image
+        pb.Image = img
+        If old IsNot Nothing Then old.Dispose()
+    End Sub
+
     Private Sub Panel3d_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel3d.DoubleClick
 
     End Sub
@@ -220,15 +226,16 @@ Partial Public Class ShowSimulations
                 ' tick labels and the axis title.
                 intO = 20
                 intY = bmp_DisplayCV.Height - 50
+                Dim labelFont As New Font("Arial", 8, FontStyle.Regular)
                 If Index = 0 Then
                     pn = New Pen(My.Settings.ColorRadial)
-                    gDisplayCV.DrawString("Radial", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                    gDisplayCV.DrawString("Radial", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
                 ElseIf Index = 1 Then
                     pn = New Pen(My.Settings.ColorVertical)
-                    gDisplayCV.DrawString("Vertical", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                    gDisplayCV.DrawString("Vertical", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
                 ElseIf Index = 2 Then
                     pn = New Pen(My.Settings.ColorTransverse)
-                    gDisplayCV.DrawString("Transverse", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
+                    gDisplayCV.DrawString("Transverse", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
                 End If
                 'Need to convert from pixels to amplitude.
                 Dim e1 As Single
@@ -242,7 +249,7 @@ Partial Public Class ShowSimulations
                 ' The first segment therefore starts at the bottom-left corner.
                 LastaEndPoint = bmp_DisplayCV.Height
                 yEndPoint = intY
-                gDisplayCV.DrawString("Frequency (Hz)", New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width / 2, bmp_DisplayCV.Height - (gDisplayCV.MeasureString("F", New Font("Arial", 8, FontStyle.Regular)).Height), sf)
+                gDisplayCV.DrawString("Frequency (Hz)", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, bmp_DisplayCV.Height - (gDisplayCV.MeasureString("F", labelFont).Height), sf)
                 gDisplayCV.DrawLine(pn, 0, intO + intY, bmp_DisplayCV.Width, intO + intY)
                 ' The axis line above is solid. Only the grid lines are dotted, and solid is
                 ' restored before the curve.
@@ -251,8 +258,9 @@ Partial Public Class ShowSimulations
                 ' gives lines at 0, 10, … 100.
                 For i As Integer = 0 To My.Settings.ABWFilterEnd Step CInt(My.Settings.ABWFilterEnd / 10)
                     gDisplayCV.DrawLine(pn, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO + intY, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO)
-                    gDisplayCV.DrawString(Format(i, "0.0"), New Font("Arial", 8, FontStyle.Regular), Brushes.Black, bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd, intO + intY, sf)
+                    gDisplayCV.DrawString(Format(i, "0.0"), labelFont, Brushes.Black, bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd, intO + intY, sf)
                 Next
+                labelFont.Dispose()
                 pn.DashStyle = Drawing2D.DashStyle.Solid
                 ' The x axis spreads the bins from ABWFilterStart to ABWFilterEnd across the full
                 ' width. The y value divides the amplitude by FFTAmplitude and multiplies by intY,
@@ -268,9 +276,11 @@ Partial Public Class ShowSimulations
                     LastyEndPoint = aEndPoint
                     LastaEndPoint = yEndPoint
                 Next
-                If Index = 0 Then ViewSimulationFFT.PictureBoxR.Image = bmp_DisplayCV
-                If Index = 1 Then ViewSimulationFFT.PictureBoxV.Image = bmp_DisplayCV
-                If Index = 2 Then ViewSimulationFFT.PictureBoxT.Image = bmp_DisplayCV
+                gDisplayCV.Dispose()
+                pn.Dispose()
+                If Index = 0 Then ReplaceImage(ViewSimulationFFT.PictureBoxR, bmp_DisplayCV)
+                If Index = 1 Then ReplaceImage(ViewSimulationFFT.PictureBoxV, bmp_DisplayCV)
+                If Index = 2 Then ReplaceImage(ViewSimulationFFT.PictureBoxT, bmp_DisplayCV)
             Next
             ' ShowDialog throws if the form is already visible, so it is hidden first.
             ViewSimulationFFT.Visible = False
