@@ -35,6 +35,12 @@ Partial Public Class ShowSimulations
         Next
     End Function
 
+    Private Sub DisposeThumbs(ByVal Thumb(,,) As Bitmap)
+        For Each b As Bitmap In Thumb
+            If b IsNot Nothing Then b.Dispose()
+        Next
+    End Sub
+
     Private Sub Timer1_Tick(sender As Object, e As System.EventArgs) Handles Timer1.Tick
         ' The timer is switched off before the long analysis because DoAnalysis pumps messages
         ' through DoEvents, and a further tick would otherwise start a second run inside the
@@ -167,6 +173,9 @@ Partial Public Class ShowSimulations
                             If StopProcess Then
                                 ' Stopping leaves the rows already loaded in ABWGraphs; the grid
                                 ' is not bound and the progress dialog is not closed here.
+                                g.Dispose()
+                                red.Dispose()
+                                DisposeThumbs(Thumb)
                                 Exit Sub
                             End If
 
@@ -201,6 +210,8 @@ Partial Public Class ShowSimulations
 
                             g.DrawLine(red, LastPos.X, LastPos.Y, CurPos.X, CurPos.Y)
                         Next
+                        g.Dispose()
+                        red.Dispose()
                     Next GraphType
 
                     'create new graph for vector frequency graphs
@@ -235,6 +246,8 @@ Partial Public Class ShowSimulations
                             LastX = NextX
                             LastY = NextY
                         Next i
+                        g.Dispose()
+                        red.Dispose()
                     Next GraphType
 
                     ' This column order must match ABWGraphs: the keys and delays, the peak, three
@@ -283,8 +296,13 @@ Partial Public Class ShowSimulations
                     newRow(23) = VSHL(Record, HoleRow)
                     ABWGraphs.Tables(0).LoadDataRow(newRow, True)
                 End If
+                For GraphType = 0 To 5
+                    If Record > 0 Or HoleRow > 0 Or GraphType > 0 Then Thumb(Record, HoleRow, GraphType).Dispose()
+                Next GraphType
             Next HoleRow
         Next Record
+
+        Thumb(0, 0, 0).Dispose()
 
         My.Forms.ProgressDialog.Label1.Text = "Sizing Data Columns - Please Wait."
         My.Application.DoEvents()
@@ -427,20 +445,22 @@ Partial Public Class ShowSimulations
 
         SimulationIndex = 0
 
+        Counter = 0
+
         For Record = 0 To UBound(SignaturePath)
             DataGridViewValues.Visible = False
             DataGridViewValues.ColumnHeadersDefaultCellStyle.Font = My.Settings.SignatureFont
             DataGridViewValues.DefaultCellStyle.Font = My.Settings.SignatureFont
             My.Forms.ProgressDialog.Label1.Text = "Generating Analysis Values - " & My.Computer.FileSystem.GetName(SignaturePath(Record))
 
-            ' Counter restarts for each record, so the value stays at or below 100 and needs no
-            ' guard. With 2 records and DataPoints 10 it peaks at 11/21*100, about 52.
-            Counter = 0
-
+            ' Counter is not reset per record, so the count can pass the divisor; the guard
+            ' below skips such values.
             For HoleRow = 0 To DataPoints
                 Counter += 1
                 Dim percent As Integer = Counter / ((UBound(SignaturePath) + 1) * DataPoints + 1) * 100
-                My.Forms.ProgressDialog.ProgressBar1.Value = percent
+                If percent <= 100 Then
+                    My.Forms.ProgressDialog.ProgressBar1.Value = percent
+                End If
                 My.Application.DoEvents()
 
                 If FFTAmplitude(Record, HoleRow) > 0 Then
