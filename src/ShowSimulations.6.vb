@@ -31,6 +31,7 @@ Partial Public Class ShowSimulations
             PrintReportCover(e.Graphics, True)
             e.HasMorePages = True
             PageNumber += 1
+            DrawBrush.Dispose()
             Exit Sub
         End If
 
@@ -38,8 +39,11 @@ Partial Public Class ShowSimulations
             ColumnText = " [Sorted by " & DataGridViewGraphs.SortedColumn.HeaderText & " " & DataGridViewGraphs.SortOrder.ToString + "]"
         End If
 
-        e.Graphics.DrawString("Signature Analysis Graphs - Singature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) + ColumnText, New Font(My.Settings.SignatureFont, FontStyle.Bold), DrawBrush, 0, CType(Ypoint, Single), DrawFormat)
+        Using BoldFont As New Font(My.Settings.SignatureFont, FontStyle.Bold)
+            e.Graphics.DrawString("Signature Analysis Graphs - Singature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) + ColumnText, BoldFont, DrawBrush, 0, CType(Ypoint, Single), DrawFormat)
+        End Using
         Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
+        DrawBrush.Dispose()
         DrawBrush = New SolidBrush(Color.Black)
         ColumnIndexCounter = DataGridViewGraphs.ColumnCount - 1
         ' Column 0 is never printed. Its width only shifts the right-aligned text, so each text
@@ -125,9 +129,9 @@ stopprinting:
             Ypoint = PrintAreaHeight
             Xpoint = PrintAreaWidth
             e.Graphics.DrawString("Page: " & PageNumber, My.Settings.SignatureFont, DrawBrush, CType(Xpoint - 0, Single), CType(Ypoint, Single), DrawFormat)
-            ' A value of 0 means not even column 1 fitted, so printing ends instead of repeating
-            ' the same set.
-            If ColumnIndexCounter > 0 And ColumnIndexCounter <> DataGridViewGraphs.ColumnCount - 1 Then
+            ' A value below the starting column means not even that column fitted, so printing ends
+            ' instead of repeating the same set.
+            If ColumnIndexCounter >= CurrentColumnIndex And ColumnIndexCounter <> DataGridViewGraphs.ColumnCount - 1 Then
                 e.HasMorePages = True
                 CurrentColumnIndex = ColumnIndexCounter + 1
                 CurrentRowIndex = 0
@@ -138,12 +142,11 @@ stopprinting:
                 CurrentColumnIndex = 1
             End If
         ElseIf CurrentRowCounter = DataGridViewGraphs.RowCount - 1 Then
-            If ColumnIndexCounter = 0 Or ColumnIndexCounter = DataGridViewGraphs.ColumnCount - 1 Then
+            If ColumnIndexCounter < CurrentColumnIndex Or ColumnIndexCounter = DataGridViewGraphs.ColumnCount - 1 Then
                 e.HasMorePages = False
                 CurrentRowIndex = 0
                 CurrentColumnIndex = 1
             Else
-                PageNumber += 1
                 e.HasMorePages = True
                 CurrentRowIndex = 0
                 CurrentColumnIndex = ColumnIndexCounter + 1
@@ -154,6 +157,7 @@ stopprinting:
             CurrentRowIndex = CurrentRowCounter + 1
         End If
 
+        DrawBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -201,6 +205,7 @@ stopprinting:
 
         End If
 
+        DrawBrush.Dispose()
         e.HasMorePages = False
 
     End Sub
