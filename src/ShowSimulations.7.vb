@@ -42,40 +42,52 @@ Partial Public Class ShowSimulations
             e.Graphics.DrawString("Signature Analysis Colors - Singature: " & My.Computer.FileSystem.GetName(PublicEvents.SignaturePath(PublicEvents.SimulationIndex)) & Sort, My.Settings.SignatureFont, Brush, 0, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand1)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             ' Band k pairs ColorBandkAmp and ColorBandkHz with ColorBandHL(6-k): band 1 uses HL5,
             ' and band 5 uses HL1.
             e.Graphics.DrawString("Peaks < " & My.Settings.ColorBand1Amp & " percent of maximum, FFT > " & My.Settings.ColorBand1Hz & " Hz, H/L Ratio > " & My.Settings.ColorBandHL5 & " percent of maximum", My.Settings.SignatureFont, Brush, 27, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand2)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             e.Graphics.DrawString("Peaks < " & My.Settings.ColorBand2Amp & " percent of maximum, FFT > " & My.Settings.ColorBand2Hz & " Hz, H/L Ratio > " & My.Settings.ColorBandHL4 & " percent of maximum", My.Settings.SignatureFont, Brush, 27, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand3)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             e.Graphics.DrawString("Peaks < " & My.Settings.ColorBand3Amp & " percent of maximum, FFT > " & My.Settings.ColorBand3Hz & " Hz, H/L Ratio > " & My.Settings.ColorBandHL3 & " percent of maximum", My.Settings.SignatureFont, Brush, 27, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand4)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             e.Graphics.DrawString("Peaks < " & My.Settings.ColorBand4Amp & " percent of maximum, FFT > " & My.Settings.ColorBand4Hz & " Hz, H/L Ratio > " & My.Settings.ColorBandHL2 & " percent of maximum", My.Settings.SignatureFont, Brush, 27, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand5)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             e.Graphics.DrawString("Peaks < " & My.Settings.ColorBand5Amp & " percent of maximum, FFT > " & My.Settings.ColorBand5Hz & " Hz, H/L Ratio > " & My.Settings.ColorBandHL1 & " percent of maximum", My.Settings.SignatureFont, Brush, 27, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(My.Settings.ColorBand6)
             e.Graphics.FillRectangle(Brush, 0, Me.Ypoint, 25, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             ' The last band is the complement of band 5's thresholds, so it covers every cell
             ' outside the five bands above.
@@ -83,6 +95,7 @@ Partial Public Class ShowSimulations
             ' Two line heights leave a blank line between the legend and the table header.
             Me.Ypoint += 2 * e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             ColumnLast = Me.DataGridViewColors.ColumnCount - 1
             Me.Xpoint = Me.DataGridViewColors.Columns(0).Width
@@ -110,7 +123,9 @@ Partial Public Class ShowSimulations
                     ' Hidden columns take no space on the page, but their width still counts in
                     ' the fit test above.
                     If Me.DataGridViewColors.Columns(ColumnIndex).Visible Then
-                        e.Graphics.DrawString(Me.DataGridViewColors.Columns(ColumnIndex).HeaderText, New System.Drawing.Font(My.Settings.SignatureFont, FontStyle.Bold), Brush, Me.Xpoint, Me.Ypoint, sf)
+                        Using HeaderFont As New System.Drawing.Font(My.Settings.SignatureFont, FontStyle.Bold)
+                            e.Graphics.DrawString(Me.DataGridViewColors.Columns(ColumnIndex).HeaderText, HeaderFont, Brush, Me.Xpoint, Me.Ypoint, sf)
+                        End Using
                         Me.Xpoint += Me.DataGridViewColors.Columns(ColumnIndex).Width
                     End If
                 End If
@@ -143,6 +158,7 @@ Partial Public Class ShowSimulations
                         ' The fill starts one column-0 width left of Xpoint, so it lines up under
                         ' the right-aligned text drawn at Xpoint.
                         e.Graphics.FillRectangle(CellBrush, Me.Xpoint - Me.DataGridViewColors.Columns(0).Width, Me.Ypoint, Me.DataGridViewColors.Columns(ColumnIndex).Width, e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height)
+                        CellBrush.Dispose()
                         e.Graphics.DrawString(Me.DataGridViewColors.Rows(RowIndex).Cells(ColumnIndex).FormattedValue, My.Settings.SignatureFont, Brush, Me.Xpoint, Me.Ypoint, sf)
                         Me.Xpoint += Me.DataGridViewColors.Columns(ColumnIndex).Width
                     End If
@@ -174,9 +190,10 @@ Partial Public Class ShowSimulations
                 Me.Ypoint = Me.PrintAreaHeight
                 Me.Xpoint = Me.PrintAreaWidth
                 e.Graphics.DrawString("Page: " & Me.PageNumber, My.Settings.SignatureFont, Brush, Me.Xpoint, Me.Ypoint, sf)
-                ' ColumnLast is 0 only when not even column 1 fit the width. Stopping then keeps
-                ' the job from repeating the same page with no columns.
-                If (ColumnLast > 0) And (Not ColumnLast = Me.DataGridViewColors.ColumnCount - 1) Then
+                ' ColumnLast is below CurrentColumnIndex only when not even the first column of this
+                ' set fit the width. Stopping then keeps the job from repeating the same page with
+                ' no new columns.
+                If (ColumnLast >= Me.CurrentColumnIndex) And (Not ColumnLast = Me.DataGridViewColors.ColumnCount - 1) Then
                     e.HasMorePages = True
                     ' Moves on to the next set of columns that did not fit, restarting at row 0.
                     ' Columns 1 to 3 are repeated on the left of that page.
@@ -190,14 +207,14 @@ Partial Public Class ShowSimulations
                     Me.CurrentColumnIndex = 1
                 End If
             ElseIf RowIndex = Me.DataGridViewColors.Rows.Count - 1 Then
-                If (ColumnLast = 0) Or (ColumnLast = Me.DataGridViewValues.ColumnCount - 1) Then
+                If (ColumnLast < Me.CurrentColumnIndex) Or (ColumnLast = Me.DataGridViewColors.ColumnCount - 1) Then
                     e.HasMorePages = False
                     Me.CurrentRowIndex = 0
                     Me.CurrentColumnIndex = 1
                 Else
-                    Me.PageNumber += 1
                     e.HasMorePages = True
                     Me.CurrentColumnIndex = ColumnLast + 1
+                    Me.CurrentRowIndex = 0
                 End If
             Else
                 ' Row RowIndex was already drawn above the page break, so the next page resumes
@@ -205,6 +222,7 @@ Partial Public Class ShowSimulations
                 Me.CurrentRowIndex = RowIndex + 1
             End If
         End If
+        Brush.Dispose()
     End Sub
     ''' <summary>
     ''' Draws one page per PrintPage call of the plain value grid, paging first through rows, then
@@ -239,6 +257,7 @@ Partial Public Class ShowSimulations
             e.Graphics.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(PublicEvents.SignaturePath(PublicEvents.SimulationIndex)) & Sort, My.Settings.SignatureFont, Brush, 0, Me.Ypoint, sf)
             Me.Ypoint += e.Graphics.MeasureString("T", My.Settings.SignatureFont).Height
 
+            Brush.Dispose()
             Brush = New SolidBrush(System.Drawing.Color.Black)
             ColumnLast = Me.DataGridViewValues.ColumnCount - 1
             Me.Xpoint = Me.DataGridViewValues.Columns(0).Width
@@ -259,7 +278,9 @@ Partial Public Class ShowSimulations
                 Else
                     ' A hidden column draws nothing and does not move Xpoint.
                     If Me.DataGridViewValues.Columns(ColumnIndex).Visible Then
-                        e.Graphics.DrawString(Me.DataGridViewValues.Columns(ColumnIndex).HeaderText, New System.Drawing.Font(My.Settings.SignatureFont, FontStyle.Bold), Brush, Me.Xpoint, Me.Ypoint, sf)
+                        Using HeaderFont As New System.Drawing.Font(My.Settings.SignatureFont, FontStyle.Bold)
+                            e.Graphics.DrawString(Me.DataGridViewValues.Columns(ColumnIndex).HeaderText, HeaderFont, Brush, Me.Xpoint, Me.Ypoint, sf)
+                        End Using
                         Me.Xpoint += Me.DataGridViewValues.Columns(ColumnIndex).Width
                     End If
                 End If
@@ -305,9 +326,9 @@ Partial Public Class ShowSimulations
                 Me.Ypoint = Me.PrintAreaHeight
                 Me.Xpoint = Me.PrintAreaWidth
                 e.Graphics.DrawString("Page: " & Me.PageNumber, My.Settings.SignatureFont, Brush, Me.Xpoint, Me.Ypoint, sf)
-                ' ColumnLast is 0 only when column 1 did not fit. Stopping avoids endless pages
-                ' with no columns.
-                If (ColumnLast > 0) And (Not ColumnLast = Me.DataGridViewValues.ColumnCount - 1) Then
+                ' ColumnLast is below CurrentColumnIndex only when the first column of this set did
+                ' not fit. Stopping avoids endless pages with no new columns.
+                If (ColumnLast >= Me.CurrentColumnIndex) And (Not ColumnLast = Me.DataGridViewValues.ColumnCount - 1) Then
                     e.HasMorePages = True
                     Me.CurrentColumnIndex = ColumnLast + 1
                     Me.CurrentRowIndex = 0
@@ -317,13 +338,14 @@ Partial Public Class ShowSimulations
                     Me.CurrentColumnIndex = 1
                 End If
             ElseIf RowIndex = Me.DataGridViewValues.Rows.Count - 1 Then
-                If (ColumnLast = 0) Or (ColumnLast = Me.DataGridViewValues.ColumnCount - 1) Then
+                If (ColumnLast < Me.CurrentColumnIndex) Or (ColumnLast = Me.DataGridViewValues.ColumnCount - 1) Then
                     e.HasMorePages = False
                     Me.CurrentRowIndex = 0
                     Me.CurrentColumnIndex = 1
                 Else
                     e.HasMorePages = True
                     Me.CurrentColumnIndex = ColumnLast + 1
+                    Me.CurrentRowIndex = 0
                 End If
             Else
                 ' Row RowIndex is already on this page, so the next page starts after it.
@@ -332,5 +354,6 @@ Partial Public Class ShowSimulations
             ' Raised once for every table page, after its label is drawn.
             Me.PageNumber += 1
         End If
+        Brush.Dispose()
     End Sub
 End Class
