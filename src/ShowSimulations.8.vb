@@ -3,6 +3,8 @@ Imports System.Drawing.Printing
 Partial Public Class ShowSimulations
     Inherits System.Windows.Forms.Form
 
+    Private TiffExportFailed As Boolean
+
 #Region "Headings"
 
     ''' <summary>
@@ -33,6 +35,8 @@ Partial Public Class ShowSimulations
         Next
         ' Leaves a gap of one line of this font between the headings and the content.
         Ypoint = Ypoint + g.MeasureString("T", MyFont).Height
+        MyFont.Dispose()
+        MyBrush.Dispose()
 
     End Sub
 
@@ -108,9 +112,10 @@ Partial Public Class ShowSimulations
                     Me.Cursor = Cursors.WaitCursor
                     ' Reset before every export so the image starts again from the first page.
                     PageNumber = 0
+                    TiffExportFailed = False
                     CreateTiff(.FileName)
                     Me.Cursor = Cursors.Default
-                    MsgBox("The image is stored as " & .FileName & ".", vbInformation)
+                    If Not TiffExportFailed Then MsgBox("The image is stored as " & .FileName & ".", vbInformation)
                 End If
             End With
         Else
@@ -249,6 +254,9 @@ Partial Public Class ShowSimulations
                                 End With
                         End Select
                     End If
+                    g.Dispose()
+                    MyFont.Dispose()
+                    MyImage.Dispose()
                     Me.Cursor = Cursors.Default
                     MsgBox("The images are stored in " & FolderBrowserDialog1.SelectedPath & " and are stored as " & vbLf & vbLf & msg, vbInformation)
                     ' Cleared after it is shown so the next export starts with an empty list.
@@ -296,6 +304,7 @@ Partial Public Class ShowSimulations
             End Select
             MyImage.Dispose()
         Catch ex As Exception
+            TiffExportFailed = True
             ' The caller sets the wait cursor, so it is restored here when the export fails.
             Me.Cursor = Cursors.Default
             MsgBox("The following error occurred attempting to create the tiff image:" & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
