@@ -126,9 +126,13 @@ Partial Public Class ShowSimulations
                 r = r + 1 'index starts at zero. Added row numbers start at 1
                 ProgressDialog.ProgressBar1.PerformStep()
                 My.Application.DoEvents()
-                ' Leaving the Try here skips the formatting, the cursor reset, closing the
-                ' progress dialog and showing Excel. The COM release below still runs.
-                If publicEvents.StopProcess Then Exit Try
+                ' Leaving the Try here skips the formatting and showing Excel. The hidden Excel
+                ' is quit and released below.
+                If publicEvents.StopProcess Then
+                    Me.Cursor = Cursors.Default
+                    ProgressDialog.Close()
+                    Exit Try
+                End If
                 cc = 0
                 For c = 0 To Me.DataGridViewValues.ColumnCount - 1 'write row contents
                     If DataGridViewValues.Columns(c).Visible Then
@@ -153,11 +157,17 @@ Partial Public Class ShowSimulations
             ProgressDialog.Close()
             objXL.Visible = True
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            ProgressDialog.Close()
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
         ' This runs after success, error or stop. If the Application was never created, objXL is
         ' Nothing and the exception from ReleaseComObject is caught here.
         Try
+            If Not objXL.Visible Then
+                objXL.DisplayAlerts = False
+                objXL.Quit()
+            End If
             Marshal.ReleaseComObject(objXL)
             objXL = Nothing
         Catch ex As Exception
