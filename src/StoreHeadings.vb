@@ -1,8 +1,10 @@
 Public Class StoreHeadings
     Dim dsHeadings As New DataSet1
+    Dim headingsLoadFailed As Boolean = False
 
     Private Sub StoreHeadings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
+        headingsLoadFailed = False
         Try
             dsHeadings = New DataSet1
             dsHeadings.ReadXml(My.Settings.HeadingsPath)
@@ -10,6 +12,8 @@ Public Class StoreHeadings
             HeadingsBindingSource.Sort = "Code ASC"
 
         Catch ex As Exception
+            headingsLoadFailed = System.IO.File.Exists(My.Settings.HeadingsPath)
+            MsgBox("The headings file could not be read: " & ex.Message, MsgBoxStyle.Exclamation)
             Exit Sub
         End Try
 
@@ -24,12 +28,14 @@ Public Class StoreHeadings
 
         Try
             ' Saves any edits made in the grid before the chosen heading is taken.
-            Dim objWriter As New System.IO.StreamWriter(My.Settings.HeadingsPath)
-            objWriter.Write(dsHeadings.GetXml().ToString())
-            objWriter.Flush()
-            objWriter.Close()
+            If Not headingsLoadFailed Then
+                Dim objWriter As New System.IO.StreamWriter(My.Settings.HeadingsPath)
+                objWriter.Write(dsHeadings.GetXml().ToString())
+                objWriter.Flush()
+                objWriter.Close()
+            End If
         Catch ex As Exception
-
+            MsgBox("The headings could not be saved: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
         ' Cells(1) is the Heading column; a blank row gives an empty heading.
@@ -64,6 +70,7 @@ Public Class StoreHeadings
             ' Lets the dialog repaint and handle a cancel click between files.
             My.Application.DoEvents()
 
+            Try
             bytes1 = My.Computer.FileSystem.ReadAllBytes(FileName)
             ' Code page 28591 (ISO-8859-1) maps every byte to one character and back, so bytes
             ' outside the comment block are written back unchanged.
@@ -79,6 +86,11 @@ Public Class StoreHeadings
             encoding1 = encoding1 & "#V10Comments" & RichTextBoxHeadings.Text & vbCr
             bytes1 = System.Text.Encoding.GetEncoding(28591).GetBytes(encoding1)
             My.Computer.FileSystem.WriteAllBytes(FileName, bytes1, False)
+            Catch ex As Exception
+                ProgressDialog.Close()
+                MsgBox("The heading could not be stored to " & FileName & ": " & ex.Message, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End Try
 
         Next
 
