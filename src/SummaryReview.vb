@@ -132,6 +132,7 @@ Public Class SummaryReview
         g.DrawString("Summary Download - Serial Number " & publicEvents.SerialNumber, PrintFont, Brushes.Black, X, Y, fmt)
         MeasureString = g.MeasureString("A", PrintFont)
         Y = CType(Y + 2 * MeasureString.Height, Int32)
+        PrintFont.Dispose()
         PrintFont = New System.Drawing.Font("Arial", 8, FontStyle.Bold)
         X = 0
         For Each col As DataGridViewColumn In DataGridView1.Columns
@@ -139,6 +140,7 @@ Public Class SummaryReview
             X += col.Width
         Next
         Y = Y + DataGridView1.ColumnHeadersHeight
+        PrintFont.Dispose()
         PrintFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         fmt.Alignment = StringAlignment.Far
 
@@ -156,7 +158,7 @@ Public Class SummaryReview
                 Y += DataGridView1.Rows(0).Height
             Else
                 m += 1
-                Y = maxheight
+                Y = CType(maxheight - g.MeasureString("A", PrintFont).Height, Int32)
                 X = maxwidth
                 g.DrawString("Page: " & m, PrintFont, Brushes.Black, X, Y, fmt)
                 e.HasMorePages = True
@@ -168,7 +170,7 @@ Public Class SummaryReview
         ' its number and the counters are reset for the next print job.
         If i > (DataGridView1.Rows.Count - 1) Then
             m += 1
-            Y = maxheight
+            Y = CType(maxheight - g.MeasureString("A", PrintFont).Height, Int32)
             X = maxwidth
             g.DrawString("Page: " & m, PrintFont, Brushes.Black, X, Y, fmt)
             e.HasMorePages = False
@@ -185,6 +187,10 @@ Public Class SummaryReview
         End If
 
         e.Graphics.DrawImage(PrintSp, New Rectangle(0, 0, PrintSp.Width, PrintSp.Height))
+        PrintFont.Dispose()
+        fmt.Dispose()
+        g.Dispose()
+        PrintSp.Dispose()
 
     End Sub
 
@@ -217,7 +223,7 @@ Public Class SummaryReview
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -226,7 +232,7 @@ Public Class SummaryReview
 
         PageSetupDialog1.Document = docToPrint
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
-        PageSetupDialog1.PrinterSettings = New Printing.PrinterSettings
+        PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             oPrintSetup = PageSetupDialog1.PageSettings
             ' The chosen margins and orientation are stored in settings so the form load applies
