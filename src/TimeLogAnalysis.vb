@@ -55,6 +55,7 @@ Public Class TimeLogAnalysis
         End With
         'Draw the column headers and calculate the text width 
         yp = yp + (2 * e.Graphics.MeasureString("A", vf).Height)
+        vf.Dispose()
         vf = DataGridView1.Font
         xp = 0
         For Each dgc As DataGridViewColumn In DataGridView1.Columns
@@ -79,8 +80,8 @@ Public Class TimeLogAnalysis
                     xp = xp + DataGridView1.Columns(c).Width + 25
                 Next
                 ' Every row is assumed to be as tall as row 0. The page breaks while one row
-                ' height is still free above the bottom.
-                If yp + (2 * DataGridView1.Rows(0).Height) < vstw Then
+                ' height is still free above the bottom, unless no visible row follows.
+                If yp + (2 * DataGridView1.Rows(0).Height) < vstw OrElse Not HasVisibleRowFrom(r + 1) Then
                     yp = yp + DataGridView1.Rows(0).Height
                 Else
                     n = n + 1
@@ -107,7 +108,15 @@ Public Class TimeLogAnalysis
             n = 0
             startRow = 0
         End If
+        stf.Dispose()
     End Sub
+
+    Private Function HasVisibleRowFrom(ByVal first As Integer) As Boolean
+        For i As Integer = first To DataGridView1.RowCount - 1
+            If DataGridView1.Rows(i).Visible Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub ToolStripButtonPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPrint.Click
         PrintDialog1.Document = docToPrint
@@ -124,6 +133,7 @@ Public Class TimeLogAnalysis
             PrintPreviewDialog1.WindowState = FormWindowState.Maximized
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Time Log Analysis", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
