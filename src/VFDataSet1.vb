@@ -33,13 +33,17 @@ Public Class VFDataSet1
             ' rows the index is invalid and the error is ignored.
             Set_1_CurvesDataGridView.CurrentCell = Set_1_CurvesDataGridView(1, Set_1_CurvesDataGridView.RowCount - 1)
         Catch ex As Exception
-            'ignore exception.  will most likely be thrown for
-            'not having an active row.
+            If Set_1_CurvesDataGridView.RowCount > 0 Then
+                MessageBox.Show(ex.Message)
+                Return
+            End If
         End Try
 
         ' GetXml writes the rows of every set, not just the filtered ones, without a schema.
-        Dim outXML As New StreamWriter("VFCurves.xml") : outXML.Write(Set1Curves.GetXml.ToString) : _
-        outXML.Flush() : outXML.Close()
+        Using outXML As New StreamWriter("VFCurves.xml")
+            outXML.Write(Set1Curves.GetXml.ToString)
+            outXML.Flush() : outXML.Close()
+        End Using
 
 
     End Sub
