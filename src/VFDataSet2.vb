@@ -28,16 +28,20 @@ Public Class VFDataSet2
 			' is -1 and the error is ignored.
 			Set_2_CurvesDataGridView.CurrentCell = Set_2_CurvesDataGridView(1, Set_2_CurvesDataGridView.RowCount - 1)
 		Catch ex As Exception
-
+			If Set_2_CurvesDataGridView.RowCount > 0 Then
+				MessageBox.Show(ex.Message)
+				Return
+			End If
 		End Try
 
-		Dim s As New StreamWriter("VFCurves.xml")
+		Using s As New StreamWriter("VFCurves.xml")
 		' All records are written, not only the filtered rows.
 		s.Write(Set2Curves.GetXml().ToString)
 
 
 		s.Flush()
 		s.Close()
+		End Using
 
 	End Sub
 End Class
