@@ -28,12 +28,17 @@ Public Class VFDataSet3
             ' written out.
             Set_3_CurvesDataGridView.CurrentCell = Set_3_CurvesDataGridView(1, Set_3_CurvesDataGridView.RowCount - 1)
         Catch ex As Exception
-
+            ' With no rows the index is invalid and no edit is pending, so the file is still written.
+            If Set_3_CurvesDataGridView.RowCount > 0 Then
+                MessageBox.Show(ex.Message)
+                Return
+            End If
         End Try
 
-        Dim Set3Writer As New StreamWriter("VFCurves.xml")
-        Set3Writer.Write(Set3Curves.GetXml.ToString)
-        Set3Writer.Flush()
-        Set3Writer.Close()
+        Using Set3Writer As New StreamWriter("VFCurves.xml")
+            Set3Writer.Write(Set3Curves.GetXml.ToString)
+            Set3Writer.Flush()
+            Set3Writer.Close()
+        End Using
     End Sub
 End Class
