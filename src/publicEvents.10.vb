@@ -47,8 +47,8 @@ Partial Module publicEvents
                             Exit For
                         End Try
                     Next
+                    If n < 4 Then XmaxHzRange(n) = 0
                     If n < 4 And XmaxRange(n) > 0 Then
-                        XmaxHzRange(n) = 0
                         XmaxHzRange(n) = GetLocatorFrequency(n, XPeakPointerRange(n))
                     End If
             End Select
