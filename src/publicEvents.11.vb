@@ -189,12 +189,12 @@ Partial Module publicEvents
         g.DrawLine(Pens.Black, Center, YpointTemp, Center, Ypoint1)
         sf.Alignment = StringAlignment.Center
         If Process_Type = 3 Or Process_Type = 31 Or Process_Type = 103 Or Process_Type = 131 Or Process_Type = 203 Then
-            g.DrawString("Displacement", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1)
+            g.DrawString("Displacement", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1, sf)
         Else
             If Process_Type = 4 Or Process_Type = 41 Or Process_Type = 104 Or Process_Type = 141 Then
-                g.DrawString("Acceleration", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1)
+                g.DrawString("Acceleration", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1, sf)
             Else
-                g.DrawString("Response", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1)
+                g.DrawString("Response", My.Settings.ReportGraphFont, Brushes.Black, Center, Ypoint1, sf)
             End If
         End If
 
@@ -209,11 +209,12 @@ Partial Module publicEvents
         If My.Settings.ShowRadial Then ShowChannels += 1
         If My.Settings.ShowVertical Then ShowChannels += 1
         If My.Settings.ShowTransverse Then ShowChannels += 1
-        If My.Settings.ShowVS Then ShowChannels += 0.5
+        Dim ChannelCount As Single = ShowChannels
+        If My.Settings.ShowVS Then ChannelCount += 0.5
         ' Each full channel gets a band two ChannelSpacing high with its trace at the band's
         ' middle. For example, 600 units between Ypoint1 and Graphbottom with three channels gives
         ' a spacing of 100, so the traces sit at Ypoint1 + 100, 300 and 500.
-        ChannelSpacing = (Graphbottom - Ypoint1) / (2 * ShowChannels)
+        ChannelSpacing = (Graphbottom - Ypoint1) / (2 * ChannelCount)
         Dim YPoint2 As Single
         YPoint2 = Ypoint1 + ChannelSpacing
 
@@ -237,7 +238,6 @@ Partial Module publicEvents
         Next
         ' The vector sum is always drawn after the three channels, whatever Order holds.
         If My.Settings.ShowVS Then
-            YPoint2 += ChannelSpacing
             DrawConversion(g, 4, My.Settings.ColorVS, GraphEnd, ChannelSpacing, ConvertScale, YPoint2, "VS")
             YPoint2 += ChannelSpacing
         End If
@@ -249,6 +249,10 @@ Partial Module publicEvents
             PrintFFTData(g, Center, Ypoint, PrintAreaWidth, PrintAreaHeight, Graphbottom + 1.1 * g.MeasureString("T", My.Settings.ReportGraphFont).Height, Process_Type)
 
         End If
+
+        sf.Dispose()
+        TextBrush.Dispose()
+        TextFont.Dispose()
 
     End Sub
 
