@@ -59,6 +59,7 @@ Partial Module publicEvents
         g.DrawLine(Pens.Black, 0, HalfY, PrintAreaWidth, HalfY)
 
         'Peak Frequencies
+        Font.Dispose()
         Font = New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
         g.DrawString("FFT Peak Frequencies", Font, SBrush, HalfX, Ypoint, SF)
         Ypoint += 1.5 * g.MeasureString("T", Font).Height
@@ -293,6 +294,9 @@ Partial Module publicEvents
             If My.Settings.ShowTransverse Then Channels += 1
             PrintFFT(HalfY, PrintAreaHeight - g.MeasureString("T", My.Settings.ReportGraphFont).Height, g, Center, PrintAreaWidth, 31, Channels)
         End If
+        Font.Dispose()
+        SBrush.Dispose()
+        SF.Dispose()
 
     End Sub
 
