@@ -475,7 +475,7 @@ Partial Public Class Analyze
                 Case 7
                     .Text &= "Time Marks: 6 Hours" & vbCrLf
                 Case 8
-                    .Text &= "Time Marks: 8 Hours" & vbCrLf
+                    .Text &= "Time Marks: 12 Hours" & vbCrLf
                 Case 9
                     .Text &= "Time Marks: 1 Day" & vbCrLf
                 Case 10

@@ -380,7 +380,7 @@ Partial Public Class Analyze
                 Case 8
                     Minutes = 720
                     TimeFormat = "HH"
-                    TimeIntervalText = "8 Hours"
+                    TimeIntervalText = "12 Hours"
                 Case 9
                     Minutes = 1440
                     TimeFormat = "short date"

@@ -158,7 +158,7 @@ Partial Public Class Analyze_New
                 Case 8 '12 hours
                     TimeMarkInterval = 720
                     TimeString = "HH"
-                    TimeMarkIntervalString = "8 Hours"
+                    TimeMarkIntervalString = "12 Hours"
                 Case 9 '1 day
                     TimeMarkInterval = 1440
                     TimeString = "short date"

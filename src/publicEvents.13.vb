@@ -80,6 +80,7 @@ Partial Module publicEvents
             If e Is Nothing And MultiPageX = 0 And MultiPageY = 0 Then
                 GlobalImage = New Bitmap(BorderRight, BorderBottom)
             ElseIf Not e Is Nothing Then
+                gr.Dispose()
                 gr = Graphics.FromImage(myBitmapImage)
             End If
         Else
@@ -136,9 +137,11 @@ Partial Module publicEvents
         VerTop = 1
         HorRight = BorderRight
 
+        myFont.Dispose()
         myFont = New Font(My.Settings.ReportSeisSetupFont.FontFamily, My.Settings.ReportSeisSetupFont.Size, My.Settings.ReportSeisSetupFont.Style)
 
         'Set the brush and print the font type and color for the notes and setup.
+        myBrush.Dispose()
         myBrush = New SolidBrush(My.Settings.ReportSeisSetupColor)
         gr.DrawString("File Name: " & My.Computer.FileSystem.GetName(Current_Waveform), myFont, myBrush, HorRight, VerTop, stTime)
 
@@ -230,7 +233,9 @@ Partial Module publicEvents
 
         gr.DrawLine(System.Drawing.Pens.Black, 0, VerBottom, BorderRight, VerBottom)
 
+        myFont.Dispose()
         myFont = New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, FontStyle.Regular)
+        myBrush.Dispose()
         myBrush = New SolidBrush(My.Settings.ReportGraphColor)
 
         HorRight = CInt(HorDivision / 2)
@@ -434,7 +439,7 @@ Partial Module publicEvents
             Case 8
                 SecondsPerTimeMark = 720
                 DateFormat = "HH"
-                BarTimeMarkIndexLabelText = "8 Hours"
+                BarTimeMarkIndexLabelText = "12 Hours"
             Case 9
                 SecondsPerTimeMark = 1440
                 DateFormat = "short date"
@@ -446,6 +451,7 @@ Partial Module publicEvents
         End Select
         ' Time labels and the filter lines use a fixed 7 point size, whatever size the graph font
         ' setting has.
+        myFont.Dispose()
         myFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7, FontStyle.Regular)
         gr.DrawString("Time Intervals: " & BarTimeMarkIndexLabelText, myFont, myBrush, HorRight, VerTop, stTime)
         VerTop += 1.25 * gr.MeasureString("T", myFont).Height
@@ -564,7 +570,16 @@ Partial Module publicEvents
             ' created.
             Graph = Graphics.FromImage(GlobalImage)
             Graph.DrawImage(myBitmapImage, New Rectangle(((MultiPageX * myBitmapImage.Width) / RecordsPerPageX), (MultiPageY * myBitmapImage.Height) / RecordsPerPageY, (myBitmapImage.Width / RecordsPerPageX) - 5, (myBitmapImage.Height / RecordsPerPageY) - 5))
+            Graph.Dispose()
             PageSettingsMulti = Nothing
+        End If
+        myFont.Dispose()
+        myBrush.Dispose()
+        If e Is Nothing Or My.Settings.MultiRecord <> "1x1" Then
+            gr.Dispose()
+        End If
+        If myBitmapImage IsNot Nothing Then
+            myBitmapImage.Dispose()
         End If
     End Sub
 #End Region
