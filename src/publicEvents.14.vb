@@ -73,6 +73,7 @@ Partial Module publicEvents
         ' 1. The new value stays in the shared field.
         If BarSkipSamples = 0 Then BarSkipSamples = 1
         BarRangeMaxAir = 0
+        BarPeakPointerRange(0) = Nothing
         ' Each group of BarSkipSamples samples becomes one bar, placed at the time of its largest
         ' sample. The bound is inclusive, so Bar_Data and Bar_DateTime need Bar_Samples + 1
         ' columns.
@@ -97,8 +98,8 @@ Partial Module publicEvents
                     End If
                 Next
                 ' The range maximum is taken before the threshold test, so peaks too small to draw
-                ' still count. Only peaks above 0 register, and index 0 is not cleared first, so
-                ' it keeps its earlier time when no peak registers.
+                ' still count. Only peaks above 0 register, and index 0 is cleared first, so no
+                ' earlier time survives when no peak registers.
                 If Peak > BarRangeMaxAir Then
                     BarRangeMaxAir = Peak
                     BarPeakPointerRange(0) = Bar_DateTime(PeakPointX)
@@ -134,6 +135,9 @@ Partial Module publicEvents
         mypen.DashStyle = DashStyle.Solid
 
         g.DrawString("A", myfont, mybrush, EndGraph, Zero - g.MeasureString("A", myfont).Height, mystringformat)
+        mybrush.Dispose()
+        myfont.Dispose()
+        mypen.Dispose()
     End Sub
     Public Sub DrawBarSeismic(ByVal Zero As Single, ByVal ArrayIndex As Integer, _
           ByVal StartGraph As Single, ByVal EndGraph As Single, _
@@ -149,6 +153,7 @@ Partial Module publicEvents
         Dim mybrush As New System.Drawing.SolidBrush(Color.Black)
         ' ArrayIndex 1 selects the seismic colours. Any other value uses the VS colours, but only
         ' 1 and 2 record a range maximum.
+        mybrush.Dispose()
         If ArrayIndex = 1 Then
             mybrush = New System.Drawing.SolidBrush(My.Settings.ColorBarSeismic)
         Else
@@ -242,6 +247,9 @@ Partial Module publicEvents
         Else
             g.DrawString("VS", myfont, mybrush, EndGraph, Zero - g.MeasureString("A", myfont).Height, mystringformat)
         End If
+        mybrush.Dispose()
+        myfont.Dispose()
+        mypen.Dispose()
     End Sub
     Public Sub PrintAcousticMax(ByVal e As Object, ByVal XPoint As Integer, ByVal YPoint As Integer, ByVal mybrush As System.Drawing.Brush, ByVal textformat As System.Drawing.StringFormat, ByVal Center As Integer)
         Dim MaxString As String
@@ -292,6 +300,7 @@ Partial Module publicEvents
             e.DrawString(MaxString & " @ " & Format(XmaxHz(0), "0.0") & " Hz", myfont, mybrush, XPoint, YPoint, textformat)
 
         End If
+        myfont.Dispose()
     End Sub
     ''' <summary>
     ''' Picks TimeScale from the window length in seconds. For example, 5120 samples at 1024 per
