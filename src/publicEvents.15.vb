@@ -144,10 +144,15 @@ Partial Module publicEvents
             End If
         Next I
         ' Finish drawing the rest of the wave.
-        e.DrawLine(DrawPen, P1.X, P1.Y, P2.X, P2.Y)
+        e.DrawLine(DrawPen, P1.X, P1.Y, P2.X, P1.Y)
 
         ' Write the trace label at the left edge of the graph.
         e.DrawString(TraceText, DrawFont, DrawBrush, 1,
                      TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+
+        CType(DrawFont, Font).Dispose()
+        DrawBrush.Dispose()
+        DrawPen.Dispose()
+        TextFormat.Dispose()
     End Sub
 End Module
