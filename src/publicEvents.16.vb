@@ -188,9 +188,13 @@ Partial Module publicEvents
         '   the left margin with no data for a segment. 
         '   (X - DisplayedWindowLeft)  is always positive.
         '--------------------------------------------------
-        e.DrawLine(Pen1, LastCoord.X, LastCoord.Y, NewCoord.X, NewCoord.Y)
+        e.DrawLine(Pen1, LastCoord.X, LastCoord.Y, NewCoord.X, LastCoord.Y)
         ' The label's bottom sits on the zero line, one line height of "T" above TraceZero.
         e.DrawString(TraceText, Font1, Brush1, 1, TraceZero - e.MeasureString("T", My.Settings.ReportGraphFont).Height)
+        Font1.Dispose()
+        Brush1.Dispose()
+        Pen1.Dispose()
+        StringFormat1.Dispose()
     End Sub
 
 End Module
