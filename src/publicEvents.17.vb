@@ -25,8 +25,8 @@ Partial Module publicEvents
                 ' The forward search stops at Samples - 51, so it never reaches the samples from
                 ' Samples - 49 on that the calibration routines draw.
                 For i = SampleIndex + 1 To Samples - 51
-                    If Wave(ArrayIndex, i) < 0 Then HighPeakIndex = i - 1 : Exit For
-                    If Wave(ArrayIndex, i) = 0 Then HighPeakIndex = i - 1 : Exit For
+                    If Wave(ArrayIndex, i) < 0 Then HighPeakIndex = i : Exit For
+                    If Wave(ArrayIndex, i) = 0 Then HighPeakIndex = i : Exit For
                 Next i
             Else
                 ' A sample exactly 0 takes neither branch, so Period stays 0.
@@ -152,6 +152,7 @@ Partial Module publicEvents
                 e.DrawString("Cal " & Format(G_Cal, "0.00 HI"), TextFont, TextBrush, SamplePoint.X, SamplePoint.Y, TravStringFormat)
             End If
         End If
+        DirectCast(TextFont, Font).Dispose() : TextBrush.Dispose() : TracePen.Dispose() : TravStringFormat.Dispose()
         Exit Sub
     End Sub
 
@@ -190,6 +191,7 @@ Partial Module publicEvents
                 e.DrawString("Cal " & Format(G_Cal, "0.00 HI"), TextFont, TextBrush, SamplePoint.X, SamplePoint.Y, TravStringFormat)
             End If
         End If
+        DirectCast(TextFont, Font).Dispose() : TextBrush.Dispose() : TracePen.Dispose() : TravStringFormat.Dispose()
         Exit Sub
     End Sub
 
