@@ -66,6 +66,10 @@ Partial Module publicEvents
         Else
             e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
         End If
+        DirectCast(f, Font).Dispose()
+        txtbrush.Dispose()
+        line.Dispose()
+        Align.Dispose()
     End Sub
     ''' <summary>
     ''' Same as DrawSeismicCalibration, but reads Analysis instead of Wave.
@@ -121,6 +125,10 @@ Partial Module publicEvents
         Else
             e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
         End If
+        DirectCast(f, Font).Dispose()
+        txtbrush.Dispose()
+        line.Dispose()
+        Align.Dispose()
     End Sub
 
     Public Sub DrawTimeScale(ByVal e As Object, ByVal GraphBottom As Integer, ByVal GraphStart As Integer, ByVal GraphEnd As Integer)
