@@ -141,6 +141,7 @@ Partial Module publicEvents
                             DoMessageBox = False
                         End If
                     End If
+                    MyForm.DataGridViewrecords.Rows.Add(Current_Waveform, EventNum, TempRecord, descript, Format(MaxGeo, My.Settings.UnitsFormat), MaxMic)
                 Catch ex As Exception
                     If QuestionError = True Then
                         If MsgBox("There was an error accessing " & Current_Waveform & ".  If possible you should download this record again.  If not it probably should be deleted." & vbLf & vbLf & ex.Message & vbLf & vbLf & "Do you want the program to continue showing these error messages?", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -150,8 +151,9 @@ Partial Module publicEvents
                     End If
                     MyForm.DataGridViewrecords.Rows.Add(Current_Waveform, "Bad")
                 End Try
+            Else
+                MyForm.DataGridViewrecords.Rows.Add(Current_Waveform)
             End If
-            MyForm.DataGridViewrecords.Rows.Add(Current_Waveform, EventNum, TempRecord, descript, Format(MaxGeo, My.Settings.UnitsFormat), MaxMic)
         Next
 
         Status = ""
@@ -180,6 +182,9 @@ Partial Module publicEvents
                         ProgressDialog.Close()
                         MyForm.cursor = Cursors.Default
                         MsgBox("The process of deleting records was canceled.  The records that were already deleted may be found in the Recycle Bin and if so, can be restored.", vbInformation)
+                        For j As Integer = i To MyForm.DataGridViewRecords.Rows.Count - 1
+                            MyForm.DataGridViewRecords.Rows(j).Selected = False
+                        Next
                         Exit For
                     End If
                     If MyForm.DataGridViewRecords.Rows(i).Selected = True Then
