@@ -64,13 +64,17 @@ Partial Module publicEvents
         MemStream = New MemoryStream(Szyfr)
 
         'Decrypt the information into the byte array.
+        Dim objDecryptor As System.Security.Cryptography.ICryptoTransform = objTripleDES.CreateDecryptor(Key, IV)
         objCrytpoStream = New _
             Security.Cryptography.CryptoStream _
             (MemStream, _
-             objTripleDES.CreateDecryptor(Key, IV), _
+             objDecryptor, _
              Security.Cryptography.CryptoStreamMode.Read)
 
         objCrytpoStream.Read(SzyfrDecr, 0, SzyfrDecr.Length)
+        objCrytpoStream.Dispose()
+        objDecryptor.Dispose()
+        objTripleDES.Clear()
 
         MemStream = New MemoryStream(SzyfrDecr)
 
@@ -218,6 +222,7 @@ Partial Module publicEvents
             Duration2 = Samples2 - PreTrigger
             SeisMult2 = 1
         End If
+        FileContents.Dispose()
         IsSimulation = True
 
     End Sub
