@@ -280,6 +280,7 @@ Partial Module publicEvents
         ' File number 1 is fixed, so any other file open on number 1 is closed here.
         FileClose(1)
         FileOpen(1, FilePath, OpenMode.Input)
+        Try
 
         'Read from the file
 
@@ -410,7 +411,7 @@ Partial Module publicEvents
             Input(1, SN2)
             Input(1, SampleRate2)
 
-            ReDim Wave(4, Samples2)
+            If Wave Is Nothing Then ReDim Wave(4, Samples2)
             ' Analysis is only grown, never shrunk, so entries past Samples2 can hold values from
             ' an earlier load.
             If Analysis Is Nothing OrElse Analysis.GetUpperBound(0) < 4 OrElse Analysis.GetUpperBound(1) < Samples2 Then
@@ -440,6 +441,9 @@ Partial Module publicEvents
 
         PreTrigger = 0
 
+        Finally
+            FileClose(1)
+        End Try
     End Sub
 
 
