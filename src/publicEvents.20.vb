@@ -37,7 +37,7 @@ Partial Module publicEvents
                 Exit Sub
             End If
             Application.DoEvents()          ' This allows the form to show immediately.
-            If CancelDownload = True Then Exit Sub
+            If CancelDownload = True Then GetGo(stream) : Exit Sub
 
             GetDecimalMode(stream)
             If GridContainerForm Is My.Forms.m_AdvancedCommunication And Found = False Then
@@ -46,7 +46,7 @@ Partial Module publicEvents
                 Exit Sub
             End If
             Application.DoEvents()          ' This allows the form to show immediately.
-            If CancelDownload = True Then Exit Sub
+            If CancelDownload = True Then GetGo(stream) : Exit Sub
         End If
 
         ' Column 0 holds the record number sent to the instrument. Column 1 receives the record
@@ -129,7 +129,7 @@ Partial Module publicEvents
                 If CancelDownload = True Then Exit For
 
                 ' AutoFileReplace 0 asks for each duplicate, 1 replaces without asking, and 2
-                ' skips saving (see the check below). StillSaving marks that a grid row for this
+                ' keeps the existing file without saving. StillSaving marks that a grid row for this
                 ' file should already exist and be updated rather than added.
                 If My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 0 Then
                     StillSaving = True
@@ -143,8 +143,10 @@ Partial Module publicEvents
                     End If
                 ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 1 Then
                     StillSaving = True
+                ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 2 Then
+                    SaveTheRecord = False
                 End If
-                If SaveTheRecord = True And AutoFileReplace <> 2 Then
+                If SaveTheRecord = True Then
                     Dim ringID As String = ""
 
                     MyForm.Label1.Text = "Saving " & My.Settings.DataPath & Current_Waveform   ' Put the full path in here.
