@@ -34,7 +34,7 @@ Public Class CurvesDataList
         DataGridViewR.Rows.Clear()
         DataGridViewV.Rows.Clear()
         DataGridViewT.Rows.Clear()
-        For I = 2 To UBound(CurvesAmplitude, 2)
+        For I = 1 To UBound(CurvesAmplitude, 2)
             If CurvesAnalysis(1, I) > 0 Then
                 DataGridViewR.Rows.Add(CurvesAnalysis(1, I), CurvesAmplitude(1, I))
             End If

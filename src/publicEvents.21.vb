@@ -9,7 +9,7 @@ Partial Module publicEvents
         Dim XZeroCross(3) As Integer, StartPt() As Integer
         For j = 1 To 3
             ReDim StartPt(2000)
-            XZeroCross(j) = 1
+            XZeroCross(j) = 0
             StartPt(1) = 1
             If MyIndex = 0 Then 'Find all zeros in Wave(,)
                 For i = DisplayedWindowLeft To DisplayedWindowRight - 1

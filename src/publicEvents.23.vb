@@ -208,9 +208,9 @@ Partial Module publicEvents
         drawFormat.LineAlignment = StringAlignment.Center
 
         If ArrayIndex < 4 Then
-            ' Columns 0 and 1 are skipped. A marker appears only when its amplitude is above the
+            ' Column 0 is skipped. A marker appears only when its amplitude is above the
             ' lowest label and its frequency lies strictly between the start and end settings.
-            For i = 2 To UBound(CurvesAmplitude, 2)
+            For i = 1 To UBound(CurvesAmplitude, 2)
                 If CurvesAmplitude(ArrayIndex, i) > CSng(ChannelYLabels(0)) Then
 
                     If CurvesAnalysis(ArrayIndex, i) > My.Settings.StartCurvesHz And CurvesAnalysis(ArrayIndex, i) < My.Settings.EndCurvesHz Then
@@ -222,7 +222,7 @@ Partial Module publicEvents
             Next
         Else
             ' Row ArrayIndex - 3 is used here, so ArrayIndex 4 reads row 1 of the special arrays.
-            For i = 2 To UBound(CurvesSpecialAmplitude, 2)
+            For i = 1 To UBound(CurvesSpecialAmplitude, 2)
                 If CurvesSpecialAmplitude(ArrayIndex - 3, i) > CSng(ChannelYLabels(0)) Then
 
                     If CurvesSpecialAmplitude(ArrayIndex - 3, i) > CSng(ChannelYLabels(0)) Then
