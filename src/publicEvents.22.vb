@@ -66,13 +66,16 @@ Partial Module publicEvents
         If My.Settings.ShowTransverse Then shows += 1
 
         ' "/" divides as Double and rounds on assignment, for example 1000 / 3 gives 333. If no
-        ' axis is enabled this divides by zero and the conversion fails.
+        ' axis is enabled the full width is used and no box is drawn.
+        If shows = 0 Then shows = 1
         Dim boxSpace As Integer = PrintAreaWidth / shows
 
+        MyPen.Dispose()
         MyPen = New Pen(Color.Black, 1)
 
 
         Dim Offset_Index As Integer = 0
+        TextFont.Dispose()
         TextFont = New Font(My.Settings.ReportGraphFont.FontFamily, 9, My.Settings.ReportGraphFont.Style)
         Start = Box_Top + g.MeasureString("I", TextFont).Height
         BoxWidth = boxSpace - 2 * g.MeasureString("0.01", TextFont).Width
@@ -121,6 +124,10 @@ Partial Module publicEvents
             End If
         Next
         g.DrawString("Frequency (Hz)", TextFont, BlackBrush, Center, GraphBottom, format)
+        MyPen.Dispose()
+        TextFont.Dispose()
+        BlackBrush.Dispose()
+        format.Dispose()
     End Sub
 #End Region
 
