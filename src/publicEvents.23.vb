@@ -111,13 +111,13 @@ Partial Module publicEvents
                 ' LogDeltaX is 2, so 10 Hz lands at 0.5.
                 cx = (Octave - Math.Log10(My.Settings.StartCurvesHz)) / LogDeltaX
 
-                If Not (10 ^ Octave) = My.Settings.StartCurvesHz Or Not (10 ^ Octave) = My.Settings.EndCurvesHz Then
+                If Not (10 ^ Octave) = My.Settings.StartCurvesHz And Not (10 ^ Octave) = My.Settings.EndCurvesHz Then
                     g.DrawString(Format(10 ^ Octave, "0"), Font, Brushes.Black, MyRectangle.Left + cx * MyRectangle.Width, MyRectangle.Bottom, drawFormat)
                 End If
                 g.DrawLine(Pens.Black, MyRectangle.Left + cx * MyRectangle.Width, MyRectangle.Bottom, MyRectangle.Left + cx * MyRectangle.Width, MyRectangle.Bottom - 8)
             End If
             For i = 1 To 8
-                If (10 ^ Octave) + ((10 ^ Octave) * i) < My.Settings.EndCurvesHz Then
+                If (10 ^ Octave) + ((10 ^ Octave) * i) < My.Settings.EndCurvesHz And (10 ^ Octave) + ((10 ^ Octave) * i) >= My.Settings.StartCurvesHz Then
                     cx = (Math.Log10((10 ^ Octave) + ((10 ^ Octave) * i)) - Math.Log10(My.Settings.StartCurvesHz)) / LogDeltaX
                     g.DrawLine(Pens.Black, MyRectangle.Left + cx * MyRectangle.Width, MyRectangle.Bottom, MyRectangle.Left + cx * MyRectangle.Width, MyRectangle.Bottom - 3)
                 End If
@@ -235,6 +235,11 @@ Partial Module publicEvents
                 End If
             Next
         End If
+
+        drawPen.Dispose()
+        drawFormat.Dispose()
+        drawBrush.Dispose()
+        Font.Dispose()
 
     End Sub
 
