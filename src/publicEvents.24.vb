@@ -38,6 +38,7 @@ Partial Module publicEvents
         GraphWidth = PrintAreaWidth / ChannelsShown 'this is the width of each of the graphs.
 
 
+        Pen1.Dispose()
         Pen1 = New Pen(Color.Black, 1)
         Dim TotalGraphNumber As Integer
         TotalGraphNumber = 0
@@ -164,8 +165,13 @@ Partial Module publicEvents
         Next
         ' A single label, fixed at 7 points, is centred under the whole row rather than under each
         ' graph.
+        GraphFont.Dispose()
         GraphFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7, My.Settings.ReportGraphFont.Style)
         g.DrawString("Frequency (Hz)", GraphFont, x, Center, GraphBottom, sf2)
+        GraphFont.Dispose()
+        Pen1.Dispose()
+        sf2.Dispose()
+        x.Dispose()
     End Sub
 
 
