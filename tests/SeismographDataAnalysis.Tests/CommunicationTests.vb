@@ -703,4 +703,25 @@ Public Class CommunicationTests
         Assert.Matches("SETUP 2 [^\r]+ V2\r\n", Status())
     End Sub
 
+    <Fact>
+    Public Sub C20_NewRecordsAreSavedAfterLeavingEveryDuplicateAsItIs()
+        StartUnit("wave")
+        IO.File.Copy(Records & "1234202406051648003.dtb", Work & "data/1234202406051648003.dtb")
+        Dim c = RemoteContact()
+        c.DataGridView1.Rows(0).Cells(0).Value = 1
+        c.DataGridView1.Rows(2).Cells(0).Value = 1
+        ' Event 3 comes first: it is left as it is, for all remaining duplicates too.
+        Ui.Answering(Sub() Main.RRBDownloadSelected.PerformClick(),
+                     Function(f)
+                         If TypeOf f Is DuplicateFileDialog Then
+                             CType(f, DuplicateFileDialog).CheckBox1.Checked = True
+                             CType(f, DuplicateFileDialog).BottonSkip.PerformClick()
+                             Return True
+                         End If
+                         Return False
+                     End Function)
+        Assert.Equal(Served("1234202406031435001.dtb"), IO.File.ReadAllBytes(Work & "data/1234202406031435001.dtb").Take(Served("1234202406031435001.dtb").Length))
+        Assert.Equal(IO.File.ReadAllBytes(Records & "1234202406051648003.dtb"), IO.File.ReadAllBytes(Work & "data/1234202406051648003.dtb"))
+    End Sub
+
 End Class
