@@ -273,4 +273,17 @@ Public Class PreferencesTests
         Assert.Equal({"A|Alpha|", "B|Bravo|", "C|Charlie|"}, Rows(New DataSet1, S.HeadingsPath, "Headings"))
     End Sub
 
+    ' P3: Convert with no VFCurves.mdb in the working folder says so and leaves VFCurves.xml as it was.
+    <Fact>
+    Public Sub CurvesConvertedWithoutTheOldDatabaseKeepTheCurvesFile()
+        Dim curves As New Curves
+        curves.Tables("Titles").Rows.Add(Nothing, "USBM", "USBM RI 8507", 1, 100, 0)
+        IO.File.WriteAllText(Folder & "VFCurves.xml", curves.GetXml())
+        Dim kept = IO.File.ReadAllText(Folder & "VFCurves.xml")
+        Dim others As New List(Of String)
+        InPreferences(Main.RRBCurves, Sub(p) Ui.Answering(AddressOf p.ButtonConvertCurves.PerformClick, Choose("", others)))
+        Assert.Equal(kept, IO.File.ReadAllText(Folder & "VFCurves.xml"))
+        Assert.Contains(others, Function(w) w.Contains("VFCurves.mdb"))
+    End Sub
+
 End Class
