@@ -286,4 +286,23 @@ Public Class PreferencesTests
         Assert.Contains(others, Function(w) w.Contains("VFCurves.mdb"))
     End Sub
 
+    ' Store Headings opened again after the headings file was damaged: Select keeps the file as it is.
+    <Fact>
+    Public Sub StoreHeadingsKeepsAHeadingsFileItCannotRead()
+        IO.File.WriteAllText(S.HeadingsPath, "<DataSet1 xmlns=""http://tempuri.org/DataSet1.xsd""><Headings><Code>A</Code><Heading>Alpha</Heading></Headings></DataSet1>")
+        For Each damaged In {False, True}
+            If damaged Then IO.File.WriteAllText(S.HeadingsPath, "<DataSet1 xmlns=""http://tempuri.org/DataSet1.xsd""><Headings><Code>A</Code><Heading>Alpha</Heading></Headings><Headings><Code>B")
+            Ui.Answering(Sub() Global.Seismograph_Data_Analysis.My.MyProject.Forms.StoreHeadings.ShowDialog(),
+                Function(f)
+                    Dim store = TryCast(f, StoreHeadings)
+                    If store Is Nothing Then Return False
+                    store.HeadingsDataGridView.CurrentCell = store.HeadingsDataGridView.Rows(0).Cells(1)
+                    store.ButtonSelect.PerformClick()
+                    store.Close()
+                    Return True
+                End Function)
+        Next
+        Assert.EndsWith("<Code>B", IO.File.ReadAllText(S.HeadingsPath))
+    End Sub
+
 End Class
