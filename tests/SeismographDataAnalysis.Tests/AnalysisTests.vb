@@ -894,4 +894,16 @@ Public Class AnalysisTests
         Assert.Contains("Record Number: 007", form.TextBoxRecordData.Text)
     End Sub
 
+    <Fact>
+    Public Sub A22_AnalyzeNewRefusesAnEmptyCurvesRangeWithItsMessage()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
+        form.CurvesTextBoxTo.Text = ""
+        Dim shown = String.Join(vbLf, Ui.Answering(Sub() form.ButtonCurvesApply.PerformClick()))
+        Assert.Contains("The curves frequency range is invalid", shown)
+    End Sub
+
 End Class
