@@ -906,4 +906,16 @@ Public Class AnalysisTests
         Assert.Contains("The curves frequency range is invalid", shown)
     End Sub
 
+    <Fact>
+    Public Sub A23_AnalyzeNewRefusesAnEmptyFFTRangeWithItsMessage()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        form.ToolStripMenuItemFFT.PerformClick()
+        form.FFTTextBoxFrom.Text = ""
+        Dim shown = String.Join(vbLf, Ui.Answering(Sub() form.ButtonFFTApply.PerformClick()))
+        Assert.Contains("The FFT range is invalid", shown)
+    End Sub
+
 End Class
