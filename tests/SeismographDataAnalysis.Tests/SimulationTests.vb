@@ -308,4 +308,28 @@ Public Class SimulationTests
         Ui.Pump(100)
     End Sub
 
+    <Fact>
+    Public Sub AnimationAddsEveryHoleFiredAtTheChosenTime()
+        ' timing.csv with a third hole fired together with the second, 50 ms after the first: at
+        ' 50 ms the three copies add in phase (51 samples, one cycle) to 3 times the signature.
+        File.AppendAllText(Folder & "timing.csv", "100,100,20,150,0" & vbLf)
+        Try
+            SelectSignature()
+            ImportTimingFile()
+            Dim sim = Application.OpenForms.OfType(Of Dynamic_Simulation)().Single()
+            Dim amplitude(,) As Single = Nothing
+            Ui.Answering(Sub() sim.ToolStripButtonAnimate.PerformClick(), Function(f)
+                                                                            Dim shown = CType(f, Animation)
+                                                                            shown.NumericUpDownTiming.Value = 50
+                                                                            amplitude = GetType(Animation).GetField("MySimulationAmplitude", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(shown)
+                                                                            shown.ButtonClose.PerformClick()
+                                                                            Return True
+                                                                        End Function)
+            Assert.InRange(amplitude(0, 0), 2.8, 3.2)
+            Assert.InRange(amplitude(0, 1), 1.4, 1.6)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
 End Class
