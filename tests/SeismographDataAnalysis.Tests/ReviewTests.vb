@@ -629,4 +629,16 @@ Public Class ReviewTests
         Assert.Contains(csv, Function(l) l.Contains(Wave1))
     End Sub
 
+    ' R1: with Load Graphics off, a bar record's graph is drawn when its row is entered, from that
+    ' record's own samples (30 from 10 June 08:00), not from those of the record read before it.
+    <Fact>
+    Public Sub R1_BarRecordEnteredIsDrawnFromItsOwnSamples()
+        Settings.LoadGraphics = False
+        Dim review = OpenReview()
+        review.DataGridView1.CurrentCell = Row(review, Bar1).Cells(1)
+        Assert.NotNull(review.PictureBoxReview.Image)
+        Assert.Equal(30, Bar_Samples)
+        Assert.Equal(#6/10/2024 8:00:00 AM#, JobStartDateTime)
+    End Sub
+
 End Class
