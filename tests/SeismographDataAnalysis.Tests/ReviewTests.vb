@@ -641,4 +641,36 @@ Public Class ReviewTests
         Assert.Equal(#6/10/2024 8:00:00 AM#, JobStartDateTime)
     End Sub
 
+    ' S4: Import Timing pressed when the chosen file has been moved away gives a message and keeps
+    ' the timing imported before.
+    <Fact>
+    Public Sub S4_ImportTimingWithTheFileGoneKeepsTheTimingImportedBefore()
+        ECoordinate = New Single() {0, 100, 200}
+        ReDim Timing(1, 2)
+        Timing(1, 2) = 50
+        Dim thrown As Exception = Nothing
+        Dim started = False
+        Ui.Answering(Sub() Main.RRBImportTiming.PerformClick(),
+                     Function(f)
+                         Dim t = TryCast(f, ImportTiming)
+                         If t Is Nothing Then Return False
+                         If Not started Then
+                             started = True
+                             t.BeginInvoke(Sub()
+                                               t.TextBoxFile.Text = Folder & "moved.csv"
+                                               Try
+                                                   t.ButtonImport.PerformClick()
+                                               Catch ex As Exception
+                                                   thrown = ex
+                                               End Try
+                                               t.Close()
+                                           End Sub)
+                         End If
+                         Return True
+                     End Function)
+        Assert.Null(thrown)
+        Assert.Equal({0.0F, 100.0F, 200.0F}, ECoordinate)
+        Assert.Equal(50, Timing(1, 2))
+    End Sub
+
 End Class
