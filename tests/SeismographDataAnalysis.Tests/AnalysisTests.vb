@@ -918,4 +918,24 @@ Public Class AnalysisTests
         Assert.Contains("The FFT range is invalid", shown)
     End Sub
 
+    ' Issue 49: an image is made, with no crash, whichever seismic channels are shown.
+
+    <Fact>
+    Public Sub A17_ImageOfTheCurvesWithNoSeismicChannelShown()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemCurves.PerformClick()
+        Try
+            Main.RRBRadial.IsChecked = False
+            Main.RRBVertical.IsChecked = False
+            Main.RRBTransverse.IsChecked = False
+            Main.RRBApply.PerformClick()
+            Dim file = Folder & "c.png"
+            Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
+            Assert.True(IO.File.Exists(file))
+        Finally
+            Settings.ShowRadial = True : Settings.ShowVertical = True : Settings.ShowTransverse = True
+        End Try
+    End Sub
+
 End Class
