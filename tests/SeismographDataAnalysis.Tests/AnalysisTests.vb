@@ -938,4 +938,23 @@ Public Class AnalysisTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A17_ImageOfADisplacementShowingOnlyTheVectorSum()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Try
+            Main.RRBRadial.IsChecked = False
+            Main.RRBVertical.IsChecked = False
+            Main.RRBTransverse.IsChecked = False
+            Main.RRBVectorSum.IsChecked = True
+            Main.RRBApply.PerformClick()
+            Main.RadMenuItemDisplacement.PerformClick()
+            Dim file = Folder & "d.png"
+            Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
+            Assert.True(IO.File.Exists(file))
+        Finally
+            Settings.ShowRadial = True : Settings.ShowVertical = True : Settings.ShowTransverse = True
+        End Try
+    End Sub
+
 End Class
