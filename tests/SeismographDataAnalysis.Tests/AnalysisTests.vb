@@ -957,4 +957,17 @@ Public Class AnalysisTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A22_ResponseWaveformApplyWarnsOfADampingThatIsNoNumber()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.NaturalFrequency = 10
+        Settings.Damping = 5
+        OpenAnalyze("a.dtb")
+        Ui.Answering(Sub() Main.RadMenuItemResponseWaveform.PerformClick())
+        Analyze.ResponseToolStripTextBoxDamping.Text = "five"
+        Dim shown = Ui.Answering(Sub() Analyze.ResponseToolStripButtonApply.PerformClick())
+        Assert.Contains(shown, Function(text) text.Contains("The damping value is invalid."))
+        Assert.Equal(5, Settings.Damping)
+    End Sub
+
 End Class
