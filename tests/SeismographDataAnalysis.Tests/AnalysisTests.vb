@@ -970,4 +970,22 @@ Public Class AnalysisTests
         Assert.Equal(5, Settings.Damping)
     End Sub
 
+    <Fact>
+    Public Sub A23_CurvesWithNoGroundChannelShownDrawOnlyTheTitle()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        OpenAnalyze("a.dtb")
+        Try
+            Main.RRBRadial.IsChecked = False
+            Main.RRBVertical.IsChecked = False
+            Main.RRBTransverse.IsChecked = False
+            Main.RadMenuItemCurves.PerformClick()
+            Assert.Equal(2, publicEvents.Process_Type)
+            Assert.True(Analyze.ToolStripCurves.Visible)
+        Finally
+            Main.RRBRadial.IsChecked = True
+            Main.RRBVertical.IsChecked = True
+            Main.RRBTransverse.IsChecked = True
+        End Try
+    End Sub
+
 End Class
