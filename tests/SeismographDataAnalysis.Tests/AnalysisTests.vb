@@ -73,6 +73,7 @@ Public Class AnalysisTests
         Settings.ReportLandscape = False
         Settings.Units = 0
         Settings.ShowVS = False
+        Settings.ShowRadial = True : Settings.ShowVertical = True : Settings.ShowTransverse = True
         Main.Show()
     End Sub
 
@@ -925,36 +926,28 @@ Public Class AnalysisTests
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
         Main.RadMenuItemCurves.PerformClick()
-        Try
-            Main.RRBRadial.IsChecked = False
-            Main.RRBVertical.IsChecked = False
-            Main.RRBTransverse.IsChecked = False
-            Main.RRBApply.PerformClick()
-            Dim file = Folder & "c.png"
-            Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
-            Assert.True(IO.File.Exists(file))
-        Finally
-            Settings.ShowRadial = True : Settings.ShowVertical = True : Settings.ShowTransverse = True
-        End Try
+        Main.RRBRadial.IsChecked = False
+        Main.RRBVertical.IsChecked = False
+        Main.RRBTransverse.IsChecked = False
+        Main.RRBApply.PerformClick()
+        Dim file = Folder & "c.png"
+        Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
+        Assert.True(IO.File.Exists(file))
     End Sub
 
     <Fact>
     Public Sub A17_ImageOfADisplacementShowingOnlyTheVectorSum()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
-        Try
-            Main.RRBRadial.IsChecked = False
-            Main.RRBVertical.IsChecked = False
-            Main.RRBTransverse.IsChecked = False
-            Main.RRBVectorSum.IsChecked = True
-            Main.RRBApply.PerformClick()
-            Main.RadMenuItemDisplacement.PerformClick()
-            Dim file = Folder & "d.png"
-            Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
-            Assert.True(IO.File.Exists(file))
-        Finally
-            Settings.ShowRadial = True : Settings.ShowVertical = True : Settings.ShowTransverse = True
-        End Try
+        Main.RRBRadial.IsChecked = False
+        Main.RRBVertical.IsChecked = False
+        Main.RRBTransverse.IsChecked = False
+        Main.RRBVectorSum.IsChecked = True
+        Main.RRBApply.PerformClick()
+        Main.RadMenuItemDisplacement.PerformClick()
+        Dim file = Folder & "d.png"
+        Ui.Answering(Sub() Main.RadMenuItemPNG.PerformClick(), FileAnswer(file))
+        Assert.True(IO.File.Exists(file))
     End Sub
 
     <Fact>
@@ -974,18 +967,12 @@ Public Class AnalysisTests
     Public Sub A23_CurvesWithNoGroundChannelShownDrawOnlyTheTitle()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
-        Try
-            Main.RRBRadial.IsChecked = False
-            Main.RRBVertical.IsChecked = False
-            Main.RRBTransverse.IsChecked = False
-            Main.RadMenuItemCurves.PerformClick()
-            Assert.Equal(2, publicEvents.Process_Type)
-            Assert.True(Analyze.ToolStripCurves.Visible)
-        Finally
-            Main.RRBRadial.IsChecked = True
-            Main.RRBVertical.IsChecked = True
-            Main.RRBTransverse.IsChecked = True
-        End Try
+        Main.RRBRadial.IsChecked = False
+        Main.RRBVertical.IsChecked = False
+        Main.RRBTransverse.IsChecked = False
+        Main.RadMenuItemCurves.PerformClick()
+        Assert.Equal(2, publicEvents.Process_Type)
+        Assert.True(Analyze.ToolStripCurves.Visible)
     End Sub
 
 End Class
