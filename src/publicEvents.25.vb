@@ -85,14 +85,14 @@ Partial Module publicEvents
                     GraphScale = FFTSeisScale
                 End If
             ElseIf ArrayIndex = 4 Then
-                g.DrawString(Format(XHzmax(ArrayIndex - 4), "0.00 Hz") & Format(XHzamp(ArrayIndex - 4), " (0.00)"), PrintFont, STRbrush, MyRectangle.Left + (MyRectangle.Width / 2), MyRectangle.Top - (g.MeasureString("I", PrintFont).Height), sf)
+                g.DrawString(Format(XHzmax(ArrayIndex - 4), "0.00 Hz") & Format(If(My.Settings.FFTPower, XHzamp(ArrayIndex - 4) ^ 2, XHzamp(ArrayIndex - 4)), " (0.00)"), PrintFont, STRbrush, MyRectangle.Left + (MyRectangle.Width / 2), MyRectangle.Top - (g.MeasureString("I", PrintFont).Height), sf)
                 If My.Settings.FFTPower = True Then
                     GraphScale = FFTAirScale ^ 2
                 Else
                     GraphScale = FFTAirScale
                 End If
             Else
-                g.DrawString(Format(XHzmax(ArrayIndex - 4), "0.00 Hz") & Format(XHzamp(ArrayIndex - 4), " (0.00)"), PrintFont, STRbrush, MyRectangle.Left + (MyRectangle.Width / 2), MyRectangle.Top - (g.MeasureString("I", PrintFont).Height), sf)
+                g.DrawString(Format(XHzmax(ArrayIndex - 4), "0.00 Hz") & Format(If(My.Settings.FFTPower, XHzamp(ArrayIndex - 4) ^ 2, XHzamp(ArrayIndex - 4)), " (0.00)"), PrintFont, STRbrush, MyRectangle.Left + (MyRectangle.Width / 2), MyRectangle.Top - (g.MeasureString("I", PrintFont).Height), sf)
                 If My.Settings.FFTScaleValue > 0 Then
                     GraphScale = My.Settings.FFTScaleValue
                 ElseIf Process_Type = 61 Then
@@ -133,7 +133,7 @@ Partial Module publicEvents
                 g.DrawLine(Pens.Black, MyRectangle.Left + StartPosition * MyRectangle.Width, MyRectangle.Bottom, MyRectangle.Left + StartPosition * MyRectangle.Width, MyRectangle.Bottom - 8) 'use to print start line
             End If
             For J As Integer = 1 To 8
-                If (10 ^ I) + ((10 ^ I) * (J)) < My.Settings.EndFFTHz Then
+                If (10 ^ I) + ((10 ^ I) * (J)) < My.Settings.EndFFTHz And (10 ^ I) + ((10 ^ I) * (J)) >= My.Settings.StartFFTHz Then
                     StartPosition = (Math.Log10((10 ^ I) + ((10 ^ I) * (J))) - Math.Log10(My.Settings.StartFFTHz)) / FFTHzRange  'use to print recorded values.
                     g.DrawLine(Pens.Black, MyRectangle.Left + StartPosition * MyRectangle.Width, MyRectangle.Bottom, MyRectangle.Left + StartPosition * MyRectangle.Width, MyRectangle.Bottom - 3)
                 End If
@@ -147,10 +147,10 @@ Partial Module publicEvents
             ' Hz times FFTduration / SampleRate gives the bin index. With SampleRate 1024 and
             ' FFTduration 2048 each bin is 0.5 Hz and 10 Hz is bin 20. The Double result is
             ' rounded to the nearest bin.
-            If FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate) / GraphScale > 1 Then
+            If If(My.Settings.FFTPower, FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate) ^ 2, FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate)) / GraphScale > 1 Then
                 p1.Y = MyRectangle.Top
             Else
-                p1.Y = MyRectangle.Bottom - ((FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate) / GraphScale) * MyRectangle.Height)
+                p1.Y = MyRectangle.Bottom - ((If(My.Settings.FFTPower, FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate) ^ 2, FFTAnalysis(ArrayIndex, (My.Settings.StartFFTHz * FFTduration) / SampleRate)) / GraphScale) * MyRectangle.Height)
             End If
             For I As Long = (My.Settings.StartFFTHz * FFTduration) / SampleRate To (My.Settings.EndFFTHz * FFTduration) / SampleRate
                 p2.X = MyRectangle.Left + ((Math.Log10((I * SampleRate) / FFTduration) - Math.Log10(My.Settings.StartFFTHz)) / FFTHzRange) * MyRectangle.Width
@@ -177,10 +177,10 @@ Partial Module publicEvents
             Next I
         Else
             'for quarry usuage
-            If XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate) / GraphScale > 1 Then
+            If If(My.Settings.FFTPower, XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate) ^ 2, XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate)) / GraphScale > 1 Then
                 p1.Y = MyRectangle.Top
             Else
-                p1.Y = MyRectangle.Bottom - ((XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate) / GraphScale) * MyRectangle.Height)
+                p1.Y = MyRectangle.Bottom - ((If(My.Settings.FFTPower, XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate) ^ 2, XFFTAnalysis(ArrayIndex - 4, (My.Settings.StartFFTHz * FFTduration) / SampleRate)) / GraphScale) * MyRectangle.Height)
             End If
             For I As Long = (My.Settings.StartFFTHz * FFTduration) / SampleRate To (My.Settings.EndFFTHz * FFTduration) / SampleRate
                 p2.X = MyRectangle.Left + ((Math.Log10((I * SampleRate) / FFTduration) - Math.Log10(My.Settings.StartFFTHz)) / FFTHzRange) * MyRectangle.Width
@@ -208,5 +208,9 @@ Partial Module publicEvents
                 p1.Y = p2.Y
             Next I
         End If
+        myPen.Dispose()
+        PrintFont.Dispose()
+        sf.Dispose()
+        STRbrush.Dispose()
     End Sub
 End Module
