@@ -39,8 +39,10 @@ Partial Module publicEvents
         ' At least one channel must be enabled. The Double result rounds to Integer, e.g. 1000 / 3
         ' gives 333.
         BoxWidth = PrintAreaWidth / PrintWidthSegments
+        Pen1.Dispose()
         Pen1 = New Pen(Drawing.Color.Black, 1)
         XOffset = 0
+        DirectCast(EachFont, Font).Dispose()
         EachFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7, My.Settings.ReportGraphFont.Style)
         BoxTop = Ymax + g.MeasureString("I", EachFont).Height
         GraphWidth = BoxWidth - (2 * g.MeasureString("0.01", EachFont).Width) 'Compensate for Y axis scale numbers.
@@ -73,6 +75,10 @@ Partial Module publicEvents
         Next
 
         g.DrawString("Frequency (Hz)", EachFont, BackBrush, Center, GraphBottom, StringFormat)
+        Pen1.Dispose()
+        DirectCast(EachFont, Font).Dispose()
+        BackBrush.Dispose()
+        StringFormat.Dispose()
     End Sub
     Public Sub DrawResponseSpectra(ByVal ArrayIndex As Integer, ByVal Channel As String, ByVal ChannelColor As Color, ByVal MyRectangle As Rectangle, ByVal g As Graphics)
 
@@ -101,7 +107,7 @@ Partial Module publicEvents
 
 
         '=========Yaxis width - or maximum values for yaxis==================
-        If My.Settings.Units = 0 And HzMaxAmp < 10 Then
+        If My.Settings.Units = 0 And HzMaxAmp <= 10 Then
             TDA_String(0) = "0.01"
             TDA_String(1) = "0.10"
             TDA_String(2) = "1.0"
@@ -203,6 +209,10 @@ Partial Module publicEvents
             End If
         Next
 
+        Pen1.Dispose()
+        LabelFont.Dispose()
+        BackBrush.Dispose()
+        StringFormat.Dispose()
     End Sub
 #End Region
 
