@@ -58,8 +58,8 @@ Partial Module publicEvents
             FFTduration = 2 ^ M
         End While
 
-        ' The extra slot is needed because the filter loops write index FFTduration - 0 =
-        ' FFTduration. NewFFTDataArray holds the imaginary parts and starts at zero, as the input
+        ' The extra slot is needed because the filter loops write index FFTduration + 2 - 1 =
+        ' FFTduration + 1. NewFFTDataArray holds the imaginary parts and starts at zero, as the input
         ' is real.
         ReDim tempFFTDataArray(UBound(FFTDataArray, 1), FFTduration + 1)
         ReDim NewFFTDataArray(UBound(FFTDataArray, 1), FFTduration + 1)
@@ -180,46 +180,46 @@ Partial Module publicEvents
 
 
         ' A cut-off in Hz times bins per Hz gives the bin, e.g. 5 Hz at 2 bins/Hz is bin 10. Each
-        ' mirror bin FFTduration - i is cleared too, so the inverse stays real. EndCycle and
+        ' mirror index FFTduration + 2 - i is cleared too, so the inverse stays real. EndCycle and
         ' StartCycle act on channel 0, CycleTemp and FilterEndF on channels 1 to 3.
         If (EndCycle > 0) Then
-            For i = 0 To EndCycle * (FFTduration / SampleRate)
+            For i = 1 To EndCycle * (FFTduration / SampleRate) + 1
                 'F from 0 to ( FilterFromPre * (FFTduration / SampleRate) ) wipe out to 0
                 tempFFTDataArray(0, i) = 0
-                tempFFTDataArray(0, FFTduration - i) = 0
+                tempFFTDataArray(0, FFTduration + 2 - i) = 0
                 NewFFTDataArray(0, i) = 0
-                NewFFTDataArray(0, FFTduration - i) = 0
+                NewFFTDataArray(0, FFTduration + 2 - i) = 0
             Next
         End If
         If (StartCycle > 0) Then  'leave every thing behind this one
-            For i = (StartCycle + 1) * (FFTduration / SampleRate) To FFTduration / 2 '306.63 ; this is d frequency 60Hz
+            For i = (StartCycle + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
                 'F from frequency that user want to leave to 3600 (3600 is FFTduration/2 which Nyquist limit) wipe out to 0
                 tempFFTDataArray(0, i) = 0
-                tempFFTDataArray(0, FFTduration - i) = 0
+                tempFFTDataArray(0, FFTduration + 2 - i) = 0
                 NewFFTDataArray(0, i) = 0
-                NewFFTDataArray(0, FFTduration - i) = 0
+                NewFFTDataArray(0, FFTduration + 2 - i) = 0
             Next
         End If
         If (CycleTemp > 0) Then
             'setup Acceleration works
-            For i = 0 To CycleTemp * (FFTduration / SampleRate)
+            For i = 1 To CycleTemp * (FFTduration / SampleRate) + 1
                 'F from 0 to ( FilterFromPre * (FFTduration / SampleRate) ) wipe out to 0
                 For ji = 1 To 3
                     tempFFTDataArray(ji, i) = 0
-                    tempFFTDataArray(ji, FFTduration - i) = 0
+                    tempFFTDataArray(ji, FFTduration + 2 - i) = 0
                     NewFFTDataArray(ji, i) = 0
-                    NewFFTDataArray(ji, FFTduration - i) = 0
+                    NewFFTDataArray(ji, FFTduration + 2 - i) = 0
                 Next
             Next
         End If
         If (FilterEndF > 0) Then  'leave every thing behind this one
-            For i = (FilterEndF + 1) * (FFTduration / SampleRate) To FFTduration / 2 '306.63 ; this is d frequency 60Hz
+            For i = (FilterEndF + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
                 'F from frequency that user want to leave to 3600 (3600 is FFTduration/2 which Nyquist limit) wipe out to 0
                 For ji = 1 To 3
                     tempFFTDataArray(ji, i) = 0
-                    tempFFTDataArray(ji, FFTduration - i) = 0
+                    tempFFTDataArray(ji, FFTduration + 2 - i) = 0
                     NewFFTDataArray(ji, i) = 0
-                    NewFFTDataArray(ji, FFTduration - i) = 0
+                    NewFFTDataArray(ji, FFTduration + 2 - i) = 0
                 Next
             Next
         End If
@@ -265,7 +265,7 @@ Partial Module publicEvents
             End If
 
             If IsSimulation Then 'for simulation data
-                For i = 0 To Round(SampleRate / 2)
+                For i = 0 To FFTduration / 2
                     ' The simulation peak uses the vector magnitude of the three ground-motion
                     ' channels.
                     If Sqrt(FFTAnalysis(1, i) ^ 2 + FFTAnalysis(2, i) ^ 2 + FFTAnalysis(3, i) ^ 2) > FindMax Then
@@ -302,17 +302,17 @@ Partial Module publicEvents
                 ' values are computed in this branch.
                 For i = 2 * (FFTduration / SampleRate) To 5 * (FFTduration / SampleRate)
                     tempFFTDataArray(ji, i) = tempFFTDataArray(ji, i) * (5 / ((i * SampleRate) / FFTduration))
-                    tempFFTDataArray(ji, FFTduration - i) = tempFFTDataArray(ji, FFTduration - i) * (5 / ((i * SampleRate) / FFTduration))
+                    tempFFTDataArray(ji, FFTduration + 2 - i) = tempFFTDataArray(ji, FFTduration + 2 - i) * (5 / ((i * SampleRate) / FFTduration))
                     NewFFTDataArray(ji, i) = NewFFTDataArray(ji, i) * (5 / ((i * SampleRate) / FFTduration))
-                    NewFFTDataArray(ji, FFTduration - i) = NewFFTDataArray(ji, FFTduration - i) * (5 / ((i * SampleRate) / FFTduration))
+                    NewFFTDataArray(ji, FFTduration + 2 - i) = NewFFTDataArray(ji, FFTduration + 2 - i) * (5 / ((i * SampleRate) / FFTduration))
                 Next
 
                 ' Bins from 30 to 150 Hz are scaled by 30 / f, e.g. 0.5 at 60 Hz.
                 For i = 30 * (FFTduration / SampleRate) To 150 * (FFTduration / SampleRate)
                     tempFFTDataArray(ji, i) = tempFFTDataArray(ji, i) * (30 / ((i * SampleRate) / FFTduration))
-                    tempFFTDataArray(ji, FFTduration - i) = tempFFTDataArray(ji, FFTduration - i) * (30 / ((i * SampleRate) / FFTduration))
+                    tempFFTDataArray(ji, FFTduration + 2 - i) = tempFFTDataArray(ji, FFTduration + 2 - i) * (30 / ((i * SampleRate) / FFTduration))
                     NewFFTDataArray(ji, i) = NewFFTDataArray(ji, i) * (30 / ((i * SampleRate) / FFTduration))
-                    NewFFTDataArray(ji, FFTduration - i) = NewFFTDataArray(ji, FFTduration - i) * (30 / ((i * SampleRate) / FFTduration))
+                    NewFFTDataArray(ji, FFTduration + 2 - i) = NewFFTDataArray(ji, FFTduration + 2 - i) * (30 / ((i * SampleRate) / FFTduration))
                 Next
             Next
 
