@@ -545,6 +545,8 @@ Partial Public Class Analyze
 
         REM set x axis frequency in hertz
         For chan = 1 To 3
+            le = 0
+            RPPL = 0
             My.Forms.ProgressDialog.ProgressBar1.Value = 4 + chan
             My.Application.DoEvents()
 
@@ -568,8 +570,6 @@ Partial Public Class Analyze
                     GoTo RPP1
                 End If
             Next
-' le and RPPL are not reset per channel, so a channel with no crossing reuses the previous
-' channel's bounds, or 0 for the first channel.
 RPP1:
             REM calculate max x axis range
             If RPPL - le > 0 Then

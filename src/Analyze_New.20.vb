@@ -442,6 +442,8 @@ Partial Public Class Analyze_New
             ConvertScale = (Int(ConvertScale / 0.002) + 1) * 0.002
         End If
         For PeakMaxCounter = 1 To 3
+            PointerLeft = 0
+            PointerRight = 0
             ProgressDialog.ProgressBar1.Value = 4 + PeakMaxCounter
             My.Application.DoEvents()
             ' This walks left from the peak (kept relative to the trigger above) to the first

@@ -119,6 +119,7 @@ Partial Module publicEvents
             'A = Waveform record counter
             For A = 0 To 3  'A = the waveform record in FFTDataArray listed 0 = TBS, 1 = LongX, 2 = TranY, 3 = VertZ, 4 = Total Vector Sum
                 this_baud_pointer_peak = 0
+                baud_pointer = 0
                 ' The peak search covers 0 to DisplayedWindowWidth inclusive. Because the test is
                 ' strict, the first of several equal peaks is kept.
                 For K = 0 To DisplayedWindowWidth Step 1
@@ -135,7 +136,7 @@ Partial Module publicEvents
                     FilterAmplitude2(A) = this_baud_pointer_peak      'store this amplitude in the array
                 End If
 
-                Dim FF0 As Integer
+                Dim FF0 As Integer = 0
                 ' FF0 and FFE bracket the half cycle around the peak. A sign change, including a
                 ' change to or from an exact zero, counts as a crossing.
                 For K = baud_pointer To 1 Step -1      'search backwards from the peak to first baseline crossing
@@ -145,7 +146,7 @@ Partial Module publicEvents
                     End If
                 Next
 
-                Dim FFE As Integer
+                Dim FFE As Integer = 0
                 For K = baud_pointer To DisplayedWindowWidth - 1                 'search forwards from the peak to the terminal zero baseline crossing
                     If Math.Sign(FFTDataArray(A, K)) <> Math.Sign(FFTDataArray(A, K + 1)) Then
                         FFE = K + 1

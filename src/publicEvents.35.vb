@@ -349,6 +349,8 @@ Partial Module publicEvents
 
         ' Get Frequency at Peaks
         For Axis = 1 To 3
+            X1 = 0
+            X2 = 0
             For I = XPeakPointer(Axis) To 1 Step -1
                 If Math.Sign(Analysis(Axis, I)) <> Math.Sign(Analysis(Axis, I - 1)) Then
                     X1 = I - 1
@@ -491,6 +493,8 @@ Partial Module publicEvents
 
         ' Get Frequency at Peaks
         For Axis = 1 To 3
+            X1 = 0
+            X2 = 0
             For I = XPeakPointer(Axis) To 1 Step -1
                 If Math.Sign(Analysis(Axis, I)) <> Math.Sign(Analysis(Axis, I - 1)) Then
                     X1 = I - 1
