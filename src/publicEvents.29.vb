@@ -98,7 +98,7 @@ Partial Module publicEvents
                 If Not UseAdvancedSensors Then
                     ' This rounds in the same way as the bar-graph scales, in steps of 0.4 and 0.4
                     ' * SeisMult.
-                    AirScale = (Int(MaxAmp(0) / 0.4) + 1) * 0.4
+                    AirScale = (Int(AirScale / 0.4) + 1) * 0.4
                     SeisScale = (Int(SeisScale / (0.4 * SeisMult)) + 1) * 0.4 * SeisMult
                 Else
                     ' the following line ie free for a new function from each Channel's Current Scale value
@@ -163,8 +163,9 @@ Partial Module publicEvents
         ' HH:mm.
         TextFile = TextFile & "Date: " & Format(RecordDate, ("short date")) & vbCrLf
         TextFile = TextFile & "Time: " & Format(RecordDate, ("HH:mm")) & vbCrLf
-        ' Process types below 60 report the raw peaks in MaxAmp and MaxHz, not the Xmax values.
-        If Process_Type < 60 Then
+        ' Process types below 60, other than those handled by the Xmax branches below, report the raw peaks in MaxAmp and MaxHz, not the Xmax values.
+        If Process_Type < 60 And Not ((Process_Type = 3) Or (Process_Type = 31) Or (Process_Type = 4) _
+            Or (Process_Type = 41) Or (Process_Type = 51) Or (Process_Type = 10)) Then
             ' Do if a waveform rececord, not event files
             Dim ChannelCounter As Integer
             For ChannelCounter = 0 To 3
