@@ -130,7 +130,7 @@ Partial Module publicEvents
                 ' When x lands on a multiple of a tenth of Bar_Samples, progress is updated and
                 ' the buffer is flushed to disk so TextFile stays small. For example, with 1000
                 ' samples it flushes at x = 100, 200 and so on.
-                If (x Mod CInt(Bar_Samples / 10)) = 0 Then
+                If (x Mod Math.Max(1, CInt(Bar_Samples / 10))) = 0 Then
                     ' Each section adds up to 100 on top of N, the value the previous section
                     ' finished at.
                     ProgressDialog.ProgressBar1.Value = N + 100 * x / Bar_Samples
@@ -186,7 +186,7 @@ Partial Module publicEvents
             TextFile = TextFile & "Sample Date and Time, Seismic (" & My.Settings.UnitsLabel & ")" & vbNewLine
             If BarSkipSamples = 0 Then BarSkipSamples = 1
             For x = 1 To Bar_Samples Step BarSkipSamples
-                If (x Mod CInt(Bar_Samples / 10)) = 0 Then
+                If (x Mod Math.Max(1, CInt(Bar_Samples / 10))) = 0 Then
                     ProgressDialog.ProgressBar1.Value = N + 100 * x / Bar_Samples
                     My.Application.DoEvents()
                     My.Computer.FileSystem.WriteAllText(MyPath, TextFile, True)
@@ -215,7 +215,7 @@ Partial Module publicEvents
             TextFile = TextFile & "Sample Date and Time, Vector Sum (" & My.Settings.UnitsLabel & ")" & vbNewLine
             If BarSkipSamples = 0 Then BarSkipSamples = 1
             For x = 1 To Bar_Samples Step BarSkipSamples
-                If (x Mod CInt(Bar_Samples / 10)) = 0 Then
+                If (x Mod Math.Max(1, CInt(Bar_Samples / 10))) = 0 Then
                     ProgressDialog.ProgressBar1.Value = N + 100 * x / Bar_Samples
                     My.Application.DoEvents()
                     My.Computer.FileSystem.WriteAllText(MyPath, TextFile, True)
@@ -300,8 +300,8 @@ Partial Module publicEvents
         RowDelay = 0
         DeckDelay = 0
         For HoleDelay = My.Settings.SignatureHoleDelayStart To My.Settings.SignatureHoleDelayEnd Step My.Settings.SignatureHoleDelayResolution
-            For RowDelay = My.Settings.SignatureRowDelayStart To My.Settings.SignatureRowDelayEnd Step My.Settings.SignatureRowDelayResolution
-                For DeckDelay = My.Settings.SignatureDeckDelayStart To My.Settings.SignatureDeckDelayEnd Step My.Settings.SignatureDeckResolution
+            For RowDelay = My.Settings.SignatureRowDelayStart To If(My.Settings.SignatureRows > 1, My.Settings.SignatureRowDelayEnd, My.Settings.SignatureRowDelayStart) Step My.Settings.SignatureRowDelayResolution
+                For DeckDelay = My.Settings.SignatureDeckDelayStart To If(My.Settings.SignatureDecks > 0, My.Settings.SignatureDeckDelayEnd, My.Settings.SignatureDeckDelayStart) Step My.Settings.SignatureDeckResolution
                     y += 1
                     SimulationHoleDelays(y) = HoleDelay
                     SimulationRowDelays(y) = RowDelay
