@@ -23,6 +23,7 @@ Partial Module publicEvents
         Dim Transition() As Integer
         Dim UB As Integer
         Dim UBB As Integer
+        Dim TimingBase As Array
         Dim WA As Single
         Dim AM As Single
         Dim ZS As Single
@@ -75,10 +76,12 @@ Partial Module publicEvents
         ProgressDialog.ProgressBar1.Value = 1
         ' One step per timing pattern for each signature.
         ProgressDialog.ProgressBar1.Maximum = (UBound(SignaturePath) + 1) * UBound(Timing)
+        TimingBase = CType(Timing.Clone(), Array)
 
         For SplitTime = 0 To UBound(SignaturePath) 'This is loop SplitTime
             ' DelayOrder holds one amplitude multiplier per hole, 1 meaning the signature is added
             ' as recorded. Index 0 of both arrays is not used.
+            Array.Copy(TimingBase, Timing, Timing.Length)
             ReDim DelayOrder(UBound(Timing, 2))
             ReDim Transition(UBound(Timing, 2))
             For SignatureStep = 1 To UBound(Timing, 2)
@@ -144,6 +147,9 @@ Partial Module publicEvents
                 End If
 
                 HolesPerDelay(BB) = 1
+                For UB = 1 To UBound(Timing, 2)
+                    DelayOrder(UB) = 1
+                Next UB
 
 
                 ' Largest number of holes firing within 8 ms, counted from each hole toward higher
