@@ -459,6 +459,7 @@ Partial Public Class Analyze
         Xmax(1) = 0
         Xmax(2) = 0
         Xmax(3) = 0
+        Xmax(4) = 0
 
         Dim tcs As Single
         Dim DampConst As Single

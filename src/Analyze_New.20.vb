@@ -392,6 +392,7 @@ Partial Public Class Analyze_New
         Xmax(1) = 0
         Xmax(2) = 0
         Xmax(3) = 0
+        Xmax(4) = 0
 
         For Trace = 1 To 3
             ProgressDialog.ProgressBar1.Value = Trace

@@ -259,6 +259,7 @@ Partial Module publicEvents
         Xmax(1) = 0
         Xmax(2) = 0
         Xmax(3) = 0
+        Xmax(4) = 0
 
         Dim dt As Single
         dt = 1 / SampleRate
@@ -269,11 +270,11 @@ Partial Module publicEvents
             ConvertMult = (1 / 386.4)                                          ' Convert to g's
         ElseIf My.Settings.AccelerationUnits = 0 And My.Settings.Units = 1 Then        'g
             ConvertMult = (1 / (386.4 * 25.4))                                 ' Convert to g's
-        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = 0 Then         'mm/sec2
+        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = 0 Then         'inches/sec2
             ConvertMult = 1
         ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = 1 Then         'inches/sec2
             ConvertMult = 1 / 25.4
-        ElseIf My.Settings.AccelerationUnits = 2 And My.Settings.Units = 0 Then         'cm per sec2
+        ElseIf My.Settings.AccelerationUnits = 2 And My.Settings.Units = 0 Then         'mm/sec2
             ConvertMult = 25.4
         Else
             ConvertMult = 1
