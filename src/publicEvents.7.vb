@@ -276,10 +276,10 @@ Partial Module publicEvents
 						Found = True
 						Exit Do
 					End If
-					My.Application.DoEvents()
-					If CancelFind = True Then
-						Exit Do
-					End If
+				End If
+				My.Application.DoEvents()
+				If CancelFind = True Then
+					Exit Do
 				End If
 
 			Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
@@ -344,10 +344,9 @@ Partial Module publicEvents
 					Exit Do
 				End If
 
-				If StopProcess Or CancelFind Then Exit Sub
-				My.Application.DoEvents()
-
 			End If
+			If StopProcess Or CancelFind Then Exit Sub
+			My.Application.DoEvents()
 		Loop While (DateAndTime.Timer - Start <= My.Settings.ResponseTimeout)
 
 		CaptureBuffer = CaptureBuffer & Buffer
