@@ -47,7 +47,7 @@ Partial Module publicEvents
             End If
             ' Each character code is taken as one byte of the 48-byte record.
             For k = 0 To 47
-                If ((j + k) < Len(Buffer)) Then
+                If ((j + k) <= Len(Buffer)) Then
                     tByte(k) = AscW(Mid(Buffer, j + k, 1))
                 End If
             Next k
@@ -94,7 +94,7 @@ Partial Module publicEvents
                     Whole = 0
                     Remains = tByte(17) - 1
                 Else
-                    Whole = tByte(17) / 16
+                    Whole = tByte(17) \ 16
                     Remains = tByte(17) - 16 * Whole - 1
                 End If
                 Summary(Counter, 15) = Math.Sqrt((tByte(16) * 16 + Whole) * (2 ^ Remains)) / (100 * Range)
@@ -232,7 +232,6 @@ Partial Module publicEvents
                             Case "Bottom Left"
                                 g.DrawImage(b, New Rectangle(.HardMarginX * My.Settings.DPI, ((.PaperSize.Height - .HardMarginY) - My.Settings.LogoHeight) * My.Settings.DPI, btemp.Width, btemp.Height), New Rectangle(0, 0, b.Width, b.Height), GraphicsUnit.Pixel)
                             Case "Bottom Center"
-                                g.DrawImage(b, CInt(.PaperSize.Width / 2 - My.Settings.LogoWidth / 2), .PaperSize.Height - .HardMarginY - My.Settings.LogoHeight, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
                                 g.DrawImage(b, New Rectangle(((.PaperSize.Width / 2) - My.Settings.LogoWidth / 2) * My.Settings.DPI, ((.PaperSize.Height - .HardMarginY) - My.Settings.LogoHeight) * My.Settings.DPI, btemp.Width, btemp.Height), New Rectangle(0, 0, b.Width, b.Height), GraphicsUnit.Pixel)
                             Case "Bottom Right"
                                 g.DrawImage(b, New Rectangle(((.PaperSize.Width - .HardMarginX) - My.Settings.LogoWidth) * My.Settings.DPI, ((.PaperSize.Height - .HardMarginY) - My.Settings.LogoHeight) * My.Settings.DPI, btemp.Width, btemp.Height), New Rectangle(0, 0, b.Width, b.Height), GraphicsUnit.Pixel)
@@ -240,6 +239,7 @@ Partial Module publicEvents
                                 g.DrawImage(b, New Rectangle(CInt(My.Settings.LogoHorizontal * My.Settings.DPI), CInt(My.Settings.LogoVertical * My.Settings.DPI), btemp.Width, btemp.Height), New Rectangle(0, 0, b.Width, b.Height), GraphicsUnit.Pixel)
                         End Select
                     End With
+                    btemp.Dispose()
                 Else
                     ' Printed page: positions are taken from the margin corner, so the margins are
                     ' subtracted.
@@ -264,7 +264,7 @@ Partial Module publicEvents
                     End With
                 End If
             End If
-
+            b.Dispose()
         End If
     End Sub
 
