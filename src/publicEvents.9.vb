@@ -188,6 +188,8 @@ Partial Module publicEvents
         X = PrintableAreaX
 
 
+        printFont11.Dispose()
+        printFont.Dispose()
         printFont11 = New System.Drawing.Font(My.Settings.ReportSeisSetupFont.FontFamily, My.Settings.ReportSeisSetupFont.Size, My.Settings.ReportSeisSetupFont.Style)
         printFont = New System.Drawing.SolidBrush(My.Settings.ReportSeisSetupColor)
 
@@ -293,22 +295,22 @@ Partial Module publicEvents
 
         'Draw user comments
         For LineNum = 0 To 5
-            ' The And operators do not short-circuit, so CDbl runs on RecordComments2 whenever
-            ' either entry of the pair is non-Nothing. That entry must then hold a numeric string.
+            ' The And operators do not short-circuit, so RecordComments2 is read as a number
+            ' whenever either entry of the pair is non-Nothing. A non-numeric entry counts as 0.
             ' A text longer than one character and a number above 1 print as "text, number". The
             ' same text with a number of 0 prints the text only. An empty text with a number above
             ' 1 prints the number only. A number of exactly 1, or a one-character text, prints
             ' nothing.
             If RecordComments(LineNum) = Nothing And RecordComments2(LineNum) = Nothing Then
 
-            ElseIf Len(RecordComments(LineNum)) > 1 And CDbl(RecordComments2(LineNum)) > 1 Then
+            ElseIf Len(RecordComments(LineNum)) > 1 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) > 1 Then
                 gr.DrawString(RecordComments(LineNum) & ", " & RecordComments2(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
                 Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
 
-            ElseIf Len(RecordComments(LineNum)) > 1 And CDbl(RecordComments2(LineNum)) = 0 Then
+            ElseIf Len(RecordComments(LineNum)) > 1 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) = 0 Then
                 gr.DrawString(RecordComments(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
                 Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            ElseIf Len(RecordComments(LineNum)) = 0 And CDbl(RecordComments2(LineNum)) > 1 Then
+            ElseIf Len(RecordComments(LineNum)) = 0 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) > 1 Then
                 gr.DrawString(RecordComments2(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
                 Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
             End If
@@ -352,7 +354,7 @@ Partial Module publicEvents
             gr.DrawString("Voltage: " & Format(Voltage2, "0.0"), printFont11, printFont, X, Y, TitleStringFormat1)
             Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
 
-            If Duration <= 50 Then
+            If Duration2 <= 50 Then
                 gr.DrawString("Calibration Test Record", printFont11, printFont, X, Y, TitleStringFormat1)
                 Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
             End If
@@ -413,6 +415,8 @@ Partial Module publicEvents
         'Determine if graph or other
         Select Case Process_Type
             Case 0, 1, 2, 3, 4, 5, 51, 10, 60, 100, 101, 102, 103, 104, 105, 151, 110, 200, 203
+                printFont11.Dispose()
+                printFont.Dispose()
                 printFont11 = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
                 printFont = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
 
@@ -464,7 +468,7 @@ Partial Module publicEvents
                             Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
                         Else
                             If Channel1Mult > 0.0 Then
-                                gr.DrawString(Channel1Name & " " & Format(MaxAmp(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
+                                gr.DrawString(Channel1Name & " " & Format(MaxAmpRange(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
                                 Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
                             End If
                         End If
@@ -831,6 +835,8 @@ Partial Module publicEvents
                 ' traces below it.
                 Case 10, 60, 110
                     'NEW ANALYZE VECTOR DATA
+                    printFont11.Dispose()
+                    printFont.Dispose()
                     printFont11 = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
                     printFont = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
 
@@ -939,9 +945,9 @@ Partial Module publicEvents
                     End If
 
                     'Optionally include last acoustic calibration date
-                    If My.Settings.UseCalDate And IsDate(CalibrationDate) Then
+                    If My.Settings.UseCalDate And IsDate(If(Process_Type = 60, CalibrationDate2, CalibrationDate)) Then
                         printFont.Color = Color.Black
-                        gr.DrawString("Last Calibration Date: " & Format(CalibrationDate2, "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
+                        gr.DrawString("Last Calibration Date: " & Format(If(Process_Type = 60, CalibrationDate2, CalibrationDate), "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
                         Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
                     End If
 
@@ -1075,9 +1081,9 @@ Partial Module publicEvents
             ' TemImage is only created when MultiRecord is not "1x1" and SingleRecord is false, so
             ' MultiPage must never be set without that setting. Tile column MultiPageX of
             ' RecordsPerPageX starts at MultiPageX * PrintableAreaX / RecordsPerPageX. Its size is
-            ' the image size over the count, minus 5 as a gap. With DPI 1, width 750 and 2 across,
+            ' the printable area over the count, minus 5 as a gap. With DPI 1, width 750 and 2 across,
             ' the second column starts at 375 and is 370 wide.
-            e.Graphics.DrawImage(TemImage, New Rectangle(CInt((MultiPageX * PrintableAreaX) / RecordsPerPageX), CInt((MultiPageY * PrintableAreaY) / RecordsPerPageY), CInt((TemImage.Width / RecordsPerPageX) - 5), CInt((TemImage.Height / RecordsPerPageY) - 5)))
+            e.Graphics.DrawImage(TemImage, New Rectangle(CInt((MultiPageX * PrintableAreaX) / RecordsPerPageX), CInt((MultiPageY * PrintableAreaY) / RecordsPerPageY), CInt((PrintableAreaX / RecordsPerPageX) - 5), CInt((PrintableAreaY / RecordsPerPageY) - 5)))
 
             pagesetup = Nothing
 
@@ -1091,11 +1097,20 @@ Partial Module publicEvents
             ' GlobalImage here is the one created for the first tile, when MultiPageX and
             ' MultiPageY were both 0. Later tiles rely on it still being set when they draw into
             ' it.
-            tempGr.DrawImage(TemImage, New Rectangle(CInt((MultiPageX * PrintableAreaX) / RecordsPerPageX), CInt((MultiPageY * PrintableAreaY) / RecordsPerPageY), CInt((TemImage.Width / RecordsPerPageX) - 5), CInt((TemImage.Height / RecordsPerPageY) - 5)))
+            tempGr.DrawImage(TemImage, New Rectangle(CInt((MultiPageX * PrintableAreaX * My.Settings.DPI) / RecordsPerPageX), CInt((MultiPageY * PrintableAreaY * My.Settings.DPI) / RecordsPerPageY), CInt((TemImage.Width / RecordsPerPageX) - 5), CInt((TemImage.Height / RecordsPerPageY) - 5)))
+            tempGr.Dispose()
 
             pagesetup = Nothing
 
         End If
+
+        If TemImage IsNot Nothing Then
+            gr.Dispose()
+            TemImage.Dispose()
+        End If
+        printFont11.Dispose()
+        printFont.Dispose()
+        p.Dispose()
 
     End Sub
 
