@@ -168,12 +168,11 @@ Partial Public Class ReviewRecords
                 Found = True
                 For X = 0 To 5
                     ILen = Len(RecordComments(X))
-                    ' The check starts at the second character. Any character below 32, or at 122
-                    ' ("z") and above, rejects all six slots. ReDim then leaves every slot as
-                    ' Nothing.
+                    ' The check starts at the second character. Any character below 32, or above
+                    ' 126, rejects all six slots. ReDim then leaves every slot as Nothing.
                     For Chan = 2 To ILen
                         If AscW(Mid(RecordComments(X), Chan, 1)) < 32 _
-                        Or AscW(Mid(RecordComments(X), Chan, 1)) >= 122 Then
+                        Or AscW(Mid(RecordComments(X), Chan, 1)) > 126 Then
                             Found = False
                             ReDim RecordComments(5)
                             GoTo NextTest

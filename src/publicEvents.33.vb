@@ -281,10 +281,10 @@ Partial Module publicEvents
                 RecordComments(4) = Trim(Mid(text, InStrRev(text, "OK" & vbCr) - 80, 40))
                 RecordComments(5) = Trim(Mid(text, InStrRev(text, "OK" & vbCr) - 40, 40))
                 Found = True
-                ' Only the first field is checked. Any character below 32 or at 122 and above
+                ' Only the first field is checked. Any character below 32 or above 126
                 ' clears all six fields and sets Found to False.
                 For a As Long = 1 To Len(RecordComments(0))
-                    If AscW(Mid(RecordComments(0), a, 1)) < 32 Or AscW(Mid(RecordComments(0), a, 1)) >= 122 Then
+                    If AscW(Mid(RecordComments(0), a, 1)) < 32 Or AscW(Mid(RecordComments(0), a, 1)) > 126 Then
                         Found = False
                         ReDim RecordComments(5)
                         Exit For

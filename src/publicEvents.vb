@@ -372,6 +372,7 @@ Partial Module publicEvents
                 RecordText = System.Text.Encoding.GetEncoding(28591).GetString(RecordData)
             Catch ex As Exception
                 MsgBox("A failure occurred while opening " & FilePath & " for processing." & vbLf & vbLf & ex.Message, MsgBoxStyle.Critical)
+                Status = "Failed"
                 ' Returns before any parsing, so the record fields and window bounds keep whatever
                 ' the previous record left in them.
                 Exit Sub
@@ -596,9 +597,9 @@ Partial Module publicEvents
                         Found = True
                         For CommentLine = 0 To 5
                             ' The first character of each line is not checked. Every later
-                            ' character must have a code from 32 to 121.
+                            ' character must have a code from 32 to 126.
                             For i = 2 To Len(RecordComments(CommentLine))
-                                If AscW(Mid(RecordComments(CommentLine), i, 1)) < 32 Or AscW(Mid(RecordComments(CommentLine), i, 1)) >= 122 Then
+                                If AscW(Mid(RecordComments(CommentLine), i, 1)) < 32 Or AscW(Mid(RecordComments(CommentLine), i, 1)) > 126 Then
                                     Found = False
                                     ' One bad character discards all six lines, not just the line
                                     ' it was found in.
