@@ -145,6 +145,19 @@ Public Class AnalysisTests
         Assert.Equal(0.3F, publicEvents.MaxAmp(3))
     End Sub
 
+    ' A1: stored comment lines with a lowercase z (a printable character) are shown with the record.
+    <Fact>
+    Public Sub A1_StoredCommentsWithALowercaseZAreShown()
+        Dim file = MakeRecord("a.dtb", AddressOf Sine10)
+        ' The six 40-character comment lines end just before the last "OK" CR.
+        Dim data = IO.File.ReadAllBytes(file)
+        Dim ok = Text.Encoding.ASCII.GetString(data).LastIndexOf("OK" & vbCr)
+        Text.Encoding.ASCII.GetBytes("Blast zone 4").CopyTo(data, ok - 200)
+        IO.File.WriteAllBytes(file, data)
+        OpenAnalyze("a.dtb")
+        Assert.Contains("Blast zone 4", Analyze.RichTextBoxRecord.Text)
+    End Sub
+
     ''' <summary>Raises a mouse event on a control as a click or drag there would.</summary>
     Private Shared Sub Mouse(c As Control, name As String, x As Integer, y As Integer, Optional button As MouseButtons = MouseButtons.Left)
         GetType(Control).GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
