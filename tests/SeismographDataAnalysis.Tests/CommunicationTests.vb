@@ -555,6 +555,25 @@ Public Class CommunicationTests
     End Sub
 
     <Fact>
+    Public Sub C14_VectorSumWithALowNibbleOf8OrMoreKeepsItsHighNibble()
+        ' The record's VS bytes are 0 and 89 (&H59): sqrt((0 * 16 + 5) * 2 ^ 8) / 100 = 0.36.
+        StartUnit("vs-nibble")
+        Terminal()
+        Dim grid As String() = Nothing
+        Ui.Answering(Sub() Main.RRBReviewSummary.PerformClick(),
+                     Function(f)
+                         If TypeOf f Is SummaryReview Then
+                             If Not Started.Add(f) Then Return True
+                             grid = Rows(CType(f, SummaryReview).DataGridView1)
+                             f.BeginInvoke(Sub() f.Close())
+                             Return True
+                         End If
+                         Return False
+                     End Function)
+        Assert.Equal("0.36", grid(0).Split("|"c)(7))
+    End Sub
+
+    <Fact>
     Public Sub C15_TerminalTextIsSavedAndPrinted()
         StartUnit("wave")
         Dim a = Terminal()
