@@ -649,6 +649,18 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub A18_SaveAsTextOfADisplacementGivesItsDisplacementPeaks()
+        ' The record of A9: the radial moves 0.0080 in either way, at a velocity peak of 0.50 in/s.
+        MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Cos(2 * Math.PI * 10 * (n - 512) / 1024))), 0))
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemDisplacement.PerformClick()
+        Dim file = Folder & "a.txt"
+        Ui.Answering(Sub() Analyze.ToolStripMenuItemText.PerformClick(), FileThenNo(file))
+        Dim radial = IO.File.ReadAllLines(file).Single(Function(l) l.StartsWith("Radial: "))
+        Assert.StartsWith("Radial: " & Format(publicEvents.Xmax(1), Settings.DisplacementUnitsFormat) & " " & Settings.DisplacementUnitsLabel & " @ ", radial)
+    End Sub
+
+    <Fact>
     Public Sub A19_EnlargeStepsItsLocatorWithTheArrowKeys()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
