@@ -661,6 +661,17 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub A18_SaveAsTextOfABarGraphOfThreeIntervals()
+        MakeBar("d.bar", {5, 10, 50})
+        Settings.ShowBarSeismic = True
+        OpenAnalyze("d.bar")
+        Dim file = Folder & "d.txt"
+        Ui.Answering(Sub() Analyze.ToolStripMenuItemText.PerformClick(), FileThenNo(file))
+        Dim lines = IO.File.ReadAllLines(file).SkipWhile(Function(l) Not l.StartsWith("Sample Date and Time, Seismic")).Skip(1)
+        Assert.Equal(3, lines.TakeWhile(Function(l) l <> "").Count())
+    End Sub
+
+    <Fact>
     Public Sub A19_EnlargeStepsItsLocatorWithTheArrowKeys()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
