@@ -193,6 +193,39 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
+    Public Sub EvaluateDelaysWithAdvancedParametersScalesEveryDelayAlike()
+        Try
+            SelectSignature()
+            ' The holes of timing.csv and the parameters of ImportTimingThenAdvancedParameters:
+            ' each hole is scaled by 1.414.
+            ImportTimingFile()
+            Ui.Answering(Sub() Main.RRBABWAdvanced.PerformClick(),
+                         Function(f)
+                             Dim p = TryCast(f, AdvancedParameters)
+                             If p IsNot Nothing Then
+                                 p.CheckBoxUseAdvanced.Checked = True
+                                 p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
+                                 p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
+                                 p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
+                                 p.OK_Button.PerformClick()
+                             End If
+                             Return p IsNot Nothing
+                         End Function)
+            WaitForSimulation()
+            Application.OpenForms.OfType(Of Dynamic_Simulation)().Single().Close()
+            ' Every hole delay gives 1.414 times the peaks of EvaluateDelaysShowsSimulatedPeaksForEachHoleDelay.
+            Dim grid = EvaluateDelays(17, 53, 9).DataGridViewValues
+            Dim expected = {1.01, 1.0, 1.19, 1.86, 1.97}
+            For i = 0 To 4
+                Assert.InRange(CDbl(grid.Rows(i).Cells("R").Value), 1.414 * expected(i) - 0.15, 1.414 * expected(i) + 0.15)
+            Next
+        Finally
+            UseAdvanced = False
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImportAbwFileGivesDecksTheirHoleCoordinates()
         Try
             SelectSignature()
