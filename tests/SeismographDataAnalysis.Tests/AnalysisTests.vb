@@ -817,6 +817,23 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub BandPassKeepsTheToneInsideTheBandAndRemovesTheOneOutside()
+        ' A 5 to 30 Hz band on one second of 1.0 at 6 Hz plus 0.5 at 31 Hz leaves the 6 Hz sine whole.
+        publicEvents.Process_Type = 0 : publicEvents.SampleRate = 1024 : publicEvents.IsSimulation = False
+        publicEvents.SeismicFilterFrom = 5 : publicEvents.SeismicFilterTo = 30
+        publicEvents.IsFiltered = True : publicEvents.DisplayedWindowWidth = 1024
+        ReDim publicEvents.FFTDataArray(4, 1024)
+        For n = 1 To 1024
+            publicEvents.FFTDataArray(1, n) = CSng(Math.Sin(2 * Math.PI * 6 * n / 1024) + 0.5 * Math.Sin(2 * Math.PI * 31 * n / 1024))
+        Next
+        publicEvents.FFT(1024)
+        publicEvents.SeismicFilterFrom = 0 : publicEvents.SeismicFilterTo = 0 : publicEvents.IsFiltered = False
+        For n = 1 To 1024
+            Assert.InRange(publicEvents.FFTDataArray(1, n) - Math.Sin(2 * Math.PI * 6 * n / 1024), -0.01, 0.01)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SimulationWrittenByTheProgramIsReadBack()
         ' Three samples after the 512 of pre-trigger, written by Encrypt as a saved simulation is.
         Dim lines = {"North Quarry", "End Headings", "005", "05/17/2024", "14:30", "0.3", "10", "0", "0", "0", "0", "3", "120", "0.05", "6.2", "1234", "1024",
