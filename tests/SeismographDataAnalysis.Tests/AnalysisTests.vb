@@ -375,6 +375,17 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub A10_AccelerationAfterPonderationGivesItsOwnVectorSumPeak()
+        ' The same triangle: ponderation leaves a velocity vector sum, acceleration then finds 0.0265 g.
+        MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1012, 50 - Math.Abs((n - 512) Mod 100 - 50), 0))
+        Settings.AccelerationUnits = 0
+        OpenAnalyze("a.dtb")
+        Main.RadMenuItemPonderation.PerformClick()
+        Main.RadMenuItemAcceleration.PerformClick()
+        Assert.Equal(0.0265F, publicEvents.Xmax(4), 4)
+    End Sub
+
+    <Fact>
     Public Sub A11_ResponseSpectraPeakAtTheShakingFrequency()
         MakeRecord("a.dtb", AddressOf Sine10)
         OpenAnalyze("a.dtb")
