@@ -145,7 +145,8 @@ Public Class StartTests
             Assert.Equal("2x2", S.MultiRecord)
             Assert.Equal(ElementVisibility.Collapsed, main.RadRibbonBarCommandTabABW.Visibility)
         Finally
-            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot main).ToList()
+            ' Last opened first: Analyze, when it closes, shows Review again, which would be a new one if Review closed first.
+            For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot main).Reverse().ToList()
                 f.Close()
             Next
             Ui.Pump(100)
