@@ -172,18 +172,7 @@ Public Class SimulationTests
             Assert.InRange(plain, 1.9, 2.1)
             ' Signature recorded 100 away with a load of 10, decay rate 1: each hole is scaled by
             ' (100 / sqrt 10) / (200 / sqrt 20) = 0.7071 for its distance and by 20 / 10 for its load.
-            Dim seen = Ui.Answering(Sub() Main.RRBABWAdvanced.PerformClick(),
-                                    Function(f)
-                                        Dim p = TryCast(f, AdvancedParameters)
-                                        If p IsNot Nothing Then
-                                            p.CheckBoxUseAdvanced.Checked = True
-                                            p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
-                                            p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
-                                            p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
-                                            p.OK_Button.PerformClick()
-                                        End If
-                                        Return p IsNot Nothing
-                                    End Function)
+            UseAdvancedParameters()
             WaitForSimulation()
             Assert.Equal(1.414, SimulationAmplitude(0, 1, 0) / plain, 2)
         Finally
@@ -199,18 +188,7 @@ Public Class SimulationTests
             ' The holes of timing.csv and the parameters of ImportTimingThenAdvancedParameters:
             ' each hole is scaled by 1.414.
             ImportTimingFile()
-            Ui.Answering(Sub() Main.RRBABWAdvanced.PerformClick(),
-                         Function(f)
-                             Dim p = TryCast(f, AdvancedParameters)
-                             If p IsNot Nothing Then
-                                 p.CheckBoxUseAdvanced.Checked = True
-                                 p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
-                                 p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
-                                 p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
-                                 p.OK_Button.PerformClick()
-                             End If
-                             Return p IsNot Nothing
-                         End Function)
+            UseAdvancedParameters()
             WaitForSimulation()
             Application.OpenForms.OfType(Of Dynamic_Simulation)().Single().Close()
             ' Every hole delay gives 1.414 times the peaks of EvaluateDelaysShowsSimulatedPeaksForEachHoleDelay.
@@ -258,6 +236,22 @@ Public Class SimulationTests
                          Return True
                      End Function)
         Ui.Pump(300)
+    End Sub
+
+    ' Advanced Parameters on: the signature recorded 100 away with a load of 10, decay rate 1, no confinement or velocity.
+    Private Sub UseAdvancedParameters()
+        Ui.Answering(Sub() Main.RRBABWAdvanced.PerformClick(),
+                     Function(f)
+                         Dim p = TryCast(f, AdvancedParameters)
+                         If p IsNot Nothing Then
+                             p.CheckBoxUseAdvanced.Checked = True
+                             p.TextBoxLoad.Text = "10" : p.TextBoxDecayRate.Text = "1"
+                             p.TextBoxConfinement.Text = "0" : p.TextBoxVelocity.Text = "0"
+                             p.DataGridViewSignatures.Rows(0).Cells(3).Value = 100
+                             p.OK_Button.PerformClick()
+                         End If
+                         Return p IsNot Nothing
+                     End Function)
     End Sub
 
     ' S2: one row of two holes, hole delays From To Step; returns the results window.
