@@ -1,4 +1,4 @@
-' A1-A21: analysing records (notes C §1), run as a user does: Review a folder of records made
+' Analysing records, run as a user does: Review a folder of records made
 ' here, tick some, Analyze, then the Analyze ribbon tab and the Analyze form's own tools.
 Public Class AnalysisTests
     Implements IDisposable
@@ -25,7 +25,7 @@ Public Class AnalysisTests
     End Function
 
     ''' <summary>
-    ''' Writes a waveform record as the seismograph stores it (notes E §C.2-C.4): 1024 samples/s,
+    ''' Writes a waveform record as the seismograph stores it: 1024 samples/s,
     ''' 512 pre-trigger samples, Duration after them, 50 calibration samples, serial 1234,
     ''' 05/17/2024 14:30. counts(ch, n) is the raw value of channel ch (0 air at 0.02 mb, 1-3 radial,
     ''' vertical, transverse at 0.01 in/s) at sample n; the header peaks are the largest of them.
@@ -145,7 +145,7 @@ Public Class AnalysisTests
         Assert.Equal(0.3F, publicEvents.MaxAmp(3))
     End Sub
 
-    ' A1: stored comment lines with a lowercase z (a printable character) are shown with the record.
+    ' Stored comment lines with a lowercase z (a printable character) are shown with the record.
     <Fact>
     Public Sub A1_StoredCommentsWithALowercaseZAreShown()
         Dim file = MakeRecord("a.dtb", AddressOf Sine10)
@@ -510,8 +510,8 @@ Public Class AnalysisTests
         Assert.Equal(1, PagesPrinted(Sub() Analyze.ToolStripMenuItemPrint.PerformClick()))
     End Sub
 
-    ' A15: a Preview after a Print on the same window previews and sends nothing more to the printer
-    ' (A15 above previews first, and the preview puts back the document's own print controller).
+    ' A Preview after a Print on the same window previews and sends nothing more to the printer
+    ' (the print and preview test above previews first, and the preview puts back the document's own print controller).
     <Fact>
     Public Sub A15_PreviewAfterAPrintPrintsNothingMore()
         MakeRecord("a.dtb", AddressOf Sine10)
@@ -578,7 +578,7 @@ Public Class AnalysisTests
                End Function
     End Function
 
-    ' A16: Selected with no record ticked gives its message, and neither prints nor previews.
+    ' Selected with no record ticked gives its message, and neither prints nor previews.
     <Fact>
     Public Sub A16_PrintSetupWithNoRecordTickedPrintsNothing()
         MakeRecord("a.dtb", AddressOf Sine10)
@@ -588,7 +588,7 @@ Public Class AnalysisTests
         Next
     End Sub
 
-    ' A16: Selected with two records ticked by clicking their check cells prints and previews those two only.
+    ' Selected with two records ticked by clicking their check cells prints and previews those two only.
     <Fact>
     Public Sub A16_PrintSetupPrintsTheTickedRecordsOnly()
         For Each n In {"001", "002", "003"} : MakeRecord(n & ".dtb", AddressOf Sine10, number:=n) : Next
@@ -661,7 +661,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub A18_SaveAsTextOfADisplacementGivesItsDisplacementPeaks()
-        ' The record of A9: the radial moves 0.0080 in either way, at a velocity peak of 0.50 in/s.
+        ' The record of the displacement test above: the radial moves 0.0080 in either way, at a velocity peak of 0.50 in/s.
         MakeRecord("a.dtb", Function(ch, n) If(ch = 1 And n > 512 And n <= 1536, CInt(Math.Round(50 * Math.Cos(2 * Math.PI * 10 * (n - 512) / 1024))), 0))
         OpenAnalyze("a.dtb")
         Main.RadMenuItemDisplacement.PerformClick()
@@ -748,7 +748,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Writes a bar-graph record (notes C §5.3.5): job 007, serial 1234, from 05/17/2024 08:00, one
+    ''' Writes a bar-graph record: job 007, serial 1234, from 05/17/2024 08:00, one
     ''' sample a minute, 0.10 mb air throughout; seismic(k - 1) is sample k's seismic and vector-sum
     ''' count (0.01 in/s).
     ''' </summary>
@@ -873,7 +873,7 @@ Public Class AnalysisTests
         Assert.Equal("-0.50", Analyze.WaveformTextBoxWindowFrom.Text)
     End Sub
 
-    ' Issue 27: each run gives the record's own values, with no crash. The curves (A5, A7) come
+    ' Each run gives the record's own values, with no crash. The curves (in Curves and Compare) come
     ' from the curves file that ships with the program (the tests run in the program's folder).
 
     ''' <summary>Answers the Filter dialog with a 30 Hz seismic low pass (the form keeps its boxes).</summary>
@@ -983,7 +983,7 @@ Public Class AnalysisTests
         Assert.Contains("The FFT range is invalid", shown)
     End Sub
 
-    ' Issue 49: an image is made, with no crash, whichever seismic channels are shown.
+    ' An image is made, with no crash, whichever seismic channels are shown.
 
     <Fact>
     Public Sub A17_ImageOfTheCurvesWithNoSeismicChannelShown()

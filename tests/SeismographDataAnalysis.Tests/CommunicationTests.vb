@@ -1,4 +1,4 @@
-' C1-C19: talking to the seismograph stand-in (stubs/Seismograph) from MainForm's ribbon, over
+' Talking to the seismograph stand-in (stubs/Seismograph) from MainForm's ribbon, over
 ' its TCP port and over the pseudo-terminal the program opens as COM3 (needs LD_PRELOAD=ptyhelper.so).
 Public Class CommunicationTests
     Implements IDisposable
@@ -133,7 +133,7 @@ Public Class CommunicationTests
         Return False
     End Function
 
-    ''' <summary>C2's way in: Remote Contact, the stand-in's station in DialModem, up to the Communication screen.</summary>
+    ''' <summary>Remote Contact's way in: the stand-in's station in DialModem, up to the Communication screen.</summary>
     Private Function RemoteContact() As Communication
         Ui.Answering(Sub()
                          Main.RRBRemoteContact.PerformClick()
@@ -142,7 +142,7 @@ Public Class CommunicationTests
         Return Forms.Communication
     End Function
 
-    ''' <summary>C7's way in: the Advanced terminal, contact on the COM port (F3).</summary>
+    ''' <summary>The Advanced terminal's way in: contact on the COM port (F3).</summary>
     Private Function Terminal() As AdvancedCommunication
         Main.RRBAdvancedTerminal.PerformClick()
         Ui.Pump(300)
@@ -162,7 +162,7 @@ Public Class CommunicationTests
         Return Latin.GetBytes(s.Substring(a, z + 4 - a))
     End Function
 
-    ' ---- C1 - C19 ----------------------------------------------------------------------------
+    ' ---- contact, downloads and the unit's setup ---------------------------------------------
 
     <Fact>
     Public Sub C1_DirectContactReadsTheUnitOnTheComPortAndListsItsEvents()
@@ -688,7 +688,7 @@ Public Class CommunicationTests
         Assert.False(Forms.PreviewRecord.Visible)
     End Sub
 
-    ' ---- issues 26 and 28 ---------------------------------------------------------------------
+    ' ---- bar previews, sensor gain and duplicates ---------------------------------------------
 
     <Fact>
     Public Sub PreviewOfABarRecordDrawsItsBars()

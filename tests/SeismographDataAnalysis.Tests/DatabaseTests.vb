@@ -1,4 +1,4 @@
-' D1-D4: the remote ClientData and eBlast databases, through the SQL Server stand-in on 127.0.0.1:1433
+' The remote ClientData and eBlast databases, through the SQL Server stand-in on 127.0.0.1:1433
 ' and the FTP server on 127.0.0.1:2121 (both started by .ci/services). Rows are read back from the
 ' stand-in's SQLite files with the sqlite3 tool.
 Public Class DatabaseTests
@@ -120,8 +120,8 @@ Public Class DatabaseTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New KeyEventArgs(Keys.Delete)})
     End Sub
 
-    ' D1: Ctrl+Shift+F12 in Review; the client, login, station and the ticked records' Data and Images
-    ' rows land in ClientData and are deleted again. Peaks from the records' headers (notes E C.3):
+    ' Ctrl+Shift+F12 in Review; the client, login, station and the ticked records' Data and Images
+    ' rows land in ClientData and are deleted again. Peaks from the records' headers:
     ' 001 radial 25 counts/100 = 0.25 at 100/10 = 10.0 Hz, ..., air 2*10/100 = 0.2 -> 20 log10(0.2/2e-7) = 120 dB.
     <Fact>
     Public Sub D1RemoteClientDataStoresAndDeletesClientStationAndRecords()
@@ -163,7 +163,7 @@ Public Class DatabaseTests
                       "1" & vbLf & "3" & vbLf & "1" & vbLf & "3", "0" & vbLf & "0" & vbLf & "0", "0" & vbLf & "0"}, rows)
     End Sub
 
-    ' D2: Ctrl+Shift+F12 in the print window; the chosen station's report pages go by FTP to its folder.
+    ' Ctrl+Shift+F12 in the print window; the chosen station's report pages go by FTP to its folder.
     <Fact>
     Public Sub D2ClientDataImagesUploadsReportPagesToTheStationFolder()
         Sql("ClientData", "INSERT INTO Stations VALUES ('DBT2', 'TS2', 'dbt2/ts2')")
@@ -191,7 +191,7 @@ Public Class DatabaseTests
         Assert.Equal({&HFF, &HD8}, IO.File.ReadAllBytes(FtpDir & "/dbt2/ts2/1234202406031435001.jpeg").Take(2).Select(Function(b) CInt(b)))
     End Sub
 
-    ' D3: AutoReceive's Open Connection; the client and station picked in SelectRemoteIDs are kept.
+    ' AutoReceive's Open Connection; the client and station picked in SelectRemoteIDs are kept.
     <Fact>
     Public Sub D3SelectRemoteIDsKeepsTheChosenClientAndStation()
         Sql("ClientData", "INSERT INTO Clients (ClientID) VALUES ('DBT3'); INSERT INTO Stations VALUES ('DBT3', 'TS3a', ''); INSERT INTO Stations VALUES ('DBT3', 'TS3b', '')")
@@ -221,10 +221,10 @@ Public Class DatabaseTests
         Assert.Equal({"DBT3", "TS3b", "DBT3", "TS3b"}, {Settings.RemoteClientID, Settings.RemoteStationID, auto.TextBoxClientID.Text, auto.TextBoxStationID.Text})
     End Sub
 
-    ' D4: a record previewed (as Communication.GetPreviewRecord leaves it) is sent to eBlast: the login
+    ' A record previewed (as Communication.GetPreviewRecord leaves it) is sent to eBlast: the login
     ' is checked, shots and stations are listed, and a Measurements row holds its peaks and page.
     ' Header of record 001: SN 0x04D2 = 1234, seismic trigger 50/100 = 0.5 in/s, air trigger byte 50 ->
-    ' 20 log10(2*50/100/2e-7) = 133.98 dB; peaks as in D1; the page is a TIFF ("II*").
+    ' 20 log10(2*50/100/2e-7) = 133.98 dB; peaks as in the remote client data test above; the page is a TIFF ("II*").
     <Fact>
     Public Sub D4PreviewRecordSendsTheRecordToEBlast()
         Sql("eBlast", "INSERT INTO BlastLogin VALUES ('DBT4', 'blaster', 'pw'); INSERT INTO LogData VALUES ('DBT4', 17, '2024-06-03 14:00:00.000'); " &
@@ -259,7 +259,7 @@ Public Class DatabaseTests
                      Sql("eBlast", "SELECT ClientID, LogID, StationID, SeisType, SN, SeisTrig, round(AirTrig, 2), CalDate, Rad, RadHz, Ver, VerHz, Tra, TraHz, Air, AirHz, Location, LatD, hex(substr(Image, 1, 3)) FROM Measurements WHERE ClientID = 'DBT4'"))
     End Sub
 
-    ' D3: after a login with a wrong password, the corrected login opens the window again.
+    ' After a login with a wrong password, the corrected login opens the window again.
     <Fact>
     Public Sub D3SelectRemoteIDsOpensAgainAfterAFailedLogin()
         D3SelectRemoteIDsKeepsTheChosenClientAndStation()   ' leaves AutoReceive on its Upload tab

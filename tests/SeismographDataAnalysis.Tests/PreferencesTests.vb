@@ -1,6 +1,6 @@
 Imports Telerik.WinControls
 
-' P1, P2: Preferences opened from MainForm's ribbon. Gains.XML, Advanced.XML and VFCurves.xml live in
+' Preferences opened from MainForm's ribbon. Gains.XML, Advanced.XML and VFCurves.xml live in
 ' the working folder, so each test works in a folder of its own.
 Public Class PreferencesTests
     Implements IDisposable
@@ -71,7 +71,7 @@ Public Class PreferencesTests
         Return data.Tables(table).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray.Take(cells).Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture).Replace(vbCr, "").Replace(vbLf, "/")))).ToArray()
     End Function
 
-    ' P3: the four "Convert" buttons read data/preferences/Old.mdb, an Access 2000 file holding the
+    ' The four "Convert" buttons read data/preferences/Old.mdb, an Access 2000 file holding the
     ' tables of the old databases, and write the XML files the program reads.
     <Fact>
     Public Sub ConvertersWriteTheOldAccessTablesAsXml()
@@ -232,7 +232,7 @@ Public Class PreferencesTests
         Assert.Equal(70, S.ColorBand5Hz)
     End Sub
 
-    ' P1: a heading typed into the grid's new row, its last cell still being typed, is saved.
+    ' A heading typed into the grid's new row, its last cell still being typed, is saved.
     <Fact>
     Public Sub HeadingTypedInTheNewRowIsSaved()
         InPreferences(Main.RRBHeadings,
@@ -248,7 +248,7 @@ Public Class PreferencesTests
         Assert.Contains("Quarry|North pit|", Rows(New DataSet1, S.HeadingsPath, "Headings"))
     End Sub
 
-    ' P1: the Headings dialog opened three times, as the program opens it, with clicks in its grid and
+    ' The Headings dialog opened three times, as the program opens it, with clicks in its grid and
     ' closed from the grid, keeps every heading of the file, one added to the file in between too.
     <Fact>
     Public Sub HeadingsDialogOpenedAgainKeepsEveryHeading()
@@ -273,7 +273,7 @@ Public Class PreferencesTests
         Assert.Equal({"A|Alpha|", "B|Bravo|", "C|Charlie|"}, Rows(New DataSet1, S.HeadingsPath, "Headings"))
     End Sub
 
-    ' P3: Convert with no VFCurves.mdb in the working folder says so and leaves VFCurves.xml as it was.
+    ' Convert with no VFCurves.mdb in the working folder says so and leaves VFCurves.xml as it was.
     <Fact>
     Public Sub CurvesConvertedWithoutTheOldDatabaseKeepTheCurvesFile()
         Dim curves As New Curves

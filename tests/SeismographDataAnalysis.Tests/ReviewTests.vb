@@ -1,6 +1,6 @@
-' R1-R14: reviewing, finding, reporting and sharing records, each run from MainForm's ribbon on a
+' Reviewing, finding, reporting and sharing records, each run from MainForm's ribbon on a
 ' folder holding copies of the sample records (stubs/Seismograph/records: three .dtb, two .bar).
-' Expected values are worked out from the records' bytes (notes E §C), e.g. record 001: radial
+' Expected values are worked out from the records' bytes, e.g. record 001: radial
 ' count 25 -> 0.25 in/s at 10.0 Hz, air count 10 -> 0.2 mb = 20·log10(0.2/2e-7) = 120 dB.
 Public Class ReviewTests
     Implements IDisposable
@@ -40,7 +40,7 @@ Public Class ReviewTests
         IO.Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>R1's entry, Review Records; waits until the grid holds every record of the folder.</summary>
+    ''' <summary>Opens Review Records; waits until the grid holds every record of the folder.</summary>
     Private Function OpenReview() As ReviewRecords
         Main.RRBReview.PerformClick()
         Dim review = Global.Seismograph_Data_Analysis.My.MyProject.Forms.ReviewRecords
@@ -242,7 +242,7 @@ Public Class ReviewTests
         Assert.Equal("0.40", Row(review, Wave2).Cells(5).Value)
     End Sub
 
-    ' R4: Find searches only the record types ticked.
+    ' Find searches only the record types ticked.
     <Fact>
     Public Sub R4_FindSearchesOnlyTheTickedRecordTypes()
         Dim review = OpenReview()
@@ -427,7 +427,7 @@ Public Class ReviewTests
         Assert.DoesNotContain(Folder & "ge_001.dtb", IO.Directory.GetFiles(Folder))
     End Sub
 
-    ' R10: Store Headings opened three times, a heading clicked and selected each time, leaves
+    ' Store Headings opened three times, a heading clicked and selected each time, leaves
     ' Headings.xml holding just its headings.
     <Fact>
     Public Sub R10_StoreHeadingsOpenedAgainKeepsTheHeadingsFile()
@@ -576,7 +576,7 @@ Public Class ReviewTests
         Assert.Equal("0.30", Row(review, Wave1).Cells(5).Value)
     End Sub
 
-    ' R3, R12: a merged record of 001 (its air peak raised to 50 counts = 1.0 mb = 134 dB) and 002
+    ' A merged record of 001 (its air peak raised to 50 counts = 1.0 mb = 134 dB) and 002
     ' (124 dB), listed with Load Graphics off, then its properties.
     <Fact>
     Public Sub R3_R12_MergedRecordShowsItsOwnPeaksDatesAndSerialNumber()
@@ -594,7 +594,7 @@ Public Class ReviewTests
         Next
     End Sub
 
-    ' R4: Find with Bar Graph ticked finds the bar records of 10 and 11 June.
+    ' Find with Bar Graph ticked finds the bar records of 10 and 11 June.
     <Fact>
     Public Sub R4_FindWithBarGraphTickedFindsTheBarRecords()
         Dim review = OpenReview()
@@ -612,7 +612,7 @@ Public Class ReviewTests
         Assert.Equal({Bar1, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
-    ' R5: Excel takes the report under its one-line heading.
+    ' Excel takes the report under its one-line heading.
     <Fact>
     Public Sub R5_ExcelTakesTheReportUnderAOneLineHeading()
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
@@ -629,7 +629,7 @@ Public Class ReviewTests
         Assert.Contains(csv, Function(l) l.Contains(Wave1))
     End Sub
 
-    ' R1: with Load Graphics off, a bar record's graph is drawn when its row is entered, from that
+    ' With Load Graphics off, a bar record's graph is drawn when its row is entered, from that
     ' record's own samples (30 from 10 June 08:00), not from those of the record read before it.
     <Fact>
     Public Sub R1_BarRecordEnteredIsDrawnFromItsOwnSamples()
@@ -641,7 +641,7 @@ Public Class ReviewTests
         Assert.Equal(#6/10/2024 8:00:00 AM#, JobStartDateTime)
     End Sub
 
-    ' S4: Import Timing pressed when the chosen file has been moved away gives a message and keeps
+    ' Import Timing pressed when the chosen file has been moved away gives a message and keeps
     ' the timing imported before.
     <Fact>
     Public Sub S4_ImportTimingWithTheFileGoneKeepsTheTimingImportedBefore()

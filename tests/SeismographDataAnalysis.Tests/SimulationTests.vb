@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Seismograph_Data_Analysis
 
-' S1-S6: blast simulation on the ABW tab. The tab needs a valid Alpha-Blast code, which is not made
+' Blast simulation on the ABW tab. The tab needs a valid Alpha-Blast code, which is not made
 ' here: the ABW handlers are clicked directly, as the ribbon would (the elements exist while hidden).
 ' The signature data/sim/sig20hz.dtb holds 10 cycles of a 20 Hz sine (0.5 s at 1024 samples/s),
 ' peaks R 1.00, V 0.50, T 0.25 in/s. A second copy delayed by d ms is added d * 1.024 samples
@@ -221,7 +221,7 @@ Public Class SimulationTests
         End Try
     End Sub
 
-    ' S1 through the ribbon: pick sig20hz.dtb in the file dialog, then Process.
+    ' Select Signatures through the ribbon: pick sig20hz.dtb in the file dialog, then Process.
     Private Sub SelectSignature()
         ReDim SignaturePath(0)
         Dim processing = False
@@ -254,7 +254,7 @@ Public Class SimulationTests
                      End Function)
     End Sub
 
-    ' S2: one row of two holes, hole delays From To Step; returns the results window.
+    ' One row of two holes, hole delays From To Step; returns the results window.
     Private Function EvaluateDelays(From As Integer, [To] As Integer, [Step] As Integer) As ShowSimulations
         Dim accepted = False
         Ui.Answering(Sub() Main.RRBEvaluateDelays.PerformClick(),
@@ -279,7 +279,7 @@ Public Class SimulationTests
         Return results
     End Function
 
-    ' S4 through the ribbon: browse to timing.csv, keep the column roles offered, import.
+    ' Import Timing through the ribbon: browse to timing.csv, keep the column roles offered, import.
     Private Sub ImportTimingFile()
         Dim importing = False
         Ui.Answering(Sub() Main.RRBImportTiming.PerformClick(),

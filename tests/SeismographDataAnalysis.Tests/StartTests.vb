@@ -1,6 +1,6 @@
 Imports Telerik.WinControls
 
-' M1–M4 and the ribbon: the program's own start form, as MyApplication.OnCreateMainForm creates it.
+' The program's own start form and its ribbon, as MyApplication.OnCreateMainForm creates it.
 Public Class StartTests
 
     Private ReadOnly S As Global.Seismograph_Data_Analysis.My.MySettings = Global.Seismograph_Data_Analysis.My.MySettings.Default
@@ -78,7 +78,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Issue 8: one item of each ribbon tab, clicked as the user reaches it, opens its target.
+    ''' One item of each ribbon tab, clicked as the user reaches it, opens its target.
     ''' (The Alpha-Blast tab is out of reach without a code.)
     ''' </summary>
     <Fact>
