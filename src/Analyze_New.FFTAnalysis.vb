@@ -171,8 +171,6 @@ Partial Public Class Analyze_New
     Sub DrawFFTAnalysis()
         Dim MyImage As Image
         Dim KD As Single
-        Dim ISO1 As SizeF
-        Dim ISO2 As SizeF
 
         ' The saved settings overwrite whatever is in these boxes on every redraw.
         FFTTextBoxFrom.Text = My.Settings.StartFFTHz
