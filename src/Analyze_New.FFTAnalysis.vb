@@ -170,7 +170,7 @@ Partial Public Class Analyze_New
     ''' </summary>
     Sub DrawFFTAnalysis()
         Dim MyImage As Image
-        Dim KD As Single
+        Dim SavedDPI As Single
 
         ' The saved settings overwrite whatever is in these boxes on every redraw.
         FFTTextBoxFrom.Text = My.Settings.StartFFTHz
@@ -190,7 +190,7 @@ Partial Public Class Analyze_New
         g.Clear(Color.White)
         ' DPI is forced to 1 while DoPrintFFT draws into this screen bitmap, and the saved value
         ' is restored at the end of the method.
-        KD = My.Settings.DPI
+        SavedDPI = My.Settings.DPI
         My.Settings.DPI = 1
 
         ' The bottom and right limits are pulled in by one character's height and width in the
@@ -209,7 +209,7 @@ Partial Public Class Analyze_New
         Else
             TabControlAnalysis.SelectedTab = TabPageFilter
         End If
-        My.Settings.DPI = KD
+        My.Settings.DPI = SavedDPI
 
     End Sub
 
