@@ -11,19 +11,6 @@ Partial Public Class Analyze_New
     Dim StopAnimate As Boolean   'Tells the animation to Stop
 
     Public Sub DrawDisplacement()
-        Dim nGraphs As Integer = 1
-        ' One graph is counted for each pair of enabled axes.
-        If My.Settings.ShowRadial = True And My.Settings.ShowVertical = True Then
-            nGraphs += 1
-        End If
-        If My.Settings.ShowTransverse = True And My.Settings.ShowVertical = True Then
-            nGraphs += 1
-        End If
-        If My.Settings.ShowRadial = True And My.Settings.ShowTransverse = True Then
-            nGraphs += 1
-        End If
-        Dim stuffHeight As Single = PictureBoxAnalysis.Width / nGraphs
-
         'Draw RV ' -------------------------------------------------------------------------
 
         If My.Settings.ShowRadial = True And My.Settings.ShowVertical = True Then
