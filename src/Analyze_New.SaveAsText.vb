@@ -345,7 +345,7 @@ Partial Public Class Analyze_New
             If MsgBox("The data are saved.  Do you want to view the contents with Notepad?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 ' The path is wrapped in quotes because every generated name contains spaces, as
                 ' in "shot12 Bargraph.txt". Unquoted, Notepad would get a split argument.
-                Dim Result As Double = Shell("notepad.exe """ & SaveFileDialog1.FileName & """", AppWinStyle.NormalFocus)
+                Shell("notepad.exe """ & SaveFileDialog1.FileName & """", AppWinStyle.NormalFocus)
             End If
         End If
     End Sub
