@@ -27,7 +27,7 @@ Partial Public Class Analyze_New
     Private Sub LabelPreview_Click(sender As System.Object, e As System.EventArgs) Handles LabelPreview.Click
         DisplayedWindowLeft = Window_Left
         DisplayedWindowRight = Window_Right
-        DisplayedWindowWidth = CInt(Window_Right - Window_Left)
+        DisplayedWindowWidth = Window_Right - Window_Left
         SingleRecord = True
         Dim AutoScale As Boolean
         Dim PreFixedAcousticScale As Single
@@ -201,7 +201,7 @@ Partial Public Class Analyze_New
 
         DisplayedWindowLeft = Window_Left
         DisplayedWindowRight = Window_Right
-        DisplayedWindowWidth = CInt(DisplayedWindowRight - DisplayedWindowLeft)
+        DisplayedWindowWidth = DisplayedWindowRight - DisplayedWindowLeft
 
         Dim PreProcess_Type As Integer = Process_Type
         Select Case Process_Type
@@ -209,13 +209,13 @@ Partial Public Class Analyze_New
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 ' The loop runs from 0 to the width inclusive, so it copies width + 1 samples from
                 ' each of channels 0 to 3.
-                For C As Integer = 0 To CInt(DisplayedWindowWidth)
-                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
+                For C As Integer = 0 To DisplayedWindowWidth
+                    FFTDataArray(0, C) = Wave(0, DisplayedWindowLeft + C)
+                    FFTDataArray(1, C) = Wave(1, DisplayedWindowLeft + C)
+                    FFTDataArray(2, C) = Wave(2, DisplayedWindowLeft + C)
+                    FFTDataArray(3, C) = Wave(3, DisplayedWindowLeft + C)
                 Next
-                FFT(CInt(DisplayedWindowWidth))
+                FFT(DisplayedWindowWidth)
             Case 2, 102 'Waveform Curves
                 DrawCurvesAnalysis()
             Case 3, 103 'Displacement Waveform
@@ -230,12 +230,12 @@ Partial Public Class Analyze_New
                 End If
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 For C As Integer = 0 To DisplayedWindowWidth
-                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(0, C) = Wave(0, DisplayedWindowLeft + C)
+                    FFTDataArray(1, C) = Wave(1, DisplayedWindowLeft + C)
+                    FFTDataArray(2, C) = Wave(2, DisplayedWindowLeft + C)
+                    FFTDataArray(3, C) = Wave(3, DisplayedWindowLeft + C)
                 Next
-                FFT(CInt(DisplayedWindowWidth))
+                FFT(DisplayedWindowWidth)
                 Displacement()
             Case 4, 104 'Acceleration
                 Acceleration()
@@ -247,12 +247,12 @@ Partial Public Class Analyze_New
                 End If
                 ReDim FFTDataArray(4, UBound(Wave, 2))
                 For C As Integer = 0 To DisplayedWindowWidth
-                    FFTDataArray(0, C) = CSng(Wave(0, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(1, C) = CSng(Wave(1, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(2, C) = CSng(Wave(2, CInt(DisplayedWindowLeft) + C))
-                    FFTDataArray(3, C) = CSng(Wave(3, CInt(DisplayedWindowLeft) + C))
+                    FFTDataArray(0, C) = Wave(0, DisplayedWindowLeft + C)
+                    FFTDataArray(1, C) = Wave(1, DisplayedWindowLeft + C)
+                    FFTDataArray(2, C) = Wave(2, DisplayedWindowLeft + C)
+                    FFTDataArray(3, C) = Wave(3, DisplayedWindowLeft + C)
                 Next
-                FFT(CInt(DisplayedWindowWidth))
+                FFT(DisplayedWindowWidth)
                 Acceleration()
             ' Sound pressure records are printed with no extra processing.
             Case 5, 105 'Sound Pressure
