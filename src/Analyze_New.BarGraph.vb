@@ -423,7 +423,7 @@ Partial Public Class Analyze_New
                 If j > 0 Then
                     ' The first entry keeps the absolute sample and the rest are differences, so a
                     ' running sum restores the channel: 250, 260, 270 becomes 250, 10, 10.
-                    delta(j) = CInt(ChannelWave(j) - ChannelWave(j - 1))
+                    delta(j) = ChannelWave(j) - ChannelWave(j - 1)
                 Else
                     delta(j) = ChannelWave(j)
                 End If
