@@ -17,7 +17,7 @@ Partial Public Class Analyze_New
 
         ' draws the waveform on the screen
 
-        Dim bob As Image
+        Dim CalsImage As Image
         Dim AmplitudeScale As Single
         Dim CalWidth As Integer
         Dim g2 As Graphics
@@ -45,8 +45,8 @@ Partial Public Class Analyze_New
         g.Clear(Color.White)
 
         ' setup the graphics for the amplitude scale
-        bob = New Bitmap(PictureBoxCals.Width, PictureBoxCals.Height)
-        g2 = Graphics.FromImage(bob) ' get ready to draw
+        CalsImage = New Bitmap(PictureBoxCals.Width, PictureBoxCals.Height)
+        g2 = Graphics.FromImage(CalsImage) ' get ready to draw
         g2.Clear(Color.White)  ' clear background
         CalWidth = 0
 
@@ -475,7 +475,7 @@ Partial Public Class Analyze_New
         ' analysis bitmap below.
         g.Dispose()
 
-        PictureBoxCals.Image = bob   ' show the acceleration scale
+        PictureBoxCals.Image = CalsImage   ' show the acceleration scale
         g2.Dispose()
 
         ' Types with no analysis show a placeholder, and types not listed in any case leave
@@ -484,12 +484,12 @@ Partial Public Class Analyze_New
             Case 0, 3, 4, 10, 51, 60, 100, 103, 104, 110, 151
                 ' draw a blank for the analysis spot
 
-                Dim bob2 As Object
+                Dim EmptyAnalysisImage As Object
                 Dim CenterFormat As StringFormat
                 Dim TextLabelFont As Font
 
-                bob2 = New Bitmap(PictureBoxAnalysis.Width, PictureBoxAnalysis.Height)
-                g = Graphics.FromImage(bob2)
+                EmptyAnalysisImage = New Bitmap(PictureBoxAnalysis.Width, PictureBoxAnalysis.Height)
+                g = Graphics.FromImage(EmptyAnalysisImage)
                 g.Clear(Color.White) ' clear background
                 CenterFormat = New StringFormat ' center the text
                 CenterFormat.Alignment = StringAlignment.Center
@@ -497,7 +497,7 @@ Partial Public Class Analyze_New
 
                 g.DrawString("No Analysis to Display", TextLabelFont, Brushes.Black, CSng(PictureBoxAnalysis.Width / 2), CSng(PictureBoxAnalysis.Height / 2), CenterFormat)
                 TextLabelFont.Dispose()
-                PictureBoxAnalysis.Image = bob2 ' put this bitmap on the display
+                PictureBoxAnalysis.Image = EmptyAnalysisImage ' put this bitmap on the display
 
                 g.Dispose()
 
