@@ -123,7 +123,7 @@ Partial Public Class Analyze_New
         ' these gauges.
         Dim Ythreshold = System.Math.Max(MaxAmp(1), MaxAmp(2))
         Ythreshold = System.Math.Max(Ythreshold, MaxAmp(3))
-        Dim odd(0) As Single : odd(0) = 1 / 4
+        Dim CentralCircleRadius(0) As Single : CentralCircleRadius(0) = 1 / 4
         Dim I As Integer
         For I = 0 To 3
             If Microsoft.VisualBasic.Left(Order(I), 1) = "R" And My.Settings.ShowRadial Then
@@ -152,7 +152,7 @@ Partial Public Class Analyze_New
                     .GaugeBorderStyle = New Pen() {New Pen(Color.Black, 3)}
                     .GaugeCentralCircleBackStyle = New SolidBrush() {New SolidBrush(My.Settings.ColorRadial)}
                     .GaugeCentralCircleBorderStyle = New Pen() {New Pen(My.Settings.ColorRadial, 1)}
-                    .GaugeCentralCircleRadius = odd
+                    .GaugeCentralCircleRadius = CentralCircleRadius
                     .GaugeBigTickStyle = New Pen() {New Pen(My.Settings.ColorRadial, 5)}
                     .GaugeSmallTickStyle = New Pen() {New Pen(My.Settings.ColorRadial, 1)}
                     .GaugeMarginFactor = 0.05
@@ -190,7 +190,7 @@ Partial Public Class Analyze_New
                     .GaugeBorderStyle = New Pen() {New Pen(Color.Black, 3)}
                     .GaugeCentralCircleBackStyle = New SolidBrush() {New SolidBrush(My.Settings.ColorVertical)}
                     .GaugeCentralCircleBorderStyle = New Pen() {New Pen(My.Settings.ColorVertical, 1)}
-                    .GaugeCentralCircleRadius = odd
+                    .GaugeCentralCircleRadius = CentralCircleRadius
                     .GaugeBigTickStyle = New Pen() {New Pen(My.Settings.ColorVertical, 5)}
                     .GaugeSmallTickStyle = New Pen() {New Pen(My.Settings.ColorVertical, 1)}
                     .SeriesColor = New Color() {My.Settings.ColorVertical}
@@ -226,7 +226,7 @@ Partial Public Class Analyze_New
                     .GaugeBorderStyle = New Pen() {New Pen(Color.Black, 3)}
                     .GaugeCentralCircleBackStyle = New SolidBrush() {New SolidBrush(My.Settings.ColorTransverse)}
                     .GaugeCentralCircleBorderStyle = New Pen() {New Pen(My.Settings.ColorTransverse, 1)}
-                    .GaugeCentralCircleRadius = odd
+                    .GaugeCentralCircleRadius = CentralCircleRadius
                     .GaugeBigTickStyle = New Pen() {New Pen(My.Settings.ColorTransverse, 5)}
                     .GaugeSmallTickStyle = New Pen() {New Pen(My.Settings.ColorTransverse, 1)}
                     .SeriesColor = New Color() {My.Settings.ColorTransverse}
