@@ -63,13 +63,13 @@ Partial Public Class Analyze_New
                     ' in. An AirUnits value outside 0 to 3 leaves AirScale unchanged. In case 0,
                     ' an entry of 120 gives 0.0000002 * 10^6 = 0.2.
                     Select Case My.Settings.AirUnits
-                        Case 0
+                        Case enumAir.dB
                             AirScale = 0.0000002 * 10 ^ (Values(0) / 20)
-                        Case 1
+                        Case enumAir.mbar
                             AirScale = Values(0)
-                        Case 2
+                        Case enumAir.psi
                             AirScale = Values(0) / 0.0145
-                        Case 3
+                        Case enumAir.Pa_z
                             AirScale = Values(0) * 10
                    End Select
                 Else

@@ -317,7 +317,7 @@ Partial Public Class Analyze_New
         TextBoxLocatorData.Text = Bar_DateTime(locator) & vbCrLf
         If My.Settings.ShowBarAcoustic = True Then
             Select Case My.Settings.AirUnits
-                Case 0
+                Case enumAir.dB
                     If Bar_Data(0, locator) > 0 Then
                         ' Bar_Data is in millibars (Pa is 100 times the value, PSI 0.0145 times),
                         ' so 0.0000002 mb is the dB reference. For example, 0.002 mb gives 20 ×
@@ -327,11 +327,11 @@ Partial Public Class Analyze_New
                     Else
                         TextBoxLocatorData.Text &= "Acoustic: 0 dBL" & vbCrLf
                     End If
-                Case 1
+                Case enumAir.mbar
                     TextBoxLocatorData.Text &= "Acoustic: " & Format(Bar_Data(0, locator), "0.00 Mb") & vbCrLf
-                Case 2
+                Case enumAir.psi
                     TextBoxLocatorData.Text &= "Acoustic: " & Format(0.0145 * Bar_Data(0, locator), "0.0000 PSI") & vbCrLf
-                Case 3
+                Case enumAir.Pa_z
                     TextBoxLocatorData.Text &= "Acoustic: " & Format(100 * Bar_Data(0, locator), "0 Pa") & vbCrLf
             End Select
         End If

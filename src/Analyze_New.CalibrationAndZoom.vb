@@ -257,13 +257,13 @@ Partial Public Class Analyze_New
         GetScales()
 
         If Not UseAdvancedSensors Then TextBoxSeismicScale.Text = Format(SeisScale, My.Settings.UnitsFormat)
-        If My.Settings.AirUnits = 0 Then
+        If My.Settings.AirUnits = enumAir.dB Then
             ' These conversions treat AirScale as millibars. 2e-7 mbar is the 20 µPa dB reference,
             ' so 0.2 mbar gives 120 dB. The factor 0.0145 gives psi and 100 gives pascals.
             TextBoxAcousticScale.Text = Format(20 * Log10(AirScale / 0.0000002), "0")
-        ElseIf My.Settings.AirUnits = 1 Then
+        ElseIf My.Settings.AirUnits = enumAir.mbar Then
             TextBoxAcousticScale.Text = Format(AirScale, "0.00")
-        ElseIf My.Settings.AirUnits = 2 Then
+        ElseIf My.Settings.AirUnits = enumAir.psi Then
             TextBoxAcousticScale.Text = Format(0.0145 * AirScale, "0.0000")
         Else
             TextBoxAcousticScale.Text = Format(100 * AirScale, "0")

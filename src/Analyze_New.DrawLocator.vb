@@ -60,7 +60,7 @@ Partial Public Class Analyze_New
                 TextBoxLocatorData.Text &= "Acoustic: "
 
                 Select Case My.Settings.AirUnits
-                    Case 0
+                    Case enumAir.dB
                         ' Log10 of zero is negative infinity, so a zero reading prints 0 dBL
                         ' instead. Otherwise dBL is 20 * log10(|p| / 2.0E-07), e.g. 2.0E-05 gives
                         ' 40 dBL.
@@ -70,15 +70,15 @@ Partial Public Class Analyze_New
                             TextBoxLocatorData.Text &= " 0 dBL" & vbCrLf
                         End If
 
-                    Case 1
+                    Case enumAir.mbar
                         ' Wave(0) is shown unscaled as millibars; the PSI and Pa cases scale that
                         ' same value.
                         TextBoxLocatorData.Text &= Format(Wave(0, locator), "0.00 Mb") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
-                    Case 2
+                    Case enumAir.psi
                         TextBoxLocatorData.Text &= Format(Wave(0, locator) * 0.0145, "0.0000 PSI") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
-                    Case 3
+                    Case enumAir.Pa_z
                         TextBoxLocatorData.Text &= Format(Wave(0, locator) * 100, "0 Pa") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
                 End Select
@@ -203,7 +203,7 @@ Partial Public Class Analyze_New
                             TextBoxLocatorData.Text &= "Acoustic: "
 
                             Select Case My.Settings.AirUnits
-                                Case 0
+                                Case enumAir.dB
                                     ' Same zero guard as the raw acoustic line, applied to the
                                     ' Analysis value.
                                     If Math.Abs(Analysis(0, locator)) > 0 Then
@@ -214,13 +214,13 @@ Partial Public Class Analyze_New
                                         TextBoxLocatorData.Text &= " 0 dBL" & vbCrLf
                                     End If
 
-                                Case 1
+                                Case enumAir.mbar
                                     TextBoxLocatorData.Text &= Format(Analysis(0, locator), "0.00 Mb") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
-                                Case 2
+                                Case enumAir.psi
                                     TextBoxLocatorData.Text &= Format(Analysis(0, locator) * 0.0145, "0.0000 PSI") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
-                                Case 3
+                                Case enumAir.Pa_z
                                     TextBoxLocatorData.Text &= Format(Analysis(0, locator) * 100, "0 Pa") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
 
                             End Select

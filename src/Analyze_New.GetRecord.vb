@@ -210,13 +210,13 @@ Partial Public Class Analyze_New
         ' With UseAdvancedSensors set, the seismic scale box keeps its previous text.
         If UseAdvancedSensors = False Then TextBoxSeismicScale.Text = Format(SeisScale, My.Settings.UnitsFormat)
 
-        If My.Settings.AirUnits = 0 Then
+        If My.Settings.AirUnits = enumAir.dB Then
             ' AirUnits 0 shows decibels against a 0.0000002 reference. For example, AirScale 0.02
             ' gives a ratio of 100000, shown as 100. An AirScale of 0 gives negative infinity.
             TextBoxAcousticScale.Text = Format(20 * Math.Log10((AirScale / 0.0000002)), "0")
-        ElseIf My.Settings.AirUnits = 1 Then
+        ElseIf My.Settings.AirUnits = enumAir.mbar Then
             TextBoxAcousticScale.Text = Format(AirScale, "0.00")
-        ElseIf My.Settings.AirUnits = 2 Then
+        ElseIf My.Settings.AirUnits = enumAir.psi Then
             ' AirScale 2 displays as 0.0290.
             TextBoxAcousticScale.Text = Format(0.01450 * AirScale, "0.0000")
         Else
