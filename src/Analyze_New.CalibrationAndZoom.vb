@@ -85,7 +85,7 @@ Partial Public Class Analyze_New
 
         ' The full-scale pulse is 0.5 when Units is 0 and 12.7 otherwise, which is 0.5 × 25.4
         ' (inches to millimetres).
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             Range = 0.5
         Else
             Range = 12.7
@@ -126,7 +126,7 @@ Partial Public Class Analyze_New
 
         ' Only Units = 1 divides by 25.4. Any other non-zero Units keeps Range at 12.7 but
         ' compares Cal undivided.
-        If My.Settings.Units = 1 Then CalUnits = 25.4
+        If My.Settings.Units = Unit.Metric Then CalUnits = 25.4
 
         ' Dividing by CalUnits compares in inches. For example, 12.0 mm / 25.4 = 0.472 is OK,
         ' while 11.9 mm gives 0.4685 and reads LO.

@@ -65,7 +65,7 @@ Partial Public Class Analyze_New
         Dim m As Single
         Peak = 0
         Trough = 0
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             CalPulse = 0.5
         Else
             ' 12.7 is 0.5 times 25.4, matching the Target used below.
@@ -99,7 +99,7 @@ Partial Public Class Analyze_New
         p1.X = PictureBoxCals.Width / 2
         p1.Y = TraceZero - ChannelSpacing
         Dim Target As Single = 1
-        If My.Settings.Units = 1 Then Target = 25.4
+        If My.Settings.Units = Unit.Metric Then Target = 25.4
         If (AmplitudeMax / Target >= 0.47 And AmplitudeMax / Target <= 0.53) Then
             gfx.DrawString("Cal " & Format(AmplitudeMax, My.Settings.UnitsFormat & " OK"), TextFont, TextBrush, p1.X, p1.Y, sf)
         ElseIf AmplitudeMax / Target < 0.47 Then
