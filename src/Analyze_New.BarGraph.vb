@@ -366,7 +366,7 @@ Partial Public Class Analyze_New
         DrawBarRecord()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModifyBar.Click
+    Private Sub ButtonModifyBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonModifyBar.Click
         If ModifyBarParameters.ShowDialog = Windows.Forms.DialogResult.OK Then
             DrawBarRecord()
         End If
