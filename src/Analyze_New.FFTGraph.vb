@@ -16,10 +16,10 @@ Partial Public Class Analyze_New
 
     Private Sub DoPrintFFT(ByVal GraphTop As Integer, ByVal GraphBottom As Integer, ByVal g As Object, ByVal Center As Integer, ByVal PrintAreaWidth As Integer, ByVal FontScale As Integer)
         Dim i As Integer
-        Dim printtowidth As Integer
-        Dim leftint As Integer
+        Dim SlotWidth As Integer
+        Dim PanelWidth As Integer
         Dim tfont As System.Drawing.Font
-        Dim topint As Integer
+        Dim PanelTop As Integer
         Dim rect As Rectangle
         Dim PB As System.Drawing.SolidBrush
         Dim PP As System.Drawing.Pen
@@ -40,23 +40,23 @@ Partial Public Class Analyze_New
         PP = New System.Drawing.Pen(Color.Black, 1)
 
         tfont = New System.Drawing.Font(My.Settings.ReportGraphFont, FontStyle.Bold)
-        Dim iNumber As Integer = 0
-        If My.Settings.ShowAcoustic = True Then iNumber += 1
-        If My.Settings.ShowRadial = True Then iNumber += 1
-        If My.Settings.ShowVertical = True Then iNumber += 1
-        If My.Settings.ShowTransverse = True Then iNumber += 1
+        Dim PanelCount As Integer = 0
+        If My.Settings.ShowAcoustic = True Then PanelCount += 1
+        If My.Settings.ShowRadial = True Then PanelCount += 1
+        If My.Settings.ShowVertical = True Then PanelCount += 1
+        If My.Settings.ShowTransverse = True Then PanelCount += 1
 
         If Process_Type = 31 Or Process_Type = 41 Or Process_Type = 131 Or Process_Type = 141 Then
-            If My.Settings.ShowRadial = True Then iNumber += 1
-            If My.Settings.ShowVertical = True Then iNumber += 1
-            If My.Settings.ShowTransverse = True Then iNumber += 1
+            If My.Settings.ShowRadial = True Then PanelCount += 1
+            If My.Settings.ShowVertical = True Then PanelCount += 1
+            If My.Settings.ShowTransverse = True Then PanelCount += 1
         ElseIf Process_Type = 61 Then
-            If My.Settings.ShowAcoustic = True Then iNumber += 1
-            If My.Settings.ShowRadial = True Then iNumber += 1
-            If My.Settings.ShowVertical = True Then iNumber += 1
-            If My.Settings.ShowTransverse = True Then iNumber += 1
+            If My.Settings.ShowAcoustic = True Then PanelCount += 1
+            If My.Settings.ShowRadial = True Then PanelCount += 1
+            If My.Settings.ShowVertical = True Then PanelCount += 1
+            If My.Settings.ShowTransverse = True Then PanelCount += 1
         End If
-        If iNumber = 0 Then
+        If PanelCount = 0 Then
             PP.Dispose() : tfont.Dispose() : PB.Dispose() : DrawFormatCenter.Dispose()
             Exit Sub
         End If
@@ -64,39 +64,39 @@ Partial Public Class Analyze_New
         ' add a second panel for R, V and T only, and type 61 adds one for all four. With 3
         ' channels enabled and type 31, that is 6 panels. The check above is needed because a zero
         ' count would make the width division fail.
-        printtowidth = PrintAreaWidth / iNumber
+        SlotWidth = PrintAreaWidth / PanelCount
         PP.Dispose()
         PP = New System.Drawing.Pen(Color.Black, 1)
 
 
         '*****************  FFT Drawing ******************
         Dim LeftStart As Integer = 0
-        topint = GraphTopOffset + 1.5 * Thick
+        PanelTop = GraphTopOffset + 1.5 * Thick
         ' Each panel is set right of its slot start by one "00" width and is 1.75 such widths
         ' narrower than the slot. With a slot of 167 and Thick2 = 16, the panel starts at +16 and
         ' is 139 wide.
-        leftint = printtowidth - 1.75 * Thick2
+        PanelWidth = SlotWidth - 1.75 * Thick2
         Dim heightFFT As Integer = GraphBottom - GraphTopOffset - 2.2 * Thick
         Dim leftFFT As Integer = 0
-        rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+        rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
         ' Panels follow the sequence in Order, matched on the first letter. LeftStart moves on
         ' only when a panel is drawn, so disabled channels leave no gap.
         For i = 0 To 3
             If Microsoft.VisualBasic.Left(Order(i), 1) = "A" And My.Settings.ShowAcoustic Then
                 leftFFT = LeftStart + Thick2
-                rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                 g.DrawRectangle(PP, rect)
                 If Process_Type <> 61 Then
                     DrawFFT(0, "Acoustic", My.Settings.ColorAcoustic, rect, g)
                 Else
                     DrawFFT(0, "Acoustic #1", My.Settings.ColorAcoustic, rect, g)
                 End If
-                LeftStart = LeftStart + printtowidth
+                LeftStart = LeftStart + SlotWidth
 
             End If
             If Microsoft.VisualBasic.Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
                 leftFFT = LeftStart + Thick2
-                rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                 g.DrawRectangle(PP, rect)
                 If Process_Type <> 61 Then
                     DrawFFT(1, "Radial (Vel)", My.Settings.ColorRadial, rect, g)
@@ -104,12 +104,12 @@ Partial Public Class Analyze_New
                     DrawFFT(1, "Radial #1", My.Settings.ColorRadial, rect, g)
                 End If
 
-                LeftStart = LeftStart + printtowidth
+                LeftStart = LeftStart + SlotWidth
 
             End If
             If Microsoft.VisualBasic.Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
                 leftFFT = LeftStart + Thick2
-                rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                 g.DrawRectangle(PP, rect)
                 If Process_Type <> 61 Then
                     DrawFFT(2, "Vertical (Vel)", My.Settings.ColorVertical, rect, g)
@@ -117,12 +117,12 @@ Partial Public Class Analyze_New
                     DrawFFT(2, "Vertical #1", My.Settings.ColorVertical, rect, g)
                 End If
 
-                LeftStart = LeftStart + printtowidth
+                LeftStart = LeftStart + SlotWidth
 
             End If
             If Microsoft.VisualBasic.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
                 leftFFT = LeftStart + Thick2
-                rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                 g.DrawRectangle(PP, rect)
                 If Process_Type <> 61 Then
                     DrawFFT(3, "Transverse (Vel)", My.Settings.ColorTransverse, rect, g)
@@ -130,7 +130,7 @@ Partial Public Class Analyze_New
                     DrawFFT(3, "Transverse #1", My.Settings.ColorTransverse, rect, g)
                 End If
 
-                LeftStart = LeftStart + printtowidth
+                LeftStart = LeftStart + SlotWidth
 
             End If
         Next
@@ -144,15 +144,15 @@ Partial Public Class Analyze_New
                 ' the count above leaves acoustic out for those types.
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "A" And My.Settings.ShowAcoustic And Process_Type = 61 Then
                     leftFFT = LeftStart + Thick2
-                    rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                    rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                     g.DrawRectangle(PP, rect)
                     DrawFFT(4, "Acoustic #2", My.Settings.ColorAcoustic, rect, g)
-                    LeftStart = LeftStart + printtowidth
+                    LeftStart = LeftStart + SlotWidth
 
                 End If
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
                     leftFFT = LeftStart + Thick2
-                    rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                    rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                     g.DrawRectangle(PP, rect)
                     If Process_Type = 31 Or Process_Type = 131 Then
                         DrawFFT(5, "Radial (Dis)", My.Settings.ColorRadial, rect, g)
@@ -162,12 +162,12 @@ Partial Public Class Analyze_New
                         DrawFFT(5, "Radial #2", My.Settings.ColorRadial, rect, g)
                     End If
 
-                    LeftStart = LeftStart + printtowidth
+                    LeftStart = LeftStart + SlotWidth
 
                 End If
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
                     leftFFT = LeftStart + Thick2
-                    rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                    rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                     g.DrawRectangle(PP, rect)
                     If Process_Type = 31 Or Process_Type = 131 Then
                         DrawFFT(6, "Vertical (Dis)", My.Settings.ColorVertical, rect, g)
@@ -177,12 +177,12 @@ Partial Public Class Analyze_New
                         DrawFFT(6, "Vertical #2", My.Settings.ColorVertical, rect, g)
                     End If
 
-                    LeftStart = LeftStart + printtowidth
+                    LeftStart = LeftStart + SlotWidth
 
                 End If
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
                     leftFFT = LeftStart + Thick2
-                    rect = New Rectangle(leftFFT, topint, leftint, heightFFT)
+                    rect = New Rectangle(leftFFT, PanelTop, PanelWidth, heightFFT)
                     g.DrawRectangle(PP, rect)
                     If Process_Type = 31 Or Process_Type = 131 Then
                         DrawFFT(7, "Transverse (Dis)", My.Settings.ColorTransverse, rect, g)
@@ -191,7 +191,7 @@ Partial Public Class Analyze_New
                     ElseIf Process_Type = 61 Then
                         DrawFFT(7, "Transverse #2", My.Settings.ColorTransverse, rect, g)
                     End If
-                    LeftStart = LeftStart + printtowidth
+                    LeftStart = LeftStart + SlotWidth
                 End If
             Next
         End If
