@@ -425,10 +425,9 @@ Partial Public Class Analyze_New
         Super2d3dGraphVT.Visible = False
         Super2d3dGraphVV.Visible = False
 
-        Dim LastProcessType As Integer = publicEvents.Process_Type
         ' Adding 100 marks filter mode. The < 100 guard keeps a repeated click from adding it
         ' twice: type 5 becomes 105 and stays 105.
-        If LastProcessType < 100 Then publicEvents.Process_Type += 100
+        If publicEvents.Process_Type < 100 Then publicEvents.Process_Type += 100
         TabControlAnalysis.SelectedTab = TabPageFilter
 
     End Sub
