@@ -189,7 +189,7 @@ Partial Public Class Analyze_New
         Dim hznum As Integer
 
         Const Two_Pi As Double = Math.PI * 2
-        Dim C11, C22, C33, C44, C55 As Single
+        Dim CosTerm, SinTerm, DecayFactor, DecayRate, DampedOmega As Single
         Dim r As Integer
         Dim sum1, sum2, sum4 As Double
         Dim omega As Single
@@ -220,22 +220,23 @@ Partial Public Class Analyze_New
                 sum2 = 0
                 FreqAmplitude = 0
                 sum4 = 0
-                ' C55 is the damped angular frequency and C44 the decay rate. For example, at 10
-                ' Hz and 5%: omega = 62.83, C44 = 3.14 and C55 = 62.75.
-                C55 = omega * DampedFrequency
-                C44 = My.Settings.Damping / 100 * omega
+                ' DampedOmega is the damped angular frequency and DecayRate the decay rate. For
+                ' example, at 10 Hz and 5%: omega = 62.83, DecayRate = 3.14 and DampedOmega = 62.75.
+                DampedOmega = omega * DampedFrequency
+                DecayRate = My.Settings.Damping / 100 * omega
                 For r = DisplayedWindowLeft To DisplayedWindowRight
                     T = (r - DisplayedWindowLeft) / SampleRate 'Assigns the time based on the sample number
-                    C33 = Math.Exp(-C44 * T)
-                    C11 = Math.Cos(C55 * T)
-                    C22 = Math.Sin(C55 * T)
-                    ' The sums weight the input by exp(+C44*T), and sum4 multiplies by C33 =
-                    ' exp(-C44*T). This gives the Duhamel response at time T without summing again
-                    ' over earlier samples. At 50% and 50 Hz, C44 is about 157, so exp(C44*T)
-                    ' passes the Double range after about 4.5 s and the sums become infinite.
-                    sum1 = sum1 + Math.Exp(C44 * T) * C11 * Wave(Trace, r)
-                    sum2 = sum2 + Math.Exp(C44 * T) * C22 * Wave(Trace, r)
-                    sum4 = C33 * ((C11 - My.Settings.Damping / 100 / DampedFrequency * C22) * sum1 + (C22 + My.Settings.Damping / 100 / DampedFrequency * C11) * sum2)
+                    DecayFactor = Math.Exp(-DecayRate * T)
+                    CosTerm = Math.Cos(DampedOmega * T)
+                    SinTerm = Math.Sin(DampedOmega * T)
+                    ' The sums weight the input by exp(+DecayRate*T), and sum4 multiplies by
+                    ' DecayFactor = exp(-DecayRate*T). This gives the Duhamel response at time T
+                    ' without summing again over earlier samples. At 50% and 50 Hz, DecayRate is
+                    ' about 157, so exp(DecayRate*T) passes the Double range after about 4.5 s and
+                    ' the sums become infinite.
+                    sum1 = sum1 + Math.Exp(DecayRate * T) * CosTerm * Wave(Trace, r)
+                    sum2 = sum2 + Math.Exp(DecayRate * T) * SinTerm * Wave(Trace, r)
+                    sum4 = DecayFactor * ((CosTerm - My.Settings.Damping / 100 / DampedFrequency * SinTerm) * sum1 + (SinTerm + My.Settings.Damping / 100 / DampedFrequency * CosTerm) * sum2)
                     ' Only the largest magnitude over the window is kept, so the sign and time of
                     ' the peak are lost.
                     If Math.Abs(sum4) > FreqAmplitude Then FreqAmplitude = Math.Abs(sum4)
@@ -382,7 +383,7 @@ Partial Public Class Analyze_New
         Dim DampedFrequency As Single
 
         Const Two_Pi As Double = Math.PI * 2
-        Dim C11, C22, C33, C44, C55 As Single
+        Dim CosTerm, SinTerm, DecayFactor, DecayRate, DampedOmega As Single
         Dim r As Integer
         Dim h As Integer
         Dim sum1, sum2, sum4, omega As Single
@@ -402,16 +403,16 @@ Partial Public Class Analyze_New
             sum1 = 0
             sum2 = 0
             sum4 = 0
-            C55 = omega * DampedFrequency
-            C44 = My.Settings.Damping / 100 * omega
+            DampedOmega = omega * DampedFrequency
+            DecayRate = My.Settings.Damping / 100 * omega
             For r = Window_Left To Window_Right
                 T = (r - Window_Left) / SampleRate 'Assigns the time based on the sample number
-                C33 = Math.Exp(-C44 * T)
-                C11 = Math.Cos(C55 * T)
-                C22 = Math.Sin(C55 * T)
-                sum1 = sum1 + Math.Exp(C44 * T) * Math.Cos(C55 * T) * Wave(Trace, r)
-                sum2 = sum2 + Math.Exp(C44 * T) * Math.Sin(C55 * T) * Wave(Trace, r)
-                sum4 = C33 * ((C11 - My.Settings.Damping / 100 / DampedFrequency * C22) * sum1 + (C22 + My.Settings.Damping / 100 / DampedFrequency * C11) * sum2)
+                DecayFactor = Math.Exp(-DecayRate * T)
+                CosTerm = Math.Cos(DampedOmega * T)
+                SinTerm = Math.Sin(DampedOmega * T)
+                sum1 = sum1 + Math.Exp(DecayRate * T) * Math.Cos(DampedOmega * T) * Wave(Trace, r)
+                sum2 = sum2 + Math.Exp(DecayRate * T) * Math.Sin(DampedOmega * T) * Wave(Trace, r)
+                sum4 = DecayFactor * ((CosTerm - My.Settings.Damping / 100 / DampedFrequency * SinTerm) * sum1 + (SinTerm + My.Settings.Damping / 100 / DampedFrequency * CosTerm) * sum2)
                 ' Each sample stores the response at that time, rather than only the running peak.
                 Analysis(Trace, r) = sum4 * omega / SampleRate 'Sets the analysis to the appropriate portion of the Analysis array
                 If Math.Abs(Analysis(Trace, r)) > Xmax(Trace) Then
