@@ -26,7 +26,6 @@ Partial Public Class Analyze_New
         Dim Thick As Single
         Dim Thick2 As Single
         Dim DrawFormatCenter As System.Drawing.StringFormat
-        Dim TextBoxCenter As Integer
         Dim GraphTopOffset As Integer
 
         If FontScale = 0 Then FontScale = 1
@@ -35,7 +34,6 @@ Partial Public Class Analyze_New
         PB = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
         DrawFormatCenter = New System.Drawing.StringFormat
         DrawFormatCenter.Alignment = StringAlignment.Center
-        TextBoxCenter = Center
 
         PP = New System.Drawing.Pen(Color.Black, 1)
 
