@@ -22,7 +22,6 @@ Partial Public Class Analyze_New
         ' to 100.00.
         Dim PointsPerSecond As Single = FFTduration / SampleRate
         Dim j As Integer
-        Dim Counter As Integer = 0
         ' Types 1 and 101 read four channels from FFTAnalysis, index 0 included. All other types
         ' read only channels 1 to 3 from XFFTAnalysis.
         If Process_Type = 1 Or Process_Type = 101 Then
@@ -38,7 +37,6 @@ Partial Public Class Analyze_New
             Dim start As Long = CLng(My.Settings.StartFFTHz * PointsPerSecond)
             Dim finish As Long = CLng(My.Settings.EndFFTHz * PointsPerSecond)
             For i As Long = start To finish
-                Counter += 1
                 ' Progress is the current index as a percentage of the end index, not of the rows
                 ' written.
                 ProgressDialog.ProgressBar1.Value = CInt(100 * i / (My.Settings.EndFFTHz * PointsPerSecond))
@@ -79,7 +77,6 @@ Partial Public Class Analyze_New
             Dim start As Long = CLng(My.Settings.StartFFTHz * PointsPerSecond)
             Dim finish As Long = CLng(My.Settings.EndFFTHz * PointsPerSecond)
             For i As Long = start To finish
-                Counter += 1
                 ProgressDialog.ProgressBar1.Value = CInt(100 * i / (My.Settings.EndFFTHz * PointsPerSecond))
                 My.Application.DoEvents()
                 TextFile += Format(i / PointsPerSecond, "0.00")
