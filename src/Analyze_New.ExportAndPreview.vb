@@ -191,7 +191,6 @@ Partial Public Class Analyze_New
 
         Dim ImgType As String = ""
         Dim defaultFolder As String = ""
-        Dim ImageType As Imaging.ImageFormat
 
         With SaveFileDialog1
             .AddExtension = True
@@ -214,28 +213,20 @@ Partial Public Class Analyze_New
 
             Select Case SaveFileDialog1.FilterIndex
                 Case 1
-                    ImageType = System.Drawing.Imaging.ImageFormat.Bmp
                     ImgType = "BMP"
                 Case 2
-                    ImageType = System.Drawing.Imaging.ImageFormat.Emf
                     ImgType = "EMF"
                 Case 3
-                    ImageType = System.Drawing.Imaging.ImageFormat.Exif
                     ImgType = "EXIF"
                 Case 4
-                    ImageType = System.Drawing.Imaging.ImageFormat.Gif
                     ImgType = "GIF"
                 Case 5
-                    ImageType = System.Drawing.Imaging.ImageFormat.Jpeg
                     ImgType = "JPEG"
                 Case 6
-                    ImageType = System.Drawing.Imaging.ImageFormat.Png
                     ImgType = "PNG"
                 Case 7
-                    ImageType = System.Drawing.Imaging.ImageFormat.Tiff
                     ImgType = "TIFF"
                 Case 8
-                    ImageType = System.Drawing.Imaging.ImageFormat.Wmf
                     ImgType = "WMF"
             End Select
 
