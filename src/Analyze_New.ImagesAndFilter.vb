@@ -79,7 +79,6 @@ Partial Public Class Analyze_New
     ''' </summary>
     Private Sub ToolStripButtonGlobalImages_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonGlobalImages.Click
         Dim theGraphic As Graphics
-        Dim Format As Imaging.ImageFormat
         Dim FormatName As String
 
         If My.Forms.PrintSetup.ShowDialog = Windows.Forms.DialogResult.Cancel Then
@@ -120,28 +119,20 @@ Partial Public Class Analyze_New
             ' must keep that order if a format is added or moved.
             Select Case .FilterIndex
                 Case 1
-                    Format = Imaging.ImageFormat.Bmp
                     FormatName = "BMP"
                 Case 2
-                    Format = Imaging.ImageFormat.Emf
                     FormatName = "EMF"
                 Case 3
-                    Format = Imaging.ImageFormat.Exif
                     FormatName = "EXIF"
                 Case 4
-                    Format = Imaging.ImageFormat.Gif
                     FormatName = "GIF"
                 Case 5
-                    Format = Imaging.ImageFormat.Jpeg
                     FormatName = "JPEG"
                 Case 6
-                    Format = Imaging.ImageFormat.Png
                     FormatName = "PNG"
                 Case 7
-                    Format = Imaging.ImageFormat.Tiff
                     FormatName = "TIFF"
                 Case 8
-                    Format = Imaging.ImageFormat.Wmf
                     FormatName = "WMF"
             End Select
 
