@@ -14,7 +14,7 @@ Partial Public Class Analyze_New
 
         Dim TempPoint As Point
         Dim i As Integer
-        Dim Y_Index As Single
+        Dim ChannelPeak As Single
         Dim TextFont As Object = New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
         Dim TextBrush As Brush = New SolidBrush(TraceColor)
         Dim Pen As New Pen(TraceColor)
@@ -63,15 +63,15 @@ Partial Public Class Analyze_New
 
                 'Y position of point
 
-                Y_Index = publicEvents.Xmax(ArrayIndex)
+                ChannelPeak = publicEvents.Xmax(ArrayIndex)
 
                 ' A sample equal to the previous one is not drawn. The next distinct sample's
                 ' horizontal segment covers the run.
-                If Y_Index > 0 And publicEvents.Analysis(ArrayIndex, i) <> DataPoint Then
+                If ChannelPeak > 0 And publicEvents.Analysis(ArrayIndex, i) <> DataPoint Then
                     PlotData = True
                     TempPoint.Y = TraceZero - (publicEvents.Analysis(ArrayIndex, i) / TraceScaleY * ChannelSpacing)
                     DataPoint = publicEvents.Analysis(ArrayIndex, i)
-                ElseIf Y_Index > 0 And publicEvents.Analysis(ArrayIndex, i) = DataPoint Then
+                ElseIf ChannelPeak > 0 And publicEvents.Analysis(ArrayIndex, i) = DataPoint Then
                     PlotData = False
                 Else
                     ' Xmax <= 0 ends the trace. The closing segment after the loop then runs along
