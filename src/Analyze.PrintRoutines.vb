@@ -407,10 +407,6 @@ Partial Public Class Analyze
 
     Private Sub PrintWaveRoutine(ByVal RecordCounter As Integer, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim x As Integer
-        Dim y As Integer
-        Dim a As Integer
-        Dim z As Integer
-        Dim b As Integer, c As Integer, d As Integer
         Dim SavedProcessType As Integer = Process_Type
         Wave = Nothing
         Decompression(PrintSelectedRecords(RecordCounter), True)
