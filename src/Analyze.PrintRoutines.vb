@@ -34,16 +34,8 @@ Partial Public Class Analyze
         Dim MyRecord As Graphics
         Dim LocatorX As Integer
         Dim TmpFont As Font
-        Dim RecordWidth As Integer
         Dim StartX As Integer
         Dim SDiff As Long
-        Dim Place As Integer
-        Dim TextFromLoc As String
-        Dim YPosition As Double
-        Dim TextFromPos As Double
-        Dim HeightPerTick As Double
-        Dim DataPerTick As Double
-        Dim MyCentre As Double
 
         ' The locator must index an existing bar sample.
         If HScrollLocator.Value > Bar_Samples Then Exit Sub
