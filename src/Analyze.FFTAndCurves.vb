@@ -58,7 +58,6 @@ Partial Public Class Analyze
         Dim BrushBlack As New System.Drawing.SolidBrush(System.Drawing.Color.Black)
         Dim PrintFormat As New StringFormat()
         PrintFormat.Alignment = StringAlignment.Center
-        Dim HeadLeft As Integer = Center
         Dim PenBlack As System.Drawing.Pen
         PenBlack = New System.Drawing.Pen(System.Drawing.Color.Black, 1)
         Dim FontFrequency As New System.Drawing.Font(My.Settings.ReportGraphFont, Drawing.FontStyle.Bold)
