@@ -15,7 +15,6 @@ Partial Public Class Analyze
     ''' </summary>
     Private Sub SaveCurvesData(ByVal ArrayIndex As Integer)
         Dim i As Integer
-        Dim FileTitle As String
         Dim tempX() As Single
         Dim tempY() As Single
 
