@@ -98,12 +98,12 @@ Partial Public Class Analyze
         Dim GraphTopAnalysis As Integer = ReportTop + (1.5 * FFTTextHeight)
         ' Each box is narrower than its column by 1.75 widths of "00", leaving a gap before the
         ' next box.
-        Dim GraphHeight As Integer = GraphWidth - (1.75 * FFTTextWidth)
+        Dim BoxWidth As Integer = GraphWidth - (1.75 * FFTTextWidth)
         ' Box height stops 2.2 text lines above GraphBottom, keeping the bottom label clear.
-        Dim GraphWidth2 As Integer = GraphBottom - ReportTop - 2.2 * FFTTextHeight
-        Dim GraphHeight2 As Integer = 0
+        Dim BoxHeight As Integer = GraphBottom - ReportTop - 2.2 * FFTTextHeight
+        Dim BoxLeft As Integer = 0
 
-        Dim GraphBounds As Rectangle = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+        Dim GraphBounds As Rectangle = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
 
         For i = 0 To 3
 
@@ -111,10 +111,10 @@ Partial Public Class Analyze
             ' needs at least four entries. A repeated letter draws that channel again past the
             ' columns counted in NumGraphs.
             If Microsoft.VisualBasic.Left(Order(i), 1) = "A" And My.Settings.ShowAcoustic = True Then
-                ' GraphHeight2 is passed as the rectangle's left edge. It is shifted right by one
+                ' BoxLeft is passed as the rectangle's left edge. It is shifted right by one
                 ' "00" width from the column start.
-                GraphHeight2 = GraphLeft + FFTTextWidth
-                GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                BoxLeft = GraphLeft + FFTTextWidth
+                GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                 g.DrawRectangle(PenBlack, GraphBounds)
                 ' The first pass uses channels 0 to 3. Type 61 labels them as set #1, and other
                 ' types label R, V and T as velocity.
@@ -127,8 +127,8 @@ Partial Public Class Analyze
             End If
 
             If Microsoft.VisualBasic.Left(Order(i), 1) = "R" And My.Settings.ShowRadial = True Then
-                GraphHeight2 = GraphLeft + FFTTextWidth
-                GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                BoxLeft = GraphLeft + FFTTextWidth
+                GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                 g.DrawRectangle(PenBlack, GraphBounds)
                 If Process_Type <> 61 Then
                     DrawFFT(1, "Radial (Vel)", My.Settings.ColorRadial, GraphBounds, g)
@@ -139,8 +139,8 @@ Partial Public Class Analyze
             End If
 
             If Microsoft.VisualBasic.Left(Order(i), 1) = "V" And My.Settings.ShowVertical = True Then
-                GraphHeight2 = GraphLeft + FFTTextWidth
-                GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                BoxLeft = GraphLeft + FFTTextWidth
+                GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                 g.DrawRectangle(PenBlack, GraphBounds)
                 If Process_Type <> 61 Then
                     DrawFFT(2, "Vertical (Vel)", My.Settings.ColorVertical, GraphBounds, g)
@@ -151,8 +151,8 @@ Partial Public Class Analyze
             End If
 
             If Microsoft.VisualBasic.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse = True Then
-                GraphHeight2 = GraphLeft + FFTTextWidth
-                GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                BoxLeft = GraphLeft + FFTTextWidth
+                GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                 g.DrawRectangle(PenBlack, GraphBounds)
                 If Process_Type <> 61 Then
                     DrawFFT(3, "Transverse (Vel)", My.Settings.ColorTransverse, GraphBounds, g)
@@ -170,16 +170,16 @@ Partial Public Class Analyze
             For i = 0 To 3
 
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "A" And My.Settings.ShowAcoustic = True And Process_Type = 61 Then
-                    GraphHeight2 = GraphLeft + FFTTextWidth
-                    GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                    BoxLeft = GraphLeft + FFTTextWidth
+                    GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                     g.DrawRectangle(PenBlack, GraphBounds)
                     DrawFFT(4, "Acoustic #2", My.Settings.ColorAcoustic, GraphBounds, g)
                     GraphLeft += GraphWidth
                 End If
 
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "R" And My.Settings.ShowRadial = True Then
-                    GraphHeight2 = GraphLeft + FFTTextWidth
-                    GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                    BoxLeft = GraphLeft + FFTTextWidth
+                    GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                     g.DrawRectangle(PenBlack, GraphBounds)
                     If Process_Type = 31 Then
                         DrawFFT(5, "Radial (Dis)", My.Settings.ColorRadial, GraphBounds, g)
@@ -192,8 +192,8 @@ Partial Public Class Analyze
                 End If
 
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "V" And My.Settings.ShowVertical = True Then
-                    GraphHeight2 = GraphLeft + FFTTextWidth
-                    GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                    BoxLeft = GraphLeft + FFTTextWidth
+                    GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                     g.DrawRectangle(PenBlack, GraphBounds)
                     If Process_Type = 31 Then
                         DrawFFT(6, "Vertical (Dis)", My.Settings.ColorVertical, GraphBounds, g)
@@ -206,8 +206,8 @@ Partial Public Class Analyze
                 End If
 
                 If Microsoft.VisualBasic.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse = True Then
-                    GraphHeight2 = GraphLeft + FFTTextWidth
-                    GraphBounds = New Rectangle(GraphHeight2, GraphTopAnalysis, GraphHeight, GraphWidth2)
+                    BoxLeft = GraphLeft + FFTTextWidth
+                    GraphBounds = New Rectangle(BoxLeft, GraphTopAnalysis, BoxWidth, BoxHeight)
                     g.DrawRectangle(PenBlack, GraphBounds)
                     If Process_Type = 31 Then
                         DrawFFT(7, "Transverse (Dis)", My.Settings.ColorTransverse, GraphBounds, g)
