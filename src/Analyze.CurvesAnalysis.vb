@@ -133,10 +133,10 @@ Partial Public Class Analyze
 
             ' Both boxes are converted before either setting is saved, so text that CInt cannot
             ' convert leaves both settings unchanged and shows the message below.
-            Dim a As Integer = CInt(CurvesTextBoxFrom.Text)
-            Dim b As Integer = CInt(CurvesTextBoxTo.Text)
-            My.Settings.StartCurvesHz = a
-            My.Settings.EndCurvesHz = b
+            Dim StartHz As Integer = CInt(CurvesTextBoxFrom.Text)
+            Dim EndHz As Integer = CInt(CurvesTextBoxTo.Text)
+            My.Settings.StartCurvesHz = StartHz
+            My.Settings.EndCurvesHz = EndHz
             DrawCurvesAnalysis()
         Catch ex As Exception
             MsgBox("The following error has occurred:" & ControlChars.Lf & ControlChars.Lf & ex.Message & ControlChars.Lf & ControlChars.Lf & "Please recheck the values you supplied.", MsgBoxStyle.Exclamation)
