@@ -52,7 +52,7 @@ Partial Public Class Analyze
         ' or 150 for two-sensor records with six columns.
         Dim ColumnWidth As Integer = (PrintAreaWidth / Math.Max(Count, 1))
         Dim p As New Pen(Color.Black, 1.0F)
-        Dim PaneCount As Integer = 0
+        Dim ColumnLeft As Integer = 0
         Dim FontTitle As New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
         Dim TitleHeight As Integer = yUnitsMax + g.MeasureString("I", FontTitle).Height
 
@@ -64,31 +64,31 @@ Partial Public Class Analyze
 
         Dim i As Integer = 0
         Dim ChartLeft As Integer
-        ' Panes follow the sequence in Order, matched on the first letter only. PaneCount moves
+        ' Panes follow the sequence in Order, matched on the first letter only. ColumnLeft moves
         ' one column only when a pane is drawn, so enabled panes pack from the left.
         For i = 0 To 3
             If Strings.Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
                 ' Each pane is inset from its column start by the width of "00000".
-                ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                 Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                 g.DrawRectangle(p, ChartBounds)
                 If Process_Type = 62 Then DrawCurves(1, "Radial (#1)", My.Settings.ColorRadial, ChartBounds, g) Else DrawCurves(1, "Radial", My.Settings.ColorRadial, ChartBounds, g)
 
-                PaneCount += ColumnWidth
+                ColumnLeft += ColumnWidth
             End If
             If Strings.Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
-                ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                 Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                 g.DrawRectangle(p, ChartBounds)
                 If Process_Type = 62 Then DrawCurves(2, "Vertical (#1)", My.Settings.ColorVertical, ChartBounds, g) Else DrawCurves(2, "Vertical", My.Settings.ColorVertical, ChartBounds, g)
-                PaneCount += ColumnWidth
+                ColumnLeft += ColumnWidth
             End If
             If Strings.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
-                ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                 Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                 g.DrawRectangle(p, ChartBounds)
                 If Process_Type = 62 Then DrawCurves(3, "Transverse (#1)", My.Settings.ColorTransverse, ChartBounds, g) Else DrawCurves(3, "Transverse", My.Settings.ColorTransverse, ChartBounds, g)
-                PaneCount += ColumnWidth
+                ColumnLeft += ColumnWidth
             End If
 
 
@@ -98,25 +98,25 @@ Partial Public Class Analyze
         If Process_Type = 62 Then
             For i = 0 To 3
                 If Strings.Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
-                    ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                    ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                     Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                     g.DrawRectangle(p, ChartBounds)
                     DrawCurves(4, "Radial (#2)", My.Settings.ColorRadial, ChartBounds, g)
-                    PaneCount += ColumnWidth
+                    ColumnLeft += ColumnWidth
                 End If
                 If Strings.Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
-                    ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                    ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                     Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                     g.DrawRectangle(p, ChartBounds)
                     DrawCurves(5, "Vertical (#2)", My.Settings.ColorVertical, ChartBounds, g)
-                    PaneCount += ColumnWidth
+                    ColumnLeft += ColumnWidth
                 End If
                 If Strings.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
-                    ChartLeft = PaneCount + g.MeasureString("00000", FontTitle).Width
+                    ChartLeft = ColumnLeft + g.MeasureString("00000", FontTitle).Width
                     Dim ChartBounds As New Rectangle(ChartLeft, TitleHeight, ChartWidth, ChartHeight)
                     g.DrawRectangle(p, ChartBounds)
                     DrawCurves(6, "Transverse (#2)", My.Settings.ColorTransverse, ChartBounds, g)
-                    PaneCount += ColumnWidth
+                    ColumnLeft += ColumnWidth
                 End If
 
 
