@@ -32,7 +32,7 @@ Partial Public Class Analyze
     Private Sub DrawBarLocator()
         Dim MyBarRecord As Bitmap
         Dim MyRecord As Graphics
-        Dim LocatorX As Integer
+        Dim EndX As Integer
         Dim TmpFont As Font
         Dim StartX As Integer
         Dim SDiff As Long
@@ -47,12 +47,12 @@ Partial Public Class Analyze
             TmpFont = PictureBoxWaveform.Font
             ' The plot area is the picture width less a five-character margin at each end.
             StartX = MyRecord.MeasureString("TTTTT", TmpFont).Width
-            LocatorX = PictureBoxWaveform.Width - MyRecord.MeasureString("TTTTT", TmpFont).Width
+            EndX = PictureBoxWaveform.Width - MyRecord.MeasureString("TTTTT", TmpFont).Width
             MyRecord.DrawImage(WaveImage, New Point(0, 0))
             ' The locator x is the plot start plus the elapsed fraction of the graph. For example,
-            ' with StartX 40, LocatorX 760, SDiff 30 s and GraphSeconds 120 s, x = 40 + 720·0.25 =
+            ' with StartX 40, EndX 760, SDiff 30 s and GraphSeconds 120 s, x = 40 + 720·0.25 =
             ' 220.
-            MyRecord.DrawLine(Pens.Black, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), 0, CSng(StartX + (LocatorX - StartX) * SDiff / GraphSeconds), PictureBoxWaveform.Height)
+            MyRecord.DrawLine(Pens.Black, CSng(StartX + (EndX - StartX) * SDiff / GraphSeconds), 0, CSng(StartX + (EndX - StartX) * SDiff / GraphSeconds), PictureBoxWaveform.Height)
             Dim OldBarImage As Image = PictureBoxWaveform.Image
             PictureBoxWaveform.Image = MyBarRecord
             If OldBarImage IsNot Nothing AndAlso OldBarImage IsNot WaveImage Then OldBarImage.Dispose()
