@@ -5,7 +5,7 @@ Partial Public Class Analyze
 
     Private Sub WaveformButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WaveformButtonApply.Click
         Dim NewScaleAcoustic As Single
-        Dim Temp As Single
+        Dim NewScaleSeismic As Single
         Dim TempLocator As Long
         Dim TempLeft As Long
         Dim TempRight As Long
@@ -47,8 +47,8 @@ Partial Public Class Analyze
 
                 'Seismic Value Entered
                 '---------------------
-                Temp = WaveformTextBoxSeismicScale.Text
-                If Temp <= 0 Then
+                NewScaleSeismic = WaveformTextBoxSeismicScale.Text
+                If NewScaleSeismic <= 0 Then
                     MsgBox("The Seismic Scale is invalid.", MsgBoxStyle.Exclamation)
                     Exit Try
                 End If
@@ -88,7 +88,7 @@ Partial Public Class Analyze
                 ' positions available, mapped onto the range the panel can actually scroll.
                 PanelWaveform.HorizontalScroll.Value = (publicEvents.DisplayedWindowLeft / (publicEvents.Samples + 1 - 50 - publicEvents.DisplayedWindowWidth)) * (PanelWaveform.HorizontalScroll.Maximum - PanelWaveform.HorizontalScroll.LargeChange + 1)
 
-                publicEvents.SeisScale = Temp                 'Apply Values
+                publicEvents.SeisScale = NewScaleSeismic      'Apply Values
                 publicEvents.AirScale = NewScaleAcoustic
 
                 Select Case publicEvents.Process_Type
@@ -172,8 +172,8 @@ Partial Public Class Analyze
             Else
                 'Seismic Value Entered
                 '----------------------
-                Temp = WaveformTextBoxSeismicScale.Text
-                If Temp <= 0 Then
+                NewScaleSeismic = WaveformTextBoxSeismicScale.Text
+                If NewScaleSeismic <= 0 Then
                     MsgBox("The Seismic Scale is invalid.", MsgBoxStyle.Exclamation)
                     Exit Try
                 End If
@@ -198,7 +198,7 @@ Partial Public Class Analyze
 
                 'All Values are OK
                 '-----------------
-                publicEvents.SeisScale = Temp                 'Apply Values
+                publicEvents.SeisScale = NewScaleSeismic      'Apply Values
                 publicEvents.AirScale = NewScaleAcoustic
                 DrawBarRecord()
                 DrawBarLocator()
