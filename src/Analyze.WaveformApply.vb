@@ -225,7 +225,7 @@ Partial Public Class Analyze
         End If
     End Sub
 
-    Private Sub HScrollBar1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HScrollLocator.ValueChanged
+    Private Sub HScrollLocator_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HScrollLocator.ValueChanged
         'Exit if Form is not Loaded
         '--------------------------
         If FormLoaded = False Then Exit Sub
