@@ -45,7 +45,7 @@ Partial Public Class Analyze
 
         Dim s As Font
         Dim Frames As Single = 0.0
-        Dim Frequency As Single
+        Dim SecondSetScale As Single
         Dim BlockHeight As Single
         Dim Location As Single
         Dim i As Integer
@@ -176,27 +176,27 @@ Partial Public Class Analyze
                 Call DrawAmplitudeScale(g, TopHeight, MidHeight, BlockHeight, PictureBoxWaveform.Width)
                 If Process_Type = 3 Or Process_Type = 31 Then
                     g.DrawString("Displacement", s, Brushes.Black, 0.0, TopHeight)
-                    ' Frequency holds the scale passed to DoConversion: ConvertScale for the
+                    ' SecondSetScale holds the scale passed to DoConversion: ConvertScale for the
                     ' converted waveforms, SeisScale when a second recorded waveform is compared.
-                    Frequency = ConvertScale
+                    SecondSetScale = ConvertScale
                     ConvertLabelTools.Text = "Displacement Tools"
                     ToolStripConvert.Visible = True
                     ConvertToolStripTextBoxScale.Text = Format(ConvertScale, My.Settings.DisplacementUnitsFormat)
                 ElseIf Process_Type = 4 Or Process_Type = 41 Then
                     g.DrawString("Acceleration", s, Brushes.Black, 0.0, TopHeight)
-                    Frequency = ConvertScale
+                    SecondSetScale = ConvertScale
                     ConvertLabelTools.Text = "Acceleration Tools"
                     ToolStripConvert.Visible = True
                     ConvertToolStripTextBoxScale.Text = Format(ConvertScale, My.Settings.AccelerationUnitsFormat)
                 ElseIf Process_Type = 10 Then
                     g.DrawString("Ponderation", s, Brushes.Black, 0.0, TopHeight)
-                    Frequency = ConvertScale
+                    SecondSetScale = ConvertScale
                     ConvertLabelTools.Text = "Ponderation Tools"
                     ToolStripConvert.Visible = True
                     ConvertToolStripTextBoxScale.Text = Format(ConvertScale, My.Settings.UnitsFormat)
                 ElseIf Process_Type = 51 Then
                     g.DrawString("Response Waveform", s, Brushes.Black, 0.0, TopHeight)
-                    Frequency = ConvertScale
+                    SecondSetScale = ConvertScale
                     ResponseLabelTools.Text = "Response Waveform Tools"
                     ToolStripResponse.Visible = True
                     ResponseToolStripTextBoxScale.Enabled = True
@@ -206,7 +206,7 @@ Partial Public Class Analyze
                     ResponseToolStripTextBoxFrequency.Text = My.Settings.NaturalFrequency.ToString
                 ElseIf Process_Type = 60 Or Process_Type = 61 Or Process_Type = 62 Then
                     g.DrawString("Waveform #2", s, Brushes.Black, 0.0, TopHeight)
-                    Frequency = SeisScale
+                    SecondSetScale = SeisScale
                 End If
                 Location = TopHeight + BlockHeight
                 For i = 0 To 3
@@ -219,25 +219,25 @@ Partial Public Class Analyze
                     End If
 
                     If Strings.Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
-                        Call DoConversion(g, 1, My.Settings.ColorRadial, PanelWaveform.Width, BlockHeight, Frequency, Location, "R")
+                        Call DoConversion(g, 1, My.Settings.ColorRadial, PanelWaveform.Width, BlockHeight, SecondSetScale, Location, "R")
                         If Process_Type >= 60 Then Call SeismicCalibration2(gCal, 1, My.Settings.ColorRadial, BlockHeight, Location)
                         Location = Location + 2 * BlockHeight
                     End If
 
                     If Strings.Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
-                        Call DoConversion(g, 2, My.Settings.ColorVertical, PanelWaveform.Width, BlockHeight, Frequency, Location, "V")
+                        Call DoConversion(g, 2, My.Settings.ColorVertical, PanelWaveform.Width, BlockHeight, SecondSetScale, Location, "V")
                         If Process_Type >= 60 Then Call SeismicCalibration2(gCal, 2, My.Settings.ColorVertical, BlockHeight, Location)
                         Location = Location + 2 * BlockHeight
                     End If
 
                     If Strings.Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
-                        Call DoConversion(g, 3, My.Settings.ColorTransverse, PanelWaveform.Width, BlockHeight, Frequency, Location, "T")
+                        Call DoConversion(g, 3, My.Settings.ColorTransverse, PanelWaveform.Width, BlockHeight, SecondSetScale, Location, "T")
                         If Process_Type >= 60 Then Call SeismicCalibration2(gCal, 3, My.Settings.ColorTransverse, BlockHeight, Location)
                         Location = Location + 2 * BlockHeight
                     End If
                 Next
                 If My.Settings.ShowVS Then
-                    Call DoConversion(g, 4, My.Settings.ColorVS, PanelWaveform.Width, BlockHeight, Frequency, Location, "VS")
+                    Call DoConversion(g, 4, My.Settings.ColorVS, PanelWaveform.Width, BlockHeight, SecondSetScale, Location, "VS")
                     Location = Location + BlockHeight
                 End If
         End Select
