@@ -108,7 +108,7 @@ Partial Public Class Analyze
     End Sub
 
     Private Sub GetScales()
-        Dim TempCount As Long, FirstPass As Long
+        Dim SampleIndex As Long, ChannelIndex As Long
         Dim Tmpv, Tmpr As Long
 
         ' Cleared so flags from the previously shown record don't carry over.
@@ -121,13 +121,13 @@ Partial Public Class Analyze
                 SeisScale = Math.Max(MaxAmp(1), MaxAmp(2))
                 SeisScale = Math.Max(SeisScale, MaxAmp(3))
 
-                For FirstPass = 1 To 3
+                For ChannelIndex = 1 To 3
                     ' The last 50 samples are never checked against the scale.
-                    For TempCount = 1 To Samples - 50
-                        If Math.Abs(Wave(FirstPass, TempCount)) > SeisScale Then
+                    For SampleIndex = 1 To Samples - 50
+                        If Math.Abs(Wave(ChannelIndex, SampleIndex)) > SeisScale Then
                             ' Exceedances before sample 513 overwrite Status with "Pre-Trigger ";
                             ' a later one appends "Conflict" and ends the channel scan.
-                            If TempCount < 513 Then Status = "Pre-Trigger " Else Status += "Conflict" : Exit For
+                            If SampleIndex < 513 Then Status = "Pre-Trigger " Else Status += "Conflict" : Exit For
                         End If
                     Next
                     ' Stops only when Status is exactly "Conflict", so after a pre-trigger
@@ -138,9 +138,9 @@ Partial Public Class Analyze
                 ' SeisMult 1, 1.0 gives 1.2 and 0.8 also gives 1.2.
                 SeisScale = (Int(SeisScale / (0.4 * SeisMult)) + 1) * 0.4 * SeisMult
 
-                For TempCount = 1 To Samples - 50
-                    If Math.Abs(Wave(0, TempCount)) > MaxAmp(0) Then
-                        If TempCount < 513 Then Status = "Pre-Trigger " Else Status += "Conflict" : Exit For
+                For SampleIndex = 1 To Samples - 50
+                    If Math.Abs(Wave(0, SampleIndex)) > MaxAmp(0) Then
+                        If SampleIndex < 513 Then Status = "Pre-Trigger " Else Status += "Conflict" : Exit For
                     End If
                 Next
                 ' Same stepping without SeisMult, e.g. 0.9 gives 1.2.
