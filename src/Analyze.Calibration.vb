@@ -13,9 +13,9 @@ Partial Public Class Analyze
         Dim CalValue As Single
         Dim CalSensitivity As Single
         Dim a As Single
-        Dim i As Object
+        Dim LabelFont As Object
         Dim textBrush As Brush
-        i = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
+        LabelFont = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
         textBrush = New SolidBrush(TraceColor)
         Dim calPen1 As New Pen(TraceColor, 1)
         Dim LastPoint As Point, CurrentPoint As Point
@@ -62,15 +62,15 @@ Partial Public Class Analyze
         ' The OK band is 0.47 to 0.53, that is 0.5 ± 0.03, scaled by CalSensitivity / 0.5 for the Units setting.
         Dim CalBand As Single = CalSensitivity / 0.5
         If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
-            gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+            gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
         Else
             If CalValue < 0.47 * CalBand Then
-                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             Else
-                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             End If
         End If
-        CType(i, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
+        CType(LabelFont, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -81,9 +81,9 @@ Partial Public Class Analyze
         Dim CalValue As Single
         Dim CalSensitivity As Single
         Dim a As Single
-        Dim i As Object
+        Dim LabelFont As Object
         Dim textBrush As Brush
-        i = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
+        LabelFont = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
         textBrush = New SolidBrush(TraceColor)
         Dim calPen1 As New Pen(TraceColor, 1)
         Dim LastPoint As Point, CurrentPoint As Point
@@ -121,56 +121,56 @@ Partial Public Class Analyze
         LastPoint.Y = CSng(TraceZero - ChannelSpacing)
         Dim CalBand As Single = CalSensitivity / 0.5
         If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
-            gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+            gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
         Else
             If CalValue < 0.47 * CalBand Then
-                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " LO"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             Else
-                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), i, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
+                gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " HI"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
             End If
         End If
-        CType(i, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
+        CType(LabelFont, Font).Dispose() : textBrush.Dispose() : calPen1.Dispose() : stringFormat.Dispose()
     End Sub
 
     Public Sub ConversionAmplitudes(ByVal gfx As Graphics, ByVal Trace As Integer, ByVal TraceColor As Color, ByVal ChannelSpacing As Single, ByVal TraceZero As Single)
         Dim textBrush As Brush
-        Dim i As Object = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
+        Dim LabelFont As Object = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
         textBrush = New SolidBrush(TraceColor)
         Dim calPen As New Pen(TraceColor)
         Dim stringFormat As New StringFormat()
         stringFormat.Alignment = StringAlignment.Center
         If Process_Type = 3 Or Process_Type = 31 Then 'intregrated
             ' Subtracting half the height of "T" centres the label vertically on TraceZero.
-            gfx.DrawString(Format(Xmax(Trace), My.Settings.DisplacementUnitsFormat) & " " & My.Settings.DisplacementUnitsLabel, CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+            gfx.DrawString(Format(Xmax(Trace), My.Settings.DisplacementUnitsFormat) & " " & My.Settings.DisplacementUnitsLabel, CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
         ElseIf Process_Type = 4 Or Process_Type = 41 Then 'derived
-            gfx.DrawString(Format(Xmax(Trace), My.Settings.AccelerationUnitsFormat) & " " & My.Settings.AccelerationUnitsLabel, CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+            gfx.DrawString(Format(Xmax(Trace), My.Settings.AccelerationUnitsFormat) & " " & My.Settings.AccelerationUnitsLabel, CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
         ElseIf Process_Type = 10 Or Process_Type = 60 Or Process_Type = 61 Or Process_Type = 62 Then 'acoustic
             If Trace = 0 Then
                 If My.Settings.AirUnits = 0 And Xmax(0) > 0 Then
                     ' The Xmax(0) > 0 test keeps Log10 away from zero and negative values.
                     ' Example: 0.002 / 0.0000002 = 10000, and 20 × 4 = 80 dBL.
-                    gfx.DrawString(Format(20 * Math.Log10(Xmax(Trace) / 0.0000002), "0") & " dBL", CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                    gfx.DrawString(Format(20 * Math.Log10(Xmax(Trace) / 0.0000002), "0") & " dBL", CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
                 ElseIf My.Settings.AirUnits = 0 Then
-                    gfx.DrawString("0 dBL", CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                    gfx.DrawString("0 dBL", CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
                 End If
                 If My.Settings.AirUnits = 1 Then 'MB
                     ' Xmax is shown as Mb with no conversion, so the PSI and Pa lines below scale
                     ' from that same value.
-                    gfx.DrawString(Format(Xmax(Trace), "0.00 Mb"), CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                    gfx.DrawString(Format(Xmax(Trace), "0.00 Mb"), CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
                 End If
                 If My.Settings.AirUnits = 2 Then 'PSI
                     ' Example: 2 Mb × 0.0145 = 0.029 PSI.
-                    gfx.DrawString(Format(Xmax(Trace) * 0.0145, "0.0000 PSI"), CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                    gfx.DrawString(Format(Xmax(Trace) * 0.0145, "0.0000 PSI"), CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
                 End If
                 If My.Settings.AirUnits = 3 Then 'Pascals
                     ' 1 Mb is 100 Pa, so 2 Mb shows as 200 Pa.
-                    gfx.DrawString(Format(100 * Xmax(Trace), "0 Pa"), CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                    gfx.DrawString(Format(100 * Xmax(Trace), "0 Pa"), CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
                 End If
             Else
-                gfx.DrawString(Format(Xmax(Trace), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, CType(i, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(i, Font)).Height / 2, stringFormat)
+                gfx.DrawString(Format(Xmax(Trace), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, CType(LabelFont, Font), textBrush, CSng(PictureBoxCals.Width / 2), TraceZero - gfx.MeasureString("T", CType(LabelFont, Font)).Height / 2, stringFormat)
             End If
         End If
-        CType(i, Font).Dispose() : textBrush.Dispose() : calPen.Dispose() : stringFormat.Dispose()
+        CType(LabelFont, Font).Dispose() : textBrush.Dispose() : calPen.Dispose() : stringFormat.Dispose()
     End Sub
 
 
