@@ -15,7 +15,7 @@ Partial Public Class Analyze
         Dim PeakTextBrush As Brush = New SolidBrush(TraceColor)
         ' the PartialGraphline determines partial intervals at the display borders, with partial graph lines
         Dim PartialGraphline As New Pen(TraceColor)
-        Dim TextLine As Integer
+        Dim SampleIndex As Integer
         Dim PartialInterval As Boolean
         Dim LastSamplevalue As Single
         Dim PreviousGraphPoint As New Point
@@ -56,19 +56,19 @@ Partial Public Class Analyze
         ' Any first sample differs from 999, so each channel's first point is always drawn; only a
         ' first sample of exactly 999 would be skipped as a repeat.
         LastSamplevalue = 999 ' Initialize the LastSampleValue to an improbable number, ensures fresh start for each new channel
-        For TextLine = Window_Left To Window_Right
+        For SampleIndex = Window_Left To Window_Right
             Try
                 ' computes X coordinates for graph point
-                PrintPoint.X = CInt(((TextLine / Window_Right) * GraphEnd) * PictureBoxWaveform.Width / PanelWaveform.Width)
+                PrintPoint.X = CInt(((SampleIndex / Window_Right) * GraphEnd) * PictureBoxWaveform.Width / PanelWaveform.Width)
                 ' Checks for compressed text and draws condensed sample set
-                If XmaxRange(ArrayIndex) > 0 And (Analysis(ArrayIndex, TextLine) <> LastSamplevalue) Then
+                If XmaxRange(ArrayIndex) > 0 And (Analysis(ArrayIndex, SampleIndex) <> LastSamplevalue) Then
                     PartialInterval = True
                     ' Screen Y grows downward, so positive values rise above TraceZero, e.g. 100 -
                     ' (1/2)*40 = 80.
-                    PrintPoint.Y = CInt(CSng(TraceZero - (Analysis(ArrayIndex, TextLine) / TraceScaleY) * ChannelSpacing))
-                    LastSamplevalue = Analysis(ArrayIndex, TextLine)
+                    PrintPoint.Y = CInt(CSng(TraceZero - (Analysis(ArrayIndex, SampleIndex) / TraceScaleY) * ChannelSpacing))
+                    LastSamplevalue = Analysis(ArrayIndex, SampleIndex)
                 Else
-                    If XmaxRange(ArrayIndex) > 0 And (Analysis(ArrayIndex, TextLine) = LastSamplevalue) Then
+                    If XmaxRange(ArrayIndex) > 0 And (Analysis(ArrayIndex, SampleIndex) = LastSamplevalue) Then
                         ' A repeated value draws nothing; the next changed value draws the whole
                         ' flat run as one horizontal segment.
                         PartialInterval = False
@@ -83,7 +83,7 @@ Partial Public Class Analyze
                 End If
                 ' draws condensed sample set within band
                 If PartialInterval = True Then
-                    If Math.Abs(Analysis(ArrayIndex, TextLine)) / TraceScaleY <= 1 Then
+                    If Math.Abs(Analysis(ArrayIndex, SampleIndex)) / TraceScaleY <= 1 Then
                         ' Draw across at the previous level, then up or down to the new one,
                         ' giving a stepped trace.
                         e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, PreviousGraphPoint.Y)
@@ -93,7 +93,7 @@ Partial Public Class Analyze
                     Else
                         ' Out-of-band samples are clipped to the band edge on the side of their
                         ' sign.
-                        If Analysis(ArrayIndex, TextLine) < 0 Then
+                        If Analysis(ArrayIndex, SampleIndex) < 0 Then
                             e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, PreviousGraphPoint.Y)
                             PreviousGraphPoint.X = PrintPoint.X
                             e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, TraceZero + ChannelSpacing)
@@ -110,7 +110,7 @@ Partial Public Class Analyze
                 ' Any error stops the trace; the closing line below is still drawn.
                 Exit For
             End Try 'getLine
-        Next TextLine
+        Next SampleIndex
         ' Finishes the last flat run, which the loop leaves undrawn when trailing samples repeat.
         e.DrawLine(PartialGraphline, PreviousGraphPoint.X, PreviousGraphPoint.Y, PrintPoint.X, PreviousGraphPoint.Y)
         ' The label sits one text height above the zero line at the left edge.
