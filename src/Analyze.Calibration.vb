@@ -289,7 +289,7 @@ Partial Public Class Analyze
         Decompression(MyFile, False)
         ' On failure Process_Type goes back to 0 and nothing is drawn.
         If msg = "Failed" Then
-            Process_Type = 0
+            Process_Type = DataType.Standard
             Exit Sub
         End If
         DrawRecord()

@@ -24,7 +24,7 @@ Partial Public Class Analyze
         BarSeisThreshold = 0
         BarAirThreshold = 0
         BarSkipSamples = 0
-        Process_Type = 0
+        Process_Type = DataType.Standard
         IsFiltered = False
         AcousticFilterFrom = Nothing
         AcousticFilterTo = Nothing
@@ -69,7 +69,7 @@ Partial Public Class Analyze
         UseStoredHeadings = True
         Me.WindowState = FormWindowState.Normal
         GroupBoxLocatorData.Parent = Me
-        Process_Type = 0
+        Process_Type = DataType.Standard
         PanelWaveform.AutoScroll = True
         PanelWaveform.BringToFront()
         PictureBoxWaveform.SendToBack()
@@ -268,7 +268,7 @@ Partial Public Class Analyze
         If FormLoaded Then
             ' Any Process_Type of 60 or above is reset to 0 before the new record is loaded.
             If Process_Type >= 60 Then
-                Process_Type = 0
+                Process_Type = DataType.Standard
             End If
             ' A filter belongs to the record it was applied to; the next record loads unfiltered.
             IsFiltered = False : AcousticFilterFrom = 0 : AcousticFilterTo = 0 : SeismicFilterFrom = 0 : SeismicFilterTo = 0
