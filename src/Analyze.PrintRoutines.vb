@@ -436,7 +436,7 @@ Partial Public Class Analyze
             Case 31
                 ' Process_Type is overwritten here and put back once the record has been
                 ' printed.
-                Process_Type = 1
+                Process_Type = DataType.FastFourier
                 ReDim FFTDataArray(UBound(Wave, 1), UBound(Wave, 2))
                 For x = 0 To DisplayedWindowWidth
                     FFTDataArray(0, x) = Wave(0, x)
@@ -449,7 +449,7 @@ Partial Public Class Analyze
             Case 4
                 Acceleration()
             Case 41
-                Process_Type = 1
+                Process_Type = DataType.FastFourier
                 ReDim FFTDataArray(UBound(Wave, 1), UBound(Wave, 2))
                 For x = 0 To DisplayedWindowWidth
                     FFTDataArray(0, x) = Wave(0, x)

@@ -134,7 +134,7 @@ Partial Public Class Analyze
                     Case 61
                         ' FFT is called while Process_Type reads 1. The value 61 is restored
                         ' before the second FFT call.
-                        publicEvents.Process_Type = 1
+                        publicEvents.Process_Type = DataType.FastFourier
                         ReDim publicEvents.FFTDataArray(4, publicEvents.DisplayedWindowWidth)
 
                         For J = 0 To 3
