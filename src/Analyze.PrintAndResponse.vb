@@ -583,7 +583,7 @@ RPP1:
             End If
         Next chan
 
-        publicEvents.Process_Type = 51
+        publicEvents.Process_Type = DataType.ResponseWaveform
         Me.Cursor = Cursors.Default
         My.Forms.ProgressDialog.Close()
     End Sub
