@@ -40,12 +40,12 @@ Partial Public Class Analyze
             ' Samples with magnitude at or above CalSensitivity are pinned to one ChannelSpacing
             ' from TraceZero, so the pulse never spills into a neighbouring trace.
             If Math.Abs(Wave(Trace, Samples - 50 + a)) / CalSensitivity < 1 Then
-                CurrentPoint.Y = CSng(TraceZero + Wave(Trace, Samples - 50 + a) / CalSensitivity * ChannelSpacing)
+                CurrentPoint.Y = TraceZero + Wave(Trace, Samples - 50 + a) / CalSensitivity * ChannelSpacing
             Else
                 If Wave(Trace, Samples - 50 + a) < 0 Then
-                    CurrentPoint.Y = CSng(TraceZero + ChannelSpacing)
+                    CurrentPoint.Y = TraceZero + ChannelSpacing
                 Else
-                    CurrentPoint.Y = CSng(TraceZero - ChannelSpacing)
+                    CurrentPoint.Y = TraceZero - ChannelSpacing
                 End If
             End If
             gfx.DrawLine(calPen1, LastPoint.X, LastPoint.Y, CurrentPoint.X, CurrentPoint.Y)
@@ -58,7 +58,7 @@ Partial Public Class Analyze
         ' never negative.
         CalValue = MaxCal - MinCal
         LastPoint.X = PictureBoxCals.Width / 2
-        LastPoint.Y = CSng(TraceZero - ChannelSpacing)
+        LastPoint.Y = TraceZero - ChannelSpacing
         ' The OK band is 0.47 to 0.53, that is 0.5 ± 0.03, scaled by CalSensitivity / 0.5 for the Units setting.
         Dim CalBand As Single = CalSensitivity / 0.5
         If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
@@ -102,12 +102,12 @@ Partial Public Class Analyze
         Do While a <= 40
             CurrentPoint.X = (a + 1) / 40 * PictureBoxCals.Width
             If Math.Abs(Analysis(Trace, Samples2 - 50 + a)) / CalSensitivity < 1 Then
-                CurrentPoint.Y = CSng(TraceZero + Analysis(Trace, Samples2 - 50 + a) / CalSensitivity * ChannelSpacing)
+                CurrentPoint.Y = TraceZero + Analysis(Trace, Samples2 - 50 + a) / CalSensitivity * ChannelSpacing
             Else
                 If Analysis(Trace, Samples2 - 50 + a) < 0 Then
-                    CurrentPoint.Y = CSng(TraceZero + ChannelSpacing)
+                    CurrentPoint.Y = TraceZero + ChannelSpacing
                 Else
-                    CurrentPoint.Y = CSng(TraceZero - ChannelSpacing)
+                    CurrentPoint.Y = TraceZero - ChannelSpacing
                 End If
             End If
             gfx.DrawLine(calPen1, LastPoint.X, LastPoint.Y, CurrentPoint.X, CurrentPoint.Y)
@@ -118,7 +118,7 @@ Partial Public Class Analyze
         Loop
         CalValue = MaxCal - MinCal
         LastPoint.X = PictureBoxCals.Width / 2
-        LastPoint.Y = CSng(TraceZero - ChannelSpacing)
+        LastPoint.Y = TraceZero - ChannelSpacing
         Dim CalBand As Single = CalSensitivity / 0.5
         If CalValue >= 0.47 * CalBand And CalValue <= 0.53 * CalBand Then
             gfx.DrawString("Cal " & Format(CalValue, My.Settings.UnitsFormat & " OK"), LabelFont, textBrush, LastPoint.X, LastPoint.Y, stringFormat)
