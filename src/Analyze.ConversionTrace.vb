@@ -65,7 +65,7 @@ Partial Public Class Analyze
                     PartialInterval = True
                     ' Screen Y grows downward, so positive values rise above TraceZero, e.g. 100 -
                     ' (1/2)*40 = 80.
-                    PrintPoint.Y = CInt(CSng(TraceZero - (Analysis(ArrayIndex, SampleIndex) / TraceScaleY) * ChannelSpacing))
+                    PrintPoint.Y = CInt(TraceZero - (Analysis(ArrayIndex, SampleIndex) / TraceScaleY) * ChannelSpacing)
                     LastSamplevalue = Analysis(ArrayIndex, SampleIndex)
                 Else
                     If XmaxRange(ArrayIndex) > 0 And (Analysis(ArrayIndex, SampleIndex) = LastSamplevalue) Then
