@@ -131,8 +131,8 @@ Partial Public Class Analyze
 
             ' Sample indexes become seconds from the trigger. For example, with PreTrigger 256 and
             ' SampleRate 1024, sample 0 shows as -0.2500.
-            WaveformTextBoxWindowFrom.Text = Format(CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate, "0.0000")
-            WaveformTextBoxWindowTo.Text = Format(CDbl(DisplayedWindowRight - PreTrigger) / SampleRate, "0.0000")
+            WaveformTextBoxWindowFrom.Text = Format((DisplayedWindowLeft - PreTrigger) / SampleRate, "0.0000")
+            WaveformTextBoxWindowTo.Text = Format((DisplayedWindowRight - PreTrigger) / SampleRate, "0.0000")
             DrawRecord()
         Else
             DisplayedWindowRight = DisplayedWindowLeft + PanelWaveform.Width / PictureBoxWaveform.Width * Bar_Samples
@@ -166,8 +166,8 @@ Partial Public Class Analyze
             DisplayedWindowLeft = (PanelWaveform.HorizontalScroll.Value / (PanelWaveform.HorizontalScroll.Maximum - PanelWaveform.HorizontalScroll.LargeChange + 1)) * ((Samples - 50) - DisplayedWindowWidth)
             DisplayedWindowRight = DisplayedWindowWidth + (PanelWaveform.HorizontalScroll.Value / (PanelWaveform.HorizontalScroll.Maximum - PanelWaveform.HorizontalScroll.LargeChange + 1)) * ((Samples - 50) - DisplayedWindowWidth)
             If Not Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "bar" And Not Strings.Right(SelectedRecords(NumericUpDownRecords.Value - 1), 3) = "mbr" Then
-                WaveformTextBoxWindowFrom.Text = Format(CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate, "0.0000")
-                WaveformTextBoxWindowTo.Text = Format(CDbl(DisplayedWindowRight - PreTrigger) / SampleRate, "0.0000")
+                WaveformTextBoxWindowFrom.Text = Format((DisplayedWindowLeft - PreTrigger) / SampleRate, "0.0000")
+                WaveformTextBoxWindowTo.Text = Format((DisplayedWindowRight - PreTrigger) / SampleRate, "0.0000")
             End If
         Else
             DisplayedWindowLeft = (PanelWaveform.HorizontalScroll.Value / (PanelWaveform.HorizontalScroll.Maximum - PanelWaveform.HorizontalScroll.LargeChange + 1)) * (Bar_Samples - DisplayedWindowWidth)
