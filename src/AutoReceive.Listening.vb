@@ -296,7 +296,6 @@ Partial Public Class AutoReceive
     End Sub
     Private Sub GetIncoming(ByVal DataBuffer As String, ByVal DataStream As Object)
         SetText(DataBuffer)
-        Dim SendBuffer As String
         If InStr(DataBuffer, "YX ") > 0 And Len(DataBuffer) >= InStr(DataBuffer, "YX ") + 15 Then
             SendSMS = False
             SendEmail = False
