@@ -103,8 +103,6 @@ Partial Public Class AutoReceive
             End If
         End If
 
-        Dim tempRead2 As String = ""
-
         ' Finally go back to listening
         SetText("Process Finished." & vbCrLf & vbCrLf)
     End Sub
