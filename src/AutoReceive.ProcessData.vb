@@ -570,7 +570,6 @@ Partial Public Class AutoReceive
                     ' Server, user and password must each be longer than two characters, or the
                     ' upload is skipped without a message.
                     If dr("DataServer").ToString.Length > 2 And dr("DataUser").ToString.Length > 2 And dr("DataPassword").ToString.Length > 2 Then
-                        Dim QueryCount As Byte = 0
                         ' SqlConnection accepts a new ConnectionString only while closed.
                         If conn.State = ConnectionState.Open Then conn.Close()
                         Dim strConnection As String
