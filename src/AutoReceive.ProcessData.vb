@@ -572,9 +572,7 @@ Partial Public Class AutoReceive
                     If dr("DataServer").ToString.Length > 2 And dr("DataUser").ToString.Length > 2 And dr("DataPassword").ToString.Length > 2 Then
                         ' SqlConnection accepts a new ConnectionString only while closed.
                         If conn.State = ConnectionState.Open Then conn.Close()
-                        Dim strConnection As String
-                        strConnection = "Data Source=" & dr("DataServer") & ";Initial Catalog=ClientData;User ID=" + dr("DataUser") + ";Password=" + dr("DataPassword")
-                        conn.ConnectionString = strConnection
+                        conn.ConnectionString = "Data Source=" & dr("DataServer") & ";Initial Catalog=ClientData;User ID=" + dr("DataUser") + ";Password=" + dr("DataPassword")
                         Dim command As SqlCommand
                         ' With no column list, the twelve values must match the Data table's
                         ' column order. The readings are sent as formatted text.
