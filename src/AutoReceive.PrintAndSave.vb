@@ -95,12 +95,12 @@ Partial Public Class AutoReceive
         End Try
     End Sub
     Private Sub ButtonTestSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTestSMS.Click
-        Dim iox As Boolean
+        Dim PortIsOpen As Boolean
         ' When the ports differ, the modem gets its own SerialPort2. When they are the same, the
         ' receive port SerialPort1 is borrowed and its baud rate is set back afterwards.
         If AutoSerialPort <> SMSSerialPort Then
-            iox = SerialPort2.IsOpen
-            If iox = False Then
+            PortIsOpen = SerialPort2.IsOpen
+            If PortIsOpen = False Then
                 SerialPort2.PortName = SMSSerialPort
                 SerialPort2.BaudRate = CInt(TextBoxSMSBaud.Text)
                 SerialPort2.DtrEnable = False
@@ -116,9 +116,9 @@ Partial Public Class AutoReceive
             ' Chr(26) (Ctrl+Z) ends the message body and tells the modem to send it.
             SerialPort2.Write(TextBoxSMSText.Text & Chr(26) & Chr(13))
         Else
-            iox = SerialPort1.IsOpen
+            PortIsOpen = SerialPort1.IsOpen
             ' A port that is already open keeps its current baud rate and port name for the test.
-            If iox = False Then
+            If PortIsOpen = False Then
                 SerialPort1.BaudRate = CInt(TextBoxSMSBaud.Text)
                 SerialPort1.DtrEnable = False
                 SerialPort1.PortName = SMSSerialPort
@@ -142,14 +142,14 @@ Partial Public Class AutoReceive
         MsgBox("The test SMS text message was sent.")
         ' Closing and reopening drops whatever the modem sent back during the test.
         If AutoSerialPort <> SMSSerialPort Then
-            iox = SerialPort2.IsOpen
-            If iox = True Then
+            PortIsOpen = SerialPort2.IsOpen
+            If PortIsOpen = True Then
                 SerialPort2.Close()
                 SerialPort2.Open()
             End If
         Else
-            iox = SerialPort1.IsOpen
-            If iox = True Then
+            PortIsOpen = SerialPort1.IsOpen
+            If PortIsOpen = True Then
                 SerialPort1.Close()
                 SerialPort1.Open()
             End If
