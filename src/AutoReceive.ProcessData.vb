@@ -291,20 +291,20 @@ Partial Public Class AutoReceive
                     Else
                         Dim SMSString As String = ""
                         Dim SMSListHolder As String = ""
-                        Dim Pounder As Integer
+                        Dim CharIndex As Integer
                         Dim T1 As Single
                         Do
-                            For Pounder = 1 To Len(SMSString)
-                                If Not Mid(SMSString, Pounder, 1) = ";" And Not Mid(SMSString, Pounder, 1) = " " Then
-                                    SMSListHolder &= Mid(SMSString, Pounder, 1)
-                                ElseIf Mid(SMSString, Pounder, 1) = ";" Then
+                            For CharIndex = 1 To Len(SMSString)
+                                If Not Mid(SMSString, CharIndex, 1) = ";" And Not Mid(SMSString, CharIndex, 1) = " " Then
+                                    SMSListHolder &= Mid(SMSString, CharIndex, 1)
+                                ElseIf Mid(SMSString, CharIndex, 1) = ";" Then
                                     ' Chr(26) is Ctrl-Z, which ends the message text for the
                                     ' modem.
                                     SerialPort2.Write(My.Settings.SerialSMSString & SMSListHolder & vbCr & MessageText & Chr(26) & vbCr)
                                     SMSListHolder = ""
                                 End If
                             Next
-                        Loop While Pounder < Len(SMSString)
+                        Loop While CharIndex < Len(SMSString)
                         SetText("Sending SMS message" & vbCrLf)
                         If Len(SMSListHolder) > 0 Then
                             ' When auto-receive and SMS share a port, the already-open SerialPort1
