@@ -58,8 +58,8 @@ Partial Public Class AutoReceive
                                 dr.Item("SN") = "0"
                                 dr.Item("DataFolder") = My.Settings.AutoReceiveDataPath
                                 dsAutoReceive.Records.Rows.Add(dr)
-                                Dim sw As StreamWriter = New StreamWriter(filename.ToString)
-                                sw.Write(dsAutoReceive.GetXml.ToString)
+                                Dim sw As StreamWriter = New StreamWriter(filename)
+                                sw.Write(dsAutoReceive.GetXml)
                                 sw.Flush() 'otherwise you are risking losing stuff in your buffer
                                 sw.Close()
                                 dsAutoReceive.Clear()
@@ -93,8 +93,8 @@ Partial Public Class AutoReceive
                                     dr.Item("SN") = "0"
                                     dr.Item("DataFolder") = My.Settings.AutoReceiveDataPath
                                     dsAutoReceive.Records.Rows.Add(dr)
-                                    Dim sw As StreamWriter = New StreamWriter(filename.ToString)
-                                    sw.Write(dsAutoReceive.GetXml.ToString)
+                                    Dim sw As StreamWriter = New StreamWriter(filename)
+                                    sw.Write(dsAutoReceive.GetXml)
                                     sw.Flush() 'otherwise you are risking losing stuff in your buffer
                                     sw.Close()
                                     dsAutoReceive.Clear()

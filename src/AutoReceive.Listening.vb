@@ -32,7 +32,7 @@ Partial Public Class AutoReceive
         ' Overwrites the whole record file with the current dataset, a record just added or edited included.
         RecordsBindingSource.EndEdit()
         Dim fs As New System.IO.StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")
-        fs.Write(dsAutoReceive.GetXml.ToString)
+        fs.Write(dsAutoReceive.GetXml)
         fs.Flush()
         fs.Close()
     End Sub
@@ -75,8 +75,8 @@ Partial Public Class AutoReceive
             dr("SN") = "0"
             dr("DataFolder") = My.Settings.AutoReceiveDataPath
             dsAutoReceive.Records.Rows.Add(dr)
-            Dim fs As New System.IO.StreamWriter(NewAutoReceiveFile.ToString)
-            fs.Write(dsAutoReceive.GetXml.ToString)
+            Dim fs As New System.IO.StreamWriter(NewAutoReceiveFile)
+            fs.Write(dsAutoReceive.GetXml)
             fs.Flush()
             fs.Close()
 

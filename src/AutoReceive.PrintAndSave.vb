@@ -521,7 +521,7 @@ Partial Public Class AutoReceive
             RecordsBindingSource.EndEdit()
             Dim Writer As New StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")
             ' GetXml writes the data without a schema, and the file is replaced each time.
-            Writer.Write(dsAutoReceive.GetXml.ToString)
+            Writer.Write(dsAutoReceive.GetXml)
             Writer.Flush()
             Writer.Close()
         Catch ex As Exception
@@ -529,7 +529,7 @@ Partial Public Class AutoReceive
         End Try
         Try
             Dim Writer As New StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")
-            Writer.Write(dsEvents.GetXml.ToString)
+            Writer.Write(dsEvents.GetXml)
             Writer.Flush()
             Writer.Close()
         Catch ex As Exception

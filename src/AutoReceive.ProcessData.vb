@@ -192,7 +192,7 @@ Partial Public Class AutoReceive
             ' The whole list is rewritten on each event. AutoReceiveDataPath needs a trailing
             ' separator, and write errors are ignored.
             Dim writer As New IO.StreamWriter(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")
-            writer.Write(dsEvents.GetXml.ToString)
+            writer.Write(dsEvents.GetXml)
             writer.Flush()
             writer.Close()
         Catch ex As Exception
