@@ -63,7 +63,7 @@ Partial Public Class Preferences
         ' The relative name resolves against the process's current directory, and any existing
         ' file there is overwritten.
         Dim sw As StreamWriter = New StreamWriter("Advanced.XML")
-        sw.Write(Me.dsAdvanced.GetXml.ToString)
+        sw.Write(Me.dsAdvanced.GetXml)
         sw.Flush()
         sw.Close()
     End Sub

@@ -65,7 +65,7 @@ Partial Public Class Preferences
                 ' The dataset is written and then read back, so the grid shows exactly what the
                 ' file holds.
                 Dim xmlOut = New System.IO.StreamWriter(strXMLWrite.ToString)
-                xmlOut.Write(dsHeadings.GetXml.ToString)
+                xmlOut.Write(dsHeadings.GetXml)
                 xmlOut.Flush()
                 xmlOut.Close()
 
@@ -107,7 +107,7 @@ Partial Public Class Preferences
         ' This is a relative path, so it resolves against the current working directory, as do
         ' VFCurves.mdb and every ReadXml of VFCurves.xml.
         Using xmlOut As New System.IO.StreamWriter("VFCurves.xml")
-            xmlOut.Write(dsCurves.GetXml.ToString)
+            xmlOut.Write(dsCurves.GetXml)
             xmlOut.Flush()
             xmlOut.Close()
         End Using
@@ -236,7 +236,7 @@ Partial Public Class Preferences
             mdbfile = Nothing
 
             Using xmlOut As New System.IO.StreamWriter(strXMLWrite.ToString)
-                xmlOut.Write(dsCurves.GetXml.ToString)
+                xmlOut.Write(dsCurves.GetXml)
                 xmlOut.Flush()
                 xmlOut.Close()
             End Using
@@ -576,7 +576,7 @@ Partial Public Class Preferences
 
         ' This overwrites the file at RemotePath with the current contents of dsRemote.
         Dim xmlOut = New System.IO.StreamWriter(My.Settings.RemotePath)
-        xmlOut.Write(dsRemote.GetXml.ToString)
+        xmlOut.Write(dsRemote.GetXml)
         xmlOut.Flush()
         xmlOut.Close()
 

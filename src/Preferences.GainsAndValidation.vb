@@ -75,8 +75,8 @@ Partial Public Class Preferences
 
                 ' The new rows are written to disk and then read back, so the grid shows exactly
                 ' what the file holds.
-                Dim sw As New System.IO.StreamWriter(RemoteAccessFile.ToString)
-                sw.Write(dsRemote.GetXml.ToString)
+                Dim sw As New System.IO.StreamWriter(RemoteAccessFile)
+                sw.Write(dsRemote.GetXml)
                 sw.Flush()
                 sw.Close()
                 Try
@@ -101,7 +101,7 @@ Partial Public Class Preferences
         ' This is a relative path, so the file lands in the current working directory and
         ' overwrites any Gains.XML there, including any grid edits held in the dataset.
         Dim sw As New System.IO.StreamWriter("Gains.XML")
-        sw.Write(dsGains.GetXml.ToString)
+        sw.Write(dsGains.GetXml)
         sw.Flush()
         sw.Close()
     End Sub
@@ -141,8 +141,8 @@ Partial Public Class Preferences
                 End If
                 RS.Close()
                 db.Close()
-                Dim sw As New System.IO.StreamWriter(GainsAccessFile.ToString)
-                sw.Write(dsGains.GetXml.ToString)
+                Dim sw As New System.IO.StreamWriter(GainsAccessFile)
+                sw.Write(dsGains.GetXml)
                 sw.Flush()
                 sw.Close()
                 Try

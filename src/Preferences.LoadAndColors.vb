@@ -45,7 +45,7 @@ Partial Public Class Preferences
                         dsHeadings.Headings.Rows.Add(dRow)
 
                         Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
-                        strmWriter.Write(dsHeadings.GetXml.ToString)
+                        strmWriter.Write(dsHeadings.GetXml)
                         strmWriter.Flush()
                         strmWriter.Close()
 
@@ -108,7 +108,7 @@ Partial Public Class Preferences
                         ' The remote access file starts out holding only the empty dataset's XML,
                         ' with no sample row.
                         Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
-                        strmWriter.Write(dsRemote.GetXml.ToString)
+                        strmWriter.Write(dsRemote.GetXml)
                         strmWriter.Flush()
                         strmWriter.Close()
 
@@ -137,7 +137,7 @@ Partial Public Class Preferences
 
             Try
                 Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
-                strmWriter.Write(dsGains.GetXml.ToString)
+                strmWriter.Write(dsGains.GetXml)
                 strmWriter.Flush()
                 strmWriter.Close()
 
@@ -165,7 +165,7 @@ Partial Public Class Preferences
 
             Try
                 Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
-                strmWriter.Write(dsAdvanced.GetXml.ToString)
+                strmWriter.Write(dsAdvanced.GetXml)
                 strmWriter.Flush()
                 strmWriter.Close()
 

@@ -352,7 +352,7 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
             HeadingDataGridView.EndEdit()
             BindingContext(HeadingDataGridView.DataSource).EndCurrentEdit()
             Using Writer As New StreamWriter(My.Settings.HeadingsPath)
-                Writer.Write(dsHeadings.GetXml.ToString)
+                Writer.Write(dsHeadings.GetXml)
                 Writer.Flush()
                 Writer.Close()
             End Using
