@@ -213,7 +213,7 @@ Partial Public Class Preferences
                 ' The stored sizes are divided by 100. Units 0 shows them with two decimals;
                 ' otherwise they are scaled by 2.54, the inch-to-centimetre factor, and shown with
                 ' one decimal. For example, 150 shows as 1.50 or 3.8.
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     TextBoxLogoWidth.Text = Format(My.Settings.LogoWidth / 100, "0.00")
                     TextBoxLogoHeight.Text = Format(My.Settings.LogoHeight / 100, "0.00")
                     TextBoxLogoHorizontal.Text = Format(My.Settings.LogoHorizontal / 100, "0.00")

@@ -31,7 +31,7 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
             Dim OldLogo As Image = MyLogo
             MyLogo = New Drawing.Bitmap(My.Settings.LogoPath)
             If OldLogo IsNot Nothing Then OldLogo.Dispose()
-            If My.Settings.Units = 0 Then
+            If My.Settings.Units = Unit.English Then
                 Label8.Text = "Width (in)"
                 Label9.Text = "Height (in)"
                 TextBoxLogoWidth.Text = Format(MyLogo.Width / 100, "0.00")
@@ -69,8 +69,8 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
 
     Private Sub ButtonLogoApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles ButtonLogoApply.Click
-        My.Settings.LogoWidth = CInt(CDbl(TextBoxLogoWidth.Text) * 100 / If(My.Settings.Units = 0, 1, 2.54))
-        My.Settings.LogoHeight = CInt(CDbl(TextBoxLogoHeight.Text) * 100 / If(My.Settings.Units = 0, 1, 2.54))
+        My.Settings.LogoWidth = CInt(CDbl(TextBoxLogoWidth.Text) * 100 / If(My.Settings.Units = Unit.English, 1, 2.54))
+        My.Settings.LogoHeight = CInt(CDbl(TextBoxLogoHeight.Text) * 100 / If(My.Settings.Units = Unit.English, 1, 2.54))
 
         PositionLogo()
     End Sub
@@ -290,9 +290,9 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
 
     Private Sub ButtonApplyManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApplyManual.Click
         Try
-            My.Settings.LogoHorizontal = CInt(100 * CDbl(TextBoxLogoHorizontal.Text) / If(My.Settings.Units = 0, 1, 2.54))
-            My.Settings.LogoVertical = CInt(100 * CDbl(TextBoxLogoVertical.Text) / If(My.Settings.Units = 0, 1, 2.54))
-            If My.Settings.Units = 0 Then
+            My.Settings.LogoHorizontal = CInt(100 * CDbl(TextBoxLogoHorizontal.Text) / If(My.Settings.Units = Unit.English, 1, 2.54))
+            My.Settings.LogoVertical = CInt(100 * CDbl(TextBoxLogoVertical.Text) / If(My.Settings.Units = Unit.English, 1, 2.54))
+            If My.Settings.Units = Unit.English Then
                 TextBoxLogoHorizontal.Text = Format(My.Settings.LogoHorizontal / 100, "0.00")
                 TextBoxLogoVertical.Text = Format(My.Settings.LogoVertical / 100, "0.00")
             Else
@@ -307,7 +307,7 @@ RadioButtonTopCenter.Click, RadioButtonBottomLeft.Click, RadioButtonBottomCenter
                    vbExclamation)
             My.Settings.LogoHorizontal = 50
             My.Settings.LogoVertical = 0
-            If My.Settings.Units = 0 Then
+            If My.Settings.Units = Unit.English Then
                 TextBoxLogoHorizontal.Text = Format(My.Settings.LogoHorizontal / 100, "0.00")
                 TextBoxLogoVertical.Text = Format(My.Settings.LogoVertical / 100, "0.00")
             Else

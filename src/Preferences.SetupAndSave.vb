@@ -99,7 +99,7 @@ Partial Public Class Preferences
         ' SetSelected(0) needs at least one item in ListBox1, or it throws.
         ListBox1.SetSelected(0, True)
         ' 0 means in/sec; every other value selects mm/sec.
-        If My.Settings.Units = 0 Then RadioButtonIPS.Checked = True Else RadioButtonMMPS.Checked = True
+        If My.Settings.Units = Unit.English Then RadioButtonIPS.Checked = True Else RadioButtonMMPS.Checked = True
         ' Any value other than 0 or 1 falls through to mm/sec/sec.
         If My.Settings.AccelerationUnits = 0 Then
             RadioButtonG.Checked = True
@@ -179,12 +179,12 @@ Partial Public Class Preferences
         ' Only in/sec is tested; any other state saves mm/sec. Inch displacement uses five
         ' decimals, millimetre four.
         If RadioButtonIPS.Checked Then
-            My.Settings.Units = 0
+            My.Settings.Units = Unit.English
             My.Settings.UnitsLabel = "in/sec"
             My.Settings.DisplacementUnitsLabel = "in"
             My.Settings.DisplacementUnitsFormat = "0.00000"
         Else
-            My.Settings.Units = 1
+            My.Settings.Units = Unit.Metric
             My.Settings.UnitsLabel = "mm/sec"
             My.Settings.DisplacementUnitsLabel = "mm"
             My.Settings.DisplacementUnitsFormat = "0.0000"
