@@ -148,9 +148,7 @@ Partial Public Class Preferences
     ''' Each time this window is activated, the Preferences ribbon tab is reselected.
     ''' </summary>
     Private Sub Preferences_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Dim rb As Telerik.WinControls.RadElement
-        rb = MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items.Item("RadRibbonBarCommandTabPreferences")
-        MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = rb
+        MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items.Item("RadRibbonBarCommandTabPreferences")
     End Sub
 
     Private Sub Preferences_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
