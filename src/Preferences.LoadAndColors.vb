@@ -28,7 +28,7 @@ Partial Public Class Preferences
                 .ShowNewFolderButton = True
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     My.Settings.HeadingsPath = .SelectedPath & "\Headings.xml"
-                    Dim msg As Object = .SelectedPath & "\Headings.xml"
+                    Dim XmlFile As Object = .SelectedPath & "\Headings.xml"
                     ' Creating and closing the writer makes an empty file at the path, or
                     ' truncates an existing one, before the real contents are written.
                     Dim xmlDbWriter As Xml.XmlWriter = Xml.XmlWriter.Create(.SelectedPath & "\Headings.xml")
@@ -44,7 +44,7 @@ Partial Public Class Preferences
 
                         dsHeadings.Headings.Rows.Add(dRow)
 
-                        Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
+                        Dim strmWriter As New System.IO.StreamWriter(XmlFile.ToString)
                         strmWriter.Write(dsHeadings.GetXml)
                         strmWriter.Flush()
                         strmWriter.Close()
@@ -100,14 +100,14 @@ Partial Public Class Preferences
                 .ShowNewFolderButton = True
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     My.Settings.RemotePath = .SelectedPath & "\RemoteAccess.xml"
-                    Dim msg As Object = .SelectedPath & "\RemoteAccess.xml"
+                    Dim XmlFile As Object = .SelectedPath & "\RemoteAccess.xml"
                     Dim xmlDbWriter As Xml.XmlWriter = Xml.XmlWriter.Create(.SelectedPath & "\RemoteAccess.xml")
                     xmlDbWriter.Close()
 
                     Try
                         ' The remote access file starts out holding only the empty dataset's XML,
                         ' with no sample row.
-                        Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
+                        Dim strmWriter As New System.IO.StreamWriter(XmlFile.ToString)
                         strmWriter.Write(dsRemote.GetXml)
                         strmWriter.Flush()
                         strmWriter.Close()
@@ -131,12 +131,12 @@ Partial Public Class Preferences
 
             GainsDataGridView.Sort(GainsDataGridView.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         Catch ex As Exception
-            Dim msg As Object = "Gains.XML"
+            Dim XmlFile As Object = "Gains.XML"
             Dim xmlDbWriter As Xml.XmlWriter = Xml.XmlWriter.Create("Gains.XML")
             xmlDbWriter.Close()
 
             Try
-                Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
+                Dim strmWriter As New System.IO.StreamWriter(XmlFile.ToString)
                 strmWriter.Write(dsGains.GetXml)
                 strmWriter.Flush()
                 strmWriter.Close()
@@ -159,12 +159,12 @@ Partial Public Class Preferences
             RecordsBindingSource.DataSource = dsAdvanced.Tables("Records")
             BindingNavigator1.BindingSource = RecordsBindingSource
         Catch ex As Exception
-            Dim msg As Object = "Advanced.XML"
+            Dim XmlFile As Object = "Advanced.XML"
             Dim xmlDbWriter As Xml.XmlWriter = Xml.XmlWriter.Create("Advanced.XML")
             xmlDbWriter.Close()
 
             Try
-                Dim strmWriter As New System.IO.StreamWriter(msg.ToString)
+                Dim strmWriter As New System.IO.StreamWriter(XmlFile.ToString)
                 strmWriter.Write(dsAdvanced.GetXml)
                 strmWriter.Flush()
                 strmWriter.Close()
