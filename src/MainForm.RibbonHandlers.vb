@@ -60,11 +60,11 @@ Partial Public Class MainForm
 
         ' The probe runs with a 2 second response timeout and gets two tries, then the saved
         ' timeout is put back before any later command uses it.
-        Dim OrigionalMaxResponseLength As Integer = My.Settings.ResponseTimeout
+        Dim OriginalResponseTimeout As Integer = My.Settings.ResponseTimeout
         My.Settings.ResponseTimeout = 2
         publicEvents.GetInstrument(0, stream)
         If publicEvents.Found = False Then publicEvents.GetInstrument(0, stream)
-        My.Settings.ResponseTimeout = OrigionalMaxResponseLength
+        My.Settings.ResponseTimeout = OriginalResponseTimeout
         My.Application.DoEvents()
         ' DoEvents lets a pending Cancel click set StopProcess before it is checked. The same
         ' pattern follows each instrument command below.
