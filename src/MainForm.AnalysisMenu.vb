@@ -453,12 +453,8 @@ Partial Public Class MainForm
 
     Private Sub RRBBarParameters_Click(sender As System.Object, e As System.EventArgs) Handles RRBBarParameters.Click
 
-        Dim X As DialogResult
-
         ' The bar chart is redrawn only when the parameters dialog returns OK.
-        X = ModifyBarParameters.ShowDialog()
-
-        If X = Windows.Forms.DialogResult.OK Then
+        If ModifyBarParameters.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Analyze.DrawBarRecord()
         End If
 
