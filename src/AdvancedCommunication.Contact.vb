@@ -48,7 +48,7 @@ Partial Public Class AdvancedCommunication
                         ' "COM04" becomes "4", and the next line turns it back into "COM4".
                         My.Settings.DefaultComPort = CStr(CInt(Mid(My.Settings.DefaultComPort, InStr(My.Settings.DefaultComPort, "COM") + 3)))
                     End If
-                    SerialPort1 = My.Computer.Ports.OpenSerialPort("COM" & My.Settings.DefaultComPort, CInt(My.Settings.DefaultBaudRate), IO.Ports.Parity.None, 8)       'open with settings from the serial properties
+                    SerialPort1 = My.Computer.Ports.OpenSerialPort("COM" & My.Settings.DefaultComPort, My.Settings.DefaultBaudRate, IO.Ports.Parity.None, 8)       'open with settings from the serial properties
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)
