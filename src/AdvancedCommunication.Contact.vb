@@ -450,7 +450,7 @@ Partial Public Class AdvancedCommunication
     End Sub
 
     ''' <summary>
-    ''' Home sends a single byte outside the KeyPress collection in c.
+    ''' Home sends a single byte outside the KeyPress collection in TypedKeys.
     ''' </summary>
     Private Sub TextBox1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         ReadPort = True
@@ -463,24 +463,24 @@ Partial Public Class AdvancedCommunication
         End If
     End Sub
 
-    Private c As String
+    Private TypedKeys As String
     ''' <summary>
-    ''' Typed keys are collected in c. Only when one of the listed characters arrives is the whole
+    ''' Typed keys are collected in TypedKeys. Only when one of the listed characters arrives is the whole
     ''' collection sent and cleared. Until then nothing is written.
     ''' </summary>
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If CStr(e.KeyChar) = "M" Then
         End If
         ReadPort = True
-        c &= CStr(e.KeyChar)
+        TypedKeys &= CStr(e.KeyChar)
         Select Case e.KeyChar
             Case Chr(&HD), Chr(&H20), Chr(&H2B), Chr(&H2D), Chr(&H30), Chr(&H31), Chr(&H32), Chr(&H33), Chr(&H34), Chr(&H35), Chr(&H36), Chr(&H37), Chr(&H38), Chr(&H39), Chr(&H59), Chr(&H5E)
                 Dim i As Integer
-                ' c always holds at least the key just added, so the array has at least one
+                ' TypedKeys always holds at least the key just added, so the array has at least one
                 ' element.
-                ReDim SendData(c.Length - 1)
-                For i = 0 To c.Length - 1
-                    SendData(i) = AscW(Mid(c, i + 1, 1))
+                ReDim SendData(TypedKeys.Length - 1)
+                For i = 0 To TypedKeys.Length - 1
+                    SendData(i) = AscW(Mid(TypedKeys, i + 1, 1))
                 Next i
                 Try
                     stream.Write(SendData, 0, SendData.GetUpperBound(0) + 1)
@@ -488,8 +488,8 @@ Partial Public Class AdvancedCommunication
                 Catch ex As Exception
                 End Try
 
-                ' c is cleared even if the write failed, so a failed command is not resent.
-                c = ""
+                ' TypedKeys is cleared even if the write failed, so a failed command is not resent.
+                TypedKeys = ""
         End Select
     End Sub
 
