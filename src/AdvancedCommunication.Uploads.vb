@@ -20,7 +20,7 @@ Partial Public Class AdvancedCommunication
     Public Sub UploadComments()
         Dim IndataBuffer() As Byte
         Dim ByteGotten As Integer
-        Dim counter As Integer, dummy As Integer
+        Dim counter As Integer, CommentIndex As Integer
 
         If Not ContactMade Then
             DoContact()
@@ -52,14 +52,14 @@ Partial Public Class AdvancedCommunication
             End If
         End If
 
-        For dummy = 0 To 5
+        For CommentIndex = 0 To 5
             ReDim SendData(2)
             SendData(0) = 67 'C
-            SendData(1) = Asc((dummy + 1).ToString)
+            SendData(1) = Asc((CommentIndex + 1).ToString)
             SendData(2) = 13
             stream.Write(SendData, 0, UBound(SendData) + 1) 'issue the C command
             stream.Flush()
-            CaptureBuffer = CaptureBuffer & "C" & (dummy + 1).ToString & vbCr
+            CaptureBuffer = CaptureBuffer & "C" & (CommentIndex + 1).ToString & vbCr
             ' 41 bytes: 40 text positions plus the closing CR. A comment must fit in 40
             ' characters, and shorter ones are space-padded so old text is cleared.
             ReDim SendData(40)
@@ -68,14 +68,14 @@ Partial Public Class AdvancedCommunication
                 SendData(counter) = Asc(" ")
             Next counter
             'Now load the dseg with this seg code
-            For counter = 0 To SeisComments(dummy).Length - 1
-                SendData(counter) = Asc(Mid(SeisComments(dummy), counter + 1, 1))
+            For counter = 0 To SeisComments(CommentIndex).Length - 1
+                SendData(counter) = Asc(Mid(SeisComments(CommentIndex), counter + 1, 1))
             Next counter
             SendData(40) = 13
             stream.Write(SendData, 0, UBound(SendData) + 1)
             stream.Flush()
-            CaptureBuffer = CaptureBuffer & SeisComments(dummy) & vbCr
-        Next dummy
+            CaptureBuffer = CaptureBuffer & SeisComments(CommentIndex) & vbCr
+        Next CommentIndex
         ' The closing command depends on whether maintenance mode was entered above.
         If NeedMaintenanceMode Then
             ReDim SendData(2)
