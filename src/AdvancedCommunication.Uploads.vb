@@ -160,7 +160,7 @@ Partial Public Class AdvancedCommunication
 
     Private Sub dumpMemory()
         Dim buf(32768) As Byte, count As Integer = 0
-        Dim [Byte]() As Byte, i As Integer
+        Dim Chunk() As Byte, i As Integer
 
         ReadPort = False
         GetMaintenanceMode(stream)
@@ -189,12 +189,12 @@ Partial Public Class AdvancedCommunication
                     Start = DateAndTime.Timer
                     ' Only the first count bytes of buf are new, so they are copied into an
                     ' exact-size array.
-                    ReDim [Byte](count - 1)
+                    ReDim Chunk(count - 1)
                     For i = 0 To count - 1
-                        [Byte](i) = buf(i)
+                        Chunk(i) = buf(i)
                     Next
                     ' Appends, so bytes already in the file count toward the size limit below.
-                    My.Computer.FileSystem.WriteAllBytes("c:\temp\4245.dump", [Byte], True)
+                    My.Computer.FileSystem.WriteAllBytes("c:\temp\4245.dump", Chunk, True)
                 End If
             Loop Until (DateAndTime.Timer - Start) > 3 ' 3 seconds
             If Not dataflag() Then
