@@ -37,7 +37,6 @@ Partial Module publicEvents
         Min = 0
         SN = 0
         Bar_Samples = 0
-        Dim qqq As Integer = 0
         Try
             Dim Buffer() As Byte = My.Computer.FileSystem.ReadAllBytes(MyPath)
             Dim BufferCounter As Long
