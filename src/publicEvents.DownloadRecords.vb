@@ -11,8 +11,7 @@ Partial Module publicEvents
 
     Public Sub DownloadRecords(ByVal MyForm As Object, ByVal stream As Object)
         Dim Start As Integer = 0
-        Dim RecordsArray(5, 0) As String
-        Dim i, j As Integer
+        Dim j As Integer
         Dim StillSaving As Boolean
         Dim PeakSeis As Single
         Dim PeakAir As Single
