@@ -141,7 +141,6 @@ Partial Module publicEvents
         Next
         Dim myPen As New Pen(ChannelColor)
         Dim p1, p2 As New Point(0, 0)
-        Dim yScale As Single = 0
         p1.X = MyRectangle.Left
         If ArrayIndex < 4 Then
             ' Hz times FFTduration / SampleRate gives the bin index. With SampleRate 1024 and
