@@ -28,7 +28,6 @@ Partial Module publicEvents
         Dim Amplitude As Single
         Dim U_R As Single
         Dim U_I As Single
-        Dim W_R As Single
         Dim W_I As Single
         Dim T_R As Single
         Dim T_I As Single
