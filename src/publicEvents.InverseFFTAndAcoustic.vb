@@ -245,14 +245,14 @@ Partial Module publicEvents
                         ' micropascals, so 0.02 mb gives 20*log10(1e5) = 100 dBL. The floor texts
                         ' all correspond to 0.02 mb: 0.02 * 0.0145 = 0.00029 psi, and 0.02 * 100 =
                         ' 2 Pa.
-                        If My.Settings.ShowDB = True Then strA += (CStr(Format(20 * Math.Log10(Xmax(0) / (2 * 10 ^ -4 / 1000)), "0")) + " dBL  ")
-                        If My.Settings.ShowMb = True Then strA += (CStr(Format(Xmax(0), "0.00")) + " Mb  ")
-                        If My.Settings.ShowPSI = True Then strA += (CStr(Format(0.0145 * Xmax(0), "0.0000")) + " psi  ")
-                        If My.Settings.ShowkPa = True Then strA += (CStr(Format(100 * Xmax(0), "0")) + " Pa  ")
+                        If My.Settings.ShowDB = True Then strA += (Format(20 * Math.Log10(Xmax(0) / (2 * 10 ^ -4 / 1000)), "0") + " dBL  ")
+                        If My.Settings.ShowMb = True Then strA += (Format(Xmax(0), "0.00") + " Mb  ")
+                        If My.Settings.ShowPSI = True Then strA += (Format(0.0145 * Xmax(0), "0.0000") + " psi  ")
+                        If My.Settings.ShowkPa = True Then strA += (Format(100 * Xmax(0), "0") + " Pa  ")
                         ' Time is measured from the trigger. For example, peak 1536, PreTrigger
                         ' 512 and rate 1024 gives 1.0000 sec. Peaks before the trigger show as
                         ' negative.
-                        strA += ("@ " + CStr(Format(XmaxHz(0), "0.0")) + " Hz (" + CStr(Format((XPeakPointer(0) - PreTrigger) / SampleRate, "0.0000")) + " sec)")
+                        strA += ("@ " + Format(XmaxHz(0), "0.0") + " Hz (" + Format((XPeakPointer(0) - PreTrigger) / SampleRate, "0.0000") + " sec)")
                     Else
                         If My.Settings.ShowDB = True Then strA += "<100 dBL  "
                         If My.Settings.ShowMb = True Then strA += "<0.02 Mb  "
@@ -261,11 +261,11 @@ Partial Module publicEvents
                     End If
                 Case Else
                     If MaxAmp(0) > 0 Then
-                        If My.Settings.ShowDB = True Then strA += (CStr(Format(20 * Math.Log10(MaxAmp(0) / (2 * 10 ^ -4 / 1000)), "0")) + " dBL  ")
-                        If My.Settings.ShowMb = True Then strA += (CStr(Format(MaxAmp(0), "0.00")) + " Mb  ")
-                        If My.Settings.ShowPSI = True Then strA += (CStr(Format(0.0145 * MaxAmp(0), "0.0000")) + " psi  ")
-                        If My.Settings.ShowkPa = True Then strA += (CStr(Format(100 * MaxAmp(0), "0")) + " Pa  ")
-                        strA += ("@ " + CStr(Format(MaxHz(0), "0.0")) + " Hz (" + CStr(Format((PeakPointer(0) - PreTrigger) / SampleRate, "0.0000")) + " sec)")
+                        If My.Settings.ShowDB = True Then strA += (Format(20 * Math.Log10(MaxAmp(0) / (2 * 10 ^ -4 / 1000)), "0") + " dBL  ")
+                        If My.Settings.ShowMb = True Then strA += (Format(MaxAmp(0), "0.00") + " Mb  ")
+                        If My.Settings.ShowPSI = True Then strA += (Format(0.0145 * MaxAmp(0), "0.0000") + " psi  ")
+                        If My.Settings.ShowkPa = True Then strA += (Format(100 * MaxAmp(0), "0") + " Pa  ")
+                        strA += ("@ " + Format(MaxHz(0), "0.0") + " Hz (" + Format((PeakPointer(0) - PreTrigger) / SampleRate, "0.0000") + " sec)")
                     Else
                         If My.Settings.ShowDB = True Then strA += "<100 dBL  "
                         If My.Settings.ShowMb = True Then strA += "<0.02 Mb  "
@@ -275,10 +275,10 @@ Partial Module publicEvents
             End Select
         Else
             If Bar_AirMb > 0 Then
-                If My.Settings.ShowDB = True Then strA += (CStr(Format(20 * Math.Log10(Bar_AirMb / (2 * 10 ^ -4 / 1000)), "0")) + " dBL  ")
-                If My.Settings.ShowMb = True Then strA += (CStr(Format(Bar_AirMb, "0.00")) + " Mb  ")
-                If My.Settings.ShowPSI = True Then strA += (CStr(Format(0.0145 * Bar_AirMb, "0.0000")) + " psi  ")
-                If My.Settings.ShowkPa = True Then strA += (CStr(Format(100 * Bar_AirMb, "0")) + " Pa")
+                If My.Settings.ShowDB = True Then strA += (Format(20 * Math.Log10(Bar_AirMb / (2 * 10 ^ -4 / 1000)), "0") + " dBL  ")
+                If My.Settings.ShowMb = True Then strA += (Format(Bar_AirMb, "0.00") + " Mb  ")
+                If My.Settings.ShowPSI = True Then strA += (Format(0.0145 * Bar_AirMb, "0.0000") + " psi  ")
+                If My.Settings.ShowkPa = True Then strA += (Format(100 * Bar_AirMb, "0") + " Pa")
             Else
                 If My.Settings.ShowDB = True Then strA += "<100 dBL  "
                 If My.Settings.ShowMb = True Then strA += "<0.02 Mb  "
@@ -300,11 +300,11 @@ Partial Module publicEvents
         strA = ""
         strA += "Acoustic: "
         If MaxAmpRange(0) > 0 Then
-            If My.Settings.ShowDB = True Then strA += (CStr(Format(20 * Math.Log10(MaxAmpRange(0) / (2 * 10 ^ -4 / 1000)), "0")) + " dBL  ")
-            If My.Settings.ShowMb = True Then strA += (CStr(Format(MaxAmpRange(0), "0.00")) + " Mb  ")
-            If My.Settings.ShowPSI = True Then strA += (CStr(Format(0.0145 * MaxAmpRange(0), "0.0000")) + " psi  ")
-            If My.Settings.ShowkPa = True Then strA += (CStr(Format(100 * MaxAmpRange(0), "0")) + " Pa  ")
-            strA += ("@ " + CStr(Format(MaxHzRange(0), "0.0")) + " Hz (" + CStr(Format((PeakPointerRange(0) - PreTrigger) / SampleRate, "0.0000")) + " sec)")
+            If My.Settings.ShowDB = True Then strA += (Format(20 * Math.Log10(MaxAmpRange(0) / (2 * 10 ^ -4 / 1000)), "0") + " dBL  ")
+            If My.Settings.ShowMb = True Then strA += (Format(MaxAmpRange(0), "0.00") + " Mb  ")
+            If My.Settings.ShowPSI = True Then strA += (Format(0.0145 * MaxAmpRange(0), "0.0000") + " psi  ")
+            If My.Settings.ShowkPa = True Then strA += (Format(100 * MaxAmpRange(0), "0") + " Pa  ")
+            strA += ("@ " + Format(MaxHzRange(0), "0.0") + " Hz (" + Format((PeakPointerRange(0) - PreTrigger) / SampleRate, "0.0000") + " sec)")
         Else
             If My.Settings.ShowDB = True Then strA += "<100 dBL  "
             If My.Settings.ShowMb = True Then strA += "<0.02 Mb  "
