@@ -530,8 +530,8 @@ Partial Module publicEvents
 
             ' GetXml returns the data without the schema. This overwrites the file created
             ' earlier.
-            Dim strWriter As New System.IO.StreamWriter(MyXmlFile.ToString)
-            strWriter.Write(dsCurves.GetXml.ToString)
+            Dim strWriter As New System.IO.StreamWriter(MyXmlFile)
+            strWriter.Write(dsCurves.GetXml)
             strWriter.Flush()
             strWriter.Close()
 
