@@ -130,7 +130,7 @@ Partial Module publicEvents
                 ' AutoFileReplace 0 asks for each duplicate, 1 replaces without asking, and 2
                 ' keeps the existing file without saving. StillSaving marks that a grid row for this
                 ' file should already exist and be updated rather than added.
-                If My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 0 Then
+                If My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = DuplicateResponse.Undefined Then
                     StillSaving = True
 
                     DuplicateFileDialog.Label1.Text = "The file " & My.Settings.DataPath & Current_Waveform & " already exists.  You can choose to replace the existing file or leave it as is.  You can also choose to perform the selected action with all remaining duplicate files."
@@ -140,9 +140,9 @@ Partial Module publicEvents
                     If DuplicateFileDialog.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                         SaveTheRecord = False
                     End If
-                ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 1 Then
+                ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = DuplicateResponse.AlwaysReplace Then
                     StillSaving = True
-                ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = 2 Then
+                ElseIf My.Computer.FileSystem.FileExists(My.Settings.DataPath & Current_Waveform) = True And AutoFileReplace = DuplicateResponse.NeverReplace Then
                     SaveTheRecord = False
                 End If
                 If SaveTheRecord = True Then
