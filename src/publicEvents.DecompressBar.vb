@@ -108,7 +108,7 @@ Partial Module publicEvents
                     End If
                 End If
             End If
-            If My.Settings.Units = 0 Then
+            If My.Settings.Units = Unit.English Then
                 ' Example: v = 2, word 500, SeisMult 0.5 gives 2*500*0.5/100 = 5.00. The other
                 ' units setting scales this by 25.4 to 127.
                 Bar_Seis = v * (256 * Buffer(BufferCounter + 23) + Buffer(BufferCounter + 24)) * SeisMult / 100
@@ -186,7 +186,7 @@ Partial Module publicEvents
                 If Bar_Data(0, Counter) = Bar_AirMb Then
                     BarPeakPointer(0) = Bar_DateTime(Counter)
                 End If
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     Bar_Data(1, Counter) = v * (256.0 * Buffer(a + 1) + Buffer(a + 2)) * SeisMult / 100.0
                     Bar_Data(2, Counter) = v * (256.0 * Buffer(a + 3) + Buffer(a + 4)) * SeisMult / 100.0
                 Else

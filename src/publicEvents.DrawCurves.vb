@@ -38,7 +38,7 @@ Partial Module publicEvents
         ' 0.03937008 is 1/25.4, so the two non-unit factors are inverses of each other.
         If My.Settings.Units = CurvesUnits Then
             Unit_Factor = 1
-        ElseIf My.Settings.Units = 0 And CurvesUnits = 1 Then
+        ElseIf My.Settings.Units = Unit.English And CurvesUnits = 1 Then
             Unit_Factor = 0.03937008
         Else
             Unit_Factor = 25.4
@@ -47,17 +47,17 @@ Partial Module publicEvents
         ReDim ChannelYLabels(3)
 
         'This If is used to know where to start displaying the values in the Y axis
-        If My.Settings.Units = 0 And SeisScale <= 10 Then
+        If My.Settings.Units = Unit.English And SeisScale <= 10 Then
             ChannelYLabels(0) = "0.01"
             ChannelYLabels(1) = "0.10"
             ChannelYLabels(2) = "1.0"
             ChannelYLabels(3) = "10"
-        ElseIf My.Settings.Units = 0 And SeisScale > 10 Then
+        ElseIf My.Settings.Units = Unit.English And SeisScale > 10 Then
             ChannelYLabels(0) = "0.10"
             ChannelYLabels(1) = "1.0"
             ChannelYLabels(2) = "10"
             ChannelYLabels(3) = "100"
-        ElseIf My.Settings.Units = 1 And SeisScale <= 100 Then
+        ElseIf My.Settings.Units = Unit.Metric And SeisScale <= 100 Then
             ChannelYLabels(0) = "0.10"
             ChannelYLabels(1) = "1.0"
             ChannelYLabels(2) = "10"

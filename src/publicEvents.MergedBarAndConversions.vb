@@ -115,7 +115,7 @@ Partial Module publicEvents
                     ' V9 readings fill only rows 1 and 2, so row 0 stays zero for them.
                     Bar_DateTime(Counter) = Format(DateSerial(ByteBuffer(J + 1), ByteBuffer(J + 2), ByteBuffer(J + 3)), "short date") & " " & Format(TimeSerial(ByteBuffer(J + 4), ByteBuffer(J + 5), ByteBuffer(J + 6)), "HH:mm:ss")
 
-                    If My.Settings.Units = 0 Then
+                    If My.Settings.Units = Unit.English Then
                         ' The raw count is multiplied by the range factors and divided by 100. For
                         ' example, bytes 1 and 44 give 300, so Sensitivity 2 and SeisMult 0.5
                         ' yield 3.0, or 76.2 with the 25.4 factor used when Units is not 0.
@@ -208,7 +208,7 @@ Partial Module publicEvents
                     End If
 
 
-                    If My.Settings.Units = 0 Then
+                    If My.Settings.Units = Unit.English Then
                         Bar_Data(1, Counter) = Sensitivity * (256.0 * ByteBuffer(J + 1) + ByteBuffer(J + 2)) * SeisMult / 100          'Cal For Unit Number and format display
                         Bar_Data(2, Counter) = Sensitivity * (256.0 * ByteBuffer(J + 3) + ByteBuffer(J + 4)) * SeisMult / 100          'Cal For Unit Number and format display
                     Else
@@ -265,16 +265,16 @@ Partial Module publicEvents
         dt = 1 / SampleRate
 
         Dim ConvertMult As Single
-        If My.Settings.AccelerationUnits = 0 And My.Settings.Units = 0 Then            'g
+        If My.Settings.AccelerationUnits = 0 And My.Settings.Units = Unit.English Then            'g
             ' 386.4 in/s² is one g. With Units 1, the extra 25.4 makes the divisor 9814.56.
             ConvertMult = (1 / 386.4)                                          ' Convert to g's
-        ElseIf My.Settings.AccelerationUnits = 0 And My.Settings.Units = 1 Then        'g
+        ElseIf My.Settings.AccelerationUnits = 0 And My.Settings.Units = Unit.Metric Then        'g
             ConvertMult = (1 / (386.4 * 25.4))                                 ' Convert to g's
-        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = 0 Then         'inches/sec2
+        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = Unit.English Then         'inches/sec2
             ConvertMult = 1
-        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = 1 Then         'inches/sec2
+        ElseIf My.Settings.AccelerationUnits = 1 And My.Settings.Units = Unit.Metric Then         'inches/sec2
             ConvertMult = 1 / 25.4
-        ElseIf My.Settings.AccelerationUnits = 2 And My.Settings.Units = 0 Then         'mm/sec2
+        ElseIf My.Settings.AccelerationUnits = 2 And My.Settings.Units = Unit.English Then         'mm/sec2
             ConvertMult = 25.4
         Else
             ConvertMult = 1

@@ -107,17 +107,17 @@ Partial Module publicEvents
 
 
         '=========Yaxis width - or maximum values for yaxis==================
-        If My.Settings.Units = 0 And HzMaxAmp <= 10 Then
+        If My.Settings.Units = Unit.English And HzMaxAmp <= 10 Then
             TDA_String(0) = "0.01"
             TDA_String(1) = "0.10"
             TDA_String(2) = "1.0"
             TDA_String(3) = "10"
-        ElseIf My.Settings.Units = 0 And HzMaxAmp > 10 Then
+        ElseIf My.Settings.Units = Unit.English And HzMaxAmp > 10 Then
             TDA_String(0) = "0.10"
             TDA_String(1) = "1.0"
             TDA_String(2) = "10"
             TDA_String(3) = "100"
-        ElseIf My.Settings.Units = 1 And HzMaxAmp <= 100 Then
+        ElseIf My.Settings.Units = Unit.Metric And HzMaxAmp <= 100 Then
             TDA_String(0) = "0.10"
             TDA_String(1) = "1.0"
             TDA_String(2) = "10"
