@@ -3,9 +3,9 @@ Partial Module publicEvents
 #Region "Curves"
     Public Sub ZeroCross(ByVal MyIndex As Integer) 'Routine to create CurvesAnalysis(,), CurvesAmplitude(,)
         Dim i, k, j As Integer  'MyIndex = 0 for Wave(,) or MyIndex = 1 for Analysis(,)
-        Dim Amplitude, Temp1(,) As Single
-        Dim Temp2(3, 2000) As Single
-        ReDim Temp1(3, 2000)
+        Dim Amplitude, SpanAmplitude(,) As Single
+        Dim SpanHz(3, 2000) As Single
+        ReDim SpanAmplitude(3, 2000)
         Dim XZeroCross(3) As Integer, StartPt() As Integer
         For j = 1 To 3
             ReDim StartPt(2000)
@@ -46,7 +46,7 @@ Partial Module publicEvents
                     Next k
                 End If
                 If Amplitude > 0.01 Then 'Ignore very small amplitudes
-                    Temp1(j, XZeroCross(j)) = Amplitude
+                    SpanAmplitude(j, XZeroCross(j)) = Amplitude
                     ' Spans of one sample or less get no frequency and do not advance the count,
                     ' so the next stored amplitude overwrites this one. This also keeps the
                     ' divisor positive.
@@ -54,7 +54,7 @@ Partial Module publicEvents
                         ' Each span between crossings is half a cycle, so Hz = SampleRate / (2 *
                         ' samples). For example, at 1024 samples per second, crossings at 100 and
                         ' 132 give 32 samples, so 16 Hz.
-                        Temp2(j, XZeroCross(j)) = SampleRate / (2 * (StartPt(i + 1) - StartPt(i)))
+                        SpanHz(j, XZeroCross(j)) = SampleRate / (2 * (StartPt(i + 1) - StartPt(i)))
                         XZeroCross(j) = XZeroCross(j) + 1
                         If XZeroCross(j) > 2000 Then Exit For
                     End If
@@ -69,8 +69,8 @@ Partial Module publicEvents
             ReDim CurvesAmplitude(3, XZeroCross(0))
             For j = 1 To 3
                 For i = 1 To XZeroCross(j) - 1
-                    CurvesAnalysis(j, i) = Temp2(j, i)
-                    CurvesAmplitude(j, i) = Temp1(j, i)
+                    CurvesAnalysis(j, i) = SpanHz(j, i)
+                    CurvesAmplitude(j, i) = SpanAmplitude(j, i)
                 Next i
             Next j
         Else
@@ -78,8 +78,8 @@ Partial Module publicEvents
             ReDim CurvesSpecialHz(3, XZeroCross(0))
             For j = 1 To 3
                 For i = 1 To XZeroCross(j) - 1
-                    CurvesSpecialHz(j, i) = Temp2(j, i)
-                    CurvesSpecialAmplitude(j, i) = Temp1(j, i)
+                    CurvesSpecialHz(j, i) = SpanHz(j, i)
+                    CurvesSpecialAmplitude(j, i) = SpanAmplitude(j, i)
                 Next i
             Next j
         End If
