@@ -9,7 +9,7 @@ Partial Module publicEvents
     Public Sub PrintFFT(ByVal GraphTop As Integer, ByVal GraphBottom As Integer, _
                         ByVal g As Object, ByVal Center As Integer, ByVal PrintAreaWidth As Integer, ByVal pt As Integer, ByVal ChannelsShown As Integer) 'This subroutine is responsible for placing the FFT graphs on the report.  Tt takes the coordinates of the seismograph's graph, and it figures out the size that makes the FFT graph
         Dim i As Integer
-        Dim x As SolidBrush
+        Dim BlackBrush As SolidBrush
         Dim GraphFont As Font
         Dim Pen1 As Pen
         Dim rec As Rectangle
@@ -23,7 +23,7 @@ Partial Module publicEvents
         ' One line height and one digit width serve as the units for all margins.
         StringHeight = g.MeasureString("I", My.Settings.ReportGraphFont).Height
         StringWidth = g.MeasureString("0", My.Settings.ReportGraphFont).Width
-        x = New SolidBrush(Color.Black)
+        BlackBrush = New SolidBrush(Color.Black)
         sf2 = New StringFormat
         sf2.Alignment = StringAlignment.Center
         AdditionToCenter = Center
@@ -167,11 +167,11 @@ Partial Module publicEvents
         ' graph.
         GraphFont.Dispose()
         GraphFont = New Font(My.Settings.ReportGraphFont.FontFamily, 7, My.Settings.ReportGraphFont.Style)
-        g.DrawString("Frequency (Hz)", GraphFont, x, Center, GraphBottom, sf2)
+        g.DrawString("Frequency (Hz)", GraphFont, BlackBrush, Center, GraphBottom, sf2)
         GraphFont.Dispose()
         Pen1.Dispose()
         sf2.Dispose()
-        x.Dispose()
+        BlackBrush.Dispose()
     End Sub
 
 
