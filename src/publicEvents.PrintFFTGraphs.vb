@@ -40,8 +40,8 @@ Partial Module publicEvents
 
         Pen1.Dispose()
         Pen1 = New Pen(Color.Black, 1)
-        Dim TotalGraphNumber As Integer
-        TotalGraphNumber = 0
+        Dim GraphLeft As Integer
+        GraphLeft = 0
         ' The frame starts 1.5 lines below GraphTop and ends 0.7 lines above GraphBottom, where
         ' the axis label goes. For example, with top 100, bottom 300 and line height 20, the frame
         ' runs from 130 to 286.
@@ -57,11 +57,11 @@ Partial Module publicEvents
             ' For any pt other than 1 or 61, acoustic is skipped and no slot is used.
             If Left(Order(i), 1) = "A" And My.Settings.ShowAcoustic And (pt = 1 Or pt = 61) Then  'Only draw the FFT of the acoustic channel if we are drawing a normal graph (not event m/s, and event db)
                 If UseAdvancedSensors = False Then
-                    ' TotalGraphNumber is the running left edge. It only advances when a frame is
+                    ' GraphLeft is the running left edge. It only advances when a frame is
                     ' drawn, so hidden or skipped channels leave no gap. For example, with
                     ' GraphWidth 250 and StringWidth 8, frames start at 8, 258 and 508, each 234
                     ' wide.
-                    RectLeft = TotalGraphNumber + StringWidth
+                    RectLeft = GraphLeft + StringWidth
                     rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                     g.DrawRectangle(Pen1, rec)
                     If pt = 1 Then
@@ -69,23 +69,23 @@ Partial Module publicEvents
                     Else
                         DrawFFT(4, "Acoustic", My.Settings.ColorAcoustic, rec, g)
                     End If
-                    TotalGraphNumber = TotalGraphNumber + GraphWidth
+                    GraphLeft = GraphLeft + GraphWidth
                 Else
                     ' With advanced sensors a channel is drawn only if its multiplier is above
                     ' zero, and it always uses index 0 to 3 whatever pt is.
                     If (Channel1Mult > 0) Then
-                        RectLeft = TotalGraphNumber + StringWidth
+                        RectLeft = GraphLeft + StringWidth
                         rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                         g.DrawRectangle(Pen1, rec)
                         DrawFFT(0, Channel1Name, My.Settings.ColorAcoustic, rec, g)
-                        TotalGraphNumber = TotalGraphNumber + GraphWidth
+                        GraphLeft = GraphLeft + GraphWidth
                     End If
                 End If
 
             End If
             If Left(Order(i), 1) = "R" And My.Settings.ShowRadial Then
                 If UseAdvancedSensors = False Then
-                    RectLeft = TotalGraphNumber + StringWidth
+                    RectLeft = GraphLeft + StringWidth
                     rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                     g.DrawRectangle(Pen1, rec)
                     ' pt 1 uses index 1. Every other pt uses 5, and 31 and 41 differ only in the
@@ -100,20 +100,20 @@ Partial Module publicEvents
                         DrawFFT(5, "Radial (Vel)", My.Settings.ColorRadial, rec, g)
                     End If
 
-                    TotalGraphNumber = TotalGraphNumber + GraphWidth
+                    GraphLeft = GraphLeft + GraphWidth
                 Else
                     If (Channel2Mult > 0) Then
-                        RectLeft = TotalGraphNumber + StringWidth
+                        RectLeft = GraphLeft + StringWidth
                         rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                         g.DrawRectangle(Pen1, rec)
                         DrawFFT(1, Channel2Name, My.Settings.ColorRadial, rec, g)
-                        TotalGraphNumber = TotalGraphNumber + GraphWidth
+                        GraphLeft = GraphLeft + GraphWidth
                     End If
                 End If
             End If
             If Left(Order(i), 1) = "V" And My.Settings.ShowVertical Then
                 If UseAdvancedSensors = False Then
-                    RectLeft = TotalGraphNumber + StringWidth
+                    RectLeft = GraphLeft + StringWidth
                     rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                     g.DrawRectangle(Pen1, rec)
                     If pt = 1 Then
@@ -126,20 +126,20 @@ Partial Module publicEvents
                         DrawFFT(6, "Vertical (Vel)", My.Settings.ColorVertical, rec, g)
                     End If
 
-                    TotalGraphNumber = TotalGraphNumber + GraphWidth
+                    GraphLeft = GraphLeft + GraphWidth
                 Else
                     If (Channel3Mult > 0) Then
-                        RectLeft = TotalGraphNumber + StringWidth
+                        RectLeft = GraphLeft + StringWidth
                         rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                         g.DrawRectangle(Pen1, rec)
                         DrawFFT(2, Channel3Name, My.Settings.ColorVertical, rec, g)
-                        TotalGraphNumber = TotalGraphNumber + GraphWidth
+                        GraphLeft = GraphLeft + GraphWidth
                     End If
                 End If
             End If
             If Left(Order(i), 1) = "T" And My.Settings.ShowTransverse Then
                 If UseAdvancedSensors = False Then
-                    RectLeft = TotalGraphNumber + StringWidth
+                    RectLeft = GraphLeft + StringWidth
                     rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                     g.DrawRectangle(Pen1, rec)
                     If pt = 1 Then
@@ -151,14 +151,14 @@ Partial Module publicEvents
                     Else
                         DrawFFT(7, "Transverse (Vel)", My.Settings.ColorTransverse, rec, g)
                     End If
-                    TotalGraphNumber = TotalGraphNumber + GraphWidth
+                    GraphLeft = GraphLeft + GraphWidth
                 Else
                     If (Channel4Mult > 0) Then
-                        RectLeft = TotalGraphNumber + StringWidth
+                        RectLeft = GraphLeft + StringWidth
                         rec = New Rectangle(RectLeft, RectTop, RectWidth, RectHeight)
                         g.DrawRectangle(Pen1, rec)
                         DrawFFT(3, Channel4Name, My.Settings.ColorTransverse, rec, g)
-                        TotalGraphNumber = TotalGraphNumber + GraphWidth
+                        GraphLeft = GraphLeft + GraphWidth
                     End If
                 End If
             End If
