@@ -13,9 +13,9 @@ Partial Module publicEvents
     Public Sub FFT(ByVal FFTWindowTime As Long)
         Dim Lambda As Single
 
-        Dim StartCycle As Integer
-        Dim EndCycle As Integer
-        Dim CycleTemp As Single
+        Dim AirHighCut As Integer
+        Dim AirLowCut As Integer
+        Dim SeisLowCut As Single
         Dim M As Integer
         Dim N As Long
         Dim I As Long
@@ -38,7 +38,7 @@ Partial Module publicEvents
         Dim tempFFTDataArray(,) As Single
         Dim NewFFTDataArray(,) As Single
 
-        Dim FilterEndF As Integer
+        Dim SeisHighCut As Integer
 
 
         ' FFTduration becomes the next power of two at or above FFTWindowTime, e.g. 1500 gives M =
@@ -136,10 +136,10 @@ Partial Module publicEvents
 
         ' The default high cut-off sits at Nyquist, so its wipe loop runs from above FFTduration /
         ' 2 and clears nothing.
-        StartCycle = Round(SampleRate / 2) '306
-        EndCycle = 1
-        CycleTemp = 1 'use it as FilterStart Freq 1
-        FilterEndF = Round(SampleRate / 2)
+        AirHighCut = Round(SampleRate / 2) '306
+        AirLowCut = 1
+        SeisLowCut = 1 'use it as FilterStart Freq 1
+        SeisHighCut = Round(SampleRate / 2)
 
 
         'from here this part is for setting up filter
@@ -147,30 +147,30 @@ Partial Module publicEvents
         If IsSimulation Then
             ' In simulation the air channel is cut below and above 1 Hz, and only channels 1 to 3
             ' take the ABW settings.
-            EndCycle = 1  'make this one none
-            StartCycle = 1
-            CycleTemp = My.Settings.ABWFilterStart 'one and below is for simulation
-            FilterEndF = My.Settings.ABWFilterEnd
+            AirLowCut = 1  'make this one none
+            AirHighCut = 1
+            SeisLowCut = My.Settings.ABWFilterStart 'one and below is for simulation
+            SeisHighCut = My.Settings.ABWFilterEnd
         Else
             'not simulation
             If Process_Type = 3 Or Process_Type = 103 Or Process_Type = 203 Then
-                CycleTemp = 2 'filter above 2 Hz
+                SeisLowCut = 2 'filter above 2 Hz
             Else
                 If AcousticFilterFrom > 0 Then
-                    EndCycle = AcousticFilterFrom
+                    AirLowCut = AcousticFilterFrom
                     ' This routine only ever sets IsFiltered and never clears it.
                     IsFiltered = True
                 End If
                 If AcousticFilterTo > 0 Then
-                    StartCycle = AcousticFilterTo
+                    AirHighCut = AcousticFilterTo
                     IsFiltered = True
                 End If
                 If SeismicFilterFrom > 0 Then
-                    CycleTemp = SeismicFilterFrom
+                    SeisLowCut = SeismicFilterFrom
                     IsFiltered = True
                 End If
                 If SeismicFilterTo > 0 Then
-                    FilterEndF = SeismicFilterTo
+                    SeisHighCut = SeismicFilterTo
                     IsFiltered = True
                 End If
 
@@ -179,10 +179,10 @@ Partial Module publicEvents
 
 
         ' A cut-off in Hz times bins per Hz gives the bin, e.g. 5 Hz at 2 bins/Hz is bin 10. Each
-        ' mirror index FFTduration + 2 - i is cleared too, so the inverse stays real. EndCycle and
-        ' StartCycle act on channel 0, CycleTemp and FilterEndF on channels 1 to 3.
-        If (EndCycle > 0) Then
-            For i = 1 To EndCycle * (FFTduration / SampleRate) + 1
+        ' mirror index FFTduration + 2 - i is cleared too, so the inverse stays real. AirLowCut and
+        ' AirHighCut act on channel 0, SeisLowCut and SeisHighCut on channels 1 to 3.
+        If (AirLowCut > 0) Then
+            For i = 1 To AirLowCut * (FFTduration / SampleRate) + 1
                 'F from 0 to ( FilterFromPre * (FFTduration / SampleRate) ) wipe out to 0
                 tempFFTDataArray(0, i) = 0
                 tempFFTDataArray(0, FFTduration + 2 - i) = 0
@@ -190,8 +190,8 @@ Partial Module publicEvents
                 NewFFTDataArray(0, FFTduration + 2 - i) = 0
             Next
         End If
-        If (StartCycle > 0) Then  'leave every thing behind this one
-            For i = (StartCycle + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
+        If (AirHighCut > 0) Then  'leave every thing behind this one
+            For i = (AirHighCut + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
                 'F from frequency that user want to leave to 3600 (3600 is FFTduration/2 which Nyquist limit) wipe out to 0
                 tempFFTDataArray(0, i) = 0
                 tempFFTDataArray(0, FFTduration + 2 - i) = 0
@@ -199,9 +199,9 @@ Partial Module publicEvents
                 NewFFTDataArray(0, FFTduration + 2 - i) = 0
             Next
         End If
-        If (CycleTemp > 0) Then
+        If (SeisLowCut > 0) Then
             'setup Acceleration works
-            For i = 1 To CycleTemp * (FFTduration / SampleRate) + 1
+            For i = 1 To SeisLowCut * (FFTduration / SampleRate) + 1
                 'F from 0 to ( FilterFromPre * (FFTduration / SampleRate) ) wipe out to 0
                 For ji = 1 To 3
                     tempFFTDataArray(ji, i) = 0
@@ -211,8 +211,8 @@ Partial Module publicEvents
                 Next
             Next
         End If
-        If (FilterEndF > 0) Then  'leave every thing behind this one
-            For i = (FilterEndF + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
+        If (SeisHighCut > 0) Then  'leave every thing behind this one
+            For i = (SeisHighCut + 1) * (FFTduration / SampleRate) + 1 To FFTduration / 2 + 1 '306.63 ; this is d frequency 60Hz
                 'F from frequency that user want to leave to 3600 (3600 is FFTduration/2 which Nyquist limit) wipe out to 0
                 For ji = 1 To 3
                     tempFFTDataArray(ji, i) = 0
