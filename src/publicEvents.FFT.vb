@@ -32,7 +32,7 @@ Partial Module publicEvents
         Dim T_R As Single
         Dim T_I As Single
         Dim e As Integer
-        Dim OneWayTime As Single
+        Dim TempValue As Single
         Dim FindMax As Single
 
         Dim tempFFTDataArray(,) As Single
@@ -81,9 +81,9 @@ Partial Module publicEvents
             N = 1
             For I = 1 To FFTduration
                 If (I < N) Then
-                    OneWayTime = tempFFTDataArray(ji, I)
+                    TempValue = tempFFTDataArray(ji, I)
                     tempFFTDataArray(ji, I) = tempFFTDataArray(ji, N)
-                    tempFFTDataArray(ji, N) = OneWayTime
+                    tempFFTDataArray(ji, N) = TempValue
                 End If
                 K = FFTduration / 2
                 Do While (K < N)
@@ -128,9 +128,9 @@ Partial Module publicEvents
                         N = N + LE
                     Loop
                 Next
-                OneWayTime = U_R * Lambda - U_I * W_I
+                TempValue = U_R * Lambda - U_I * W_I
                 U_I = U_I * Lambda + U_R * W_I
-                U_R = OneWayTime
+                U_R = TempValue
             Next
         Next M
 
