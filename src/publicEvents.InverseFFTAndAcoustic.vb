@@ -114,32 +114,32 @@ Partial Module publicEvents
 
         If IsSimulation = False Then
             '-----------------------------
-            Dim baud_pointer As Integer = 0     'zero peak pointer before starting
-            Dim this_baud_pointer_peak As Single        'reset the peak
+            Dim PeakIndex As Integer = 0     'zero peak pointer before starting
+            Dim PeakValue As Single        'reset the peak
             'A = Waveform record counter
             For A = 0 To 3  'A = the waveform record in FFTDataArray listed 0 = TBS, 1 = LongX, 2 = TranY, 3 = VertZ, 4 = Total Vector Sum
-                this_baud_pointer_peak = 0
-                baud_pointer = 0
+                PeakValue = 0
+                PeakIndex = 0
                 ' The peak search covers 0 to DisplayedWindowWidth inclusive. Because the test is
                 ' strict, the first of several equal peaks is kept.
                 For K = 0 To DisplayedWindowWidth Step 1
-                    If Math.Abs(FFTDataArray(A, K)) > this_baud_pointer_peak Then
-                        this_baud_pointer_peak = Math.Abs(FFTDataArray(A, K))
-                        baud_pointer = K
+                    If Math.Abs(FFTDataArray(A, K)) > PeakValue Then
+                        PeakValue = Math.Abs(FFTDataArray(A, K))
+                        PeakIndex = K
                     End If
                 Next K
                 ' Type 61 fills the second set of filter arrays and leaves XPeakPointer unchanged.
                 If Process_Type <> 61 Then
-                    FilterAmplitude(A) = this_baud_pointer_peak      'store this amplitude in the array
-                    XPeakPointer(A) = baud_pointer
+                    FilterAmplitude(A) = PeakValue      'store this amplitude in the array
+                    XPeakPointer(A) = PeakIndex
                 Else
-                    FilterAmplitude2(A) = this_baud_pointer_peak      'store this amplitude in the array
+                    FilterAmplitude2(A) = PeakValue      'store this amplitude in the array
                 End If
 
                 Dim FF0 As Integer = 0
                 ' FF0 and FFE bracket the half cycle around the peak. A sign change, including a
                 ' change to or from an exact zero, counts as a crossing.
-                For K = baud_pointer To 1 Step -1      'search backwards from the peak to first baseline crossing
+                For K = PeakIndex To 1 Step -1      'search backwards from the peak to first baseline crossing
                     If Math.Sign(FFTDataArray(A, K)) <> Math.Sign(FFTDataArray(A, K - 1)) Then
                         FF0 = K - 1
                         Exit For
@@ -147,7 +147,7 @@ Partial Module publicEvents
                 Next
 
                 Dim FFE As Integer = 0
-                For K = baud_pointer To DisplayedWindowWidth - 1                 'search forwards from the peak to the terminal zero baseline crossing
+                For K = PeakIndex To DisplayedWindowWidth - 1                 'search forwards from the peak to the terminal zero baseline crossing
                     If Math.Sign(FFTDataArray(A, K)) <> Math.Sign(FFTDataArray(A, K + 1)) Then
                         FFE = K + 1
                         Exit For
@@ -174,19 +174,19 @@ Partial Module publicEvents
             '-----------------------------------------------------
             'Pythagorean Theorem for the total vector sum...
             'Transverse + Vertical + Longitudinal
-            this_baud_pointer_peak = 0
+            PeakValue = 0
             For K = 0 To DisplayedWindowWidth Step 1
                 ' The vector sum uses only channels 1 to 3, one sample at a time, so its peak can
                 ' exceed every single-channel peak. Channel 0 is excluded.
                 FFTDataArray(4, K) = CSng(Math.Sqrt(FFTDataArray(1, K) ^ 2 + FFTDataArray(2, K) ^ 2 + FFTDataArray(3, K) ^ 2))
-                If FFTDataArray(4, K) > this_baud_pointer_peak Then this_baud_pointer_peak = FFTDataArray(4, K)
+                If FFTDataArray(4, K) > PeakValue Then PeakValue = FFTDataArray(4, K)
             Next K
 
             'store the total vector sum in the data array for output...
             If Process_Type <> 61 Then
-                FilterAmplitude(4) = this_baud_pointer_peak
+                FilterAmplitude(4) = PeakValue
             Else
-                FilterAmplitude2(4) = this_baud_pointer_peak
+                FilterAmplitude2(4) = PeakValue
             End If
 
             ' Only types 10 and 110 publish to Xmax, XmaxHz and ConvertScale. XmaxHz(4) is never
