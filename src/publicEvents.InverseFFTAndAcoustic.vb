@@ -16,15 +16,15 @@ Partial Module publicEvents
     Private Sub InverseFFT(ByVal Imaginary As Single(,), ByVal Real As Single(,), ByVal FFTWindowTime As Long)
         Dim A As Integer
         Dim C As Object
-        Dim CptFreq As Integer
-        Dim Cut As Long
+        Dim Stages As Integer
+        Dim HalfSpan As Long
         Dim Index As Object
         Dim J As Object
         Dim JumpForIndex As Single
         Dim K As Object
         Dim K1 As Object
         Dim K2 As Object
-        Dim Tronguer As Long
+        Dim Span As Long
         Dim Sr As Single
         Dim Si As Single
         Dim V As Single
@@ -64,18 +64,18 @@ Partial Module publicEvents
         Next A
 
         '---- FFT "Butterflies"...
-        CptFreq = Math.Log10(FFTduration) / Math.Log10(2)
-        For K = 1 To CptFreq Step 1
-            Tronguer = 2 ^ K
-            Cut = Tronguer / 2
+        Stages = Math.Log10(FFTduration) / Math.Log10(2)
+        For K = 1 To Stages Step 1
+            Span = 2 ^ K
+            HalfSpan = Span / 2
             V = 1
             W = 0
             ' exp(-ij*phi) = cos(phi) - i*sin(phi)
-            Sr = Math.Cos(Math.PI / Cut)
-            Si = -Math.Sin(Math.PI / Cut)
-            For J = 1 To Cut Step 1
-                For Index = J To FFTduration Step Tronguer
-                    JumpForIndex = Index + Cut
+            Sr = Math.Cos(Math.PI / HalfSpan)
+            Si = -Math.Sin(Math.PI / HalfSpan)
+            For J = 1 To HalfSpan Step 1
+                For Index = J To FFTduration Step Span
+                    JumpForIndex = Index + HalfSpan
                     For A = 0 To 3 Step 1
                         X = CSng(Real(A, JumpForIndex) * V + Imaginary(A, JumpForIndex) * W)
                         Y = CSng(Imaginary(A, JumpForIndex) * V - Real(A, JumpForIndex) * W)
