@@ -258,26 +258,26 @@ Partial Module publicEvents
                 SimulationFFTHz(SplitTime, BB, 2) = Hzmax(3)
 
 
-                For BravoSeven = 0 To 2
+                For Axis = 0 To 2
                     ' Bin k stands for k times SampleRate / MaxFFTDuration Hz, so bins at or below
                     ' NT Hz go into AP and the rest into APP; with 0.25 Hz bins and NT at 40, bins
                     ' up to 160 count as low.
                     Dim tt As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
                     Dim pp As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
                     For FFTCounter = tt To pp
-                        SimulationFFT(SplitTime, BB, BravoSeven, FFTCounter) = FFTAnalysis(BravoSeven + 1, FFTCounter)
+                        SimulationFFT(SplitTime, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
                         'Ensures nothing over NT (the mute high cutoff) gets put on HL's so the FFT's main value comes from raw numbers and not peaks from HL ratio.
                         If FFTCounter / (MaxFFTDuration / SampleRate) <= NT Then
-                            AP = AP + SimulationFFT(SplitTime, BB, BravoSeven, FFTCounter)
+                            AP = AP + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
                         Else
-                            APP = APP + SimulationFFT(SplitTime, BB, BravoSeven, FFTCounter)
+                            APP = APP + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
 
                         End If
                     Next
                     ' High to low spectral ratio per axis. If nothing falls at or below NT, AP is
                     ' 0 and Single division gives Infinity or NaN instead of an error. AP and APP
                     ' are then reset so each axis starts from zero.
-                    SimulationHL(SplitTime, BB, BravoSeven) = APP / AP
+                    SimulationHL(SplitTime, BB, Axis) = APP / AP
                     AP = 0
                     APP = 0
                 Next
