@@ -262,9 +262,9 @@ Partial Module publicEvents
                     ' Bin k stands for k times SampleRate / MaxFFTDuration Hz, so bins at or below
                     ' NT Hz go into AP and the rest into APP; with 0.25 Hz bins and NT at 40, bins
                     ' up to 160 count as low.
-                    Dim tt As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
-                    Dim pp As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
-                    For FFTCounter = tt To pp
+                    Dim FirstBin As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
+                    Dim LastBin As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
+                    For FFTCounter = FirstBin To LastBin
                         SimulationFFT(SplitTime, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
                         'Ensures nothing over NT (the mute high cutoff) gets put on HL's so the FFT's main value comes from raw numbers and not peaks from HL ratio.
                         If FFTCounter / (MaxFFTDuration / SampleRate) <= NT Then
