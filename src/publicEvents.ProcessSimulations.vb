@@ -6,8 +6,8 @@ Partial Module publicEvents
 
         'NyquistStep is designed to compensate of the interval change between the Sampling Interval and the mutual timing value.
 
-        Dim AP As Single
-        Dim APP As Single 'These variables exist temporarily.
+        Dim LowBandSum As Single
+        Dim HighBandSum As Single 'These variables exist temporarily.
         Dim BB As Integer 'global time iterator over all data 
         Dim DelayOrder() As Single
         Dim DY As Long 'time iterator for signature addition
@@ -260,7 +260,7 @@ Partial Module publicEvents
 
                 For Axis = 0 To 2
                     ' Bin k stands for k times SampleRate / MaxFFTDuration Hz, so bins at or below
-                    ' NT Hz go into AP and the rest into APP; with 0.25 Hz bins and NT at 40, bins
+                    ' NT Hz go into LowBandSum and the rest into HighBandSum; with 0.25 Hz bins and NT at 40, bins
                     ' up to 160 count as low.
                     Dim FirstBin As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
                     Dim LastBin As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
@@ -268,18 +268,18 @@ Partial Module publicEvents
                         SimulationFFT(SplitTime, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
                         'Ensures nothing over NT (the mute high cutoff) gets put on HL's so the FFT's main value comes from raw numbers and not peaks from HL ratio.
                         If FFTCounter / (MaxFFTDuration / SampleRate) <= NT Then
-                            AP = AP + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
+                            LowBandSum = LowBandSum + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
                         Else
-                            APP = APP + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
+                            HighBandSum = HighBandSum + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
 
                         End If
                     Next
-                    ' High to low spectral ratio per axis. If nothing falls at or below NT, AP is
-                    ' 0 and Single division gives Infinity or NaN instead of an error. AP and APP
+                    ' High to low spectral ratio per axis. If nothing falls at or below NT, LowBandSum is
+                    ' 0 and Single division gives Infinity or NaN instead of an error. LowBandSum and HighBandSum
                     ' are then reset so each axis starts from zero.
-                    SimulationHL(SplitTime, BB, Axis) = APP / AP
-                    AP = 0
-                    APP = 0
+                    SimulationHL(SplitTime, BB, Axis) = HighBandSum / LowBandSum
+                    LowBandSum = 0
+                    HighBandSum = 0
                 Next
 
                 ' Vector sum of the three axis ratios.
