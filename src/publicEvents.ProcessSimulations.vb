@@ -31,10 +31,10 @@ Partial Module publicEvents
         'It is assumed mutual timing / SignatureSampleRate == 1.024 which is the standard sample rate.
 
         'SimulationWindow is a variable value necessary to create a standardized FFT power value.
-        Dim SplitTime As Integer
+        Dim SignatureIndex As Integer
         SimulationWindow = 0
 
-        For SplitTime = 0 To UBound(SignaturePath)
+        For SignatureIndex = 0 To UBound(SignaturePath)
             NyquistStep = 1.024
 
             ' Window length in samples is the signature slice plus the longest delay at 1.024
@@ -78,7 +78,7 @@ Partial Module publicEvents
         ProgressDialog.ProgressBar1.Maximum = (UBound(SignaturePath) + 1) * UBound(Timing)
         TimingBase = CType(Timing.Clone(), Array)
 
-        For SplitTime = 0 To UBound(SignaturePath) 'This is loop SplitTime
+        For SignatureIndex = 0 To UBound(SignaturePath) 'This is loop SignatureIndex
             ' DelayOrder holds one amplitude multiplier per hole, 1 meaning the signature is added
             ' as recorded. Index 0 of both arrays is not used.
             Array.Copy(TimingBase, Timing, Timing.Length)
@@ -94,7 +94,7 @@ Partial Module publicEvents
             For SignatureStep = 1 To UBound(Timing, 2)
                 Timing(1, SignatureStep) = Transition(SignatureStep)
             Next
-            ProgressDialog.Label1.Text = "Processing Simulations Using " & My.Computer.FileSystem.GetName(SignaturePath(SplitTime))
+            ProgressDialog.Label1.Text = "Processing Simulations Using " & My.Computer.FileSystem.GetName(SignaturePath(SignatureIndex))
 
             ProgressDialog.BringToFront()
             NyquistStep = 1.024
@@ -109,12 +109,12 @@ Partial Module publicEvents
                             ' Offset in ms is 1000 times (hole to signature distance minus
                             ' SignatureDistance) / SignatureVelocity; a hole 500 units farther
                             ' than the signature at velocity 10000 arrives 50 ms later.
-                            NC = CInt(1000 * (Math.Sqrt((SignatureNorth(SplitTime) - NCoordinate(UB)) ^ 2 + (SignatureEast(SplitTime) - ECoordinate(UB)) ^ 2) - SignatureDistance(SplitTime)) / (SignatureVelocity))
+                            NC = CInt(1000 * (Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
                         Else
                             ' Same offset with N as latitude and E as longitude in degrees: both
                             ' points are placed on a sphere of radius 3956, the straight chord
                             ' between them is taken and multiplied by 5280.
-                            NC = CInt(1000 * (5280 * Math.Sqrt(((3956 * Math.Cos(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Cos(SignatureEast(SplitTime) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SplitTime)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Sin(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Sin(SignatureEast(SplitTime) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SplitTime)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Cos((90 - NCoordinate(UB)) * 2 * Math.PI / 360) - (3956 * Math.Cos((90 - SignatureNorth(SplitTime)) * 2 * Math.PI / 360)))) ^ 2) - SignatureDistance(SplitTime)) / (SignatureVelocity))
+                            NC = CInt(1000 * (5280 * Math.Sqrt(((3956 * Math.Cos(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Cos(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Sin(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Sin(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Cos((90 - NCoordinate(UB)) * 2 * Math.PI / 360) - (3956 * Math.Cos((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360)))) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
                         End If
                         ' An offset of 10000 ms or more either way can prompt for each hole;
                         ' answering No leaves with Status set to "Canceled".
@@ -165,21 +165,21 @@ Partial Module publicEvents
                     If PX > HolesPerDelay(BB) Then HolesPerDelay(BB) = PX
                 Next UB
 
-                If UseAdvanced And SignatureDistance(SplitTime) > 0 And SignatureLoad > 0 And SignatureDecayRate <> 0 Then
+                If UseAdvanced And SignatureDistance(SignatureIndex) > 0 And SignatureLoad > 0 And SignatureDecayRate <> 0 Then
                     ' Scaled distance is distance over the square root of charge, and the hole
                     ' factor is (signature scaled distance / hole scaled distance) ^ |decay|.
                     ' Signature 100 at 25 gives 20, hole 200 at 25 gives 40, and decay 1.6 gives
                     ' 0.5 ^ 1.6, about 0.33. Holes with no charge keep their factor.
-                    WA = SignatureDistance(SplitTime) / Math.Sqrt(SignatureLoad)
+                    WA = SignatureDistance(SignatureIndex) / Math.Sqrt(SignatureLoad)
                     For UB = 1 To UBound(Timing, 2)
                         If ChargeSize(UB) > 0 Then
-                            AM = Math.Sqrt((SignatureNorth(SplitTime) - NCoordinate(UB)) ^ 2 + (SignatureEast(SplitTime) - ECoordinate(UB)) ^ 2) / Math.Sqrt(ChargeSize(UB))
+                            AM = Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2) / Math.Sqrt(ChargeSize(UB))
                             DelayOrder(UB) = DelayOrder(UB) * (WA / AM) ^ CDbl(Math.Abs(SignatureDecayRate))
                         End If
                     Next UB
-                ElseIf UseAdvanced And SignatureDistance(SplitTime) > 0 And SignatureLoad = 0 And SignatureDecayRate <> 0 Then
+                ElseIf UseAdvanced And SignatureDistance(SignatureIndex) > 0 And SignatureLoad = 0 And SignatureDecayRate <> 0 Then
                     For UB = 1 To UBound(Timing, 2)
-                        DelayOrder(UB) = DelayOrder(UB) * (SignatureDistance(SplitTime) / Math.Sqrt((SignatureNorth(SplitTime) - NCoordinate(UB)) ^ 2 + (SignatureEast(SplitTime) - ECoordinate(UB)) ^ 2)) ^ Math.Abs(SignatureDecayRate)
+                        DelayOrder(UB) = DelayOrder(UB) * (SignatureDistance(SignatureIndex) / Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2)) ^ Math.Abs(SignatureDecayRate)
                     Next UB
                 End If
 
@@ -211,9 +211,9 @@ Partial Module publicEvents
                 ' Hole 1 is laid down at sample 0 whatever its Timing value; holes 2 onward are
                 ' shifted by their delay.
                 For DY = 0 To SignatureWindow_Right - SignatureWindow_Left
-                    Simulation(SplitTime, BB, 0, DY) = Simulation(SplitTime, BB, 0, DY) + Signature(SplitTime, 0, DY + SignatureWindow_Left) * DelayOrder(1)
-                    Simulation(SplitTime, BB, 1, DY) = Simulation(SplitTime, BB, 1, DY) + Signature(SplitTime, 1, DY + SignatureWindow_Left) * DelayOrder(1)
-                    Simulation(SplitTime, BB, 2, DY) = Simulation(SplitTime, BB, 2, DY) + Signature(SplitTime, 2, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, BB, 0, DY) = Simulation(SignatureIndex, BB, 0, DY) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, BB, 1, DY) = Simulation(SignatureIndex, BB, 1, DY) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, BB, 2, DY) = Simulation(SignatureIndex, BB, 2, DY) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(1)
                 Next DY
 
                 For UB = 2 To UBound(Timing, 2)
@@ -223,18 +223,18 @@ Partial Module publicEvents
                         ' by CInt; a 25 ms delay gives 25.6, so sample 26. Each delay must be
                         ' non-negative and no more than MaxTime, or the index falls outside the
                         ' Simulation window.
-                        Simulation(SplitTime, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SplitTime, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SplitTime, 0, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SplitTime, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SplitTime, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SplitTime, 1, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SplitTime, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SplitTime, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SplitTime, 2, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(UB)
                     Next DY
                 Next UB
 
                 ' Rows 1 to 3 carry the three axes; row 0 is not filled.
                 ReDim FFTDataArray(3, SimulationWindow)
                 For LL = 0 To SimulationWindow
-                    FFTDataArray(1, LL) = Simulation(SplitTime, BB, 0, LL)
-                    FFTDataArray(2, LL) = Simulation(SplitTime, BB, 1, LL)
-                    FFTDataArray(3, LL) = Simulation(SplitTime, BB, 2, LL) 'setup to process fft
+                    FFTDataArray(1, LL) = Simulation(SignatureIndex, BB, 0, LL)
+                    FFTDataArray(2, LL) = Simulation(SignatureIndex, BB, 1, LL)
+                    FFTDataArray(3, LL) = Simulation(SignatureIndex, BB, 2, LL) 'setup to process fft
                 Next LL
 
                 FFT(SimulationWindow)
@@ -242,20 +242,20 @@ Partial Module publicEvents
                 ' Whatever FFT leaves in FFTDataArray replaces the time series, and the peak
                 ' search below reads these values.
                 For LL = 0 To SimulationWindow
-                    Simulation(SplitTime, BB, 0, LL) = FFTDataArray(1, LL)
-                    Simulation(SplitTime, BB, 1, LL) = FFTDataArray(2, LL)
-                    Simulation(SplitTime, BB, 2, LL) = FFTDataArray(3, LL)
+                    Simulation(SignatureIndex, BB, 0, LL) = FFTDataArray(1, LL)
+                    Simulation(SignatureIndex, BB, 1, LL) = FFTDataArray(2, LL)
+                    Simulation(SignatureIndex, BB, 2, LL) = FFTDataArray(3, LL)
 
                 Next LL
-                SimulationFFTAmplitude(SplitTime, BB) = Math.Max(Hzamp(1), Hzamp(2))
+                SimulationFFTAmplitude(SignatureIndex, BB) = Math.Max(Hzamp(1), Hzamp(2))
 
-                SimulationFFTAmplitude(SplitTime, BB) = Math.Max(Hzamp(3), SimulationFFTAmplitude(SplitTime, BB))
+                SimulationFFTAmplitude(SignatureIndex, BB) = Math.Max(Hzamp(3), SimulationFFTAmplitude(SignatureIndex, BB))
                 ' SimulationVSHzTemp is read straight after FFT, before the next pattern's FFT
                 ' overwrites it.
-                SimulationVSHz(SplitTime, BB) = SimulationVSHzTemp
-                SimulationFFTHz(SplitTime, BB, 0) = Hzmax(1)
-                SimulationFFTHz(SplitTime, BB, 1) = Hzmax(2)
-                SimulationFFTHz(SplitTime, BB, 2) = Hzmax(3)
+                SimulationVSHz(SignatureIndex, BB) = SimulationVSHzTemp
+                SimulationFFTHz(SignatureIndex, BB, 0) = Hzmax(1)
+                SimulationFFTHz(SignatureIndex, BB, 1) = Hzmax(2)
+                SimulationFFTHz(SignatureIndex, BB, 2) = Hzmax(3)
 
 
                 For Axis = 0 To 2
@@ -265,25 +265,25 @@ Partial Module publicEvents
                     Dim FirstBin As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
                     Dim LastBin As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
                     For FFTCounter = FirstBin To LastBin
-                        SimulationFFT(SplitTime, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
+                        SimulationFFT(SignatureIndex, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
                         'Ensures nothing over NT (the mute high cutoff) gets put on HL's so the FFT's main value comes from raw numbers and not peaks from HL ratio.
                         If FFTCounter / (MaxFFTDuration / SampleRate) <= NT Then
-                            LowBandSum = LowBandSum + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
+                            LowBandSum = LowBandSum + SimulationFFT(SignatureIndex, BB, Axis, FFTCounter)
                         Else
-                            HighBandSum = HighBandSum + SimulationFFT(SplitTime, BB, Axis, FFTCounter)
+                            HighBandSum = HighBandSum + SimulationFFT(SignatureIndex, BB, Axis, FFTCounter)
 
                         End If
                     Next
                     ' High to low spectral ratio per axis. If nothing falls at or below NT, LowBandSum is
                     ' 0 and Single division gives Infinity or NaN instead of an error. LowBandSum and HighBandSum
                     ' are then reset so each axis starts from zero.
-                    SimulationHL(SplitTime, BB, Axis) = HighBandSum / LowBandSum
+                    SimulationHL(SignatureIndex, BB, Axis) = HighBandSum / LowBandSum
                     LowBandSum = 0
                     HighBandSum = 0
                 Next
 
                 ' Vector sum of the three axis ratios.
-                SimulationVSHL(SplitTime, BB) = Math.Sqrt(SimulationHL(SplitTime, BB, 0) ^ 2 + SimulationHL(SplitTime, BB, 1) ^ 2 + SimulationHL(SplitTime, BB, 2) ^ 2)
+                SimulationVSHL(SignatureIndex, BB) = Math.Sqrt(SimulationHL(SignatureIndex, BB, 0) ^ 2 + SimulationHL(SignatureIndex, BB, 1) ^ 2 + SimulationHL(SignatureIndex, BB, 2) ^ 2)
 
                 ' StopProcess discards every result array and closes the dialog, while
                 ' CancellationPending clears only Simulation.
@@ -309,20 +309,20 @@ Partial Module publicEvents
                 ' Per-axis peaks and the peak vector sum over every sample; the arrays are freshly
                 ' ReDim'd, so maxima start at 0.
                 For EA = 0 To UBound(Simulation, 4)
-                    If Math.Abs(Simulation(SplitTime, BB, 0, EA)) > SimulationAmplitude(SplitTime, BB, 0) Then SimulationAmplitude(SplitTime, BB, 0) = Math.Abs(Simulation(SplitTime, BB, 0, EA))
-                    If Math.Abs(Simulation(SplitTime, BB, 1, EA)) > SimulationAmplitude(SplitTime, BB, 1) Then SimulationAmplitude(SplitTime, BB, 1) = Math.Abs(Simulation(SplitTime, BB, 1, EA))
-                    If Math.Abs(Simulation(SplitTime, BB, 2, EA)) > SimulationAmplitude(SplitTime, BB, 2) Then SimulationAmplitude(SplitTime, BB, 2) = Math.Abs(Simulation(SplitTime, BB, 2, EA))
-                    ZS = (Math.Sqrt((Simulation(SplitTime, BB, 0, EA)) ^ 2 + (Simulation(SplitTime, BB, 1, EA)) ^ 2 + (Simulation(SplitTime, BB, 2, EA)) ^ 2))
-                    SimulationVS(SplitTime, BB) = Math.Max(SimulationVS(SplitTime, BB), ZS)
+                    If Math.Abs(Simulation(SignatureIndex, BB, 0, EA)) > SimulationAmplitude(SignatureIndex, BB, 0) Then SimulationAmplitude(SignatureIndex, BB, 0) = Math.Abs(Simulation(SignatureIndex, BB, 0, EA))
+                    If Math.Abs(Simulation(SignatureIndex, BB, 1, EA)) > SimulationAmplitude(SignatureIndex, BB, 1) Then SimulationAmplitude(SignatureIndex, BB, 1) = Math.Abs(Simulation(SignatureIndex, BB, 1, EA))
+                    If Math.Abs(Simulation(SignatureIndex, BB, 2, EA)) > SimulationAmplitude(SignatureIndex, BB, 2) Then SimulationAmplitude(SignatureIndex, BB, 2) = Math.Abs(Simulation(SignatureIndex, BB, 2, EA))
+                    ZS = (Math.Sqrt((Simulation(SignatureIndex, BB, 0, EA)) ^ 2 + (Simulation(SignatureIndex, BB, 1, EA)) ^ 2 + (Simulation(SignatureIndex, BB, 2, EA)) ^ 2))
+                    SimulationVS(SignatureIndex, BB) = Math.Max(SimulationVS(SignatureIndex, BB), ZS)
                 Next
 
-                SimulationPeakAmplitude(SplitTime, BB) = Math.Max(SimulationAmplitude(SplitTime, BB, 0), SimulationAmplitude(SplitTime, BB, 1))
-                SimulationPeakAmplitude(SplitTime, BB) = Math.Max(SimulationPeakAmplitude(SplitTime, BB), SimulationAmplitude(SplitTime, BB, 2))
+                SimulationPeakAmplitude(SignatureIndex, BB) = Math.Max(SimulationAmplitude(SignatureIndex, BB, 0), SimulationAmplitude(SignatureIndex, BB, 1))
+                SimulationPeakAmplitude(SignatureIndex, BB) = Math.Max(SimulationPeakAmplitude(SignatureIndex, BB), SimulationAmplitude(SignatureIndex, BB, 2))
                 ' Running maxima for each signature across all timing patterns.
-                SimulationMaximum(SplitTime) = Math.Max(SimulationMaximum(SplitTime), SimulationPeakAmplitude(SplitTime, BB))
-                SimulationPeakHL(SplitTime, BB) = Math.Max(SimulationHL(SplitTime, BB, 0), SimulationHL(SplitTime, BB, 1))
-                SimulationPeakHL(SplitTime, BB) = Math.Max(SimulationPeakHL(SplitTime, BB), SimulationHL(SplitTime, BB, 2))
-                SimulationMaxHL(SplitTime) = Math.Max(SimulationMaxHL(SplitTime), SimulationPeakHL(SplitTime, BB))
+                SimulationMaximum(SignatureIndex) = Math.Max(SimulationMaximum(SignatureIndex), SimulationPeakAmplitude(SignatureIndex, BB))
+                SimulationPeakHL(SignatureIndex, BB) = Math.Max(SimulationHL(SignatureIndex, BB, 0), SimulationHL(SignatureIndex, BB, 1))
+                SimulationPeakHL(SignatureIndex, BB) = Math.Max(SimulationPeakHL(SignatureIndex, BB), SimulationHL(SignatureIndex, BB, 2))
+                SimulationMaxHL(SignatureIndex) = Math.Max(SimulationMaxHL(SignatureIndex), SimulationPeakHL(SignatureIndex, BB))
 
             Next
         Next
