@@ -8,7 +8,7 @@ Partial Module publicEvents
 
         Dim LowBandSum As Single
         Dim HighBandSum As Single 'These variables exist temporarily.
-        Dim BB As Integer 'global time iterator over all data 
+        Dim PatternIndex As Integer 'global time iterator over all data 
         Dim DelayOrder() As Single
         Dim DY As Long 'time iterator for signature addition
         Dim EA As Long 'timing array iterator
@@ -100,7 +100,7 @@ Partial Module publicEvents
             NyquistStep = 1.024
             UBB = 0
             ' Row 0 of Timing is not used; patterns and holes start at 1.
-            For BB = 1 To UBound(Timing)
+            For PatternIndex = 1 To UBound(Timing)
 
                 If (UseAdvanced = True) And (SignatureVelocity > 0) Then
                     LL = 99999999
@@ -134,19 +134,19 @@ Partial Module publicEvents
                                 Exit Sub
                             End If
                         End If
-                        Timing(BB, UB) = Timing(BB, UB) + NC
-                        If Timing(BB, UB) < LL Then LL = Timing(BB, UB)
+                        Timing(PatternIndex, UB) = Timing(PatternIndex, UB) + NC
+                        If Timing(PatternIndex, UB) < LL Then LL = Timing(PatternIndex, UB)
                         DelayOrder(UB) = 1
                     Next UB
 
                     ' Subtracting the smallest adjusted time makes the earliest hole fire at 0; 5
                     ' and 17 ms shifted by -3 and +4 become 2 and 21, then 0 and 19.
                     For UB = 1 To UBound(Timing, 2)
-                        Timing(BB, UB) = Timing(BB, UB) - LL
+                        Timing(PatternIndex, UB) = Timing(PatternIndex, UB) - LL
                     Next UB
                 End If
 
-                HolesPerDelay(BB) = 1
+                HolesPerDelay(PatternIndex) = 1
                 For UB = 1 To UBound(Timing, 2)
                     DelayOrder(UB) = 1
                 Next UB
@@ -157,12 +157,12 @@ Partial Module publicEvents
                 For UB = 1 To Timing.GetUpperBound(1)
                     PX = 1
                     For I = UB + 1 To Timing.GetUpperBound(1)
-                        If Math.Abs(Timing(BB, I) - Timing(BB, UB)) < 8 Then
+                        If Math.Abs(Timing(PatternIndex, I) - Timing(PatternIndex, UB)) < 8 Then
                             PX = PX + 1
                         End If
                     Next I
 
-                    If PX > HolesPerDelay(BB) Then HolesPerDelay(BB) = PX
+                    If PX > HolesPerDelay(PatternIndex) Then HolesPerDelay(PatternIndex) = PX
                 Next UB
 
                 If UseAdvanced And SignatureDistance(SignatureIndex) > 0 And SignatureLoad > 0 And SignatureDecayRate <> 0 Then
@@ -211,9 +211,9 @@ Partial Module publicEvents
                 ' Hole 1 is laid down at sample 0 whatever its Timing value; holes 2 onward are
                 ' shifted by their delay.
                 For DY = 0 To SignatureWindow_Right - SignatureWindow_Left
-                    Simulation(SignatureIndex, BB, 0, DY) = Simulation(SignatureIndex, BB, 0, DY) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(1)
-                    Simulation(SignatureIndex, BB, 1, DY) = Simulation(SignatureIndex, BB, 1, DY) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(1)
-                    Simulation(SignatureIndex, BB, 2, DY) = Simulation(SignatureIndex, BB, 2, DY) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, PatternIndex, 0, DY) = Simulation(SignatureIndex, PatternIndex, 0, DY) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, PatternIndex, 1, DY) = Simulation(SignatureIndex, PatternIndex, 1, DY) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(1)
+                    Simulation(SignatureIndex, PatternIndex, 2, DY) = Simulation(SignatureIndex, PatternIndex, 2, DY) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(1)
                 Next DY
 
                 For UB = 2 To UBound(Timing, 2)
@@ -223,18 +223,18 @@ Partial Module publicEvents
                         ' by CInt; a 25 ms delay gives 25.6, so sample 26. Each delay must be
                         ' non-negative and no more than MaxTime, or the index falls outside the
                         ' Simulation window.
-                        Simulation(SignatureIndex, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 0, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SignatureIndex, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 1, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SignatureIndex, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) = Simulation(SignatureIndex, BB, 2, CInt(DY + Timing(BB, UB) * NyquistStep)) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(UB)
                     Next DY
                 Next UB
 
                 ' Rows 1 to 3 carry the three axes; row 0 is not filled.
                 ReDim FFTDataArray(3, SimulationWindow)
                 For LL = 0 To SimulationWindow
-                    FFTDataArray(1, LL) = Simulation(SignatureIndex, BB, 0, LL)
-                    FFTDataArray(2, LL) = Simulation(SignatureIndex, BB, 1, LL)
-                    FFTDataArray(3, LL) = Simulation(SignatureIndex, BB, 2, LL) 'setup to process fft
+                    FFTDataArray(1, LL) = Simulation(SignatureIndex, PatternIndex, 0, LL)
+                    FFTDataArray(2, LL) = Simulation(SignatureIndex, PatternIndex, 1, LL)
+                    FFTDataArray(3, LL) = Simulation(SignatureIndex, PatternIndex, 2, LL) 'setup to process fft
                 Next LL
 
                 FFT(SimulationWindow)
@@ -242,20 +242,20 @@ Partial Module publicEvents
                 ' Whatever FFT leaves in FFTDataArray replaces the time series, and the peak
                 ' search below reads these values.
                 For LL = 0 To SimulationWindow
-                    Simulation(SignatureIndex, BB, 0, LL) = FFTDataArray(1, LL)
-                    Simulation(SignatureIndex, BB, 1, LL) = FFTDataArray(2, LL)
-                    Simulation(SignatureIndex, BB, 2, LL) = FFTDataArray(3, LL)
+                    Simulation(SignatureIndex, PatternIndex, 0, LL) = FFTDataArray(1, LL)
+                    Simulation(SignatureIndex, PatternIndex, 1, LL) = FFTDataArray(2, LL)
+                    Simulation(SignatureIndex, PatternIndex, 2, LL) = FFTDataArray(3, LL)
 
                 Next LL
-                SimulationFFTAmplitude(SignatureIndex, BB) = Math.Max(Hzamp(1), Hzamp(2))
+                SimulationFFTAmplitude(SignatureIndex, PatternIndex) = Math.Max(Hzamp(1), Hzamp(2))
 
-                SimulationFFTAmplitude(SignatureIndex, BB) = Math.Max(Hzamp(3), SimulationFFTAmplitude(SignatureIndex, BB))
+                SimulationFFTAmplitude(SignatureIndex, PatternIndex) = Math.Max(Hzamp(3), SimulationFFTAmplitude(SignatureIndex, PatternIndex))
                 ' SimulationVSHzTemp is read straight after FFT, before the next pattern's FFT
                 ' overwrites it.
-                SimulationVSHz(SignatureIndex, BB) = SimulationVSHzTemp
-                SimulationFFTHz(SignatureIndex, BB, 0) = Hzmax(1)
-                SimulationFFTHz(SignatureIndex, BB, 1) = Hzmax(2)
-                SimulationFFTHz(SignatureIndex, BB, 2) = Hzmax(3)
+                SimulationVSHz(SignatureIndex, PatternIndex) = SimulationVSHzTemp
+                SimulationFFTHz(SignatureIndex, PatternIndex, 0) = Hzmax(1)
+                SimulationFFTHz(SignatureIndex, PatternIndex, 1) = Hzmax(2)
+                SimulationFFTHz(SignatureIndex, PatternIndex, 2) = Hzmax(3)
 
 
                 For Axis = 0 To 2
@@ -265,25 +265,25 @@ Partial Module publicEvents
                     Dim FirstBin As Integer = (My.Settings.ABWFilterStart * MaxFFTDuration) / (SampleRate)
                     Dim LastBin As Integer = (My.Settings.ABWFilterEnd * MaxFFTDuration) / (SampleRate)
                     For FFTCounter = FirstBin To LastBin
-                        SimulationFFT(SignatureIndex, BB, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
+                        SimulationFFT(SignatureIndex, PatternIndex, Axis, FFTCounter) = FFTAnalysis(Axis + 1, FFTCounter)
                         'Ensures nothing over NT (the mute high cutoff) gets put on HL's so the FFT's main value comes from raw numbers and not peaks from HL ratio.
                         If FFTCounter / (MaxFFTDuration / SampleRate) <= NT Then
-                            LowBandSum = LowBandSum + SimulationFFT(SignatureIndex, BB, Axis, FFTCounter)
+                            LowBandSum = LowBandSum + SimulationFFT(SignatureIndex, PatternIndex, Axis, FFTCounter)
                         Else
-                            HighBandSum = HighBandSum + SimulationFFT(SignatureIndex, BB, Axis, FFTCounter)
+                            HighBandSum = HighBandSum + SimulationFFT(SignatureIndex, PatternIndex, Axis, FFTCounter)
 
                         End If
                     Next
                     ' High to low spectral ratio per axis. If nothing falls at or below NT, LowBandSum is
                     ' 0 and Single division gives Infinity or NaN instead of an error. LowBandSum and HighBandSum
                     ' are then reset so each axis starts from zero.
-                    SimulationHL(SignatureIndex, BB, Axis) = HighBandSum / LowBandSum
+                    SimulationHL(SignatureIndex, PatternIndex, Axis) = HighBandSum / LowBandSum
                     LowBandSum = 0
                     HighBandSum = 0
                 Next
 
                 ' Vector sum of the three axis ratios.
-                SimulationVSHL(SignatureIndex, BB) = Math.Sqrt(SimulationHL(SignatureIndex, BB, 0) ^ 2 + SimulationHL(SignatureIndex, BB, 1) ^ 2 + SimulationHL(SignatureIndex, BB, 2) ^ 2)
+                SimulationVSHL(SignatureIndex, PatternIndex) = Math.Sqrt(SimulationHL(SignatureIndex, PatternIndex, 0) ^ 2 + SimulationHL(SignatureIndex, PatternIndex, 1) ^ 2 + SimulationHL(SignatureIndex, PatternIndex, 2) ^ 2)
 
                 ' StopProcess discards every result array and closes the dialog, while
                 ' CancellationPending clears only Simulation.
@@ -309,20 +309,20 @@ Partial Module publicEvents
                 ' Per-axis peaks and the peak vector sum over every sample; the arrays are freshly
                 ' ReDim'd, so maxima start at 0.
                 For EA = 0 To UBound(Simulation, 4)
-                    If Math.Abs(Simulation(SignatureIndex, BB, 0, EA)) > SimulationAmplitude(SignatureIndex, BB, 0) Then SimulationAmplitude(SignatureIndex, BB, 0) = Math.Abs(Simulation(SignatureIndex, BB, 0, EA))
-                    If Math.Abs(Simulation(SignatureIndex, BB, 1, EA)) > SimulationAmplitude(SignatureIndex, BB, 1) Then SimulationAmplitude(SignatureIndex, BB, 1) = Math.Abs(Simulation(SignatureIndex, BB, 1, EA))
-                    If Math.Abs(Simulation(SignatureIndex, BB, 2, EA)) > SimulationAmplitude(SignatureIndex, BB, 2) Then SimulationAmplitude(SignatureIndex, BB, 2) = Math.Abs(Simulation(SignatureIndex, BB, 2, EA))
-                    ZS = (Math.Sqrt((Simulation(SignatureIndex, BB, 0, EA)) ^ 2 + (Simulation(SignatureIndex, BB, 1, EA)) ^ 2 + (Simulation(SignatureIndex, BB, 2, EA)) ^ 2))
-                    SimulationVS(SignatureIndex, BB) = Math.Max(SimulationVS(SignatureIndex, BB), ZS)
+                    If Math.Abs(Simulation(SignatureIndex, PatternIndex, 0, EA)) > SimulationAmplitude(SignatureIndex, PatternIndex, 0) Then SimulationAmplitude(SignatureIndex, PatternIndex, 0) = Math.Abs(Simulation(SignatureIndex, PatternIndex, 0, EA))
+                    If Math.Abs(Simulation(SignatureIndex, PatternIndex, 1, EA)) > SimulationAmplitude(SignatureIndex, PatternIndex, 1) Then SimulationAmplitude(SignatureIndex, PatternIndex, 1) = Math.Abs(Simulation(SignatureIndex, PatternIndex, 1, EA))
+                    If Math.Abs(Simulation(SignatureIndex, PatternIndex, 2, EA)) > SimulationAmplitude(SignatureIndex, PatternIndex, 2) Then SimulationAmplitude(SignatureIndex, PatternIndex, 2) = Math.Abs(Simulation(SignatureIndex, PatternIndex, 2, EA))
+                    ZS = (Math.Sqrt((Simulation(SignatureIndex, PatternIndex, 0, EA)) ^ 2 + (Simulation(SignatureIndex, PatternIndex, 1, EA)) ^ 2 + (Simulation(SignatureIndex, PatternIndex, 2, EA)) ^ 2))
+                    SimulationVS(SignatureIndex, PatternIndex) = Math.Max(SimulationVS(SignatureIndex, PatternIndex), ZS)
                 Next
 
-                SimulationPeakAmplitude(SignatureIndex, BB) = Math.Max(SimulationAmplitude(SignatureIndex, BB, 0), SimulationAmplitude(SignatureIndex, BB, 1))
-                SimulationPeakAmplitude(SignatureIndex, BB) = Math.Max(SimulationPeakAmplitude(SignatureIndex, BB), SimulationAmplitude(SignatureIndex, BB, 2))
+                SimulationPeakAmplitude(SignatureIndex, PatternIndex) = Math.Max(SimulationAmplitude(SignatureIndex, PatternIndex, 0), SimulationAmplitude(SignatureIndex, PatternIndex, 1))
+                SimulationPeakAmplitude(SignatureIndex, PatternIndex) = Math.Max(SimulationPeakAmplitude(SignatureIndex, PatternIndex), SimulationAmplitude(SignatureIndex, PatternIndex, 2))
                 ' Running maxima for each signature across all timing patterns.
-                SimulationMaximum(SignatureIndex) = Math.Max(SimulationMaximum(SignatureIndex), SimulationPeakAmplitude(SignatureIndex, BB))
-                SimulationPeakHL(SignatureIndex, BB) = Math.Max(SimulationHL(SignatureIndex, BB, 0), SimulationHL(SignatureIndex, BB, 1))
-                SimulationPeakHL(SignatureIndex, BB) = Math.Max(SimulationPeakHL(SignatureIndex, BB), SimulationHL(SignatureIndex, BB, 2))
-                SimulationMaxHL(SignatureIndex) = Math.Max(SimulationMaxHL(SignatureIndex), SimulationPeakHL(SignatureIndex, BB))
+                SimulationMaximum(SignatureIndex) = Math.Max(SimulationMaximum(SignatureIndex), SimulationPeakAmplitude(SignatureIndex, PatternIndex))
+                SimulationPeakHL(SignatureIndex, PatternIndex) = Math.Max(SimulationHL(SignatureIndex, PatternIndex, 0), SimulationHL(SignatureIndex, PatternIndex, 1))
+                SimulationPeakHL(SignatureIndex, PatternIndex) = Math.Max(SimulationPeakHL(SignatureIndex, PatternIndex), SimulationHL(SignatureIndex, PatternIndex, 2))
+                SimulationMaxHL(SignatureIndex) = Math.Max(SimulationMaxHL(SignatureIndex), SimulationPeakHL(SignatureIndex, PatternIndex))
 
             Next
         Next
