@@ -21,7 +21,7 @@ Partial Module publicEvents
         Dim QQ As Integer
         Dim SignatureStep As Integer
         Dim Transition() As Integer
-        Dim UB As Integer
+        Dim HoleIndex As Integer
         Dim UBB As Integer
         Dim TimingBase As Array
         Dim WA As Single
@@ -104,17 +104,17 @@ Partial Module publicEvents
 
                 If (UseAdvanced = True) And (SignatureVelocity > 0) Then
                     LL = 99999999
-                    For UB = 1 To UBound(Timing, 2)
+                    For HoleIndex = 1 To UBound(Timing, 2)
                         If My.Settings.Coordinates = "Linear" Then
                             ' Offset in ms is 1000 times (hole to signature distance minus
                             ' SignatureDistance) / SignatureVelocity; a hole 500 units farther
                             ' than the signature at velocity 10000 arrives 50 ms later.
-                            NC = CInt(1000 * (Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
+                            NC = CInt(1000 * (Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(HoleIndex)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(HoleIndex)) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
                         Else
                             ' Same offset with N as latitude and E as longitude in degrees: both
                             ' points are placed on a sphere of radius 3956, the straight chord
                             ' between them is taken and multiplied by 5280.
-                            NC = CInt(1000 * (5280 * Math.Sqrt(((3956 * Math.Cos(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Cos(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Sin(ECoordinate(UB) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(UB)) * 2 * Math.PI / 360)) - (3956 * Math.Sin(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Cos((90 - NCoordinate(UB)) * 2 * Math.PI / 360) - (3956 * Math.Cos((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360)))) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
+                            NC = CInt(1000 * (5280 * Math.Sqrt(((3956 * Math.Cos(ECoordinate(HoleIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(HoleIndex)) * 2 * Math.PI / 360)) - (3956 * Math.Cos(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Sin(ECoordinate(HoleIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - NCoordinate(HoleIndex)) * 2 * Math.PI / 360)) - (3956 * Math.Sin(SignatureEast(SignatureIndex) * 2 * Math.PI / 360)) * (Math.Sin((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360))) ^ 2 + ((3956 * Math.Cos((90 - NCoordinate(HoleIndex)) * 2 * Math.PI / 360) - (3956 * Math.Cos((90 - SignatureNorth(SignatureIndex)) * 2 * Math.PI / 360)))) ^ 2) - SignatureDistance(SignatureIndex)) / (SignatureVelocity))
                         End If
                         ' An offset of 10000 ms or more either way can prompt for each hole;
                         ' answering No leaves with Status set to "Canceled".
@@ -134,36 +134,36 @@ Partial Module publicEvents
                                 Exit Sub
                             End If
                         End If
-                        Timing(PatternIndex, UB) = Timing(PatternIndex, UB) + NC
-                        If Timing(PatternIndex, UB) < LL Then LL = Timing(PatternIndex, UB)
-                        DelayOrder(UB) = 1
-                    Next UB
+                        Timing(PatternIndex, HoleIndex) = Timing(PatternIndex, HoleIndex) + NC
+                        If Timing(PatternIndex, HoleIndex) < LL Then LL = Timing(PatternIndex, HoleIndex)
+                        DelayOrder(HoleIndex) = 1
+                    Next HoleIndex
 
                     ' Subtracting the smallest adjusted time makes the earliest hole fire at 0; 5
                     ' and 17 ms shifted by -3 and +4 become 2 and 21, then 0 and 19.
-                    For UB = 1 To UBound(Timing, 2)
-                        Timing(PatternIndex, UB) = Timing(PatternIndex, UB) - LL
-                    Next UB
+                    For HoleIndex = 1 To UBound(Timing, 2)
+                        Timing(PatternIndex, HoleIndex) = Timing(PatternIndex, HoleIndex) - LL
+                    Next HoleIndex
                 End If
 
                 HolesPerDelay(PatternIndex) = 1
-                For UB = 1 To UBound(Timing, 2)
-                    DelayOrder(UB) = 1
-                Next UB
+                For HoleIndex = 1 To UBound(Timing, 2)
+                    DelayOrder(HoleIndex) = 1
+                Next HoleIndex
 
 
                 ' Largest number of holes firing within 8 ms, counted from each hole toward higher
                 ' indices only, itself included; delays 0, 3 and 9 give 2.
-                For UB = 1 To Timing.GetUpperBound(1)
+                For HoleIndex = 1 To Timing.GetUpperBound(1)
                     PX = 1
-                    For I = UB + 1 To Timing.GetUpperBound(1)
-                        If Math.Abs(Timing(PatternIndex, I) - Timing(PatternIndex, UB)) < 8 Then
+                    For I = HoleIndex + 1 To Timing.GetUpperBound(1)
+                        If Math.Abs(Timing(PatternIndex, I) - Timing(PatternIndex, HoleIndex)) < 8 Then
                             PX = PX + 1
                         End If
                     Next I
 
                     If PX > HolesPerDelay(PatternIndex) Then HolesPerDelay(PatternIndex) = PX
-                Next UB
+                Next HoleIndex
 
                 If UseAdvanced And SignatureDistance(SignatureIndex) > 0 And SignatureLoad > 0 And SignatureDecayRate <> 0 Then
                     ' Scaled distance is distance over the square root of charge, and the hole
@@ -171,30 +171,30 @@ Partial Module publicEvents
                     ' Signature 100 at 25 gives 20, hole 200 at 25 gives 40, and decay 1.6 gives
                     ' 0.5 ^ 1.6, about 0.33. Holes with no charge keep their factor.
                     WA = SignatureDistance(SignatureIndex) / Math.Sqrt(SignatureLoad)
-                    For UB = 1 To UBound(Timing, 2)
-                        If ChargeSize(UB) > 0 Then
-                            AM = Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2) / Math.Sqrt(ChargeSize(UB))
-                            DelayOrder(UB) = DelayOrder(UB) * (WA / AM) ^ CDbl(Math.Abs(SignatureDecayRate))
+                    For HoleIndex = 1 To UBound(Timing, 2)
+                        If ChargeSize(HoleIndex) > 0 Then
+                            AM = Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(HoleIndex)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(HoleIndex)) ^ 2) / Math.Sqrt(ChargeSize(HoleIndex))
+                            DelayOrder(HoleIndex) = DelayOrder(HoleIndex) * (WA / AM) ^ CDbl(Math.Abs(SignatureDecayRate))
                         End If
-                    Next UB
+                    Next HoleIndex
                 ElseIf UseAdvanced And SignatureDistance(SignatureIndex) > 0 And SignatureLoad = 0 And SignatureDecayRate <> 0 Then
-                    For UB = 1 To UBound(Timing, 2)
-                        DelayOrder(UB) = DelayOrder(UB) * (SignatureDistance(SignatureIndex) / Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(UB)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(UB)) ^ 2)) ^ Math.Abs(SignatureDecayRate)
-                    Next UB
+                    For HoleIndex = 1 To UBound(Timing, 2)
+                        DelayOrder(HoleIndex) = DelayOrder(HoleIndex) * (SignatureDistance(SignatureIndex) / Math.Sqrt((SignatureNorth(SignatureIndex) - NCoordinate(HoleIndex)) ^ 2 + (SignatureEast(SignatureIndex) - ECoordinate(HoleIndex)) ^ 2)) ^ Math.Abs(SignatureDecayRate)
+                    Next HoleIndex
                 End If
 
                 ' Confinement and charge ratios multiply whatever distance factor is already
                 ' applied; a hole with twice the signature's charge adds twice the amplitude.
                 ' Holes with 0 are left unchanged.
                 If UseAdvanced And SignatureConfinement > 0 Then
-                    For UB = 1 To UBound(Timing, 2)
-                        If Confinement(UB) > 0 Then DelayOrder(UB) = DelayOrder(UB) * (Confinement(UB) / (SignatureConfinement))
-                    Next UB
+                    For HoleIndex = 1 To UBound(Timing, 2)
+                        If Confinement(HoleIndex) > 0 Then DelayOrder(HoleIndex) = DelayOrder(HoleIndex) * (Confinement(HoleIndex) / (SignatureConfinement))
+                    Next HoleIndex
                 End If
                 If UseAdvanced And SignatureLoad > 0 Then
-                    For UB = 1 To UBound(Timing, 2)
-                        If ChargeSize(UB) > 0 Then DelayOrder(UB) = DelayOrder(UB) * (ChargeSize(UB) / SignatureLoad)
-                    Next UB
+                    For HoleIndex = 1 To UBound(Timing, 2)
+                        If ChargeSize(HoleIndex) > 0 Then DelayOrder(HoleIndex) = DelayOrder(HoleIndex) * (ChargeSize(HoleIndex) / SignatureLoad)
+                    Next HoleIndex
                 End If
 
                 ProgressDialog.ProgressBar1.PerformStep()
@@ -216,18 +216,18 @@ Partial Module publicEvents
                     Simulation(SignatureIndex, PatternIndex, 2, DY) = Simulation(SignatureIndex, PatternIndex, 2, DY) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(1)
                 Next DY
 
-                For UB = 2 To UBound(Timing, 2)
+                For HoleIndex = 2 To UBound(Timing, 2)
                     My.Application.DoEvents()
                     For DY = 0 To SignatureWindow_Right - SignatureWindow_Left
                         ' Delay in ms times 1.024 samples per ms gives the sample offset, rounded
                         ' by CInt; a 25 ms delay gives 25.6, so sample 26. Each delay must be
                         ' non-negative and no more than MaxTime, or the index falls outside the
                         ' Simulation window.
-                        Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(UB)
-                        Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, UB) * NyquistStep)) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(UB)
+                        Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 0, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) + Signature(SignatureIndex, 0, DY + SignatureWindow_Left) * DelayOrder(HoleIndex)
+                        Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 1, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) + Signature(SignatureIndex, 1, DY + SignatureWindow_Left) * DelayOrder(HoleIndex)
+                        Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) = Simulation(SignatureIndex, PatternIndex, 2, CInt(DY + Timing(PatternIndex, HoleIndex) * NyquistStep)) + Signature(SignatureIndex, 2, DY + SignatureWindow_Left) * DelayOrder(HoleIndex)
                     Next DY
-                Next UB
+                Next HoleIndex
 
                 ' Rows 1 to 3 carry the three axes; row 0 is not filled.
                 ReDim FFTDataArray(3, SimulationWindow)
