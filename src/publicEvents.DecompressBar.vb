@@ -74,15 +74,15 @@ Partial Module publicEvents
                 Bar_AirMb = 4 * (256.0 * Buffer(BufferCounter + 17) + Buffer(BufferCounter + 18)) / 100.0
             End If
             ' Error check data
-            Dim v As Integer
-            ' Bit 0 is tested first, so a byte with both bits set gives v = 2.
+            Dim Sensitivity As Integer
+            ' Bit 0 is tested first, so a byte with both bits set gives Sensitivity = 2.
             If (Buffer(BufferCounter + 35) And 1) Then
-                v = 2 ' contains a 2X entry
+                Sensitivity = 2 ' contains a 2X entry
             Else
                 If (Buffer(BufferCounter + 35) And 2) Then
-                    v = 4 ' contains a 4X entry
+                    Sensitivity = 4 ' contains a 4X entry
                 Else
-                    v = 1
+                    Sensitivity = 1
                 End If
             End If
             Dim mult As Byte = Buffer(BufferCounter + 36)
@@ -109,13 +109,13 @@ Partial Module publicEvents
                 End If
             End If
             If My.Settings.Units = Unit.English Then
-                ' Example: v = 2, word 500, SeisMult 0.5 gives 2*500*0.5/100 = 5.00. The other
+                ' Example: Sensitivity = 2, word 500, SeisMult 0.5 gives 2*500*0.5/100 = 5.00. The other
                 ' units setting scales this by 25.4 to 127.
-                Bar_Seis = v * (256 * Buffer(BufferCounter + 23) + Buffer(BufferCounter + 24)) * SeisMult / 100
-                Bar_VS = v * (256 * Buffer(BufferCounter + 29) + Buffer(BufferCounter + 30)) * SeisMult / 100
+                Bar_Seis = Sensitivity * (256 * Buffer(BufferCounter + 23) + Buffer(BufferCounter + 24)) * SeisMult / 100
+                Bar_VS = Sensitivity * (256 * Buffer(BufferCounter + 29) + Buffer(BufferCounter + 30)) * SeisMult / 100
             Else
-                Bar_Seis = 25.4 * v * (256 * Buffer(BufferCounter + 23) + Buffer(BufferCounter + 24)) * SeisMult / 100.0
-                Bar_VS = 25.4 * v * (256 * Buffer(BufferCounter + 29) + Buffer(BufferCounter + 30)) * SeisMult / 100.0
+                Bar_Seis = 25.4 * Sensitivity * (256 * Buffer(BufferCounter + 23) + Buffer(BufferCounter + 24)) * SeisMult / 100.0
+                Bar_VS = 25.4 * Sensitivity * (256 * Buffer(BufferCounter + 29) + Buffer(BufferCounter + 30)) * SeisMult / 100.0
             End If
             ' Each sample covers 6*Bar_Interval seconds. A byte of 1 gives 60 s per sample, so 100
             ' samples span 6000 s. Zero is raised to 1 so the span never collapses to zero.
@@ -187,11 +187,11 @@ Partial Module publicEvents
                     BarPeakPointer(0) = Bar_DateTime(Counter)
                 End If
                 If My.Settings.Units = Unit.English Then
-                    Bar_Data(1, Counter) = v * (256.0 * Buffer(a + 1) + Buffer(a + 2)) * SeisMult / 100.0
-                    Bar_Data(2, Counter) = v * (256.0 * Buffer(a + 3) + Buffer(a + 4)) * SeisMult / 100.0
+                    Bar_Data(1, Counter) = Sensitivity * (256.0 * Buffer(a + 1) + Buffer(a + 2)) * SeisMult / 100.0
+                    Bar_Data(2, Counter) = Sensitivity * (256.0 * Buffer(a + 3) + Buffer(a + 4)) * SeisMult / 100.0
                 Else
-                    Bar_Data(1, Counter) = 25.4 * v * (256 * Buffer(a + 1) + Buffer(a + 2)) * SeisMult / 100.0
-                    Bar_Data(2, Counter) = 25.4 * v * (256 * Buffer(a + 3) + Buffer(a + 4)) * SeisMult / 100.0
+                    Bar_Data(1, Counter) = 25.4 * Sensitivity * (256 * Buffer(a + 1) + Buffer(a + 2)) * SeisMult / 100.0
+                    Bar_Data(2, Counter) = 25.4 * Sensitivity * (256 * Buffer(a + 3) + Buffer(a + 4)) * SeisMult / 100.0
                 End If
                 If Format$(Bar_Data(1, Counter), "0.00") = Format$(Bar_Seis, "0.00") Then BarPeakPointer(1) = Bar_DateTime(Counter)
                 If Format$(Bar_Data(2, Counter), "0.00") = Format$(Bar_VS, "0.00") Then BarPeakPointer(2) = Bar_DateTime(Counter)
