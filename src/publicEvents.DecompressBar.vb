@@ -18,15 +18,15 @@ Partial Module publicEvents
     Public Sub Decompresssum_Bar(ByVal MyPath As String)
         Dim b As Integer
         ' ****** Day of month  ******
-        Dim e As Integer
+        Dim DayOfMonth As Integer
         ' ****** Month of year ******
-        Dim g As Integer
+        Dim MonthOfYear As Integer
         ' ****** Year  ******
-        Dim y As Integer
+        Dim RecordYear As Integer
         Dim Hour, Min As Integer
         Job_Number = 0
-        e = 0
-        g = 0
+        DayOfMonth = 0
+        MonthOfYear = 0
         Bar_Battery_Start = 0
         Bar_Battery_End = 0
         Bar_Seis = 0
@@ -52,16 +52,16 @@ Partial Module publicEvents
                     Exit For
                 End If
             Next
-            y = Buffer(BufferCounter + 6)
+            RecordYear = Buffer(BufferCounter + 6)
             ' Year
-            If Val(y) < 80 Then
-                y = 2000 + y
+            If Val(RecordYear) < 80 Then
+                RecordYear = 2000 + RecordYear
             Else
-                y = 1900 + y
+                RecordYear = 1900 + RecordYear
             End If
-            e = Buffer(BufferCounter + 9)
+            DayOfMonth = Buffer(BufferCounter + 9)
             '  Day
-            g = Buffer(BufferCounter + 10)
+            MonthOfYear = Buffer(BufferCounter + 10)
             ' Month
             Bar_Battery_Start = (5.0 / 17) * Buffer(BufferCounter + 11) / 10.0
             Bar_Battery_End = (5.0 / 17) * Buffer(BufferCounter + 12) / 10.0
@@ -131,11 +131,11 @@ Partial Module publicEvents
             If b <> (Buffer(BufferCounter + 5) + 1) Then
                 b = Buffer(BufferCounter + 5)
             End If
-            ' A zero year byte falls back to y, which is already four digits, so it passes both
+            ' A zero year byte falls back to RecordYear, which is already four digits, so it passes both
             ' checks unchanged. A two-digit byte such as 5 becomes 2005.
             Min = Buffer(BufferCounter + 43)
             If Min = 0 Then
-                Min = y
+                Min = RecordYear
             End If
             If Val(Min) < 80 Then
                 Min = 2000 + Min
@@ -147,7 +147,7 @@ Partial Module publicEvents
             SN = 256 * Buffer(BufferCounter + 44) + Buffer(BufferCounter + 45)
             Bar_Samples = 256 * Buffer(BufferCounter + 46) + Buffer(BufferCounter + 47)
             ' Built from whole minutes, so RecordDate always has zero seconds.
-            RecordDate = Format$(DateSerial(y, Buffer(BufferCounter + 4), Buffer(BufferCounter + 5)), "short date") _
+            RecordDate = Format$(DateSerial(RecordYear, Buffer(BufferCounter + 4), Buffer(BufferCounter + 5)), "short date") _
                        + " " + Format$(TimeSerial(Buffer(BufferCounter + 7), Buffer(BufferCounter + 8), 0), "HH:mm")
             JobStartDateTime = RecordDate
             BarStartDateTime = JobStartDateTime
