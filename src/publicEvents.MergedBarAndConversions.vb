@@ -395,17 +395,17 @@ Partial Module publicEvents
         Dim Denom As Single
         Denom = SampleRate * 6
 
-        Dim dTotal As Single
-        Dim vTotal As Single
-        Dim aTotal As Single
+        Dim RadialTotal As Single
+        Dim VerticalTotal As Single
+        Dim TransverseTotal As Single
         'Trap trigger
         Cnt = 0
         StartDisplacement = DisplayedWindowLeft
         Cnt = 0
         EndDisplacement = DisplayedWindowRight
-        dTotal = 0
-        vTotal = 0
-        aTotal = 0
+        RadialTotal = 0
+        VerticalTotal = 0
+        TransverseTotal = 0
 
         For I = DisplayedWindowLeft + 1 To DisplayedWindowRight - 1
             ' When a sample is skipped, its Analysis value stays zero and the running integral
@@ -415,14 +415,14 @@ Partial Module publicEvents
                 ' Simpson's rule with the midpoint taken as the mean of the two ends, which
                 ' reduces to the trapezoid (W(I-1)+W(I))/(2*SampleRate). For samples 0.5 and 0.7
                 ' at 1024 samples/s, the step adds 3.6/6144, about 0.000586.
-                dTotal = dTotal + ((Wave(1, I - 1) + 4 * (Wave(1, I - 1) + Wave(1, I)) / 2) + Wave(1, I)) / Denom
-                Analysis(1, I - DisplayedWindowLeft) = dTotal
+                RadialTotal = RadialTotal + ((Wave(1, I - 1) + 4 * (Wave(1, I - 1) + Wave(1, I)) / 2) + Wave(1, I)) / Denom
+                Analysis(1, I - DisplayedWindowLeft) = RadialTotal
 
-                vTotal = vTotal + ((Wave(2, I - 1) + 4 * (Wave(2, I - 1) + Wave(2, I)) / 2) + Wave(2, I)) / Denom
-                Analysis(2, I - DisplayedWindowLeft) = vTotal
+                VerticalTotal = VerticalTotal + ((Wave(2, I - 1) + 4 * (Wave(2, I - 1) + Wave(2, I)) / 2) + Wave(2, I)) / Denom
+                Analysis(2, I - DisplayedWindowLeft) = VerticalTotal
 
-                aTotal = aTotal + ((Wave(3, I - 1) + 4 * (Wave(3, I - 1) + Wave(3, I)) / 2) + Wave(3, I)) / Denom
-                Analysis(3, I - DisplayedWindowLeft) = aTotal
+                TransverseTotal = TransverseTotal + ((Wave(3, I - 1) + 4 * (Wave(3, I - 1) + Wave(3, I)) / 2) + Wave(3, I)) / Denom
+                Analysis(3, I - DisplayedWindowLeft) = TransverseTotal
 
             End If
         Next I
