@@ -52,7 +52,6 @@ Partial Module publicEvents
     ''' prefix.
     ''' </summary>
     Public Sub DTA_Summary(ByVal Compress)
-        Dim iFract As Single
         Dim Dummy As Single
         Dim iYear As Integer
         Dim iDay As Integer
