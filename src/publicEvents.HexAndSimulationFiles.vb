@@ -261,8 +261,6 @@ Partial Module publicEvents
 
 
     Sub DoSimulationFile(ByVal FilePath As String, ByVal FirstWave As Boolean)
-        Dim strFile As String
-        Dim strEntry As String
         Dim lngIndex As Integer
         Dim strRecord As String = ""
         Dim strTime As String = ""
