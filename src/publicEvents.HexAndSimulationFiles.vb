@@ -245,7 +245,7 @@ Partial Module publicEvents
 
         ' Only amplitudes 1 to 4 and SeisTrig are scaled by 25.4. The frequencies, AirTrig and
         ' MaxAmp(0) keep their values.
-        If My.Settings.Units = 1 Then
+        If My.Settings.Units = Unit.Metric Then
             MaxAmp(1) *= 25.4
             MaxAmp(2) *= 25.4
             MaxAmp(3) *= 25.4
