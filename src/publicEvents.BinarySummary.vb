@@ -300,7 +300,7 @@ Partial Module publicEvents
                     Samples = Duration Else Samples = Duration + 562
 
                 'convert in/s to mm/s
-                If My.Settings.Units = 1 And UseAdvancedSensors = False Then
+                If My.Settings.Units = Unit.Metric And UseAdvancedSensors = False Then
                     ' The air peak MaxAmp(0) stays unconverted, and custom sensors keep their own
                     ' units.
                     MaxAmp(1) *= 25.4
@@ -415,7 +415,7 @@ Partial Module publicEvents
                     Samples2 = Duration2 Else Samples2 = Duration2 + 562
 
                 'convert in/s to mm/s
-                If My.Settings.Units = 1 Then
+                If My.Settings.Units = Unit.Metric Then
                     ' Unlike the first waveform, this converts even when custom sensors are
                     ' active.
                     Xmax(1) = Xmax(1) * 25.4
