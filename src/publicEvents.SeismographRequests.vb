@@ -4,8 +4,6 @@ Partial Module publicEvents
 
 	Public Sub GetEvent(ByVal RecordNumber As String, ByVal stream As Object)
 		Dim a As Byte()
-		Dim y As Integer
-		Dim c As Long
 		Dim i As Long
 		Dim Bytes(1024) As Byte
 		Dim BytesRec As Integer = 0
@@ -33,13 +31,11 @@ Partial Module publicEvents
 
 		End If
 
-		y = 0
 		Found = False
 		CaptureBuffer = CaptureBuffer & Convert.ToBase64String(SendData)
 		stream.Write(SendData, 0, UBound(SendData) + 1)
 		stream.flush()
 		Buffer = ""
-		c = 0
 		Start = DateAndTime.Timer
 
 		Do
