@@ -7,7 +7,6 @@ Partial Module publicEvents
 		Dim i As Long
 		Dim Bytes(1024) As Byte
 		Dim BytesRec As Integer = 0
-		Dim strRec As String = ""
 
 		Found = False
 
@@ -43,8 +42,7 @@ Partial Module publicEvents
 				BytesRec = stream.Read(Bytes, 0, Bytes.Length)
 				' Code page 28591 maps each byte 0-255 to one character, so the binary payload
 				' survives being kept in a String and turned back into bytes.
-				strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
-				Buffer = Buffer & strRec
+				Buffer = Buffer & System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
 				' Resetting Start on every read makes the timeout count from the last data
 				' received, not from the request.
 				Start = DateAndTime.Timer
@@ -137,7 +135,6 @@ Partial Module publicEvents
 		Dim i As Integer
 		Dim Bytes(1024) As Byte
 		Dim BytesRec As Integer = 0
-		Dim strRec As String = ""
 		Buffer = "B60B 1 DUMP" & vbCr
 		ReDim SendData(Len(Buffer) - 1)
 		For i = 1 To Len(Buffer)
@@ -166,8 +163,7 @@ Partial Module publicEvents
 
 				Try
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
-					strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
-					Buffer = Buffer & strRec
+					Buffer = Buffer & System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
 					Start = DateAndTime.Timer
 				Catch ex As Exception
 
@@ -219,7 +215,6 @@ Partial Module publicEvents
 	Public Sub ActivateSeismograph(ByVal MySN As Integer, ByVal stream As Object)
 		Dim Bytes(1024) As Byte
 		Dim BytesRec As Integer = 0
-		Dim strRec As String = ""
 		Dim highByte As Integer
 		Found = False
 		Counter = 0
@@ -255,8 +250,7 @@ Partial Module publicEvents
 			Do
 				If dataflag() = True Then
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
-					strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
-					Buffer = Buffer & strRec
+					Buffer = Buffer & System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
 
 					If InStr(Buffer, "¥Z") > 0 Then
 						Found = True
@@ -288,7 +282,6 @@ Partial Module publicEvents
 
 		Dim Bytes(1024) As Byte
 		Dim BytesRec As Integer = 0
-		Dim strRec As String = ""
 
 		Counter = 0
 		If NeedMaintenanceMode Then
@@ -322,8 +315,7 @@ Partial Module publicEvents
 				Start = DateAndTime.Timer
 				Try
 					BytesRec = stream.Read(Bytes, 0, Bytes.Length)
-					strRec = System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
-					Buffer = Buffer & strRec
+					Buffer = Buffer & System.Text.Encoding.GetEncoding(28591).GetString(Bytes, 0, BytesRec)
 				Catch ex As Exception
 					Exit Sub
 				End Try
