@@ -239,7 +239,6 @@ Partial Module publicEvents
         'Send DECIMAL and capture decimal mode if present
         Dim buf(1024) As Byte
         Dim Size As Integer = 0
-        Dim Buffer2 As String = ""
         Counter = 0
         Found = False
         ReDim SendData(7)
@@ -261,8 +260,7 @@ Partial Module publicEvents
         Do   'Wait for all of the chars to show up.
             If dataflag() = True Then
                 Size = stream.Read(buf, 0, buf.Length)
-                Buffer2 = Encoding.GetEncoding(28591).GetString(buf, 0, Size)
-                Buffer &= Buffer2
+                Buffer &= Encoding.GetEncoding(28591).GetString(buf, 0, Size)
                 Start = DateAndTime.Timer
             End If
             ' Any "DEC" substring counts as decimal mode.
@@ -281,7 +279,6 @@ Partial Module publicEvents
         'Get the check sum of the given record
         Dim buf(1024) As Byte
         Dim Size As Integer = 0
-        Dim Buffer2 As String = ""
         Found = False
         Try
             ' RecordNumber needs at least three characters. A shorter one makes Asc throw, which
@@ -314,8 +311,7 @@ Partial Module publicEvents
             Do   'Wait for all of the chars to show up.
                 If dataflag() = True Then
                     Size = stream.Read(buf, 0, buf.Length)
-                    Buffer2 = Encoding.GetEncoding(28591).GetString(buf, 0, Size)
-                    Buffer &= Buffer2
+                    Buffer &= Encoding.GetEncoding(28591).GetString(buf, 0, Size)
                 End If
                 If InStrRev(Buffer, "YC") > 0 Then
                     Try
