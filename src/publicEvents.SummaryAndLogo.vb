@@ -13,7 +13,7 @@ Partial Module publicEvents
     ''' </summary>
     Public Sub ParseSummary()
 
-        Dim EventNumber, Location, NumOfRecords, i, j, k, Range As Integer
+        Dim Location, NumOfRecords, i, j, k, Range As Integer
         Dim tByte() As Byte
         Dim Remains As Integer
         Dim Whole As Integer
