@@ -13,17 +13,17 @@ Partial Module publicEvents
     ''' </summary>
     Public Sub ParseSummary()
 
-        Dim Location, NumOfRecords, i, j, k, Range As Integer
+        Dim Location, BufferLength, i, j, k, Range As Integer
         Dim tByte() As Byte
         Dim Remains As Integer
         Dim Whole As Integer
         Found = True
         Location = 1
-        NumOfRecords = Len(Buffer)
+        BufferLength = Len(Buffer)
 
         ' With no "#" in Buffer, k ends past the end, the While loop never runs and Found ends
         ' False.
-        For k = Location To NumOfRecords
+        For k = Location To BufferLength
             If Mid(Buffer, k, 1) = "#" Then
                 Exit For
             End If
