@@ -100,7 +100,7 @@ Partial Module publicEvents
                 Summary(Counter, 15) = Math.Sqrt((tByte(16) * 16 + Whole) * (2 ^ Remains)) / (100 * Range)
                 ' Only columns 9 and 12 to 15 are rescaled. Frequencies and the other columns keep
                 ' their values.
-                If My.Settings.Units = 1 Then
+                If My.Settings.Units = Unit.Metric Then
                     Summary(Counter, 9) = Summary(Counter, 9) * 25.4
                     Summary(Counter, 12) = Summary(Counter, 12) * 25.4
                     Summary(Counter, 13) = Summary(Counter, 13) * 25.4
