@@ -197,19 +197,19 @@ Partial Module publicEvents
                     ' An unrecognised position string draws nothing.
                     Select Case My.Settings.LogoPosition
                         Case "Top Left"
-                            g.DrawImage(b, 2 * .HardMarginX - .Margins.Left, 2 * .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, 2 * .HardMarginX - .Margins.Left, 2 * .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Top Center"
-                            g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth) / 2), 2 * .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth) / 2), 2 * .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Top Right"
-                            g.DrawImage(b, .PaperSize.Width - .Margins.Left - CInt(My.Settings.LogoWidth), 2 * .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, .PaperSize.Width - .Margins.Left - My.Settings.LogoWidth, 2 * .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Bottom Left"
-                            g.DrawImage(b, 2 * .HardMarginX - .Margins.Left, .PaperSize.Height - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, 2 * .HardMarginX - .Margins.Left, .PaperSize.Height - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Bottom Center"
-                            g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth) / 2), .PaperSize.Height - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth) / 2), .PaperSize.Height - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Bottom Right"
-                            g.DrawImage(b, .PaperSize.Width - .Margins.Left - CInt(My.Settings.LogoWidth), .PaperSize.Height - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, .PaperSize.Width - .Margins.Left - My.Settings.LogoWidth, .PaperSize.Height - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         Case "Manual Position"
-                            g.DrawImage(b, My.Settings.LogoHorizontal - .Margins.Left + .HardMarginX, My.Settings.LogoVertical - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                            g.DrawImage(b, My.Settings.LogoHorizontal - .Margins.Left + .HardMarginX, My.Settings.LogoVertical - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
 
                     End Select
                 End With
@@ -246,20 +246,20 @@ Partial Module publicEvents
                     With doctoprint.DefaultPageSettings
                         Select Case My.Settings.LogoPosition
                             Case "Top Left"
-                                g.DrawImage(b, .HardMarginX - .Margins.Left, .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, .HardMarginX - .Margins.Left, .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Top Center"
-                                g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (CDbl(My.Settings.LogoWidth) / 2)), .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth / 2)), .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Top Right"
-                                g.DrawImage(b, .PaperSize.Width - .HardMarginX - .Margins.Left - CInt(My.Settings.LogoWidth), .HardMarginY - .Margins.Top, CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, .PaperSize.Width - .HardMarginX - .Margins.Left - My.Settings.LogoWidth, .HardMarginY - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Bottom Left"
-                                g.DrawImage(b, .HardMarginX - .Margins.Left, .PaperSize.Height - .HardMarginY - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, .HardMarginX - .Margins.Left, .PaperSize.Height - .HardMarginY - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Bottom Center"
-                                g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (CDbl(My.Settings.LogoWidth) / 2)), .PaperSize.Height - .HardMarginY - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, CInt(.PaperSize.Width / 2 - .Margins.Left - (My.Settings.LogoWidth / 2)), .PaperSize.Height - .HardMarginY - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Bottom Right"
-                                g.DrawImage(b, .PaperSize.Width - .HardMarginX - .Margins.Left - CInt(My.Settings.LogoWidth), .PaperSize.Height - .HardMarginY - .Margins.Top - CInt(My.Settings.LogoHeight), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, .PaperSize.Width - .HardMarginX - .Margins.Left - My.Settings.LogoWidth, .PaperSize.Height - .HardMarginY - .Margins.Top - My.Settings.LogoHeight, My.Settings.LogoWidth, My.Settings.LogoHeight)
                             Case "Manual Position"
                                 ' Unlike preview, the manual position here adds no hard margin.
-                                g.DrawImage(b, CInt(My.Settings.LogoHorizontal - .Margins.Left), CInt(My.Settings.LogoVertical - .Margins.Top), CInt(My.Settings.LogoWidth), CInt(My.Settings.LogoHeight))
+                                g.DrawImage(b, My.Settings.LogoHorizontal - .Margins.Left, My.Settings.LogoVertical - .Margins.Top, My.Settings.LogoWidth, My.Settings.LogoHeight)
                         End Select
                     End With
                 End If
