@@ -31,50 +31,25 @@ Partial Module publicEvents
         Dim gr As System.Drawing.Graphics
         Dim TemImage As Object
         Dim HalfX As Integer
-        Dim HalfPageWidth As Integer
-        Dim HalfPageHeight As Integer
         Dim X As Integer
         Dim Y As Integer
         Dim YTop As Integer
         Dim HO As Integer
-        Dim LineArrayResultsSplit() As String
         Dim LineNum As Integer
         Dim tempTrigPt As Long
-        Dim tempPeak As Single
-        Dim H As Integer
-        Dim Hpage As Integer
-        Dim PrintX As Integer
-        Dim TitleStringFormat As System.Drawing.StringFormat
         Dim TempFreq As Single
-        Dim PeakPPV, PeakFreq As Single
-        Dim NumComponents As Integer
-        Dim NumberOfFrequenciesSelected As Integer
-        Dim FrequencyPlots As Integer
+        Dim PeakPPV As Single
         Dim ChartPixelsPerFrequencyPlot, TempChartSpace As Single
         Dim ChartPixelHeight As Integer
-        Dim LineString As String
-        Dim UnitsFormat As String
         Dim LineNum2 As Integer
         Dim RecordNum As Integer
-        Dim tempr As String
         Dim tempGr As System.Drawing.Graphics
         Dim pagesetupL As System.Drawing.Printing.PageSettings = doctoprint.DefaultPageSettings
         Dim PrintableAreaY As Integer
         Dim PrintableAreaX As Integer
         Dim Numbertoprint As Integer = 2 ' a comparison (type 62) prints both records' curves
-        Dim MySize As System.Drawing.SizeF
-        Dim TempHeight As Single
         Dim LineArrayResults() As String
-        Dim LineArrayAcousticRanges() As String
-        Dim LineArrayResultsTemp() As String
-        Dim X1, Y1, H1, W1 As Integer
-        Dim A1 As Integer
-        Dim TempColor As System.Drawing.Color
-        Dim Photo_Warn, Photo_Warn2, Photo_Font_Bold, Photo_Font As System.Drawing.Font
         Dim AcousticRangeString As String
-
-        Dim ACPrintbyTag As Boolean
-        Dim RM, Rmp As Integer
 
         ' PageSettings measures in hundredths of an inch. In portrait, the width is the paper
         ' width (the printable area plus both hard margins; Mono leaves the printable area empty)
