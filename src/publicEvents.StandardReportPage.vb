@@ -539,14 +539,14 @@ Partial Module publicEvents
 
                 If Not UseAdvancedSensors Then
                     If My.Settings.ShowAcoustic Then
-                        If My.Settings.AirUnits = 0 Then    'dbl
+                        If My.Settings.AirUnits = enumAir.dB Then    'dbl
                             ' AirScale is in millibars, and 0.0000002 mb is the 20 micropascal
                             ' reference pressure. For example, 0.5 mb gives 20 * log10(2,500,000)
                             ' ≈ 128 dBL. The scale spans four divisions, hence the divisions by 4.
                             AcousticRangeString = Format(20 * Log10(AirScale / 0.0000002), "0") & " dBL  "
-                        ElseIf My.Settings.AirUnits = 1 Then    'mb
+                        ElseIf My.Settings.AirUnits = enumAir.mbar Then    'mb
                             AcousticRangeString = Format(AirScale, "0.00 Mb  (") & Format(AirScale / 4, "0.000 Mb/Div)")
-                        ElseIf My.Settings.AirUnits = 2 Then    'psi
+                        ElseIf My.Settings.AirUnits = enumAir.psi Then    'psi
                             ' 0.0145 is the psi value of one millibar.
                             AcousticRangeString = Format(0.0145 * AirScale, "0.0000 PSI  (") & Format(0.0145 * AirScale / 4, "0.00000 PSI/Div)")
 
@@ -948,11 +948,11 @@ Partial Module publicEvents
 
                     If My.Settings.ShowAcoustic Then
                         AcousticRangeString = ""
-                        If My.Settings.AirUnits = 0 Then    'dbl
+                        If My.Settings.AirUnits = enumAir.dB Then    'dbl
                             AcousticRangeString = Format(20 * Log10(AirScale / 0.0000002), "0") & " dBL  "
-                        ElseIf My.Settings.AirUnits = 1 Then    'mb
+                        ElseIf My.Settings.AirUnits = enumAir.mbar Then    'mb
                             AcousticRangeString = Format(AirScale, "0.00 Mb  (") & Format(AirScale / 4, "0.000 Mb/Div)")
-                        ElseIf My.Settings.AirUnits = 2 Then    'psi
+                        ElseIf My.Settings.AirUnits = enumAir.psi Then    'psi
                             AcousticRangeString = Format(0.0145 * AirScale, "0.0000 PSI  (") & Format(0.0145 * AirScale / 4, "0.00000 PSI/Div)")
 
                         Else
