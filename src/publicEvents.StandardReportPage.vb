@@ -69,7 +69,7 @@ Partial Module publicEvents
 
         pagesetupL = Nothing
 
-        Dim printFont As New System.Drawing.SolidBrush(My.Settings.ReportHeadingsColor)
+        Dim TextBrush As New System.Drawing.SolidBrush(My.Settings.ReportHeadingsColor)
         Dim TitleStringFormat1 As New System.Drawing.StringFormat
         TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
@@ -137,24 +137,24 @@ Partial Module publicEvents
         End If
         p.Width = 1
 
-        Dim printFont11 As New System.Drawing.Font(My.Settings.ReportHeadingsFont.FontFamily, My.Settings.ReportHeadingsFont.Size, My.Settings.ReportHeadingsFont.Style)
+        Dim TextFont As New System.Drawing.Font(My.Settings.ReportHeadingsFont.FontFamily, My.Settings.ReportHeadingsFont.Size, My.Settings.ReportHeadingsFont.Style)
 
         ' "Analyze_New" also contains "Analyze", so the second test is what lets that form use the
         ' stored headings. Any other form whose name contains "Analyze" always takes its headings
         ' from its own RichTextBoxHeadings.
         If (UseStoredHeadings And Process_Type < 60 And InStr(MyForm.ToString(), "Analyze", CompareMethod.Binary) = 0) Or InStr(MyForm.ToString(), "Analyze_New", CompareMethod.Binary) > 0 Then
-            gr.DrawString(RecordHeadings, printFont11, printFont, X, Y, TitleStringFormat1)
+            gr.DrawString(RecordHeadings, TextFont, TextBrush, X, Y, TitleStringFormat1)
         Else
             LineArrayResults = MyForm.RichTextBoxHeadings.Lines
             For LineNum = 0 To LineArrayResults.GetUpperBound(0)
-                gr.DrawString(Trim(LineArrayResults(LineNum)), printFont11, printFont, X, Y, TitleStringFormat1)
+                gr.DrawString(Trim(LineArrayResults(LineNum)), TextFont, TextBrush, X, Y, TitleStringFormat1)
                 ' Each heading line advances by the height of one line of the headings font.
-                Y = CInt(Y + gr.MeasureString("I", printFont11).Height)
+                Y = CInt(Y + gr.MeasureString("I", TextFont).Height)
             Next LineNum
         End If
         ' YTop keeps the bottom of the heading block. The setup column then restarts at the top of
         ' the page, right-aligned against the page's right edge.
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
         YTop = Y
         ' With Far alignment, X is the right edge of each string, so the setup lines end at
         ' PrintableAreaX.
@@ -163,44 +163,44 @@ Partial Module publicEvents
         X = PrintableAreaX
 
 
-        printFont11.Dispose()
-        printFont.Dispose()
-        printFont11 = New System.Drawing.Font(My.Settings.ReportSeisSetupFont.FontFamily, My.Settings.ReportSeisSetupFont.Size, My.Settings.ReportSeisSetupFont.Style)
-        printFont = New System.Drawing.SolidBrush(My.Settings.ReportSeisSetupColor)
+        TextFont.Dispose()
+        TextBrush.Dispose()
+        TextFont = New System.Drawing.Font(My.Settings.ReportSeisSetupFont.FontFamily, My.Settings.ReportSeisSetupFont.Size, My.Settings.ReportSeisSetupFont.Style)
+        TextBrush = New System.Drawing.SolidBrush(My.Settings.ReportSeisSetupColor)
 
 
         If IsSimulation Then
-            gr.DrawString("Alpha-Blast Simulation", printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Alpha-Blast Simulation", TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
         End If
 
 
         ' Types 60 to 62 carry a second record, so this column is labelled as the first waveform.
         If Process_Type >= 60 And Process_Type <= 62 Then
-            gr.DrawString("Waveform #1", printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Waveform #1", TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
         End If
 
-        gr.DrawString("File: " & My.Computer.FileSystem.GetName(Current_Waveform), printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-        gr.DrawString("Number: " & EventNumber, printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        gr.DrawString("File: " & My.Computer.FileSystem.GetName(Current_Waveform), TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+        gr.DrawString("Number: " & EventNumber, TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
         ' "short date" follows the current culture. The time is always in 24-hour form.
-        gr.DrawString("Date: " & Format(RecordDate, "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-        gr.DrawString("Time: " & Format(RecordDate, "HH:mm"), printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        gr.DrawString("Date: " & Format(RecordDate, "short date"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+        gr.DrawString("Time: " & Format(RecordDate, "HH:mm"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
-        gr.DrawString("SN: " & SN, printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        gr.DrawString("SN: " & SN, TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
         'If just the caption ,Single Page, then draw the seismic and acoustic trigger
         If (Not UseAdvancedSensors) Then
-            gr.DrawString("Seis. Trigger: " & Format(SeisTrig, My.Settings.UnitsFormat & " " & My.Settings.UnitsLabel), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Seis. Trigger: " & Format(SeisTrig, My.Settings.UnitsFormat & " " & My.Settings.UnitsLabel), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
-            gr.DrawString("Air Trigger: " & Format(AirTrig, "0"), printFont11, printFont, X, Y, TitleStringFormat1)
+            gr.DrawString("Air Trigger: " & Format(AirTrig, "0"), TextFont, TextBrush, X, Y, TitleStringFormat1)
 
         Else
             'User may have defined two different internal event triggers, and each one should be displayed
@@ -229,42 +229,42 @@ Partial Module publicEvents
                 TempString2 = Channel4Units
             End If
 
-            gr.DrawString("Trigger: " & Format(SeisTrig, TempString), printFont11, printFont, X, Y, TitleStringFormat1)
+            gr.DrawString("Trigger: " & Format(SeisTrig, TempString), TextFont, TextBrush, X, Y, TitleStringFormat1)
 
         End If
 
         ' This single advance serves both branches above, since neither the air trigger line nor
         ' the advanced trigger line moves Y itself.
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
-        gr.DrawString("Sample Rate: " & CStr(SampleRate), printFont11, printFont, X, Y, TitleStringFormat1)
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        gr.DrawString("Sample Rate: " & CStr(SampleRate), TextFont, TextBrush, X, Y, TitleStringFormat1)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
         ' Duration and PreTrigger are in samples and are divided by SampleRate to get seconds. For
         ' example, 10240 samples at 1024 per second prints "10.0 Seconds". Records of 50 samples
         ' or fewer are treated as calibration tests, with a fixed zero pre-trigger.
         If Duration > 50 Then
-            gr.DrawString("Duration: " & Format(Duration / SampleRate, "0.0 Seconds"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Pre-Trigger: " & Format(PreTrigger / SampleRate, "0.00 Seconds"), printFont11, printFont, X, Y, TitleStringFormat1)
+            gr.DrawString("Duration: " & Format(Duration / SampleRate, "0.0 Seconds"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Pre-Trigger: " & Format(PreTrigger / SampleRate, "0.00 Seconds"), TextFont, TextBrush, X, Y, TitleStringFormat1)
         Else
-            gr.DrawString("Duration: " & Format(Duration / SampleRate, "0.000 Seconds"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Pre-Trigger: 0 Seconds", printFont11, printFont, X, Y, TitleStringFormat1)
+            gr.DrawString("Duration: " & Format(Duration / SampleRate, "0.000 Seconds"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Pre-Trigger: 0 Seconds", TextFont, TextBrush, X, Y, TitleStringFormat1)
         End If
-        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
         If (Not UseAdvancedSensors) Then
             ' Gain is shown as the reciprocal of the multiplier. For example, a SeisMult of 0.125
             ' prints "8.0x".
-            gr.DrawString("Gain: " & Format(1 / SeisMult, "0.0x "), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Voltage: " & Format(Voltage, "0.0 "), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Gain: " & Format(1 / SeisMult, "0.0x "), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Voltage: " & Format(Voltage, "0.0 "), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
             If Duration <= 50 Then
-                gr.DrawString("Calibration Test Record", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Calibration Test Record", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             End If
         End If
 
@@ -279,15 +279,15 @@ Partial Module publicEvents
             If RecordComments(LineNum) = Nothing And RecordComments2(LineNum) = Nothing Then
 
             ElseIf Len(RecordComments(LineNum)) > 1 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) > 1 Then
-                gr.DrawString(RecordComments(LineNum) & ", " & RecordComments2(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString(RecordComments(LineNum) & ", " & RecordComments2(LineNum), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
             ElseIf Len(RecordComments(LineNum)) > 1 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) = 0 Then
-                gr.DrawString(RecordComments(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString(RecordComments(LineNum), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             ElseIf Len(RecordComments(LineNum)) = 0 And If(IsNumeric(RecordComments2(LineNum)), CDbl(RecordComments2(LineNum)), 0) > 1 Then
-                gr.DrawString(RecordComments2(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString(RecordComments2(LineNum), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             End If
         Next
 
@@ -298,40 +298,40 @@ Partial Module publicEvents
             ' it sits left of the first record's column, which ends at the page edge.
             X = CInt(PrintableAreaX * 0.75)
             Y = 0
-            gr.DrawString("Waveform #2", printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Waveform #2", TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
-            gr.DrawString("File: " & My.Computer.FileSystem.GetName(Current_Waveform2), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("File: " & My.Computer.FileSystem.GetName(Current_Waveform2), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
-            gr.DrawString("Number: " & EventNumber2, printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Number: " & EventNumber2, TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
 
-            gr.DrawString("Date: " & Format(RecordDate2, "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Time: " & Format(RecordDate2, "HH:mm"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("SN: " & SN2, printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Seis. Trigger: " & Format(SeisTrig2, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Air Trigger: " & Format(AirTrig2, "0"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Sample Rate: " & CStr(SampleRate2), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Duration: " & Format(Duration2 / SampleRate2, "0.00 Seconds"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Pre-Trigger: " & Format(PreTrigger / SampleRate2, "0.00 Seconds"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Gain: " & Format(1 / SeisMult2, "0.0x "), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-            gr.DrawString("Voltage: " & Format(Voltage2, "0.0"), printFont11, printFont, X, Y, TitleStringFormat1)
-            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+            gr.DrawString("Date: " & Format(RecordDate2, "short date"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Time: " & Format(RecordDate2, "HH:mm"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("SN: " & SN2, TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Seis. Trigger: " & Format(SeisTrig2, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Air Trigger: " & Format(AirTrig2, "0"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Sample Rate: " & CStr(SampleRate2), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Duration: " & Format(Duration2 / SampleRate2, "0.00 Seconds"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Pre-Trigger: " & Format(PreTrigger / SampleRate2, "0.00 Seconds"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Gain: " & Format(1 / SeisMult2, "0.0x "), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+            gr.DrawString("Voltage: " & Format(Voltage2, "0.0"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
             If Duration2 <= 50 Then
-                gr.DrawString("Calibration Test Record", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Calibration Test Record", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             End If
 
 
@@ -341,8 +341,8 @@ Partial Module publicEvents
                 ' when it is longer than one character.
                 If RecordComments2(LineNum) = Nothing Then
                 ElseIf Len(RecordComments2(LineNum)) > 1 Then
-                    gr.DrawString(RecordComments2(LineNum), printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString(RecordComments2(LineNum), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
             Next
 
@@ -352,25 +352,25 @@ Partial Module publicEvents
         ' either is negative, no line is printed.
         If Process_Type >= 100 And Process_Type <= 200 Then
             If SeismicFilterFrom > 0 And SeismicFilterTo > 0 Then
-                gr.DrawString("Seismic Band Pass: " & SeismicFilterFrom & " to " & SeismicFilterTo & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Seismic Band Pass: " & SeismicFilterFrom & " to " & SeismicFilterTo & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             ElseIf SeismicFilterFrom > 0 And SeismicFilterTo = 0 Then
-                gr.DrawString("Seismic High Pass: " & SeismicFilterFrom & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Seismic High Pass: " & SeismicFilterFrom & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             ElseIf SeismicFilterFrom = 0 And SeismicFilterTo > 0 Then
-                gr.DrawString("Seismic Low Pass: " & SeismicFilterTo & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Seismic Low Pass: " & SeismicFilterTo & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             End If
 
             If AcousticFilterFrom > 0 And AcousticFilterTo > 0 Then
-                gr.DrawString("Acoustic Band Pass: " & AcousticFilterFrom & " to " & AcousticFilterTo & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Acoustic Band Pass: " & AcousticFilterFrom & " to " & AcousticFilterTo & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             ElseIf AcousticFilterFrom > 0 And AcousticFilterTo = 0 Then
-                gr.DrawString("Acoustic High Pass: " & AcousticFilterFrom & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Acoustic High Pass: " & AcousticFilterFrom & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             ElseIf AcousticFilterFrom = 0 And AcousticFilterTo > 0 Then
-                gr.DrawString("Acoustic Low Pass: " & AcousticFilterTo & " Hz", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Acoustic Low Pass: " & AcousticFilterTo & " Hz", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
             End If
 
         End If
@@ -384,23 +384,23 @@ Partial Module publicEvents
 
         gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
         ' The default bottom of the trace area is one and a half lines above the page bottom.
-        HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", printFont11).Height)
+        HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
         TempFreq = 0
 
         'Determine if graph or other
         Select Case Process_Type
             Case 0, 1, 2, 3, 4, 5, 51, 10, 60, 100, 101, 102, 103, 104, 105, 151, 110, 200, 203
-                printFont11.Dispose()
-                printFont.Dispose()
-                printFont11 = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
-                printFont = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
+                TextFont.Dispose()
+                TextBrush.Dispose()
+                TextFont = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
+                TextBrush = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
 
                 X = CInt(HalfX / 2)
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
 
-                gr.DrawString("Peaks and Frequencies", printFont11, printFont, X, Y, TitleStringFormat1)
+                gr.DrawString("Peaks and Frequencies", TextFont, TextBrush, X, Y, TitleStringFormat1)
                 ' Section titles are followed by one and a quarter lines of space.
-                Y = CInt(Y + 1.25 * gr.MeasureString("T", printFont11).Height)
+                Y = CInt(Y + 1.25 * gr.MeasureString("T", TextFont).Height)
 
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
                 X = 0
@@ -424,8 +424,8 @@ Partial Module publicEvents
                 If Not UseAdvancedSensors Then
                     ' Times are given relative to the trigger. For example, a peak at sample 1536
                     ' with PreTrigger 512 and SampleRate 1024 prints as "1.0000 sec".
-                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format((CDbl(tempTrigPt - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format((CDbl(tempTrigPt - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
                 ' Each slot of Order is matched by its first letter against every channel. A
                 ' letter that appears in two slots prints that channel twice, and a letter that
@@ -436,54 +436,54 @@ Partial Module publicEvents
                     If My.Settings.ShowAcoustic And Strings.Left(Order(LineNum), 1) = "A" Then
                         ' The brush colour is changed per channel and reset to the graph colour
                         ' before the graph-information column is drawn.
-                        printFont.Color = My.Settings.ColorAcoustic
+                        TextBrush.Color = My.Settings.ColorAcoustic
                         If Not UseAdvancedSensors Then
-                            gr.DrawString(GetAcousticRangeValues(), printFont11, printFont, X, Y, TitleStringFormat1)
+                            gr.DrawString(GetAcousticRangeValues(), TextFont, TextBrush, X, Y, TitleStringFormat1)
 
-                            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel1Mult > 0.0 Then
-                                gr.DrawString(Channel1Name & " " & Format(MaxAmpRange(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                                gr.DrawString(Channel1Name & " " & Format(MaxAmpRange(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
                     End If
 
                     If My.Settings.ShowRadial And Strings.Left(Order(LineNum), 1) = "R" Then
-                        printFont.Color = My.Settings.ColorRadial
+                        TextBrush.Color = My.Settings.ColorRadial
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Radial:" & " " & Format(MaxAmpRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                            gr.DrawString("Radial:" & " " & Format(MaxAmpRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel2Mult > 0.0 Then
-                                gr.DrawString(Channel2Name & " " & Format(MaxAmpRange(1), Channel2UnitsFormat) & " " & Channel2Units & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                                gr.DrawString(Channel2Name & " " & Format(MaxAmpRange(1), Channel2UnitsFormat) & " " & Channel2Units & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
                     End If
 
                     If My.Settings.ShowVertical And Strings.Left(Order(LineNum), 1) = "V" Then
-                        printFont.Color = My.Settings.ColorVertical
+                        TextBrush.Color = My.Settings.ColorVertical
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Vertical:" & " " & Format(MaxAmpRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                            gr.DrawString("Vertical:" & " " & Format(MaxAmpRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel3Mult > 0.0 Then
-                                gr.DrawString(Channel3Name & " " & Format(MaxAmpRange(2), Channel3UnitsFormat) & " " & Channel3Units & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                                gr.DrawString(Channel3Name & " " & Format(MaxAmpRange(2), Channel3UnitsFormat) & " " & Channel3Units & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
                     End If
 
                     If My.Settings.ShowTransverse And Strings.Left(Order(LineNum), 1) = "T" Then
-                        printFont.Color = My.Settings.ColorTransverse
+                        TextBrush.Color = My.Settings.ColorTransverse
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Transverse:" & " " & Format(MaxAmpRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                            gr.DrawString("Transverse:" & " " & Format(MaxAmpRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel4Mult > 0.0 Then
-                                gr.DrawString(Channel4Name & " " & Format(MaxAmpRange(3), Channel4UnitsFormat) & " " & Channel4Units & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                                gr.DrawString(Channel4Name & " " & Format(MaxAmpRange(3), Channel4UnitsFormat) & " " & Channel4Units & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
                     End If
@@ -491,29 +491,29 @@ Partial Module publicEvents
                 Next
 
                 If My.Settings.ShowVS And Not UseAdvancedSensors Then
-                    printFont.Color = My.Settings.ColorVS
-                    gr.DrawString("Vector Sum: " & Format(MaxAmpRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(PeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                    TextBrush.Color = My.Settings.ColorVS
+                    gr.DrawString("Vector Sum: " & Format(MaxAmpRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(PeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
 
                 'Optionally include peak displacement and acceleration to sheet
                 If My.Settings.IncludeOtherPeaks And Samples > 50 And Not UseAdvancedSensors Then
-                    printFont.Color = Black
-                    gr.DrawString("Displacement: " & Format(PeakDisplacement, My.Settings.DisplacementUnitsFormat) & " " & My.Settings.DisplacementUnitsLabel, printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
-                    gr.DrawString("Acceleration: " & Format(PeakAcceleration, My.Settings.AccelerationUnitsFormat) & " " & My.Settings.AccelerationUnitsLabel, printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                    TextBrush.Color = Black
+                    gr.DrawString("Displacement: " & Format(PeakDisplacement, My.Settings.DisplacementUnitsFormat) & " " & My.Settings.DisplacementUnitsLabel, TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
+                    gr.DrawString("Acceleration: " & Format(PeakAcceleration, My.Settings.AccelerationUnitsFormat) & " " & My.Settings.AccelerationUnitsLabel, TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
 
                 'Optionally include last acoustic calibration date
                 If My.Settings.UseCalDate And IsDate(CalibrationDate) And Not IsSimulation And Not UseAdvancedSensors Then
-                    printFont.Color = Color.Black
-                    gr.DrawString("Last Calibration Date: " & Format(CalibrationDate, "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                    TextBrush.Color = Color.Black
+                    gr.DrawString("Last Calibration Date: " & Format(CalibrationDate, "short date"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
 
                 'Now for the next column
-                printFont.Color = My.Settings.ReportGraphColor
+                TextBrush.Color = My.Settings.ReportGraphColor
                 ' LineNum2 keeps the top of both tables, where the right column starts. YTop now
                 ' holds the bottom of the left column.
                 LineNum2 = YTop
@@ -522,20 +522,20 @@ Partial Module publicEvents
                 ' and width 750 give 562.
                 X = CInt((HalfX + PrintableAreaX) / 2)
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
-                gr.DrawString("Graph Information", printFont11, printFont, X, LineNum2, TitleStringFormat1)
-                Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Graph Information", TextFont, TextBrush, X, LineNum2, TitleStringFormat1)
+                Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", TextFont).Height)
 
                 X = HalfX
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
                 If Duration > 50 Then
-                    gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", printFont11, printFont, X, Y, TitleStringFormat1)
+                    gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
                 Else
                     ' Calibration records show a fixed 0 to 0.05 second window instead of the
                     ' displayed range.
-                    gr.DrawString("Duration: 0 sec to 0.05 sec", printFont11, printFont, X, Y, TitleStringFormat1)
+                    gr.DrawString("Duration: 0 sec to 0.05 sec", TextFont, TextBrush, X, Y, TitleStringFormat1)
                 End If
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
                 If Not UseAdvancedSensors Then
                     If My.Settings.ShowAcoustic Then
@@ -557,33 +557,33 @@ Partial Module publicEvents
 
                         End If
 
-                        gr.DrawString("Acoustic Scale: " & AcousticRangeString, printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString("Acoustic Scale: " & AcousticRangeString, TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
                     If (My.Settings.ShowRadial Or My.Settings.ShowVertical Or My.Settings.ShowTransverse Or My.Settings.ShowVS) Then
-                        gr.DrawString("Seismic Scale: " & Format(SeisScale, "0.00 ") & My.Settings.UnitsLabel & " (" & Format(SeisScale / 4, "0.000 ") & My.Settings.UnitsLabel & "/div)", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString("Seismic Scale: " & Format(SeisScale, "0.00 ") & My.Settings.UnitsLabel & " (" & Format(SeisScale / 4, "0.000 ") & My.Settings.UnitsLabel & "/div)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
 
                 Else
                     If My.Settings.ShowAcoustic And Channel1Mult > 0.0 Then
-                        gr.DrawString(Channel1Name & " Scale: " & Format(Channel1Scale / 4, Channel1UnitsFormat) & " " & Channel1Units & "/div", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString(Channel1Name & " Scale: " & Format(Channel1Scale / 4, Channel1UnitsFormat) & " " & Channel1Units & "/div", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
 
                     If My.Settings.ShowRadial And Channel2Mult > 0.0 Then
-                        gr.DrawString(Channel2Name & " Scale: " & Format(Channel2Scale / 4, Channel2UnitsFormat) & " " & Channel2Units & "/div", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString(Channel2Name & " Scale: " & Format(Channel2Scale / 4, Channel2UnitsFormat) & " " & Channel2Units & "/div", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
 
                     If My.Settings.ShowVertical And Channel3Mult > 0.0 Then
-                        gr.DrawString(Channel3Name & " Scale: " & Format(Channel3Scale / 4, Channel3UnitsFormat) & " " & Channel3Units & "/div", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString(Channel3Name & " Scale: " & Format(Channel3Scale / 4, Channel3UnitsFormat) & " " & Channel3Units & "/div", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
 
                     If My.Settings.ShowTransverse And Channel4Mult > 0.0 Then
-                        gr.DrawString(Channel4Name & " Scale: " & Format(Channel4Scale / 4, Channel4UnitsFormat) & " " & Channel4Units & "/div", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString(Channel4Name & " Scale: " & Format(Channel4Scale / 4, Channel4UnitsFormat) & " " & Channel4Units & "/div", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                     End If
 
                 End If
@@ -591,8 +591,8 @@ Partial Module publicEvents
                 GetTimeScale()
                 ' The time interval is printed in seconds per division, the reciprocal of
                 ' TimeScale as set by GetTimeScale.
-                gr.DrawString("Time Intervals: " & Format(1 / TimeScale, "0.00") & " sec", printFont11, printFont, X, Y, TitleStringFormat1)
-                Y = CInt(Y + gr.MeasureString("T", printFont11).Height)
+                gr.DrawString("Time Intervals: " & Format(1 / TimeScale, "0.00") & " sec", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
 
                 ' The rule under the tables goes below whichever column is longer.
                 If Y > YTop Then
@@ -608,9 +608,9 @@ Partial Module publicEvents
                 Select Case Process_Type
                     Case 60, 61, 62
                         ' The caption is centred on HalfX, just under the rule.
-                        gr.DrawString("Waveform #1", printFont11, Brushes.Black, HalfX - gr.MeasureString("Waveform #1", printFont11).Width / 2, YTop)
+                        gr.DrawString("Waveform #1", TextFont, Brushes.Black, HalfX - gr.MeasureString("Waveform #1", TextFont).Width / 2, YTop)
                     Case -1, -2, -3, -11, -101, -102, -103, -111
-                        gr.DrawString("Velocity", printFont11, Brushes.Black, HalfX - gr.MeasureString("Velocity", printFont11).Width / 2, YTop)
+                        gr.DrawString("Velocity", TextFont, Brushes.Black, HalfX - gr.MeasureString("Velocity", TextFont).Width / 2, YTop)
                 End Select
 
                 'Below, print out the reading for each plot including columns and the frequency and intensity bargraphs
@@ -624,7 +624,7 @@ Partial Module publicEvents
 
                 'now reassign the end of line with YTop as the top position
                 If Process_Type > 0 And Process_Type <> 100 And Process_Type <> 200 Then
-                    HO = CInt((HO + YTop) / 2 - 2 * gr.MeasureString("T", printFont11).Height)
+                    HO = CInt((HO + YTop) / 2 - 2 * gr.MeasureString("T", TextFont).Height)
                 End If
 
 
@@ -752,34 +752,34 @@ Partial Module publicEvents
             Case 31, 41, 61, 62
                 ' These types skip the tables and split the area below the rule near its middle,
                 ' one line above it.
-                HO = CInt((HO + YTop) / 2 - gr.MeasureString("T", printFont11).Height)
+                HO = CInt((HO + YTop) / 2 - gr.MeasureString("T", TextFont).Height)
         End Select
 
         If Process_Type > 0 Then
             Select Case Process_Type
                 Case 1, 101
-                    PrintFFTData(gr, HalfX, CSng(HO + 1.25 * gr.MeasureString("T", printFont11).Height), PrintableAreaX, PrintableAreaY, HO, 1)
+                    PrintFFTData(gr, HalfX, CSng(HO + 1.25 * gr.MeasureString("T", TextFont).Height), PrintableAreaX, PrintableAreaY, HO, 1)
 
                 Case 61
                     ' Type 61 draws two FFT plots. The first ends at the current HO. The second
                     ' starts 1.25 lines below it and ends at half the page height.
                     PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, HO, 1)
-                    Y = CInt(HO + 1.25 * gr.MeasureString("T", printFont11).Height)
+                    Y = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
                     HO = CInt(PrintableAreaY / 2 - gr.MeasureString("T", My.Settings.ReportGraphFont).Height)
                     PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, HO, 61)
 
                 Case 2, 102
                     ' The curves fill from just below the trace area to one graph-font line above
                     ' the page bottom.
-                    PrintCurves(CInt(HO + 1.25 * gr.MeasureString("T", printFont11).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX, True)
+                    PrintCurves(CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX, True)
 
                 Case 62
                     For RecordNum = 1 To Numbertoprint
                         If RecordNum = 1 Then
                             'Print first waveform and shift top startpoint and shift bottom startpoint
                             PrintCurves(Y, HO, gr, HalfX, PrintableAreaX, True)
-                            YTop = CInt(HO + 1.25 * gr.MeasureString("T", printFont11).Height)
-                            HO = CInt(PrintableAreaY - gr.MeasureString("T", printFont11).Height)
+                            YTop = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
+                            HO = CInt(PrintableAreaY - gr.MeasureString("T", TextFont).Height)
                         Else
                             'Print waveforms in middle and bottom
                             PrintCurves(YTop, HO, gr, HalfX, PrintableAreaX, False)
@@ -789,14 +789,14 @@ Partial Module publicEvents
                 Case 3, 4, 51, 103, 104, 151, 203
                     ' The conversion graph takes the space from just below the traces down to one
                     ' and a half lines above the page bottom.
-                    Y = CInt(HO + 1.25 * gr.MeasureString("T", printFont11).Height)
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", printFont11).Height)
+                    Y = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
+                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' CInt rounds half to even, so a count of 4.5 (four channels plus the vector
                     ' sum) reaches PrintConvertData as 4.
                     PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelHeight * 0.98), Y)
 
                 Case 31, 41, 131, 141
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", printFont11).Height)
+                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' Types 131 and 141 match no case in the earlier Select. For them, TempFreq
                     ' arrives as 0 and ChartPixelsPerFrequencyPlot keeps its default of 0. Only
                     ' ChartPixelHeight is set here, to the full width.
@@ -810,21 +810,21 @@ Partial Module publicEvents
                 ' traces below it.
                 Case 10, 60, 110
                     'NEW ANALYZE VECTOR DATA
-                    printFont11.Dispose()
-                    printFont.Dispose()
-                    printFont11 = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
-                    printFont = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
+                    TextFont.Dispose()
+                    TextBrush.Dispose()
+                    TextFont = New System.Drawing.Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size, My.Settings.ReportGraphFont.Style)
+                    TextBrush = New System.Drawing.SolidBrush(My.Settings.ReportGraphColor)
 
                     X = CInt(HalfX / 2)
 
                     'Draw halfx line and printing Graph Peaks and Frequencies
-                    Y = CInt(HO + 1.5 * gr.MeasureString("T", printFont11).Height)
+                    Y = CInt(HO + 1.5 * gr.MeasureString("T", TextFont).Height)
                     YTop = Y
                     gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
 
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
-                    gr.DrawString("Graph Peaks and Frequencies", printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + 1.25 * gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString("Graph Peaks and Frequencies", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + 1.25 * gr.MeasureString("T", TextFont).Height)
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
                     X = 0
@@ -841,18 +841,18 @@ Partial Module publicEvents
                         tempTrigPt = XPeakPointerRange(3)
                     End If
                     ' Unlike the first table, this PPV line carries no time.
-                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
 
                     For LineNum = 0 To 3
 
                         'Display  peaks and frequences
                         If My.Settings.ShowAcoustic And Strings.Left(Order(LineNum), 1) = "A" Then
-                            printFont.Color = My.Settings.ColorAcoustic
+                            TextBrush.Color = My.Settings.ColorAcoustic
                             ' Types 10 and 110 reuse the acoustic range text. Type 60 builds it
                             ' from XmaxRange(0) in each enabled unit.
                             If Process_Type = 10 Or Process_Type = 110 Then
-                                gr.DrawString(GetAcousticRangeValues(), printFont11, printFont, X, Y, TitleStringFormat1)
+                                gr.DrawString(GetAcousticRangeValues(), TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Else
                                 AcousticRangeString = ""
                                 If XmaxRange(0) > 0 Then
@@ -886,65 +886,65 @@ Partial Module publicEvents
                                     End If
 
                                 End If
-                                gr.DrawString("Acoustic: " & AcousticRangeString, printFont11, printFont, X, Y, TitleStringFormat1)
+                                gr.DrawString("Acoustic: " & AcousticRangeString, TextFont, TextBrush, X, Y, TitleStringFormat1)
                             End If
                             ' The acoustic row advances once here, whichever of the two texts was
                             ' drawn.
-                            Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                            Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                         If My.Settings.ShowRadial And Strings.Left(Order(LineNum), 1) = "R" Then
-                            printFont.Color = My.Settings.ColorRadial
-                            gr.DrawString("Radial:" & " " & Format(XmaxRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                            TextBrush.Color = My.Settings.ColorRadial
+                            gr.DrawString("Radial:" & " " & Format(XmaxRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                         If My.Settings.ShowVertical And Strings.Left(Order(LineNum), 1) = "V" Then
-                            printFont.Color = My.Settings.ColorVertical
-                            gr.DrawString("Vertical:" & " " & Format(XmaxRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                            TextBrush.Color = My.Settings.ColorVertical
+                            gr.DrawString("Vertical:" & " " & Format(XmaxRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                         If My.Settings.ShowTransverse And Strings.Left(Order(LineNum), 1) = "T" Then
-                            printFont.Color = My.Settings.ColorTransverse
-                            gr.DrawString("Transverse:" & " " & Format(XmaxRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                            Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                            TextBrush.Color = My.Settings.ColorTransverse
+                            gr.DrawString("Transverse:" & " " & Format(XmaxRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                     Next
 
                     If My.Settings.ShowVS Then
-                        printFont.Color = My.Settings.ColorVS
-                        gr.DrawString("Vector Sum: " & Format(XmaxRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(XPeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                        TextBrush.Color = My.Settings.ColorVS
+                        gr.DrawString("Vector Sum: " & Format(XmaxRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(XPeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                     End If
 
                     'Optionally include last acoustic calibration date
                     If My.Settings.UseCalDate And IsDate(If(Process_Type = 60, CalibrationDate2, CalibrationDate)) Then
-                        printFont.Color = Color.Black
-                        gr.DrawString("Last Calibration Date: " & Format(If(Process_Type = 60, CalibrationDate2, CalibrationDate), "short date"), printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                        TextBrush.Color = Color.Black
+                        gr.DrawString("Last Calibration Date: " & Format(If(Process_Type = 60, CalibrationDate2, CalibrationDate), "short date"), TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                     End If
 
                     'Now for the next column
-                    printFont.Color = My.Settings.ReportGraphColor
+                    TextBrush.Color = My.Settings.ReportGraphColor
                     LineNum2 = YTop
                     YTop = Y
                     X = CInt((HalfX + PrintableAreaX) / 2)
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
-                    gr.DrawString("Graph Information", printFont11, printFont, X, LineNum2, TitleStringFormat1)
-                    Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString("Graph Information", TextFont, TextBrush, X, LineNum2, TitleStringFormat1)
+                    Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", TextFont).Height)
 
                     ' This text starts one unit right of the divider drawn at HalfX.
                     X = HalfX + 1
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
                     If Duration > 50 Then
-                        gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", printFont11, printFont, X, Y, TitleStringFormat1)
+                        gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     Else
-                        gr.DrawString("Duration: 0 sec to 0.05 sec", printFont11, printFont, X, Y, TitleStringFormat1)
+                        gr.DrawString("Duration: 0 sec to 0.05 sec", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     End If
-                    Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                    Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
 
                     If My.Settings.ShowAcoustic Then
                         AcousticRangeString = ""
@@ -960,17 +960,17 @@ Partial Module publicEvents
 
                         End If
 
-                        gr.DrawString("Acoustic Scale: " & AcousticRangeString, printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString("Acoustic Scale: " & AcousticRangeString, TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                     End If
                     If (My.Settings.ShowRadial Or My.Settings.ShowVertical Or My.Settings.ShowTransverse Or My.Settings.ShowVS) Then
-                        gr.DrawString("Seismic Scale: " & Format(SeisScale, "0.00 ") & My.Settings.UnitsLabel & " (" & Format(SeisScale / 4, "0.000 ") & My.Settings.UnitsLabel & "/div)", printFont11, printFont, X, Y, TitleStringFormat1)
-                        Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                        gr.DrawString("Seismic Scale: " & Format(SeisScale, "0.00 ") & My.Settings.UnitsLabel & " (" & Format(SeisScale / 4, "0.000 ") & My.Settings.UnitsLabel & "/div)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                     End If
 
                     GetTimeScale()
-                    gr.DrawString("Time Intervals: " & Format(1 / TimeScale, "0.00") & " sec", printFont11, printFont, X, Y, TitleStringFormat1)
-                    Y = CInt(Y + 1.1 * gr.MeasureString("T", printFont11).Height)
+                    gr.DrawString("Time Intervals: " & Format(1 / TimeScale, "0.00") & " sec", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
 
                     If Y > YTop Then
                         YTop = Y
@@ -988,7 +988,7 @@ Partial Module publicEvents
                     End If
 
 
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", printFont11).Height)
+                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' The second trace area runs from the new rule to one and a half lines above
                     ' the page bottom. It reuses the channel count made for the first.
                     ChartPixelsPerFrequencyPlot = (HO - YTop) / (2 * TempFreq)
@@ -1083,8 +1083,8 @@ Partial Module publicEvents
             gr.Dispose()
             TemImage.Dispose()
         End If
-        printFont11.Dispose()
-        printFont.Dispose()
+        TextFont.Dispose()
+        TextBrush.Dispose()
         p.Dispose()
 
     End Sub
