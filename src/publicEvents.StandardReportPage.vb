@@ -40,7 +40,7 @@ Partial Module publicEvents
         Dim TempFreq As Single
         Dim PeakPPV As Single
         Dim ChartPixelsPerFrequencyPlot, TempChartSpace As Single
-        Dim ChartPixelHeight As Integer
+        Dim ChartPixelWidth As Integer
         Dim LineNum2 As Integer
         Dim RecordNum As Integer
         Dim tempGr As System.Drawing.Graphics
@@ -668,58 +668,58 @@ Partial Module publicEvents
                 ' 320 / 9 ≈ 35.6 pixels per half-band. When no channel is counted, TempFreq is 0
                 ' and this floating division yields infinity instead of raising an error.
                 ChartPixelsPerFrequencyPlot = (HO - YTop) / (2 * TempFreq)
-                ' Despite its name, this is 90% of the page width. The traces and scales use 98%
-                ' of it as their horizontal length.
-                ChartPixelHeight = CInt(PrintableAreaX * 0.9)
+                ' This is 90% of the page width. The traces and scales use 98% of it as their
+                ' horizontal length.
+                ChartPixelWidth = CInt(PrintableAreaX * 0.9)
 
                 'Print Y time scale
-                If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelHeight * 0.98))
+                If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelWidth * 0.98))
 
                 ' TempChartSpace starts at the centre line of the first band. Each trace advances
                 ' it by a full band, which keeps the traces in Order's sequence.
                 TempChartSpace = YTop + ChartPixelsPerFrequencyPlot
-                DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelHeight * 0.98))
+                DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
 
                 For LineNum = 0 To 3
 
                     If My.Settings.ShowAcoustic And Strings.Left(Order(LineNum), 1) = "A" Then
                         If Not UseAdvancedSensors Then
-                            DrawTrace(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, AirScale, TempChartSpace, "A")
+                            DrawTrace(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, AirScale, TempChartSpace, "A")
                             'Don't draw chart if simulation
                             If Not IsSimulation Then
-                                DrawAcousticCalibration(gr, My.Settings.ColorAcoustic, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawAcousticCalibration(gr, My.Settings.ColorAcoustic, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         ElseIf Channel1Mult > 0.0 Then
-                            DrawTrace(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, Channel1Scale, TempChartSpace, Channel1Name)
+                            DrawTrace(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, Channel1Scale, TempChartSpace, Channel1Name)
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
                     End If
 
                     If My.Settings.ShowRadial And Strings.Left(Order(LineNum), 1) = "R" Then
                         If Not UseAdvancedSensors Then
-                            DrawTrace(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "R")
+                            DrawTrace(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "R")
                             'Don't draw chart if simulation
                             If Not IsSimulation Then
-                                DrawSeismicCalibration(gr, 1, My.Settings.ColorRadial, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration(gr, 1, My.Settings.ColorRadial, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         ElseIf Channel2Mult > 0.0 Then
-                            DrawTrace(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, Channel2Scale, TempChartSpace, Channel2Name)
+                            DrawTrace(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, Channel2Scale, TempChartSpace, Channel2Name)
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
                     End If
 
                     If My.Settings.ShowVertical And Strings.Left(Order(LineNum), 1) = "V" Then
                         If Not UseAdvancedSensors Then
-                            DrawTrace(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "V")
+                            DrawTrace(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "V")
                             'Don't draw chart if simulation
                             If Not IsSimulation And Not UseAdvancedSensors Then
-                                DrawSeismicCalibration(gr, 2, My.Settings.ColorVertical, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration(gr, 2, My.Settings.ColorVertical, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         ElseIf Channel3Mult > 0.0 Then
-                            DrawTrace(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, Channel3Scale, TempChartSpace, Channel3Name)
+                            DrawTrace(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, Channel3Scale, TempChartSpace, Channel3Name)
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
 
                         End If
@@ -727,14 +727,14 @@ Partial Module publicEvents
 
                     If My.Settings.ShowTransverse And Strings.Left(Order(LineNum), 1) = "T" Then
                         If Not UseAdvancedSensors Then
-                            DrawTrace(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "T")
+                            DrawTrace(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "T")
                             'Don't draw chart if simulation
                             If Not IsSimulation And Not UseAdvancedSensors Then
-                                DrawSeismicCalibration(gr, 3, My.Settings.ColorTransverse, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration(gr, 3, My.Settings.ColorTransverse, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         ElseIf Channel4Mult > 0.0 Then
-                            DrawTrace(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, Channel4Scale, TempChartSpace, Channel4Name)
+                            DrawTrace(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, Channel4Scale, TempChartSpace, Channel4Name)
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
                     End If
@@ -743,7 +743,7 @@ Partial Module publicEvents
 
                 'Don't draw vector sum is use advanced sensors is selected
                 If My.Settings.ShowVS And Not UseAdvancedSensors Then
-                    DrawTrace(gr, 4, My.Settings.ColorVS, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "VS")
+                    DrawTrace(gr, 4, My.Settings.ColorVS, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "VS")
                     ' The vector sum is last and was counted as half a channel, so it only
                     ' advances by one half-band.
                     TempChartSpace = TempChartSpace + ChartPixelsPerFrequencyPlot
@@ -793,15 +793,15 @@ Partial Module publicEvents
                     HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' CInt rounds half to even, so a count of 4.5 (four channels plus the vector
                     ' sum) reaches PrintConvertData as 4.
-                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelHeight * 0.98), Y)
+                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 31, 41, 131, 141
                     HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' Types 131 and 141 match no case in the earlier Select. For them, TempFreq
                     ' arrives as 0 and ChartPixelsPerFrequencyPlot keeps its default of 0. Only
-                    ' ChartPixelHeight is set here, to the full width.
-                    ChartPixelHeight = PrintableAreaX
-                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelHeight * 0.98), Y)
+                    ' ChartPixelWidth is set here, to the full width.
+                    ChartPixelWidth = PrintableAreaX
+                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 5, 105
                     PrintResponseSpectra(CInt(HO + 1.1 * gr.MeasureString("T", My.Settings.ReportGraphFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX)
@@ -995,43 +995,43 @@ Partial Module publicEvents
                     TempChartSpace = YTop + ChartPixelsPerFrequencyPlot
 
                     'Print Y time scale
-                    If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelHeight * 0.98))
+                    If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelWidth * 0.98))
 
-                    DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelHeight * 0.98))
+                    DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
 
                     For LineNum = 0 To 3
 
                         If Strings.Left(Order(LineNum), 1) = "A" And My.Settings.ShowAcoustic Then
-                            DrawConversion(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, AirScale, TempChartSpace, "A")
+                            DrawConversion(gr, 0, My.Settings.ColorAcoustic, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, AirScale, TempChartSpace, "A")
                             ' Only type 10 leaves out the calibration marks. Type 110 still draws
                             ' them.
                             If Process_Type <> 10 Then
-                                DrawAcousticCalibration2(gr, My.Settings.ColorAcoustic, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawAcousticCalibration2(gr, My.Settings.ColorAcoustic, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
 
                         If Strings.Left(Order(LineNum), 1) = "R" And My.Settings.ShowRadial Then
-                            DrawConversion(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "R")
+                            DrawConversion(gr, 1, My.Settings.ColorRadial, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "R")
                             If Process_Type <> 10 Then
-                                DrawSeismicCalibration2(gr, 1, My.Settings.ColorRadial, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration2(gr, 1, My.Settings.ColorRadial, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
 
                         If Strings.Left(Order(LineNum), 1) = "V" And My.Settings.ShowVertical Then
 
-                            DrawConversion(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "V")
+                            DrawConversion(gr, 2, My.Settings.ColorVertical, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "V")
                             If Process_Type <> 10 Then
-                                DrawSeismicCalibration2(gr, 2, My.Settings.ColorVertical, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration2(gr, 2, My.Settings.ColorVertical, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
 
                         If Strings.Left(Order(LineNum), 1) = "T" And My.Settings.ShowTransverse Then
-                            DrawConversion(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "T")
+                            DrawConversion(gr, 3, My.Settings.ColorTransverse, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "T")
                             If Process_Type <> 10 Then
-                                DrawSeismicCalibration2(gr, 3, My.Settings.ColorTransverse, ChartPixelHeight, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
+                                DrawSeismicCalibration2(gr, 3, My.Settings.ColorTransverse, ChartPixelWidth, ChartPixelsPerFrequencyPlot, TempChartSpace, PrintableAreaX)
                             End If
                             TempChartSpace = TempChartSpace + 2 * ChartPixelsPerFrequencyPlot
                         End If
@@ -1039,7 +1039,7 @@ Partial Module publicEvents
                     Next
 
                     If My.Settings.ShowVS Then
-                        DrawConversion(gr, 4, My.Settings.ColorVS, CInt(ChartPixelHeight * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "VS")
+                        DrawConversion(gr, 4, My.Settings.ColorVS, CInt(ChartPixelWidth * 0.98), ChartPixelsPerFrequencyPlot, SeisScale, TempChartSpace, "VS")
                         TempChartSpace = TempChartSpace + ChartPixelsPerFrequencyPlot
                     End If
 
