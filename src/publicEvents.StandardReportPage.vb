@@ -41,7 +41,7 @@ Partial Module publicEvents
         Dim PeakPPV As Single
         Dim ChartPixelsPerFrequencyPlot, TempChartSpace As Single
         Dim ChartPixelWidth As Integer
-        Dim LineNum2 As Integer
+        Dim TablesTop As Integer
         Dim RecordNum As Integer
         Dim tempGr As System.Drawing.Graphics
         Dim pagesetupL As System.Drawing.Printing.PageSettings = doctoprint.DefaultPageSettings
@@ -514,16 +514,16 @@ Partial Module publicEvents
 
                 'Now for the next column
                 TextBrush.Color = My.Settings.ReportGraphColor
-                ' LineNum2 keeps the top of both tables, where the right column starts. YTop now
+                ' TablesTop keeps the top of both tables, where the right column starts. YTop now
                 ' holds the bottom of the left column.
-                LineNum2 = YTop
+                TablesTop = YTop
                 YTop = Y
                 ' The title is centred between HalfX and the right edge. For example, HalfX 375
                 ' and width 750 give 562.
                 X = CInt((HalfX + PrintableAreaX) / 2)
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
-                gr.DrawString("Graph Information", TextFont, TextBrush, X, LineNum2, TitleStringFormat1)
-                Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", TextFont).Height)
+                gr.DrawString("Graph Information", TextFont, TextBrush, X, TablesTop, TitleStringFormat1)
+                Y = CInt(TablesTop + 1.25 * gr.MeasureString("T", TextFont).Height)
 
                 X = HalfX
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
@@ -602,7 +602,7 @@ Partial Module publicEvents
                 'Draw the first vertical line and bottom line
                 gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
                 ' This divider runs from the table titles down to that rule.
-                gr.DrawLine(p, HalfX, LineNum2, HalfX, YTop)
+                gr.DrawLine(p, HalfX, TablesTop, HalfX, YTop)
 
                 'Insert "Waveform # 1" if pertinent
                 Select Case Process_Type
@@ -928,12 +928,12 @@ Partial Module publicEvents
 
                     'Now for the next column
                     TextBrush.Color = My.Settings.ReportGraphColor
-                    LineNum2 = YTop
+                    TablesTop = YTop
                     YTop = Y
                     X = CInt((HalfX + PrintableAreaX) / 2)
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Center
-                    gr.DrawString("Graph Information", TextFont, TextBrush, X, LineNum2, TitleStringFormat1)
-                    Y = CInt(LineNum2 + 1.25 * gr.MeasureString("T", TextFont).Height)
+                    gr.DrawString("Graph Information", TextFont, TextBrush, X, TablesTop, TitleStringFormat1)
+                    Y = CInt(TablesTop + 1.25 * gr.MeasureString("T", TextFont).Height)
 
                     ' This text starts one unit right of the divider drawn at HalfX.
                     X = HalfX + 1
@@ -978,7 +978,7 @@ Partial Module publicEvents
 
                     'Draw the first vertical line and bottom line
                     gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
-                    gr.DrawLine(p, HalfX, LineNum2, HalfX, YTop)
+                    gr.DrawLine(p, HalfX, TablesTop, HalfX, YTop)
 
                     'Insert the graph caption
                     If Process_Type = 10 Or Process_Type = 110 Then
