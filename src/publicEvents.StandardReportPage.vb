@@ -34,7 +34,7 @@ Partial Module publicEvents
         Dim X As Integer
         Dim Y As Integer
         Dim YTop As Integer
-        Dim HO As Integer
+        Dim GraphBottom As Integer
         Dim LineNum As Integer
         Dim tempTrigPt As Long
         Dim TempFreq As Single
@@ -384,7 +384,7 @@ Partial Module publicEvents
 
         gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
         ' The default bottom of the trace area is one and a half lines above the page bottom.
-        HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
+        GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
         TempFreq = 0
 
         'Determine if graph or other
@@ -624,7 +624,7 @@ Partial Module publicEvents
 
                 'now reassign the end of line with YTop as the top position
                 If Process_Type > 0 And Process_Type <> 100 And Process_Type <> 200 Then
-                    HO = CInt((HO + YTop) / 2 - 2 * gr.MeasureString("T", TextFont).Height)
+                    GraphBottom = CInt((GraphBottom + YTop) / 2 - 2 * gr.MeasureString("T", TextFont).Height)
                 End If
 
 
@@ -663,22 +663,22 @@ Partial Module publicEvents
                     End If
                 End If
 
-                ' Each channel gets two half-bands and the vector sum gets one. For example, HO
-                ' 670 and YTop 350 with four channels plus the vector sum gives TempFreq 4.5 and
-                ' 320 / 9 ≈ 35.6 pixels per half-band. When no channel is counted, TempFreq is 0
-                ' and this floating division yields infinity instead of raising an error.
-                ChartPixelsPerFrequencyPlot = (HO - YTop) / (2 * TempFreq)
+                ' Each channel gets two half-bands and the vector sum gets one. For example,
+                ' GraphBottom 670 and YTop 350 with four channels plus the vector sum gives TempFreq
+                ' 4.5 and 320 / 9 ≈ 35.6 pixels per half-band. When no channel is counted, TempFreq
+                ' is 0 and this floating division yields infinity instead of raising an error.
+                ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * TempFreq)
                 ' This is 90% of the page width. The traces and scales use 98% of it as their
                 ' horizontal length.
                 ChartPixelWidth = CInt(PrintableAreaX * 0.9)
 
                 'Print Y time scale
-                If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelWidth * 0.98))
+                If Samples > 50 Then DrawTimeScale(gr, GraphBottom, 0, CInt(ChartPixelWidth * 0.98))
 
                 ' TempChartSpace starts at the centre line of the first band. Each trace advances
                 ' it by a full band, which keeps the traces in Order's sequence.
                 TempChartSpace = YTop + ChartPixelsPerFrequencyPlot
-                DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
+                DrawAmplitudeScale(gr, YTop, GraphBottom, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
 
                 For LineNum = 0 To 3
 
@@ -752,59 +752,59 @@ Partial Module publicEvents
             Case 31, 41, 61, 62
                 ' These types skip the tables and split the area below the rule near its middle,
                 ' one line above it.
-                HO = CInt((HO + YTop) / 2 - gr.MeasureString("T", TextFont).Height)
+                GraphBottom = CInt((GraphBottom + YTop) / 2 - gr.MeasureString("T", TextFont).Height)
         End Select
 
         If Process_Type > 0 Then
             Select Case Process_Type
                 Case 1, 101
-                    PrintFFTData(gr, HalfX, CSng(HO + 1.25 * gr.MeasureString("T", TextFont).Height), PrintableAreaX, PrintableAreaY, HO, 1)
+                    PrintFFTData(gr, HalfX, CSng(GraphBottom + 1.25 * gr.MeasureString("T", TextFont).Height), PrintableAreaX, PrintableAreaY, GraphBottom, 1)
 
                 Case 61
-                    ' Type 61 draws two FFT plots. The first ends at the current HO. The second
-                    ' starts 1.25 lines below it and ends at half the page height.
-                    PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, HO, 1)
-                    Y = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
-                    HO = CInt(PrintableAreaY / 2 - gr.MeasureString("T", My.Settings.ReportGraphFont).Height)
-                    PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, HO, 61)
+                    ' Type 61 draws two FFT plots. The first ends at the current GraphBottom. The
+                    ' second starts 1.25 lines below it and ends at half the page height.
+                    PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, GraphBottom, 1)
+                    Y = CInt(GraphBottom + 1.25 * gr.MeasureString("T", TextFont).Height)
+                    GraphBottom = CInt(PrintableAreaY / 2 - gr.MeasureString("T", My.Settings.ReportGraphFont).Height)
+                    PrintFFTData(gr, HalfX, Y, PrintableAreaX, PrintableAreaY, GraphBottom, 61)
 
                 Case 2, 102
                     ' The curves fill from just below the trace area to one graph-font line above
                     ' the page bottom.
-                    PrintCurves(CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX, True)
+                    PrintCurves(CInt(GraphBottom + 1.25 * gr.MeasureString("T", TextFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX, True)
 
                 Case 62
                     For RecordNum = 1 To Numbertoprint
                         If RecordNum = 1 Then
                             'Print first waveform and shift top startpoint and shift bottom startpoint
-                            PrintCurves(Y, HO, gr, HalfX, PrintableAreaX, True)
-                            YTop = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
-                            HO = CInt(PrintableAreaY - gr.MeasureString("T", TextFont).Height)
+                            PrintCurves(Y, GraphBottom, gr, HalfX, PrintableAreaX, True)
+                            YTop = CInt(GraphBottom + 1.25 * gr.MeasureString("T", TextFont).Height)
+                            GraphBottom = CInt(PrintableAreaY - gr.MeasureString("T", TextFont).Height)
                         Else
                             'Print waveforms in middle and bottom
-                            PrintCurves(YTop, HO, gr, HalfX, PrintableAreaX, False)
+                            PrintCurves(YTop, GraphBottom, gr, HalfX, PrintableAreaX, False)
                         End If
                     Next RecordNum
 
                 Case 3, 4, 51, 103, 104, 151, 203
                     ' The conversion graph takes the space from just below the traces down to one
                     ' and a half lines above the page bottom.
-                    Y = CInt(HO + 1.25 * gr.MeasureString("T", TextFont).Height)
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
+                    Y = CInt(GraphBottom + 1.25 * gr.MeasureString("T", TextFont).Height)
+                    GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' CInt rounds half to even, so a count of 4.5 (four channels plus the vector
                     ' sum) reaches PrintConvertData as 4.
-                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
+                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 31, 41, 131, 141
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
+                    GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' Types 131 and 141 match no case in the earlier Select. For them, TempFreq
                     ' arrives as 0 and ChartPixelsPerFrequencyPlot keeps its default of 0. Only
                     ' ChartPixelWidth is set here, to the full width.
                     ChartPixelWidth = PrintableAreaX
-                    PrintConvertData(HO, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
+                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 5, 105
-                    PrintResponseSpectra(CInt(HO + 1.1 * gr.MeasureString("T", My.Settings.ReportGraphFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX)
+                    PrintResponseSpectra(CInt(GraphBottom + 1.1 * gr.MeasureString("T", My.Settings.ReportGraphFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX)
 
                 ' Types 10, 60 and 110 draw a second table from the X arrays, with a second set of
                 ' traces below it.
@@ -818,7 +818,7 @@ Partial Module publicEvents
                     X = CInt(HalfX / 2)
 
                     'Draw halfx line and printing Graph Peaks and Frequencies
-                    Y = CInt(HO + 1.5 * gr.MeasureString("T", TextFont).Height)
+                    Y = CInt(GraphBottom + 1.5 * gr.MeasureString("T", TextFont).Height)
                     YTop = Y
                     gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
 
@@ -988,16 +988,16 @@ Partial Module publicEvents
                     End If
 
 
-                    HO = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
+                    GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' The second trace area runs from the new rule to one and a half lines above
                     ' the page bottom. It reuses the channel count made for the first.
-                    ChartPixelsPerFrequencyPlot = (HO - YTop) / (2 * TempFreq)
+                    ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * TempFreq)
                     TempChartSpace = YTop + ChartPixelsPerFrequencyPlot
 
                     'Print Y time scale
-                    If Samples > 50 Then DrawTimeScale(gr, HO, 0, CInt(ChartPixelWidth * 0.98))
+                    If Samples > 50 Then DrawTimeScale(gr, GraphBottom, 0, CInt(ChartPixelWidth * 0.98))
 
-                    DrawAmplitudeScale(gr, YTop, HO, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
+                    DrawAmplitudeScale(gr, YTop, GraphBottom, ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98))
 
                     For LineNum = 0 To 3
 
