@@ -37,7 +37,7 @@ Partial Module publicEvents
         Dim GraphBottom As Integer
         Dim LineNum As Integer
         Dim tempTrigPt As Long
-        Dim TempFreq As Single
+        Dim ChannelCount As Single
         Dim PeakPPV As Single
         Dim ChartPixelsPerFrequencyPlot, TempChartSpace As Single
         Dim ChartPixelWidth As Integer
@@ -385,7 +385,7 @@ Partial Module publicEvents
         gr.DrawLine(p, 0, YTop, PrintableAreaX, YTop)
         ' The default bottom of the trace area is one and a half lines above the page bottom.
         GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
-        TempFreq = 0
+        ChannelCount = 0
 
         'Determine if graph or other
         Select Case Process_Type
@@ -629,45 +629,46 @@ Partial Module publicEvents
 
 
                 'Depending on the sensors above, determine how many frequency space to allot for printing
-                TempFreq = 0
+                ChannelCount = 0
                 ' The vector sum counts as half a channel because it advances TempChartSpace by
                 ' one half-band, where the other channels advance by two.
                 If Not UseAdvancedSensors Then
                     If My.Settings.ShowAcoustic Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If My.Settings.ShowRadial Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If My.Settings.ShowVertical Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If My.Settings.ShowTransverse Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If My.Settings.ShowVS Then
-                        TempFreq = TempFreq + 0.5
+                        ChannelCount = ChannelCount + 0.5
                     End If
                 Else
                     If Channel1Mult > 0.0 Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If Channel2Mult > 0.0 Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If Channel3Mult > 0.0 Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                     If Channel4Mult > 0.0 Then
-                        TempFreq = TempFreq + 1
+                        ChannelCount = ChannelCount + 1
                     End If
                 End If
 
                 ' Each channel gets two half-bands and the vector sum gets one. For example,
-                ' GraphBottom 670 and YTop 350 with four channels plus the vector sum gives TempFreq
-                ' 4.5 and 320 / 9 ≈ 35.6 pixels per half-band. When no channel is counted, TempFreq
-                ' is 0 and this floating division yields infinity instead of raising an error.
-                ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * TempFreq)
+                ' GraphBottom 670 and YTop 350 with four channels plus the vector sum gives
+                ' ChannelCount 4.5 and 320 / 9 ≈ 35.6 pixels per half-band. When no channel is
+                ' counted, ChannelCount is 0 and this floating division yields infinity instead of
+                ' raising an error.
+                ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * ChannelCount)
                 ' This is 90% of the page width. The traces and scales use 98% of it as their
                 ' horizontal length.
                 ChartPixelWidth = CInt(PrintableAreaX * 0.9)
@@ -793,15 +794,15 @@ Partial Module publicEvents
                     GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' CInt rounds half to even, so a count of 4.5 (four channels plus the vector
                     ' sum) reaches PrintConvertData as 4.
-                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
+                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(ChannelCount), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 31, 41, 131, 141
                     GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
-                    ' Types 131 and 141 match no case in the earlier Select. For them, TempFreq
+                    ' Types 131 and 141 match no case in the earlier Select. For them, ChannelCount
                     ' arrives as 0 and ChartPixelsPerFrequencyPlot keeps its default of 0. Only
                     ' ChartPixelWidth is set here, to the full width.
                     ChartPixelWidth = PrintableAreaX
-                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(TempFreq), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
+                    PrintConvertData(GraphBottom, gr, HalfX, PrintableAreaX, PrintableAreaY, CInt(ChannelCount), ChartPixelsPerFrequencyPlot, CInt(ChartPixelWidth * 0.98), Y)
 
                 Case 5, 105
                     PrintResponseSpectra(CInt(GraphBottom + 1.1 * gr.MeasureString("T", My.Settings.ReportGraphFont).Height), CInt(PrintableAreaY - gr.MeasureString("T", My.Settings.ReportGraphFont).Height), gr, HalfX, PrintableAreaX)
@@ -991,7 +992,7 @@ Partial Module publicEvents
                     GraphBottom = CInt(PrintableAreaY - 1.5 * gr.MeasureString("T", TextFont).Height)
                     ' The second trace area runs from the new rule to one and a half lines above
                     ' the page bottom. It reuses the channel count made for the first.
-                    ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * TempFreq)
+                    ChartPixelsPerFrequencyPlot = (GraphBottom - YTop) / (2 * ChannelCount)
                     TempChartSpace = YTop + ChartPixelsPerFrequencyPlot
 
                     'Print Y time scale
