@@ -424,7 +424,7 @@ Partial Module publicEvents
                 If Not UseAdvancedSensors Then
                     ' Times are given relative to the trigger. For example, a peak at sample 1536
                     ' with PreTrigger 512 and SampleRate 1024 prints as "1.0000 sec".
-                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format((CDbl(tempTrigPt - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    gr.DrawString("PPV Maximum: " & Format(PeakPPV, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " (" & Format(((tempTrigPt - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
                 ' Each slot of Order is matched by its first letter against every channel. A
@@ -443,7 +443,7 @@ Partial Module publicEvents
                             Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel1Mult > 0.0 Then
-                                gr.DrawString(Channel1Name & " " & Format(MaxAmpRange(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                gr.DrawString(Channel1Name & " " & Format(MaxAmpRange(0), Channel1UnitsFormat) & " " & Channel1Units & " @ " & Format(MaxHzRange(0), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                                 Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
@@ -452,11 +452,11 @@ Partial Module publicEvents
                     If My.Settings.ShowRadial And Strings.Left(Order(LineNum), 1) = "R" Then
                         TextBrush.Color = My.Settings.ColorRadial
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Radial:" & " " & Format(MaxAmpRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Radial:" & " " & Format(MaxAmpRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel2Mult > 0.0 Then
-                                gr.DrawString(Channel2Name & " " & Format(MaxAmpRange(1), Channel2UnitsFormat) & " " & Channel2Units & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                gr.DrawString(Channel2Name & " " & Format(MaxAmpRange(1), Channel2UnitsFormat) & " " & Channel2Units & " @ " & Format(MaxHzRange(1), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                                 Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
@@ -465,11 +465,11 @@ Partial Module publicEvents
                     If My.Settings.ShowVertical And Strings.Left(Order(LineNum), 1) = "V" Then
                         TextBrush.Color = My.Settings.ColorVertical
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Vertical:" & " " & Format(MaxAmpRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Vertical:" & " " & Format(MaxAmpRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel3Mult > 0.0 Then
-                                gr.DrawString(Channel3Name & " " & Format(MaxAmpRange(2), Channel3UnitsFormat) & " " & Channel3Units & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                gr.DrawString(Channel3Name & " " & Format(MaxAmpRange(2), Channel3UnitsFormat) & " " & Channel3Units & " @ " & Format(MaxHzRange(2), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                                 Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
@@ -478,11 +478,11 @@ Partial Module publicEvents
                     If My.Settings.ShowTransverse And Strings.Left(Order(LineNum), 1) = "T" Then
                         TextBrush.Color = My.Settings.ColorTransverse
                         If Not UseAdvancedSensors Then
-                            gr.DrawString("Transverse:" & " " & Format(MaxAmpRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Transverse:" & " " & Format(MaxAmpRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                         Else
                             If Channel4Mult > 0.0 Then
-                                gr.DrawString(Channel4Name & " " & Format(MaxAmpRange(3), Channel4UnitsFormat) & " " & Channel4Units & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                                gr.DrawString(Channel4Name & " " & Format(MaxAmpRange(3), Channel4UnitsFormat) & " " & Channel4Units & " @ " & Format(MaxHzRange(3), "0.0") & "Hz" & " (" & Format(((PeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                                 Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                             End If
                         End If
@@ -492,7 +492,7 @@ Partial Module publicEvents
 
                 If My.Settings.ShowVS And Not UseAdvancedSensors Then
                     TextBrush.Color = My.Settings.ColorVS
-                    gr.DrawString("Vector Sum: " & Format(MaxAmpRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(PeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    gr.DrawString("Vector Sum: " & Format(MaxAmpRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format(((PeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     Y = CInt(Y + gr.MeasureString("T", TextFont).Height)
                 End If
 
@@ -529,7 +529,7 @@ Partial Module publicEvents
                 TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
                 If Duration > 50 Then
-                    gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                    gr.DrawString("Duration: " & Format(((DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format(((DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
                 Else
                     ' Calibration records show a fixed 0 to 0.05 second window instead of the
                     ' displayed range.
@@ -870,7 +870,7 @@ Partial Module publicEvents
                                         AcousticRangeString = AcousticRangeString & Format(100 * XmaxRange(0), "0") & " Pa  "
                                     End If
 
-                                    AcousticRangeString = AcousticRangeString & "@ " & Format(XmaxHzRange(0), "0.0") & " Hz" & " (" & Format((CDbl(XPeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)"
+                                    AcousticRangeString = AcousticRangeString & "@ " & Format(XmaxHzRange(0), "0.0") & " Hz" & " (" & Format(((XPeakPointerRange(0) - PreTrigger) / SampleRate), "0.0000") & " sec)"
 
                                 Else
                                     If My.Settings.ShowDB Then
@@ -896,19 +896,19 @@ Partial Module publicEvents
 
                         If My.Settings.ShowRadial And Strings.Left(Order(LineNum), 1) = "R" Then
                             TextBrush.Color = My.Settings.ColorRadial
-                            gr.DrawString("Radial:" & " " & Format(XmaxRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(1), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Radial:" & " " & Format(XmaxRange(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(1), "0.0") & "Hz" & " (" & Format(((XPeakPointerRange(1) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                         If My.Settings.ShowVertical And Strings.Left(Order(LineNum), 1) = "V" Then
                             TextBrush.Color = My.Settings.ColorVertical
-                            gr.DrawString("Vertical:" & " " & Format(XmaxRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(2), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Vertical:" & " " & Format(XmaxRange(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(2), "0.0") & "Hz" & " (" & Format(((XPeakPointerRange(2) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
                         If My.Settings.ShowTransverse And Strings.Left(Order(LineNum), 1) = "T" Then
                             TextBrush.Color = My.Settings.ColorTransverse
-                            gr.DrawString("Transverse:" & " " & Format(XmaxRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(3), "0.0") & "Hz" & " (" & Format((CDbl(XPeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                            gr.DrawString("Transverse:" & " " & Format(XmaxRange(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & Format(XmaxHzRange(3), "0.0") & "Hz" & " (" & Format(((XPeakPointerRange(3) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                             Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                         End If
 
@@ -916,7 +916,7 @@ Partial Module publicEvents
 
                     If My.Settings.ShowVS Then
                         TextBrush.Color = My.Settings.ColorVS
-                        gr.DrawString("Vector Sum: " & Format(XmaxRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format((CDbl(XPeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        gr.DrawString("Vector Sum: " & Format(XmaxRange(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & "  (" & Format(((XPeakPointerRange(4) - PreTrigger) / SampleRate), "0.0000") & " sec)", TextFont, TextBrush, X, Y, TitleStringFormat1)
                         Y = CInt(Y + 1.1 * gr.MeasureString("T", TextFont).Height)
                     End If
 
@@ -941,7 +941,7 @@ Partial Module publicEvents
                     TitleStringFormat1.Alignment = System.Drawing.StringAlignment.Near
 
                     If Duration > 50 Then
-                        gr.DrawString("Duration: " & Format((CDbl(DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format((CDbl(DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
+                        gr.DrawString("Duration: " & Format(((DisplayedWindowLeft - PreTrigger) / SampleRate), "0.000") & " s" & " To: " & Format(((DisplayedWindowRight - PreTrigger) / SampleRate), "0.000") & " s", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     Else
                         gr.DrawString("Duration: 0 sec to 0.05 sec", TextFont, TextBrush, X, Y, TitleStringFormat1)
                     End If
