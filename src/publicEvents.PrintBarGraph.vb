@@ -29,7 +29,7 @@ Partial Module publicEvents
         Dim VerTop As Integer
         Dim VerBottom As Integer
         Dim TimeLabelTop As Integer
-        Dim SecondsPerTimeMark As Long
+        Dim MinutesPerTimeMark As Long
         Dim x As Long
         Dim LastX As Long
         Dim ActivityTimeStamp As System.DateTime
@@ -401,51 +401,51 @@ Partial Module publicEvents
             End Select
         End If
         BarTimeMarkIndexLabelText = ""
-        ' SecondsPerTimeMark is a count of minutes, not seconds, because the loop below adds it
-        ' with DateAdd "n". For example 60 puts one mark per hour and 1440 one per day.
+        ' MinutesPerTimeMark is a count of minutes, because the loop below adds it with DateAdd
+        ' "n". For example 60 puts one mark per hour and 1440 one per day.
         Select Case BarTimeMarkIndex
             Case 0
-                SecondsPerTimeMark = 1
+                MinutesPerTimeMark = 1
                 DateFormat = "HH:mm"
                 BarTimeMarkIndexLabelText = "1 Minute"
             Case 1
-                SecondsPerTimeMark = 15
+                MinutesPerTimeMark = 15
                 DateFormat = "HH:mm"
                 BarTimeMarkIndexLabelText = "15 Minutes"
             Case 2
-                SecondsPerTimeMark = 30
+                MinutesPerTimeMark = 30
                 DateFormat = "HH:mm"
                 BarTimeMarkIndexLabelText = "30 Minutes"
             Case 3
-                SecondsPerTimeMark = 45
+                MinutesPerTimeMark = 45
                 DateFormat = "HH:mm"
                 BarTimeMarkIndexLabelText = "45 Minutes"
             Case 4
-                SecondsPerTimeMark = 60
+                MinutesPerTimeMark = 60
                 DateFormat = "HH:mm"
                 BarTimeMarkIndexLabelText = "1 Hour"
             Case 5
-                SecondsPerTimeMark = 120
+                MinutesPerTimeMark = 120
                 DateFormat = "HH"
                 BarTimeMarkIndexLabelText = "2 Hours"
             Case 6
-                SecondsPerTimeMark = 240
+                MinutesPerTimeMark = 240
                 DateFormat = "HH"
                 BarTimeMarkIndexLabelText = "4 Hours"
             Case 7
-                SecondsPerTimeMark = 360
+                MinutesPerTimeMark = 360
                 DateFormat = "HH"
                 BarTimeMarkIndexLabelText = "6 Hours"
             Case 8
-                SecondsPerTimeMark = 720
+                MinutesPerTimeMark = 720
                 DateFormat = "HH"
                 BarTimeMarkIndexLabelText = "12 Hours"
             Case 9
-                SecondsPerTimeMark = 1440
+                MinutesPerTimeMark = 1440
                 DateFormat = "short date"
                 BarTimeMarkIndexLabelText = "1 Day"
             Case 10
-                SecondsPerTimeMark = 10080
+                MinutesPerTimeMark = 10080
                 DateFormat = "short date"
                 BarTimeMarkIndexLabelText = "1 Week"
         End Select
@@ -486,7 +486,7 @@ Partial Module publicEvents
         ' first mark past BarEndDateTime instead draws the end time, left-aligned at x2, and ends
         ' the loop.
         Do
-            ActivityTimeStamp = DateAdd("n", Counter * SecondsPerTimeMark, BarTimeMarkStart)
+            ActivityTimeStamp = DateAdd("n", Counter * MinutesPerTimeMark, BarTimeMarkStart)
             If ActivityTimeStamp >= BarStartDateTime And ActivityTimeStamp <= BarEndDateTime Then
                 ' x carries the search position forward, so each mark resumes scanning where the
                 ' previous one stopped instead of starting again from the first sample.
