@@ -36,7 +36,7 @@ Partial Module publicEvents
         Dim stTime As System.Drawing.StringFormat
         Dim DateFormat As String
         Dim BarTimeMarkIndexLabelText As String
-        Dim CalValue As Single
+        Dim BarCount As Single
         Dim HorBarInchSize As Single
         Dim LastY As Single
         Dim ErrorMsg As Exception
@@ -522,18 +522,18 @@ Partial Module publicEvents
 
         ' The space between the header and the time labels is split equally among the bars that
         ' are shown. For example, 900 units with all three bars shown gives 300 each.
-        CalValue = 0
+        BarCount = 0
         If My.Settings.ShowBarAcoustic Then
-            CalValue += 1
+            BarCount += 1
         End If
         If My.Settings.ShowBarSeismic Then
-            CalValue += 1
+            BarCount += 1
         End If
 
         If My.Settings.ShowBarVS Then
-            CalValue += 1
+            BarCount += 1
         End If
-        HorBarInchSize = (TimeLabelTop - VerBottom) / CalValue
+        HorBarInchSize = (TimeLabelTop - VerBottom) / BarCount
         ' Starts one band down, so the Y handed to each bar routine is the lower edge of its band.
         LastY = VerBottom + HorBarInchSize
         If My.Settings.ShowBarAcoustic Then
