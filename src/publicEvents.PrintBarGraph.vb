@@ -346,13 +346,13 @@ Partial Module publicEvents
         gr.DrawString("Duration: " & Format(DateDiff("n", BarStartDateTime, BarEndDateTime) / 60, "0.00") & " Hours", myFont, myBrush, HorRight, VerTop, stTime)
         VerTop += 1.25 * gr.MeasureString("T", myFont).Height
         If My.Settings.ShowBarAcoustic Then
-            If My.Settings.AirUnits = 0 Then
+            If My.Settings.AirUnits = enumAir.dB Then
                 sLine = Format(20 * Math.Log10(AirScale / 0.0000002), "0") & " dBL  "
-            ElseIf My.Settings.AirUnits = 1 Then
+            ElseIf My.Settings.AirUnits = enumAir.mbar Then
                 ' Each scale is shown across four divisions. In pascals, 25 * AirScale equals 100
                 ' * AirScale / 4, so 1 Mb reads 100 Pa with 25 Pa/Div.
                 sLine = Format(AirScale, "0.00 Mb  (") & Format(AirScale / 4, "0.000 Mb/Div)")
-            ElseIf My.Settings.AirUnits = 2 Then
+            ElseIf My.Settings.AirUnits = enumAir.psi Then
                 sLine = Format(0.0145 * AirScale, "0.0000 PSI  (") & Format(0.0145 * AirScale / 4, "0.00000 PSI/Div)")
             Else
                 sLine = Format(100 * AirScale, "0 Pa  (") & Format(25 * AirScale, "0.0 Pa/Div)")
