@@ -27,7 +27,7 @@ Partial Module publicEvents
             myplace.X = 0
             ' Raised by half a text height so the label centres on its gridline.
             myplace.Y = Zero + (dBc * ChannelSpacing) - (g.MeasureString("A", myfont).Height / 2)
-            If My.Settings.AirUnits = 0 Then
+            If My.Settings.AirUnits = enumAir.dB Then
                 If dBc <> 0.0 Then
                     ' Decibels relative to 20 µPa with AirScale in millibars. At AirScale 1 the
                     ' -0.25 line reads 20·log10(0.25 / 2e-7) ≈ 122.
@@ -40,13 +40,13 @@ Partial Module publicEvents
                     ' Log10 of zero is negative infinity, so the baseline gets a fixed label.
                     g.DrawString("100", myfont, mybrush, myplace.X, myplace.Y, mystringformat)
                 End If
-            ElseIf My.Settings.AirUnits = 1 Then
+            ElseIf My.Settings.AirUnits = enumAir.mbar Then
                 g.DrawString(Format(System.Math.Abs(dBc) * AirScale, "0.00"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
-            ElseIf My.Settings.AirUnits = 2 Then
+            ElseIf My.Settings.AirUnits = enumAir.psi Then
                 g.DrawString(Format(System.Math.Abs(dBc) * AirScale * 0.0145, "0.000"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
-            ElseIf My.Settings.AirUnits = 3 Then
+            ElseIf My.Settings.AirUnits = enumAir.Pa_z Then
                 g.DrawString(Format(System.Math.Abs(dBc) * 100 * AirScale, "0"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
             End If
@@ -55,14 +55,14 @@ Partial Module publicEvents
         mypen.DashStyle = Drawing2D.DashStyle.Dot
         g.DrawLine(mypen, StartGraph, Zero, EndGraph, Zero)
 
-        If My.Settings.AirUnits = 0 Then
+        If My.Settings.AirUnits = enumAir.dB Then
             ' Converts the dB threshold to millibars against the 20 µPa reference (2e-7 mb) so it
             ' compares directly with Bar_Data. The result is rounded to two decimals: 120 dB gives
             ' 0.20, and 80 dB gives 0.002, which rounds to 0.
             Peak_Amp_Hz_Line = Format(((2 * 10 ^ -4) / 1000) * (10 ^ (BarAirThreshold / 20)), "0.00")
-        ElseIf My.Settings.AirUnits = 1 Then
+        ElseIf My.Settings.AirUnits = enumAir.mbar Then
             Peak_Amp_Hz_Line = BarAirThreshold
-        ElseIf My.Settings.AirUnits = 2 Then    'psi
+        ElseIf My.Settings.AirUnits = enumAir.psi Then    'psi
             ' psi back to millibars, matching the 0.0145 factor used for the scale labels.
             Peak_Amp_Hz_Line = BarAirThreshold / 0.0145
         Else
