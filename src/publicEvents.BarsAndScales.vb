@@ -13,7 +13,7 @@ Partial Module publicEvents
         Dim Peak As Single
         Dim dBc As Single
         Dim myplace As New System.Drawing.Point 'used for Y axis points
-        Dim Peak_Amp_Hz_Line As Single
+        Dim AirThresholdMb As Single
         Dim mystringformat As New System.Drawing.StringFormat
         mystringformat.Alignment = StringAlignment.Near
         Dim mybrush As New System.Drawing.SolidBrush(My.Settings.ColorBarAcoustic)
@@ -59,15 +59,15 @@ Partial Module publicEvents
             ' Converts the dB threshold to millibars against the 20 µPa reference (2e-7 mb) so it
             ' compares directly with Bar_Data. The result is rounded to two decimals: 120 dB gives
             ' 0.20, and 80 dB gives 0.002, which rounds to 0.
-            Peak_Amp_Hz_Line = Format(((2 * 10 ^ -4) / 1000) * (10 ^ (BarAirThreshold / 20)), "0.00")
+            AirThresholdMb = Format(((2 * 10 ^ -4) / 1000) * (10 ^ (BarAirThreshold / 20)), "0.00")
         ElseIf My.Settings.AirUnits = enumAir.mbar Then
-            Peak_Amp_Hz_Line = BarAirThreshold
+            AirThresholdMb = BarAirThreshold
         ElseIf My.Settings.AirUnits = enumAir.psi Then    'psi
             ' psi back to millibars, matching the 0.0145 factor used for the scale labels.
-            Peak_Amp_Hz_Line = BarAirThreshold / 0.0145
+            AirThresholdMb = BarAirThreshold / 0.0145
         Else
             ' Pa back to millibars (1 mb = 100 Pa).
-            Peak_Amp_Hz_Line = BarAirThreshold / 100
+            AirThresholdMb = BarAirThreshold / 100
         End If
         ' A Step of 0 would make the For loop below never end, so a skip count of 0 is treated as
         ' 1. The new value stays in the shared field.
@@ -106,7 +106,7 @@ Partial Module publicEvents
                 End If
                 ' Solid bars cover the threshold up to Bar_AirMb inclusive. Larger peaks are
                 ' dotted and smaller ones are not drawn.
-                If Peak >= Peak_Amp_Hz_Line And Peak <= Bar_AirMb Then
+                If Peak >= AirThresholdMb And Peak <= Bar_AirMb Then
                     mypen.DashStyle = DashStyle.Solid
                     ' Height is Peak / AirScale of the channel. Anything over AirScale is clipped
                     ' to the full channel height.
@@ -118,7 +118,7 @@ Partial Module publicEvents
                         g.DrawLine(mypen, StartGraph + (((EndGraph - StartGraph) * PeakLeft) / GraphSeconds), Zero, _
                                 StartGraph + (((EndGraph - StartGraph) * PeakLeft) / GraphSeconds), Zero - ChannelSpacing)
                     End If
-                ElseIf Peak >= Peak_Amp_Hz_Line Then
+                ElseIf Peak >= AirThresholdMb Then
                     mypen.DashStyle = DashStyle.Dot
                     If Peak <= AirScale Then
 
