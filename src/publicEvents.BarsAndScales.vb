@@ -11,7 +11,7 @@ Partial Module publicEvents
         Dim PeakPointX As Long
         Dim i As Long
         Dim Peak As Single
-        Dim dBc As Single
+        Dim GridFraction As Single
         Dim myplace As New System.Drawing.Point 'used for Y axis points
         Dim AirThresholdMb As Single
         Dim mystringformat As New System.Drawing.StringFormat
@@ -22,16 +22,16 @@ Partial Module publicEvents
         mypen.DashStyle = Drawing2D.DashStyle.Dash
         ' Gridlines at 0, ¼, ½, ¾ and the full channel height above Zero. Since -0.25 is exact in
         ' binary, the loop reaches -1 exactly and draws all five.
-        For dBc = 0.0 To -1 Step -0.25
-            g.DrawLine(mypen, StartGraph, Zero + (dBc * ChannelSpacing), EndGraph, Zero + (dBc * ChannelSpacing))
+        For GridFraction = 0.0 To -1 Step -0.25
+            g.DrawLine(mypen, StartGraph, Zero + (GridFraction * ChannelSpacing), EndGraph, Zero + (GridFraction * ChannelSpacing))
             myplace.X = 0
             ' Raised by half a text height so the label centres on its gridline.
-            myplace.Y = Zero + (dBc * ChannelSpacing) - (g.MeasureString("A", myfont).Height / 2)
+            myplace.Y = Zero + (GridFraction * ChannelSpacing) - (g.MeasureString("A", myfont).Height / 2)
             If My.Settings.AirUnits = enumAir.dB Then
-                If dBc <> 0.0 Then
+                If GridFraction <> 0.0 Then
                     ' Decibels relative to 20 µPa with AirScale in millibars. At AirScale 1 the
                     ' -0.25 line reads 20·log10(0.25 / 2e-7) ≈ 122.
-                    g.DrawString(Format(20 * System.Math.Log10((System.Math.Abs(dBc) * AirScale) / ((2 * 10 ^ -4) / 1000)), "0"), _
+                    g.DrawString(Format(20 * System.Math.Log10((System.Math.Abs(GridFraction) * AirScale) / ((2 * 10 ^ -4) / 1000)), "0"), _
                      myfont, _
                      mybrush, _
                     myplace.X, myplace.Y, _
@@ -41,13 +41,13 @@ Partial Module publicEvents
                     g.DrawString("100", myfont, mybrush, myplace.X, myplace.Y, mystringformat)
                 End If
             ElseIf My.Settings.AirUnits = enumAir.mbar Then
-                g.DrawString(Format(System.Math.Abs(dBc) * AirScale, "0.00"), myfont, mybrush, myplace.X, myplace.Y, _
+                g.DrawString(Format(System.Math.Abs(GridFraction) * AirScale, "0.00"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
             ElseIf My.Settings.AirUnits = enumAir.psi Then
-                g.DrawString(Format(System.Math.Abs(dBc) * AirScale * 0.0145, "0.000"), myfont, mybrush, myplace.X, myplace.Y, _
+                g.DrawString(Format(System.Math.Abs(GridFraction) * AirScale * 0.0145, "0.000"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
             ElseIf My.Settings.AirUnits = enumAir.Pa_z Then
-                g.DrawString(Format(System.Math.Abs(dBc) * 100 * AirScale, "0"), myfont, mybrush, myplace.X, myplace.Y, _
+                g.DrawString(Format(System.Math.Abs(GridFraction) * 100 * AirScale, "0"), myfont, mybrush, myplace.X, myplace.Y, _
                              mystringformat)
             End If
         Next
@@ -147,7 +147,7 @@ Partial Module publicEvents
         Dim Peak As Single
         Dim i As Long
         Dim myplace As New System.Drawing.Point 'used for Y axis points
-        Dim dBc As Single
+        Dim GridFraction As Single
         Dim mystringformat As New System.Drawing.StringFormat
         mystringformat.Alignment = StringAlignment.Near
         Dim mybrush As New System.Drawing.SolidBrush(Color.Black)
@@ -167,13 +167,13 @@ Partial Module publicEvents
             mypen = New System.Drawing.Pen(My.Settings.ColorBarVS)
         End If
         mypen.DashStyle = Drawing2D.DashStyle.Dash
-        For dBc = 0.0 To -1 Step -0.25
+        For GridFraction = 0.0 To -1 Step -0.25
             ' The seismic scale spans ChannelSpacing less one text height of the 7 pt font. The
             ' bars below use the same span so their tops match these gridlines.
-            g.DrawLine(mypen, StartGraph, Zero + (dBc * (ChannelSpacing - g.MeasureString("A", myfont).Height)), EndGraph, Zero + (dBc * (ChannelSpacing - g.MeasureString("A", myfont).Height)))
+            g.DrawLine(mypen, StartGraph, Zero + (GridFraction * (ChannelSpacing - g.MeasureString("A", myfont).Height)), EndGraph, Zero + (GridFraction * (ChannelSpacing - g.MeasureString("A", myfont).Height)))
             myplace.X = 0
-            myplace.Y = Zero + (dBc * (ChannelSpacing - g.MeasureString("A", myfont).Height)) - (g.MeasureString("A", myfont).Height / 2)
-            g.DrawString(Format(System.Math.Abs(dBc) * SeisScale, "0.00"), myfont, mybrush, myplace.X, myplace.Y, mystringformat)
+            myplace.Y = Zero + (GridFraction * (ChannelSpacing - g.MeasureString("A", myfont).Height)) - (g.MeasureString("A", myfont).Height / 2)
+            g.DrawString(Format(System.Math.Abs(GridFraction) * SeisScale, "0.00"), myfont, mybrush, myplace.X, myplace.Y, mystringformat)
         Next
         mypen.DashStyle = Drawing2D.DashStyle.Dot
         g.DrawLine(mypen, StartGraph, Zero, EndGraph, Zero)
