@@ -20,7 +20,6 @@ Partial Module publicEvents
         Dim HalfX As Single
         Dim HalfY As Single
         Dim TopY As Single
-        Dim SizeF As SizeF
         Dim SF As New StringFormat
         Dim Channels As Integer
         SF.Alignment = StringAlignment.Center
@@ -203,8 +202,7 @@ Partial Module publicEvents
         ' Centres the right heading in the right half. For example, Center 400 and width 800 give
         ' x 600.
         g.DrawString("FFT Graph Information", Font, SBrush, HalfX, TopY, SF)
-        SizeF = g.MeasureString("T", Font)
-        Ypoint = TopY + 1.5 * SizeF.Height
+        Ypoint = TopY + 1.5 * g.MeasureString("T", Font).Height
 
         'Start Frequency
         HalfX = Center + 1
