@@ -13,7 +13,7 @@ Partial Module publicEvents
     ''' per second with crossings 8 samples apart, 1024 / 16 = 64 Hz.
     ''' </summary>
     Public Function GetLocatorFrequency(ByVal ArrayIndex As Integer, ByVal SampleIndex As Long)
-        Dim LowPeakIndex As Long : Dim HighPeakIndex As Long : Dim Period As Object = 0
+        Dim LowPeakIndex As Long : Dim HighPeakIndex As Long : Dim Frequency As Object = 0
         ' An msg of "First" or empty reads the raw Wave array. Any other msg reads the Analysis
         ' array.
         If msg = "First" Or msg = "" Then
@@ -29,7 +29,7 @@ Partial Module publicEvents
                     If Wave(ArrayIndex, i) = 0 Then HighPeakIndex = i : Exit For
                 Next i
             Else
-                ' A sample exactly 0 takes neither branch, so Period stays 0.
+                ' A sample exactly 0 takes neither branch, so Frequency stays 0.
                 If Wave(ArrayIndex, SampleIndex) < 0 Then
                     For i = SampleIndex - 1 To 2 Step -1
                         If Wave(ArrayIndex, i) > 0 Then LowPeakIndex = i + 1 : Exit For
@@ -42,7 +42,7 @@ Partial Module publicEvents
                 End If
             End If
             ' Dividing by two turns the half cycle between the crossings into a full period.
-            If Not HighPeakIndex = LowPeakIndex Then Period = SampleRate / (2 * (HighPeakIndex - LowPeakIndex)) Else Period = 0
+            If Not HighPeakIndex = LowPeakIndex Then Frequency = SampleRate / (2 * (HighPeakIndex - LowPeakIndex)) Else Frequency = 0
         Else 'Acceleration
             'Determine frequency for filtered, integrated, differentiated waveform
             If Not Analysis(ArrayIndex, SampleIndex) = 0 Then
@@ -72,7 +72,7 @@ Partial Module publicEvents
             End If
         End If
         'Return value based on process-type and peaks found
-        Return Period
+        Return Frequency
     End Function
 
     ''' <summary>
