@@ -18,7 +18,7 @@ Partial Module publicEvents
         Dim Divider As Single
         ' Units 0 is inches and 1 is millimetres. 0.5 in and 12.7 mm are the same height and fill
         ' one ChannelSpacing.
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             Step0 = 0.5
         Else
             Step0 = 12.7
@@ -53,7 +53,7 @@ Partial Module publicEvents
         start_point.X = PrintAreaWidth
         start_point.Y = TraceZero - ChannelSpacing
         Divider = 1
-        If My.Settings.Units = 1 Then
+        If My.Settings.Units = Unit.Metric Then
             Divider = 25.4
         End If
         ' The peak-to-peak value is graded in inches. For example, 12.2 mm / 25.4 = 0.48 gives OK.
@@ -85,7 +85,7 @@ Partial Module publicEvents
         min = 0
         start_point = New Point(GraphEnd, TraceZero)
         Dim Divider As Single
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             Step0 = 0.5
         Else
             Step0 = 12.7
@@ -115,7 +115,7 @@ Partial Module publicEvents
         start_point.X = PrintAreaWidth
         start_point.Y = TraceZero - ChannelSpacing
         Divider = 1
-        If My.Settings.Units = 1 Then
+        If My.Settings.Units = Unit.Metric Then
             Divider = 25.4
         End If
         If (Start / Divider >= 0.47) And (Start / Divider <= 0.53) Then
