@@ -7,7 +7,7 @@ Partial Module publicEvents
     ''' </summary>
     Public Sub DrawSeismicCalibration(ByVal e As Object, ByVal Trace As Integer, ByVal TraceColor As Color, ByVal GraphEnd As Integer, _
                                       ByVal ChannelSpacing As Single, ByVal TraceZero As Single, ByVal PrintAreaWidth As Integer)
-        Dim Step0, Start, I, max, min As Single
+        Dim Step0, PeakToPeak, I, max, min As Single
         Dim f As Object = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
         Dim txtbrush As Brush = New SolidBrush(TraceColor), line As New Pen(TraceColor)
         Dim start_point, end_point As Point, Align As New StringFormat
@@ -49,7 +49,7 @@ Partial Module publicEvents
             End If
             I += 1
         Loop Until I > 40
-        Start = max - min
+        PeakToPeak = max - min
         start_point.X = PrintAreaWidth
         start_point.Y = TraceZero - ChannelSpacing
         Divider = 1
@@ -57,14 +57,14 @@ Partial Module publicEvents
             Divider = 25.4
         End If
         ' The peak-to-peak value is graded in inches. For example, 12.2 mm / 25.4 = 0.48 gives OK.
-        If (Start / Divider >= 0.47) And (Start / Divider <= 0.53) Then
+        If (PeakToPeak / Divider >= 0.47) And (PeakToPeak / Divider <= 0.53) Then
             ' With Far alignment, the label ends at PrintAreaWidth, at the top of the channel
             ' band.
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "OK"), f, txtbrush, start_point.X, start_point.Y, Align)
-        ElseIf Start / Divider < 0.47 Then
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "LO"), f, txtbrush, start_point.X, start_point.Y, Align)
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "OK"), f, txtbrush, start_point.X, start_point.Y, Align)
+        ElseIf PeakToPeak / Divider < 0.47 Then
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "LO"), f, txtbrush, start_point.X, start_point.Y, Align)
         Else
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
         End If
         DirectCast(f, Font).Dispose()
         txtbrush.Dispose()
@@ -76,7 +76,7 @@ Partial Module publicEvents
     ''' </summary>
     Public Sub DrawSeismicCalibration2(ByVal e As Object, ByVal Trace As Integer, ByVal TraceColor As Color, ByVal GraphEnd As Integer, _
                                        ByVal ChannelSpacing As Single, ByVal TraceZero As Single, ByVal PrintAreaWidth As Integer)
-        Dim Step0, Start, I, max, min As Single
+        Dim Step0, PeakToPeak, I, max, min As Single
         Dim f As Object = New Font(My.Settings.ReportGraphFont.FontFamily, 8, My.Settings.ReportGraphFont.Style)
         Dim txtbrush As Brush = New SolidBrush(TraceColor), line As New Pen(TraceColor)
         Dim start_point, end_point As Point, Align As New StringFormat
@@ -111,19 +111,19 @@ Partial Module publicEvents
             End If
             I += 1
         Loop Until I > 40
-        Start = max - min
+        PeakToPeak = max - min
         start_point.X = PrintAreaWidth
         start_point.Y = TraceZero - ChannelSpacing
         Divider = 1
         If My.Settings.Units = Unit.Metric Then
             Divider = 25.4
         End If
-        If (Start / Divider >= 0.47) And (Start / Divider <= 0.53) Then
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "OK"), f, txtbrush, start_point.X, start_point.Y, Align)
-        ElseIf Start / Divider < 0.47 Then
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "LO"), f, txtbrush, start_point.X, start_point.Y, Align)
+        If (PeakToPeak / Divider >= 0.47) And (PeakToPeak / Divider <= 0.53) Then
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "OK"), f, txtbrush, start_point.X, start_point.Y, Align)
+        ElseIf PeakToPeak / Divider < 0.47 Then
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "LO"), f, txtbrush, start_point.X, start_point.Y, Align)
         Else
-            e.DrawString("Cal " & Format(Start, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
+            e.DrawString("Cal " & Format(PeakToPeak, My.Settings.UnitsFormat & " " & "HI"), f, txtbrush, start_point.X, start_point.Y, Align)
         End If
         DirectCast(f, Font).Dispose()
         txtbrush.Dispose()
