@@ -100,7 +100,7 @@ Partial Module publicEvents
                         Tilt = True
                     End If
 
-                    If My.Settings.Units = 0 Then
+                    If My.Settings.Units = Unit.English Then
                         If MaxGeo > 25 * SeisMult Then
                             Tilt = True
                         End If
