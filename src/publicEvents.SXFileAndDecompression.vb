@@ -236,7 +236,6 @@ Partial Module publicEvents
         Dim SampleRepeater(4) As Integer
         Dim DiffBit(4) As Integer
         Dim Difference As Integer
-        Dim SamplePointer As Integer
         If WaveFlag = True Then
             ReDim Wave(4, Samples)
             PeakPointer(0) = 0
@@ -260,7 +259,6 @@ Partial Module publicEvents
         RecordPointer = 0
         Bit = 3
         SampleNumber = 1
-        SamplePointer = 1
         DiffBit(0) = 8
         DiffBit(1) = 8
         DiffBit(2) = 8
