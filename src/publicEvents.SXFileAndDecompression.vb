@@ -508,7 +508,7 @@ Partial Module publicEvents
 
         If WaveFlag Then
             If Not UseAdvancedSensors Then
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     multiplier = SeisMult / 100
                 Else
                     multiplier = 25.4 * SeisMult / 100
@@ -573,7 +573,7 @@ Partial Module publicEvents
             End If
 
         Else
-            If My.Settings.Units = 0 Then
+            If My.Settings.Units = Unit.English Then
                 multiplier = SeisMult2 / 100
             Else
                 multiplier = 25.4 * SeisMult2 / 100
