@@ -157,7 +157,7 @@ Partial Module publicEvents
     Public SimulationWindow As Integer 'Length from which data was obtained
     Public SimulationIndex As Integer 'Start index of the window
 
-    'I22 Local Advanced signals
+    'Local Advanced signals
     Public IsSimulation As Boolean
     Public UseAdvanced As Boolean
 
@@ -195,7 +195,7 @@ Partial Module publicEvents
     Public Channel3Scale As Single
     Public Channel4Scale As Single
 
-    'I24-5 Trigger log data
+    'Trigger log data
     Public LogSpec As String
     Public DataCount As Integer
     Public Bit As Integer ' value of one bit from binary data
