@@ -82,7 +82,6 @@ Partial Public Class ReviewRecords
     Private Sub LoadGraphic(ByVal ArrayIndex As Integer)
         Dim g As Graphics
         Dim drawFont As New Font("Times New Roman", 8, FontStyle.Regular)
-        Dim drawSize As New SizeF
 
         PictureBoxReview.Image = New Bitmap(PictureBoxReview.Width, PictureBoxReview.Height)
         g = Graphics.FromImage(PictureBoxReview.Image)
@@ -163,7 +162,6 @@ Partial Public Class ReviewRecords
 
     Private Sub GetNotes(ByVal rowIndex As Integer)
         Dim drawFont As New Font("Times New Roman", 8, FontStyle.Regular)
-        Dim drawSize As New SizeF
         TextBoxNotes.Clear()
         If InStr(CStr(DataGridView1.Rows(rowIndex).Cells(10).Value), "Summary") Then
             Me.Cursor = Cursors.Default
