@@ -213,7 +213,6 @@ Partial Public Class ReviewRecords
         Dim mb As Single
         Dim sum As Single
         Dim i As Long, Y As Single, displaygain As Single
-        Dim Color As Color
         Dim j As Integer, Old As Single
         Dim pen As New Pen(Color.Black)
         Dim validdata As Boolean
@@ -350,7 +349,6 @@ Partial Public Class ReviewRecords
         Dim sum As Single
         Dim osum As Single
         Dim i As Long, Y As Single, displaygain As Single
-        Dim Color As Color
         Dim j As Integer
         Dim pen As New Pen(Color.Black)
 
