@@ -26,9 +26,7 @@ Partial Public Class ReviewRecords
         ' ActiveMdiChild is Nothing when no other child is open. The exception is swallowed and
         ' the Processing tab set above stays selected.
         Try
-            Dim x As String
-            x = MainForm.ActiveMdiChild.Name
-            Select Case x
+            Select Case MainForm.ActiveMdiChild.Name
                 Case "AdvancedCommunication"
                     MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabAdvanced")
                 Case "Communication"
