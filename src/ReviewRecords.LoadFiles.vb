@@ -53,13 +53,13 @@ Partial Public Class ReviewRecords
         ReDim RecordImage(LastMax)
         ReDim OtherNotes(LastMax)
         Dim ShowMessages As Boolean = True
-        Dim Loop1 As Boolean = False
+        Dim PossiblyCorrupted As Boolean = False
         Dim ShowMessagebox As Boolean = True
         Dim AlertString As String = ""
         StatusStrip1.Items(0).Text = "Records Shown: 0"
         TextBoxNotes.Text = ""
         For I = 0 To LastMax
-            Loop1 = False
+            PossiblyCorrupted = False
             If StopProcess = True Then
                 StopProcess = False
                 Exit For
@@ -255,21 +255,21 @@ Partial Public Class ReviewRecords
                             ' The English and metric limits are the same level: 25 in/s × 25.4 =
                             ' 635 mm/s, scaled by SeisMult.
                             If vectorpeak > (25 * SeisMult) Then 'English
-                                Loop1 = True
+                                PossiblyCorrupted = True
                             End If
                         Else
                             If vectorpeak > (635.0 * SeisMult) Then 'Metric
-                                Loop1 = True
+                                PossiblyCorrupted = True
                             End If
                         End If
                     End If
-                    If Len(AlertString) > 0 And Loop1 = True Then
+                    If Len(AlertString) > 0 And PossiblyCorrupted = True Then
                         AlertString += " - Possibly Corrupted"
-                    ElseIf Loop1 Then
+                    ElseIf PossiblyCorrupted Then
                         AlertString = "Possibly Corrupted"
                     End If
                     If ShowMessagebox = True And
-                            Loop1 = True And
+                            PossiblyCorrupted = True And
                             Strings.Right(Current_Waveform, 3) <> "dtsx" Then
                         ' Answering No silences these prompts for the rest of this load only.
                         ' ShowMessagebox is local and starts as True on every call.
