@@ -125,7 +125,7 @@ Partial Public Class ReviewRecords
                     If InStr(System.Globalization.CultureInfo.CurrentUICulture.ToString(), "de") <> 0 Then
                     End If
                 End If
-                Dim Longstring As String = ""
+                Dim NumberText As String = ""
 
                 Try
                     ' Both "bar" and "mbr" end in "r", so every bargraph record takes this branch.
@@ -135,7 +135,7 @@ Partial Public Class ReviewRecords
                         End If
                         ' A non-numeric Job_Number makes CInt throw, and the record then becomes a
                         ' "Bad Record" row. A value of 7 shows as "007".
-                        Longstring = Format(CInt(Job_Number), "000")
+                        NumberText = Format(CInt(Job_Number), "000")
                         vectorpeak = Bar_Seis
                         If Bar_AirMb > 0 Then
                             maxpeak = Bar_AirMb
@@ -152,12 +152,12 @@ Partial Public Class ReviewRecords
                         If MaxAmp(3) > vectorpeak Then vectorpeak = MaxAmp(3)
                         ' A zero air peak makes the air column show the "<" text.
                         maxpeak = 0
-                        Longstring = Format(CInt(EventNumber), "000")
+                        NumberText = Format(CInt(EventNumber), "000")
                     ElseIf Not LCase(Strings.Right(Current_Waveform, 3)) = "mbr" Then 'Not event waveform
                         If msg = "Failed" Or Samples = 0 Then
                             AlertString = "Summary Access Failed"
                         End If
-                        Longstring = Format(CInt(EventNumber), "000")
+                        NumberText = Format(CInt(EventNumber), "000")
                         ' The vibration peak is the largest of the three channel peaks MaxAmp(1)
                         ' to MaxAmp(3); it is not a sum.
                         If MaxAmp(1) > MaxAmp(2) Then
@@ -173,7 +173,7 @@ Partial Public Class ReviewRecords
                     ' entries.
                     RecordArray(0) = "0"
                     RecordArray(1) = LCase(Current_Waveform)
-                    RecordArray(2) = Longstring
+                    RecordArray(2) = NumberText
                     Try
                         If LCase(Strings.Right(Current_Waveform, 3)) = "bar" Or LCase(Strings.Right(Current_Waveform, 3)) = "mbr" Then
                             ' Short date plus HH:mm is written so that CDate can parse it back
