@@ -195,32 +195,32 @@ Partial Public Class ReviewRecords
                     RecordArray(5) = Format(vectorpeak, My.Settings.UnitsFormat)
                     If UseAdvancedSensors = False Then
                         If maxpeak > 0 Then
-                            If My.Settings.AirUnits = 0 Then
+                            If My.Settings.AirUnits = enumAir.dB Then
                                 ' Each unit gets the same 0.02 peak as its lower limit:
                                 ' 20*log10(0.02/0.0000002) = 100, 0.0145*0.02 ≈ 0.0003, 100*0.02 =
                                 ' 2. These match the "<" texts below.
                                 RecordArray(6) = Format(20 * Log10(maxpeak / 0.0000002), "0") & " /"
                             End If
-                            If My.Settings.AirUnits = 1 Then
+                            If My.Settings.AirUnits = enumAir.mbar Then
                                 RecordArray(6) = Format(maxpeak, "0.00") & " /"
                             End If
-                            If My.Settings.AirUnits = 2 Then
+                            If My.Settings.AirUnits = enumAir.psi Then
                                 RecordArray(6) = Format(0.0145 * maxpeak, "0.0000") & " /"
                             End If
-                            If My.Settings.AirUnits = 3 Then
+                            If My.Settings.AirUnits = enumAir.Pa_z Then
                                 RecordArray(6) = Format(100 * maxpeak, "0") & " /"
                             End If
                         Else
-                            If My.Settings.AirUnits = 0 Then
+                            If My.Settings.AirUnits = enumAir.dB Then
                                 RecordArray(6) = "<100 /"
                             End If
-                            If My.Settings.AirUnits = 1 Then
+                            If My.Settings.AirUnits = enumAir.mbar Then
                                 RecordArray(6) = "<0.02 /"
                             End If
-                            If My.Settings.AirUnits = 2 Then
+                            If My.Settings.AirUnits = enumAir.psi Then
                                 RecordArray(6) = "<0.0003 /"
                             End If
-                            If My.Settings.AirUnits = 3 Then
+                            If My.Settings.AirUnits = enumAir.Pa_z Then
                                 RecordArray(6) = "<2 /"
                             End If
                         End If
