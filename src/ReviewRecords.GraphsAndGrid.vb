@@ -182,7 +182,7 @@ Partial Public Class ReviewRecords
                 TextBoxNotes.Text &= " It is simply an indication of whether or not the sensors are probably functioning within tolerance. Under normal conditions"
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
                 End If
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     TextBoxNotes.Text &= " the test levels should be from Seismic: 0.47 to 0.53 ips, Acoustic 133 to 135 dBL. "
                     If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
                     End If

@@ -251,7 +251,7 @@ Partial Public Class ReviewRecords
 
                     End Try
                     If UseAdvancedSensors = False Then
-                        If My.Settings.Units = 0 Then
+                        If My.Settings.Units = Unit.English Then
                             ' The English and metric limits are the same level: 25 in/s × 25.4 =
                             ' 635 mm/s, scaled by SeisMult.
                             If vectorpeak > (25 * SeisMult) Then 'English
