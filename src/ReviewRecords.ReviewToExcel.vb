@@ -22,8 +22,6 @@ Partial Public Class ReviewRecords
         Dim excelworkbook As Excel.Workbook = exapp.Workbooks.Add
         Dim excelWorksheet As Excel.Worksheet = excelworkbook.Sheets(1)
 
-        Dim EndingCy As Excel.Range
-
         Dim q As Long
         Me.Cursor = Cursors.WaitCursor
 
@@ -147,8 +145,7 @@ Partial Public Class ReviewRecords
 
         ' Widths are fitted only after all rows are written, so they fit the data and not just the
         ' headings.
-        EndingCy = excelWorksheet.Range("B1", "Z1")
-        EndingCy.EntireColumn.AutoFit()
+        excelWorksheet.Range("B1", "Z1").EntireColumn.AutoFit()
         Me.Cursor = Cursors.Default
         ProgressDialog.Close()
         Me.Enabled = True
