@@ -17,7 +17,6 @@ Partial Public Class ReviewRecords
         Me.Enabled = False
         Dim xlapp As Excel.Application
         Dim Excelbook As Excel.Workbook
-        Dim rg As Excel.Range
         Dim Excelsheet As Excel.Worksheet
 
         Dim i As Integer
@@ -369,9 +368,7 @@ Partial Public Class ReviewRecords
 
         ' Only the field columns B to Z are autofitted, so the long heading text in column A does
         ' not widen it.
-        rg = Excelsheet.Range("B1", "Z1")
-
-        rg.EntireColumn.AutoFit()
+        Excelsheet.Range("B1", "Z1").EntireColumn.AutoFit()
 
         Me.Cursor = Cursors.Default
         ProgressDialog.Close()
