@@ -319,7 +319,7 @@ Partial Public Class ReviewRecords
 
             ' Reset so each export starts by asking about duplicates. A value of 2 means skip
             ' them.
-            AutoFileReplace = 0
+            AutoFileReplace = DuplicateResponse.Undefined
             For x = 0 To UBound(SelectedRecords)
                 ' A "Leave As Is" answer holds for this record only.
                 Dim proceed As Boolean = True
@@ -331,7 +331,7 @@ Partial Public Class ReviewRecords
                 ' assumes a three-character extension.
                 text_path = destination & Microsoft.VisualBasic.Left(file_name, Len(file_name) - 3) & "txt"
 
-                If My.Computer.FileSystem.FileExists(text_path) And AutoFileReplace = 0 Then
+                If My.Computer.FileSystem.FileExists(text_path) And AutoFileReplace = DuplicateResponse.Undefined Then
                     DuplicateFileDialog.Label1.Text = "The file " & text_path & " already exists.  You can choose to replace the existing file or leave it as is.  You can also choose to perform the selected action with all remaining duplicate files."
                     If InStr(Globalization.CultureInfo.CurrentUICulture.ToString, "de") Then 'skip
                     End If
@@ -342,7 +342,7 @@ Partial Public Class ReviewRecords
 
                 ' Skipped files still step the progress bar in the Else branch, so the bar stays
                 ' in step with the records.
-                If proceed And Not (AutoFileReplace = 2) Then
+                If proceed And Not (AutoFileReplace = DuplicateResponse.NeverReplace) Then
                     ProgressDialog.Label1.Text = "Saving " & text_path
                     If InStr(Globalization.CultureInfo.CurrentUICulture.ToString, "de") Then 'skip
                     End If
