@@ -9,10 +9,10 @@ Partial Public Class ReviewRecords
         ' Starting at -1 puts the first taken row at index 0.
         Counter = -1
         For Each row As DataGridViewRow In DataGridView1.Rows
-            Dim oElems As Boolean
+            Dim Taken As Boolean
             ' A row is taken only when ticked, and Summary rows only when msg is "IncludeDO".
-            oElems = If((row.Cells(0).Value = 1) And (InStr(row.Cells(10).Value, "Summary") = 0 Or msg = "IncludeDO"), True, False)
-            If oElems Then
+            Taken = If((row.Cells(0).Value = 1) And (InStr(row.Cells(10).Value, "Summary") = 0 Or msg = "IncludeDO"), True, False)
+            If Taken Then
                 Counter += 1
                 ReDim Preserve SelectedRecords(Counter)
                 ' Column 12 holds the row's index into FullPath.
