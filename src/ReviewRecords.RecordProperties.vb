@@ -119,24 +119,24 @@ Partial Public Class ReviewRecords
                 End If
             End If
             Dim Units As String
-            Dim Data22 As String
+            Dim FileText As String
             ' The file is read again as raw text to find the calibration tag and the comment
             ' block.
-            Data22 = My.Computer.FileSystem.ReadAllText( _
+            FileText = My.Computer.FileSystem.ReadAllText( _
             FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
             ' "#CalDate" directly followed by CR means the tag is stored without a date. This test
             ' must stay before the general match, or the CR and the text after it would be read as
             ' a date.
-            If InStr(Data22, "#CalDate" & Chr(13)) > 0 Then
+            If InStr(FileText, "#CalDate" & Chr(13)) > 0 Then
                 TestString = TestString & "Last Calibration Date: " & _
                 "Not Stored in Record" & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
                 End If
-            ElseIf InStr(Data22, "#CalDate") > 0 Then
+            ElseIf InStr(FileText, "#CalDate") > 0 Then
                 ' The date is the 10 characters after the 8-character "#CalDate" tag.
                 TestString = TestString & "Last Calibration Date: " & _
-                Format(Mid(Data22, InStr(Data22, "#CalDate") + 8, 10), "short date") _
+                Format(Mid(FileText, InStr(FileText, "#CalDate") + 8, 10), "short date") _
                     & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
@@ -158,13 +158,13 @@ Partial Public Class ReviewRecords
             ' Six 40-character comment slots are taken from just before the last "OK" followed by
             ' CR. The > 240 guard keeps the first Mid start at 1 or more. For example, with "OK"
             ' at position 1000 the slots start at 760, 800, 840, 880, 920 and 960.
-            If InStrRev(Data22, "OK" & Chr(13)) > 240 Then
-                RecordComments(0) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 240, 40))
-                RecordComments(1) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 200, 40))
-                RecordComments(2) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 160, 40))
-                RecordComments(3) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 120, 40))
-                RecordComments(4) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 80, 40))
-                RecordComments(5) = Trim(Mid(Data22, InStrRev(Data22, "OK" & Chr(13)) - 40, 40))
+            If InStrRev(FileText, "OK" & Chr(13)) > 240 Then
+                RecordComments(0) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 240, 40))
+                RecordComments(1) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 200, 40))
+                RecordComments(2) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 160, 40))
+                RecordComments(3) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 120, 40))
+                RecordComments(4) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 80, 40))
+                RecordComments(5) = Trim(Mid(FileText, InStrRev(FileText, "OK" & Chr(13)) - 40, 40))
                 Found = True
                 For X = 0 To 5
                     ILen = Len(RecordComments(X))
