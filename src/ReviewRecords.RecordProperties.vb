@@ -11,7 +11,7 @@ Partial Public Class ReviewRecords
         Dim X As Integer
         Dim ILen As Integer
         Try
-            Dim TestString As String = ""
+            Dim PropertiesText As String = ""
             Dim Chan As Integer
             Dim FullEventString As String
             RecordHeadings = ""
@@ -24,95 +24,95 @@ Partial Public Class ReviewRecords
             If Strings.Right(Current_Waveform, 3) <> "bar" _
             And Strings.Right(Current_Waveform, 3) <> "mbr" Then
                 Decompression(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value), True)
-                TestString = LCase(Current_Waveform) _
+                PropertiesText = LCase(Current_Waveform) _
                 & " (Properties)" & vbLf & vbLf
-                TestString = TestString & "Record Number: " _
+                PropertiesText = PropertiesText & "Record Number: " _
                 & EventNumber & vbLf
-                TestString = TestString & "Date: " & Format(RecordDate, "short date") & vbLf
-                TestString = TestString & "Time: " & Format(RecordDate, "HH:mm") & vbLf
-                TestString += GetAcousticValues("Wave") + Chr(10)
-                TestString = TestString & "Radial: " & _
+                PropertiesText = PropertiesText & "Date: " & Format(RecordDate, "short date") & vbLf
+                PropertiesText = PropertiesText & "Time: " & Format(RecordDate, "HH:mm") & vbLf
+                PropertiesText += GetAcousticValues("Wave") + Chr(10)
+                PropertiesText = PropertiesText & "Radial: " & _
                     Format(MaxAmp(1), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
                     Format(MaxHz(1), "0.0") & " Hz" & vbLf
-                TestString = TestString & "Vertical: " & _
+                PropertiesText = PropertiesText & "Vertical: " & _
                     Format(MaxAmp(2), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
                     Format(MaxHz(2), "0.0") & " Hz" & vbLf
-                TestString = TestString & "Transverse: " & _
+                PropertiesText = PropertiesText & "Transverse: " & _
                     Format(MaxAmp(3), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & " @ " & _
                     Format(MaxHz(3), "0.0") & " Hz" & vbLf
-                TestString = TestString & "Vector Sum: " & _
+                PropertiesText = PropertiesText & "Vector Sum: " & _
                     Format(MaxAmp(4), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
-                TestString = TestString & "Sample Rate: " & _
+                PropertiesText = PropertiesText & "Sample Rate: " & _
                     Format(SampleRate, "0") & vbLf
                 ' A 50-sample record is too short for whole seconds. For example, 50 / 1024 shows
                 ' as "0.05s", but with format "0" it would show "0s".
                 If Duration = 50 Then
-                    TestString = TestString & "Duration: " & _
+                    PropertiesText = PropertiesText & "Duration: " & _
                         Format(Duration / SampleRate, "0.00") & "s" & vbLf
                 Else
-                    TestString = TestString & "Duration " & _
+                    PropertiesText = PropertiesText & "Duration " & _
                         Format(Duration / SampleRate, "0") & "s" & vbLf
-                    TestString = TestString & "Pre-Trigger: " & _
+                    PropertiesText = PropertiesText & "Pre-Trigger: " & _
                         Format(PreTrigger / SampleRate, "0.00") & "s" & vbLf
                 End If
-                TestString = TestString & "Acoustic Trigger: " & _
+                PropertiesText = PropertiesText & "Acoustic Trigger: " & _
                     Format(AirTrig, "0") & " dBL" & vbLf
-                TestString = TestString & "Seismic Trigger: " & _
+                PropertiesText = PropertiesText & "Seismic Trigger: " & _
                     Format(SeisTrig, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
-                TestString = TestString & "Voltage: " & _
+                PropertiesText = PropertiesText & "Voltage: " & _
                     Format(Voltage, "0.0") & " Volts" & vbLf
-                TestString = TestString & "Serial Number: " & SN & vbLf
+                PropertiesText = PropertiesText & "Serial Number: " & SN & vbLf
                 ' Gain is the reciprocal of SeisMult. For example, 0.125 gives "x8".
-                TestString = TestString & "Gain: x" & _
+                PropertiesText = PropertiesText & "Gain: x" & _
                 Format(1 / SeisMult, "0") & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
                 End If
             Else
                 If Strings.Right(Current_Waveform, 3) = "mbr" Then LoadMergedBar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value)) Else Decompresssum_Bar(FullPath(Me.DataGridView1.CurrentRow.Cells(12).Value))
-                TestString = LCase(Current_Waveform) & " (Properties)" & vbLf & vbLf
-                TestString = TestString & "Record Number: " & Job_Number & vbLf
-                TestString = TestString & "Range: " & JobStartDateTime & " - " & _
+                PropertiesText = LCase(Current_Waveform) & " (Properties)" & vbLf & vbLf
+                PropertiesText = PropertiesText & "Record Number: " & Job_Number & vbLf
+                PropertiesText = PropertiesText & "Range: " & JobStartDateTime & " - " & _
                             JobEndDateTime & vbLf
-                TestString += GetAcousticValues("Bar") + Chr(10)
-                TestString = TestString & "Seismic (PPV): " & _
+                PropertiesText += GetAcousticValues("Bar") + Chr(10)
+                PropertiesText = PropertiesText & "Seismic (PPV): " & _
                 Format(Bar_Seis, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
-                TestString = TestString & "Seismic (Vector Sum): " & _
+                PropertiesText = PropertiesText & "Seismic (Vector Sum): " & _
                 Format(Bar_VS, My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel & vbLf
                 ' Bar_Interval counts 6-second steps, so 10 means 1 minute. Any value not listed
                 ' adds no interval line.
                 Select Case Bar_Interval
                     Case 1
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "6 Seconds" & vbLf
                     Case 10
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "1 Minute: " & vbLf
                     Case 20
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "2 Minutes: " & vbLf
                     Case 30
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "3 Minutes: " & vbLf
                     Case 40
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "4 Minutes: " & vbLf
                     Case 50
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "5 Minutes: " & vbLf
                     Case 60
-                        TestString = TestString & "Sample Interval: " & _
+                        PropertiesText = PropertiesText & "Sample Interval: " & _
                         "6 Minutes: " & vbLf
                 End Select
                 ' The duration is whole minutes converted to hours. For example, 90 minutes gives
                 ' "1.50 Hours".
-                TestString = TestString & "Duration: " & Format(DateDiff("n", _
+                PropertiesText = PropertiesText & "Duration: " & Format(DateDiff("n", _
                     BarStartDateTime, BarEndDateTime) / 60, "0.00") & " Hours" & vbLf
-                TestString = TestString & "Samples: " & Bar_Samples & vbLf
-                TestString = TestString & "Starting Voltage: " & Format(Bar_Battery_Start, "0.0") & vbLf
-                TestString = TestString & "Ending Voltage: " & Format(Bar_Battery_End, "0.0") & vbLf
-                TestString = TestString & "Serial Number: " & SN & vbLf
-                TestString = TestString & "Gain: x" & _
+                PropertiesText = PropertiesText & "Samples: " & Bar_Samples & vbLf
+                PropertiesText = PropertiesText & "Starting Voltage: " & Format(Bar_Battery_Start, "0.0") & vbLf
+                PropertiesText = PropertiesText & "Ending Voltage: " & Format(Bar_Battery_End, "0.0") & vbLf
+                PropertiesText = PropertiesText & "Serial Number: " & SN & vbLf
+                PropertiesText = PropertiesText & "Gain: x" & _
                 Format(1 / SeisMult, "0") & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
@@ -128,27 +128,27 @@ Partial Public Class ReviewRecords
             ' must stay before the general match, or the CR and the text after it would be read as
             ' a date.
             If InStr(FileText, "#CalDate" & Chr(13)) > 0 Then
-                TestString = TestString & "Last Calibration Date: " & _
+                PropertiesText = PropertiesText & "Last Calibration Date: " & _
                 "Not Stored in Record" & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
                 End If
             ElseIf InStr(FileText, "#CalDate") > 0 Then
                 ' The date is the 10 characters after the 8-character "#CalDate" tag.
-                TestString = TestString & "Last Calibration Date: " & _
+                PropertiesText = PropertiesText & "Last Calibration Date: " & _
                 Format(Mid(FileText, InStr(FileText, "#CalDate") + 8, 10), "short date") _
                     & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
                 End If
             Else
-                TestString = TestString & "Last Calibration Date: " & _
+                PropertiesText = PropertiesText & "Last Calibration Date: " & _
                 "Not Stored in Record" & vbLf
                 If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
                 End If
             End If
-            TestString = TestString & "Stored Comments: "
+            PropertiesText = PropertiesText & "Stored Comments: "
             If InStr(CultureInfo.CurrentUICulture.ToString, "de") Then
 
             End If
@@ -185,17 +185,17 @@ NextTest:
                 Next
             End If
 Finished:
-            TestString = TestString & vbLf
+            PropertiesText = PropertiesText & vbLf
             For Chan = 0 To 5
                 ' Slots that are Nothing, empty or a single character after trimming are skipped.
                 If Len(RecordComments(Chan)) > 1 Then
-                    TestString = TestString & "   " & RecordComments(Chan) & vbLf
+                    PropertiesText = PropertiesText & "   " & RecordComments(Chan) & vbLf
                 End If
             Next
             Units = "User Headings: " & vbLf
             If RecordHeadings.Length > 0 Then Units = Units & RecordHeadings _
             Else Units = Units & "   No User Headngs"
-            FullEventString = TestString & Units
+            FullEventString = PropertiesText & Units
             MsgBox(FullEventString)
         Catch EX As Exception
             MsgBox(EX.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
