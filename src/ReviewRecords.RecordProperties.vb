@@ -118,7 +118,7 @@ Partial Public Class ReviewRecords
 
                 End If
             End If
-            Dim Units As String
+            Dim HeadingsText As String
             Dim FileText As String
             ' The file is read again as raw text to find the calibration tag and the comment
             ' block.
@@ -192,10 +192,10 @@ Finished:
                     PropertiesText = PropertiesText & "   " & RecordComments(Chan) & vbLf
                 End If
             Next
-            Units = "User Headings: " & vbLf
-            If RecordHeadings.Length > 0 Then Units = Units & RecordHeadings _
-            Else Units = Units & "   No User Headngs"
-            FullEventString = PropertiesText & Units
+            HeadingsText = "User Headings: " & vbLf
+            If RecordHeadings.Length > 0 Then HeadingsText = HeadingsText & RecordHeadings _
+            Else HeadingsText = HeadingsText & "   No User Headngs"
+            FullEventString = PropertiesText & HeadingsText
             MsgBox(FullEventString)
         Catch EX As Exception
             MsgBox(EX.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
