@@ -13,7 +13,6 @@ Partial Public Class ReviewRecords
         Try
             Dim PropertiesText As String = ""
             Dim Chan As Integer
-            Dim FullEventString As String
             RecordHeadings = ""
             JustInformation = True
             UseStoredHeadings = True
@@ -195,8 +194,7 @@ Finished:
             HeadingsText = "User Headings: " & vbLf
             If RecordHeadings.Length > 0 Then HeadingsText = HeadingsText & RecordHeadings _
             Else HeadingsText = HeadingsText & "   No User Headngs"
-            FullEventString = PropertiesText & HeadingsText
-            MsgBox(FullEventString)
+            MsgBox(PropertiesText & HeadingsText)
         Catch EX As Exception
             MsgBox(EX.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
         End Try
