@@ -11,7 +11,7 @@ Partial Public Class ReviewRecords
     ''' and all must share one serial number. Found doubles as the error flag.
     ''' </summary>
     Public Sub MergeBar()
-        Dim SelectedSortOrder As DataGridViewColumn
+        Dim PreviousSortColumn As DataGridViewColumn
         Dim SN As String = ""
         publicEvents.Found = False
 
@@ -55,14 +55,14 @@ Partial Public Class ReviewRecords
         End If
         ' Rows are put in ascending date order while the merge dialog is open, then the earlier
         ' sort column and direction are put back.
-        SelectedSortOrder = DataGridView1.SortedColumn
+        PreviousSortColumn = DataGridView1.SortedColumn
         Dim SelectedDirection As SortOrder = DataGridView1.SortOrder
         DataGridView1.Sort(DataGridView1.Columns(3), System.ComponentModel.ListSortDirection.Ascending)
         MergeBarGraph.ShowDialog()
         If SelectedDirection = SortOrder.Ascending Then
-            DataGridView1.Sort(SelectedSortOrder, System.ComponentModel.ListSortDirection.Ascending)
+            DataGridView1.Sort(PreviousSortColumn, System.ComponentModel.ListSortDirection.Ascending)
         Else
-            DataGridView1.Sort(SelectedSortOrder, System.ComponentModel.ListSortDirection.Descending)
+            DataGridView1.Sort(PreviousSortColumn, System.ComponentModel.ListSortDirection.Descending)
         End If
     End Sub
 
