@@ -62,7 +62,6 @@ Partial Public Class ShowSimulations
             ' Rows come in Index order, and the second column supplies the menu text.
             LocalRows = MyData.Titles.Select(Nothing, "Index ASC", DataViewRowState.CurrentRows)
             If LocalRows.Length > 0 Then
-                Dim C As New RadMenuItem
                 For Each R As DataRow In LocalRows
                     ToolStripButtonCurves.DropDownItems.Add(CStr(R(1)), Nothing)
                 Next
