@@ -129,7 +129,7 @@ Partial Public Class ShowSimulations
             My.Forms.ProgressDialog.Label1.Text = "Generating Analysis Graphs - " & My.Computer.FileSystem.GetName(SignaturePath(Record))
             My.Application.DoEvents()
 
-            Dim red As Pen = Pens.Black
+            Dim TracePen As Pen = Pens.Black
 
             For HoleRow = 0 To DataPoints
                 For GraphType = 0 To 5
@@ -154,11 +154,11 @@ Partial Public Class ShowSimulations
                         g.Clear(Color.White)
 
                         If GraphType = 0 Then
-                            red = New Pen(My.Settings.ColorRadial)
+                            TracePen = New Pen(My.Settings.ColorRadial)
                         ElseIf GraphType = 1 Then
-                            red = New Pen(My.Settings.ColorVertical)
+                            TracePen = New Pen(My.Settings.ColorVertical)
                         ElseIf GraphType = 2 Then
-                            red = New Pen(My.Settings.ColorTransverse)
+                            TracePen = New Pen(My.Settings.ColorTransverse)
                         End If
 
                         Dim LastPos As New Point(0, Thumb(0, 0, 0).Height / 2)
@@ -174,7 +174,7 @@ Partial Public Class ShowSimulations
                                 ' Stopping leaves the rows already loaded in ABWGraphs; the grid
                                 ' is not bound and the progress dialog is not closed here.
                                 g.Dispose()
-                                red.Dispose()
+                                TracePen.Dispose()
                                 DisposeThumbs(Thumb)
                                 Exit Sub
                             End If
@@ -201,17 +201,17 @@ Partial Public Class ShowSimulations
                                 If Math.Abs(Waveform(Record, HoleRow, GraphType, i)) / WaveformMaximum(Record) <= 1 Then
                                     ' Each change is drawn as a step: first horizontal at the old
                                     ' level, then vertical to the new value.
-                                    g.DrawLine(red, LastPos.X, LastPos.Y, CurPos.X, LastPos.Y)
+                                    g.DrawLine(TracePen, LastPos.X, LastPos.Y, CurPos.X, LastPos.Y)
                                     LastPos.X = CurPos.X
-                                    g.DrawLine(red, LastPos.X, LastPos.Y, CurPos.X, CurPos.Y)
+                                    g.DrawLine(TracePen, LastPos.X, LastPos.Y, CurPos.X, CurPos.Y)
                                     LastPos.Y = CurPos.Y
                                 End If
                             End If
 
-                            g.DrawLine(red, LastPos.X, LastPos.Y, CurPos.X, CurPos.Y)
+                            g.DrawLine(TracePen, LastPos.X, LastPos.Y, CurPos.X, CurPos.Y)
                         Next
                         g.Dispose()
-                        red.Dispose()
+                        TracePen.Dispose()
                     Next GraphType
 
                     'create new graph for vector frequency graphs
@@ -220,11 +220,11 @@ Partial Public Class ShowSimulations
                         g.Clear(Color.White)
 
                         If GraphType = 0 Then
-                            red = New Pen(My.Settings.ColorRadial)
+                            TracePen = New Pen(My.Settings.ColorRadial)
                         ElseIf GraphType = 1 Then
-                            red = New Pen(My.Settings.ColorVertical)
+                            TracePen = New Pen(My.Settings.ColorVertical)
                         ElseIf GraphType = 2 Then
-                            red = New Pen(My.Settings.ColorTransverse)
+                            TracePen = New Pen(My.Settings.ColorTransverse)
                         End If
 
                         ' Frequency bins per hertz. With an upper bound of 1000 and ABWFilterEnd
@@ -241,13 +241,13 @@ Partial Public Class ShowSimulations
                             ' Scaled against FFTAmplitude so the largest value for this row
                             ' reaches the top. The line starts from the bottom-left corner.
                             NextY = Thumb(0, 0, 0).Height - Frequency(Record, HoleRow, GraphType, i) / FFTAmplitude(Record, HoleRow) * Thumb(0, 0, 0).Height
-                            g.DrawLine(red, LastX, LastY, NextX, NextY)
+                            g.DrawLine(TracePen, LastX, LastY, NextX, NextY)
 
                             LastX = NextX
                             LastY = NextY
                         Next i
                         g.Dispose()
-                        red.Dispose()
+                        TracePen.Dispose()
                     Next GraphType
 
                     ' This column order must match ABWGraphs: the keys and delays, the peak, three
