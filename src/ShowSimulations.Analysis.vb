@@ -229,15 +229,15 @@ Partial Public Class ShowSimulations
 
                         ' Frequency bins per hertz. With an upper bound of 1000 and ABWFilterEnd
                         ' 100 this is 10, so ABWFilterStart 2 draws bins 20 to 1000.
-                        Dim Sample As Single = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
+                        Dim BinsPerHz As Single = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
                         Dim LastX As Single = 0
                         Dim NextX As Single = 0
                         Dim LastY As Single = Thumb(0, 0, 0).Height
                         Dim NextY As Single = Thumb(0, 0, 0).Height
-                        For i As Integer = My.Settings.ABWFilterStart * Sample To My.Settings.ABWFilterEnd * Sample
+                        For i As Integer = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
                             ' Maps the filter window onto the full thumbnail width, so the first
                             ' bin in the window is at X 0 and the last at the right edge.
-                            NextX = (i - My.Settings.ABWFilterStart * Sample) / (My.Settings.ABWFilterEnd * Sample - My.Settings.ABWFilterStart * Sample) * Thumb(0, 0, 0).Width
+                            NextX = (i - My.Settings.ABWFilterStart * BinsPerHz) / (My.Settings.ABWFilterEnd * BinsPerHz - My.Settings.ABWFilterStart * BinsPerHz) * Thumb(0, 0, 0).Width
                             ' Scaled against FFTAmplitude so the largest value for this row
                             ' reaches the top. The line starts from the bottom-left corner.
                             NextY = Thumb(0, 0, 0).Height - Frequency(Record, HoleRow, GraphType, i) / FFTAmplitude(Record, HoleRow) * Thumb(0, 0, 0).Height
