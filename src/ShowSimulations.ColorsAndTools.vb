@@ -277,7 +277,7 @@ Partial Public Class ShowSimulations
     End Sub
 
     Private Sub ToolStripButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonSave.Click
-        Dim myheader As String
+        Dim ValuesText As String
         Dim max As Integer
         Dim min As Integer
 
@@ -295,11 +295,11 @@ Partial Public Class ShowSimulations
             End With
             If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.Cursor = Cursors.WaitCursor
-                myheader = "Simulation Values - Signature Waveform " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex))
+                ValuesText = "Simulation Values - Signature Waveform " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex))
                 If DataGridViewValues.SortedColumn IsNot Nothing Then
-                    myheader = myheader & " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
+                    ValuesText = ValuesText & " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
                 End If
-                myheader = myheader & vbNewLine
+                ValuesText = ValuesText & vbNewLine
                 ' 999 is a starting value above any expected hole count, so the first row sets the
                 ' real minimum.
                 min = 999
@@ -311,16 +311,16 @@ Partial Public Class ShowSimulations
                 ' Equal minimum and maximum print as one count. Rows of 10, 10 and 12 holes print
                 ' as "10 to 12".
                 If min = max Then
-                    myheader = myheader & "Holes per Row: " & min & ", Rows: " & My.Settings.SignatureRows & ", Decks: " & My.Settings.SignatureDecks & vbNewLine & vbNewLine
+                    ValuesText = ValuesText & "Holes per Row: " & min & ", Rows: " & My.Settings.SignatureRows & ", Decks: " & My.Settings.SignatureDecks & vbNewLine & vbNewLine
                 Else
-                    myheader = myheader & "Holes per Row: " & min & " to " & max & ", Rows: " & My.Settings.SignatureRows & ", Decks: " & My.Settings.SignatureDecks & vbNewLine & vbNewLine
+                    ValuesText = ValuesText & "Holes per Row: " & min & " to " & max & ", Rows: " & My.Settings.SignatureRows & ", Decks: " & My.Settings.SignatureDecks & vbNewLine & vbNewLine
                 End If
                 ' Do headers
                 For col As Integer = 1 To DataGridViewValues.ColumnCount - 1
                     If col <> DataGridViewValues.ColumnCount - 1 Then
-                        myheader &= DataGridViewValues.Columns(col).HeaderText & ", "
+                        ValuesText &= DataGridViewValues.Columns(col).HeaderText & ", "
                     Else
-                        myheader &= DataGridViewValues.Columns(col).HeaderText & vbNewLine
+                        ValuesText &= DataGridViewValues.Columns(col).HeaderText & vbNewLine
                     End If
                 Next
                 For Row As Integer = 0 To DataGridViewValues.RowCount - 1
@@ -328,15 +328,15 @@ Partial Public Class ShowSimulations
                         If col <> DataGridViewValues.ColumnCount - 1 Then
                             ' FormattedValue is written, so the file shows the same number formats
                             ' as the grid.
-                            myheader += DataGridViewValues.Rows(Row).Cells(col).FormattedValue + ", "
+                            ValuesText += DataGridViewValues.Rows(Row).Cells(col).FormattedValue + ", "
                         Else
-                            myheader += DataGridViewValues.Rows(Row).Cells(col).FormattedValue + vbNewLine
+                            ValuesText += DataGridViewValues.Rows(Row).Cells(col).FormattedValue + vbNewLine
                         End If
                     Next
                 Next
                 ' False replaces any existing file. The dialog has already asked before an
                 ' overwrite.
-                My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, myheader, False)
+                My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, ValuesText, False)
                 Me.Cursor = Cursors.Default
             End If
         End If
