@@ -121,7 +121,6 @@ Partial Public Class ShowSimulations
                 End If 'visible
             Next c
             TitleRowIndex = r
-            Dim ColumnLimit As Integer = r
             For SortIndex = 0 To Me.DataGridViewValues.RowCount - 1
                 r = r + 1 'index starts at zero. Added row numbers start at 1
                 ProgressDialog.ProgressBar1.PerformStep()
