@@ -13,7 +13,7 @@ Partial Public Class ShowSimulations
         Dim c As Integer
         Dim cc As Integer
         Dim TitleRowIndex As Integer
-        Dim SignaturePath As String
+        Dim HeadingLine As String
         Dim SortIndex As Integer
         Dim OnlyLF As String
         Dim mychar As Char
@@ -47,21 +47,21 @@ Partial Public Class ShowSimulations
             End If
 
             If publicEvents.SignatureHeading(publicEvents.SimulationIndex).Length > 1 Then
-                SignaturePath = ""
+                HeadingLine = ""
                 For Each mychar In publicEvents.SignatureHeading(publicEvents.SimulationIndex)
                     ' Any character with code 13 or below ends a heading line, including tab, CR
                     ' and LF. A CR+LF pair therefore writes an extra empty row.
                     If Asc(mychar) > 13 Then
-                        SignaturePath &= mychar
+                        HeadingLine &= mychar
                     Else ' write this string and start a new one with the next character.
-                        ws.Cells(r, 1).Value = SignaturePath
+                        ws.Cells(r, 1).Value = HeadingLine
                         ws.Cells(r, 1).Font.name = My.Settings.ReportHeadingsFont.Name
-                        SignaturePath = ""
+                        HeadingLine = ""
                         r = r + 1
                     End If
                 Next
                 ' Writes the text after the last break, or the whole heading if it has no break.
-                ws.Cells(r, 1).Value = SignaturePath
+                ws.Cells(r, 1).Value = HeadingLine
                 ws.Cells(r, 1).Font.name = My.Settings.ReportHeadingsFont.Name
                 r = r + 1
             End If
