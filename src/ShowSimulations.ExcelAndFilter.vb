@@ -15,7 +15,7 @@ Partial Public Class ShowSimulations
         Dim TitleRowIndex As Integer
         Dim HeadingLine As String
         Dim SortIndex As Integer
-        Dim OnlyLF As String
+        Dim SortNote As String
         Dim mychar As Char
         Try
             'get a new workbook.
@@ -103,11 +103,11 @@ Partial Public Class ShowSimulations
                 End If
             Next
             r = r + 1
-            OnlyLF = ""
+            SortNote = ""
             ' The active grid sort, if any, is noted in the title so the exported row order can be
             ' understood.
-            If Not DataGridViewValues.SortedColumn Is Nothing Then OnlyLF = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & CType(DataGridViewValues.SortOrder, System.Windows.Forms.SortOrder).ToString & "]"
-            ws.Cells(r, 1).value = "Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(publicEvents.SignaturePath(publicEvents.SimulationIndex)) & OnlyLF
+            If Not DataGridViewValues.SortedColumn Is Nothing Then SortNote = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & CType(DataGridViewValues.SortOrder, System.Windows.Forms.SortOrder).ToString & "]"
+            ws.Cells(r, 1).value = "Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(publicEvents.SignaturePath(publicEvents.SimulationIndex)) & SortNote
             ProgressDialog.ProgressBar1.PerformStep()
             My.Application.DoEvents()
             r = r + 1
