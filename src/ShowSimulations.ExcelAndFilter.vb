@@ -106,7 +106,7 @@ Partial Public Class ShowSimulations
             SortNote = ""
             ' The active grid sort, if any, is noted in the title so the exported row order can be
             ' understood.
-            If Not DataGridViewValues.SortedColumn Is Nothing Then SortNote = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & CType(DataGridViewValues.SortOrder, System.Windows.Forms.SortOrder).ToString & "]"
+            If Not DataGridViewValues.SortedColumn Is Nothing Then SortNote = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
             ws.Cells(r, 1).value = "Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(publicEvents.SignaturePath(publicEvents.SimulationIndex)) & SortNote
             ProgressDialog.ProgressBar1.PerformStep()
             My.Application.DoEvents()
