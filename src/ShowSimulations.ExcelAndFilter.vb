@@ -14,7 +14,7 @@ Partial Public Class ShowSimulations
         Dim cc As Integer
         Dim TitleRowIndex As Integer
         Dim HeadingLine As String
-        Dim SortIndex As Integer
+        Dim RowIndex As Integer
         Dim SortNote As String
         Dim mychar As Char
         Try
@@ -73,9 +73,9 @@ Partial Public Class ShowSimulations
             Else
                 ws.Cells(r, 1).value = CStr(publicEvents.SignatureHolesperRow.GetUpperBound(0) + 1) & " Row   "
             End If
-            For SortIndex = 0 To publicEvents.SignatureHolesperRow.GetUpperBound(0)
+            For RowIndex = 0 To publicEvents.SignatureHolesperRow.GetUpperBound(0)
                 ' Each row's hole count is appended to the same cell, not written to new rows.
-                ws.Cells(r, 1).value += "Row " & CStr(SortIndex + 1) & ": " & CStr(publicEvents.SignatureHolesperRow(SortIndex)) & " Holes   "
+                ws.Cells(r, 1).value += "Row " & CStr(RowIndex + 1) & ": " & CStr(publicEvents.SignatureHolesperRow(RowIndex)) & " Holes   "
             Next
             If My.Settings.SignatureDecks > 0 Then
                 ws.Cells(r, 1).value += "Decks: " & CStr(My.Settings.SignatureDecks)
@@ -121,7 +121,7 @@ Partial Public Class ShowSimulations
                 End If 'visible
             Next c
             TitleRowIndex = r
-            For SortIndex = 0 To Me.DataGridViewValues.RowCount - 1
+            For RowIndex = 0 To Me.DataGridViewValues.RowCount - 1
                 r = r + 1 'index starts at zero. Added row numbers start at 1
                 ProgressDialog.ProgressBar1.PerformStep()
                 My.Application.DoEvents()
@@ -139,14 +139,14 @@ Partial Public Class ShowSimulations
                             Case 4 To 8
                                 ' FormattedValue sends the text as shown in the grid, not the
                                 ' underlying number.
-                                ws.Cells(r, cc + 1).value = DataGridViewValues.Rows(SortIndex).Cells(c).FormattedValue
+                                ws.Cells(r, cc + 1).value = DataGridViewValues.Rows(RowIndex).Cells(c).FormattedValue
                             Case Else
-                                ws.Cells(r, cc + 1).value = DataGridViewValues.Rows(SortIndex).Cells(c).FormattedValue
+                                ws.Cells(r, cc + 1).value = DataGridViewValues.Rows(RowIndex).Cells(c).FormattedValue
                         End Select
                         cc = cc + 1
                     End If 'visible
                 Next c
-            Next SortIndex 'row
+            Next RowIndex 'row
             ' Formatting covers columns 1 to 20, from the heading row to the last data row
             ' written.
             ws.Columns.Range(ws.Cells(TitleRowIndex, 1), ws.Cells(r, 20)).HorizontalAlignment = 3
