@@ -243,39 +243,39 @@ Partial Public Class ShowSimulations
     ''' </summary>
     Private Sub ResetFilter()
         Dim i As Integer
-        Dim PeakAmplitude As Single
+        Dim UpperLimit As Single
         DataGridViewFilter.Rows.Clear() 'This sets the start and end filter values to min an max values in the data set.
         DataGridViewFilter.Rows.Add("Hole", "The delay between holes", HoleDelays(0), HoleDelays(DataPoints))
         DataGridViewFilter.Rows.Add("Row", "The delay between rows", RowDelays(0), RowDelays(DataPoints))
         DataGridViewFilter.Rows.Add("Deck", "The delay between decks", DeckDelays(0), DeckDelays(DataPoints))
-        ' PeakAmplitude starts at 0, so an empty array or all-negative maxima give an upper bound
+        ' UpperLimit starts at 0, so an empty array or all-negative maxima give an upper bound
         ' of 0.
         For i = 0 To WaveformMaximum.GetUpperBound(0)
-            PeakAmplitude = Math.Max(WaveformMaximum(i), PeakAmplitude)
+            UpperLimit = Math.Max(WaveformMaximum(i), UpperLimit)
         Next
-        DataGridViewFilter.Rows.Add("Peak", "The simulated peak amplitude", 0, Format(PeakAmplitude, My.Settings.UnitsFormat))
-        DataGridViewFilter.Rows.Add("R", "The simulated peak radial amplitude", 0, Format(PeakAmplitude, My.Settings.UnitsFormat))
-        DataGridViewFilter.Rows.Add("V", "The simulated peak vertical amplitude", 0, Format(PeakAmplitude, My.Settings.UnitsFormat))
-        DataGridViewFilter.Rows.Add("T", "The simulated peak transverse amplitude", 0, Format(PeakAmplitude, My.Settings.UnitsFormat))
+        DataGridViewFilter.Rows.Add("Peak", "The simulated peak amplitude", 0, Format(UpperLimit, My.Settings.UnitsFormat))
+        DataGridViewFilter.Rows.Add("R", "The simulated peak radial amplitude", 0, Format(UpperLimit, My.Settings.UnitsFormat))
+        DataGridViewFilter.Rows.Add("V", "The simulated peak vertical amplitude", 0, Format(UpperLimit, My.Settings.UnitsFormat))
+        DataGridViewFilter.Rows.Add("T", "The simulated peak transverse amplitude", 0, Format(UpperLimit, My.Settings.UnitsFormat))
         ' The vector sum bound is 1.4 times the peak. A peak of 10 gives 14.
-        DataGridViewFilter.Rows.Add("VS", "The simulated peak vector sum amplitude", 0, Format(PeakAmplitude * 1.4, My.Settings.UnitsFormat))
+        DataGridViewFilter.Rows.Add("VS", "The simulated peak vector sum amplitude", 0, Format(UpperLimit * 1.4, My.Settings.UnitsFormat))
         DataGridViewFilter.Rows.Add("RHz", "The simulated peak radial FFT frequency", My.Settings.ABWFilterStart, My.Settings.ABWFilterEnd)
         ' Reset so the amplitude maximum does not carry into the H/L scan.
-        PeakAmplitude = 0
+        UpperLimit = 0
         ' Loops over WaveformMaximum's bound to index MaxHL, so MaxHL must have at least as many
         ' entries.
         For i = 0 To WaveformMaximum.GetUpperBound(0)
-            PeakAmplitude = Math.Max(MaxHL(i), PeakAmplitude)
+            UpperLimit = Math.Max(MaxHL(i), UpperLimit)
         Next
         ' The single MaxHL maximum is the upper bound for RHL, VHL and THL. VSHL gets 1.4 times
         ' it.
-        DataGridViewFilter.Rows.Add("RHL", "The radial high/low frequency ratio", 0, Format(PeakAmplitude, "0.00"))
+        DataGridViewFilter.Rows.Add("RHL", "The radial high/low frequency ratio", 0, Format(UpperLimit, "0.00"))
         DataGridViewFilter.Rows.Add("VHz", "The simulated peak vertical FFT frequency", My.Settings.ABWFilterStart, My.Settings.ABWFilterEnd)
-        DataGridViewFilter.Rows.Add("VHL", "The vertical high/low frequency ratio", 0, Format(PeakAmplitude, "0.00"))
+        DataGridViewFilter.Rows.Add("VHL", "The vertical high/low frequency ratio", 0, Format(UpperLimit, "0.00"))
         DataGridViewFilter.Rows.Add("THz", "The simulated peak transverse FFT frequency", My.Settings.ABWFilterStart, My.Settings.ABWFilterEnd)
-        DataGridViewFilter.Rows.Add("THL", "The transverse high/low frequency ratio", 0, Format(PeakAmplitude, "0.00"))
+        DataGridViewFilter.Rows.Add("THL", "The transverse high/low frequency ratio", 0, Format(UpperLimit, "0.00"))
         DataGridViewFilter.Rows.Add("VSHz", "A value for the combined FFT frequencies", My.Settings.ABWFilterStart, My.Settings.ABWFilterEnd)
-        DataGridViewFilter.Rows.Add("VSHL", "A value for the combined high/low frequency ratios", 0, Format(PeakAmplitude * 1.4, "0.00"))
+        DataGridViewFilter.Rows.Add("VSHL", "A value for the combined high/low frequency ratios", 0, Format(UpperLimit * 1.4, "0.00"))
         FilterString = ""
     End Sub
 End Class
