@@ -257,7 +257,7 @@ Partial Public Class ShowSimulations
     ' Purpose: Sort the columns in ascending/descending order
     Private Sub ShowSorting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridViewValues.ColumnHeaderMouseClick, DataGridViewColors.ColumnHeaderMouseClick, DataGridViewGraphs.ColumnHeaderMouseClick
         Dim previousColumn As DataGridViewColumn
-        Dim previousSortDirection As ComponentModel.ListSortDirection
+        Dim NewSortDirection As ComponentModel.ListSortDirection
         Dim previouslyAscending As Boolean
         Me.Cursor = Cursors.WaitCursor
         ' sender is late-bound, so this handler serves any of the three grids it is wired to.
@@ -274,16 +274,16 @@ Partial Public Class ShowSimulations
             End If
             ' Toggle the sort direction
             If previouslyAscending = True Then
-                previousSortDirection = ComponentModel.ListSortDirection.Descending
+                NewSortDirection = ComponentModel.ListSortDirection.Descending
             Else
-                previousSortDirection = ComponentModel.ListSortDirection.Ascending
+                NewSortDirection = ComponentModel.ListSortDirection.Ascending
                 previousColumn.HeaderCell.SortGlyphDirection = SortOrder.None
             End If
         Else
-            previousSortDirection = ComponentModel.ListSortDirection.Ascending
+            NewSortDirection = ComponentModel.ListSortDirection.Ascending
         End If
-        sender.Sort(newColumn, previousSortDirection) ' Sort the selected column
-        If previousSortDirection = ComponentModel.ListSortDirection.Ascending Then
+        sender.Sort(newColumn, NewSortDirection) ' Sort the selected column
+        If NewSortDirection = ComponentModel.ListSortDirection.Ascending Then
             newColumn.HeaderCell.SortGlyphDirection = SortOrder.Ascending
         Else
             newColumn.HeaderCell.SortGlyphDirection = SortOrder.Descending
