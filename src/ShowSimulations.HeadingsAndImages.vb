@@ -65,8 +65,7 @@ Partial Public Class ShowSimulations
         ' unchanged.
         FontDialog1.Font = My.Settings.SignatureFont
         FontDialog1.ShowColor = False
-        Dim dr As DialogResult = FontDialog1.ShowDialog
-        If dr = Windows.Forms.DialogResult.OK Then
+        If FontDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             My.Settings.SignatureFont = FontDialog1.Font
             RefreshGrids(Me)
         End If
