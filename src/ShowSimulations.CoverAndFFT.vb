@@ -15,12 +15,11 @@ Partial Public Class ShowSimulations
         Dim drow As DataGridViewRow
         Dim face As Font
         Dim sPrintParams As String = ""
-        Dim flagmode As Boolean = Flag
 
         sf.Alignment = System.Drawing.StringAlignment.Center
 
 
-        If flagmode = True Then
+        If Flag = True Then
             face = New Font("MS Sans Serif", 12, FontStyle.Bold)
 
             ' With centred alignment, each line is centred on this X, which is half the printable
