@@ -47,21 +47,21 @@ Partial Public Class ShowSimulations
             g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) & sPrintParams, face, br, Xpoint, Ypoint, sf)
             Ypoint += 2 * g.MeasureString("T", face).Height
 
-            Dim fString As String = ""
+            Dim HolesText As String = ""
             ' GetUpperBound(0) is the row count minus one, so a value above 0 means plural. For
             ' example, an upper bound of 2 prints "3 Rows".
             If SignatureHolesperRow.GetUpperBound(0) > 0 Then
-                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
+                HolesText = HolesText & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
             Else
-                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
+                HolesText = HolesText & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
             End If
             For Index = 0 To SignatureHolesperRow.GetUpperBound(0)
-                fString = fString & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
+                HolesText = HolesText & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
             Next
             If My.Settings.SignatureDecks > 0 Then
-                fString = fString & "Decks: " & My.Settings.SignatureDecks
+                HolesText = HolesText & "Decks: " & My.Settings.SignatureDecks
             End If
-            g.DrawString(fString, face, br, Xpoint, Ypoint, sf)
+            g.DrawString(HolesText, face, br, Xpoint, Ypoint, sf)
             Ypoint += 2 * g.MeasureString("T", face).Height
 
             g.DrawString("Filter Parameters", face, br, Xpoint, Ypoint, sf)
@@ -104,19 +104,19 @@ Partial Public Class ShowSimulations
             g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)), face, br, Xpoint, Ypoint, sf)
             Ypoint += g.MeasureString("T", face).Height
 
-            Dim fString As String = ""
+            Dim HolesText As String = ""
             If SignatureHolesperRow.GetUpperBound(0) > 0 Then
-                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
+                HolesText = HolesText & SignatureHolesperRow.GetUpperBound(0) + 1 & " Rows   "
             Else
-                fString = fString & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
+                HolesText = HolesText & SignatureHolesperRow.GetUpperBound(0) + 1 & " Row   "
             End If
             For Index = 0 To SignatureHolesperRow.GetUpperBound(0)
-                fString = fString & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
+                HolesText = HolesText & "Row " & Index + 1 & ": " & SignatureHolesperRow(Index) & " Holes   "
             Next
             If My.Settings.SignatureDecks > 0 Then
-                fString = fString & "Decks: " & My.Settings.SignatureDecks
+                HolesText = HolesText & "Decks: " & My.Settings.SignatureDecks
             End If
-            g.DrawString(fString, face, br, Xpoint, Ypoint, sf)
+            g.DrawString(HolesText, face, br, Xpoint, Ypoint, sf)
             ' Compact mode always adds the taller of the two heading heights, even when neither
             ' heading was drawn.
             Ypoint += System.Math.Max(g.MeasureString(TextBoxHeading.Text, face).Height, g.MeasureString(SignatureHeading(SimulationIndex), face).Height)
