@@ -14,7 +14,7 @@ Partial Public Class ShowSimulations
         Dim sf As New StringFormat
         Dim drow As DataGridViewRow
         Dim face As Font
-        Dim sPrintParams As String = ""
+        Dim SortNote As String = ""
 
         sf.Alignment = System.Drawing.StringAlignment.Center
 
@@ -42,9 +42,9 @@ Partial Public Class ShowSimulations
             End If
             ' The sort column and direction are only added to the title in the full cover.
             If Not DataGridViewValues.SortedColumn Is Nothing Then
-                sPrintParams = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
+                SortNote = " [Sorted by " & DataGridViewValues.SortedColumn.HeaderText & " " & DataGridViewValues.SortOrder.ToString & "]"
             End If
-            g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) & sPrintParams, face, br, Xpoint, Ypoint, sf)
+            g.DrawString("Signature Analysis Values - Signature: " & My.Computer.FileSystem.GetName(SignaturePath(SimulationIndex)) & SortNote, face, br, Xpoint, Ypoint, sf)
             Ypoint += 2 * g.MeasureString("T", face).Height
 
             Dim HolesText As String = ""
