@@ -136,7 +136,7 @@ Partial Public Class ShowSimulations
 
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonFFT.Click
+    Private Sub ToolStripButtonFFT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonFFT.Click
         Dim ISignature As Integer
         Dim Index As Integer
         Dim bmp_DisplayCV As Bitmap
