@@ -137,7 +137,7 @@ Partial Public Class ShowSimulations
     End Sub
 
     Private Sub ToolStripButtonFFT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonFFT.Click
-        Dim ISignature As Integer
+        Dim DataPointIndex As Integer
         Dim Index As Integer
         Dim bmp_DisplayCV As Bitmap
         Dim gDisplayCV As Graphics
@@ -146,7 +146,7 @@ Partial Public Class ShowSimulations
 
 
         ' Modes 0, 1 and 2 each read the current row of their own grid. For any other mode
-        ' ISignature stays 0.
+        ' DataPointIndex stays 0.
         If My.Settings.SimulationResultsDisplay = 3 Then
             MsgBox("This option cannot be used with the 3D Graphs annalysis.", MsgBoxStyle.Information)
             Exit Sub
@@ -160,11 +160,11 @@ Partial Public Class ShowSimulations
                     ViewSimulationFFT.Text = "View Simulation FFT - Hole Delay: " & DataGridViewValues.CurrentRow.Cells(1).Value.ToString & ", Row Delay: " & DataGridViewValues.CurrentRow.Cells(2).Value.ToString & ", Deck Delay: " & DataGridViewValues.CurrentRow.Cells(3).Value.ToString
 
                     ' The search runs to DataPoints inclusive, so the delay arrays need DataPoints
-                    ' + 1 entries. If nothing matches, ISignature stays 0 and the first data point
+                    ' + 1 entries. If nothing matches, DataPointIndex stays 0 and the first data point
                     ' is graphed.
                     For Index = 0 To DataPoints ' Loop until record found
                         If HoleDelays(Index) = DataGridViewValues.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewValues.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewValues.CurrentRow.Cells(3).Value Then
-                            ISignature = Index
+                            DataPointIndex = Index
                             Exit For
                         End If
                     Next
@@ -177,7 +177,7 @@ Partial Public Class ShowSimulations
 
                     For Index = 0 To DataPoints ' Loop until record found
                         If HoleDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewGraphs.CurrentRow.Cells(3).Value Then
-                            ISignature = Index
+                            DataPointIndex = Index
                             Exit For
                         End If
                     Next
@@ -190,7 +190,7 @@ Partial Public Class ShowSimulations
 
                     For Index = 0 To DataPoints ' Loop until record found
                         If HoleDelays(Index) = DataGridViewColors.CurrentRow.Cells(1).Value And RowDelays(Index) = DataGridViewColors.CurrentRow.Cells(2).Value And DeckDelays(Index) = DataGridViewColors.CurrentRow.Cells(3).Value Then
-                            ISignature = Index
+                            DataPointIndex = Index
                             Exit For
                         End If
                     Next
@@ -200,7 +200,7 @@ Partial Public Class ShowSimulations
 
         ' FFTAmplitude is the divisor when scaling the curve. When it is not positive, nothing is
         ' drawn and the dialog is not shown.
-        If FFTAmplitude(SimulationIndex, ISignature) > 0 Then
+        If FFTAmplitude(SimulationIndex, DataPointIndex) > 0 Then
 
             Dim yEndPoint As Single ' pixels
             Dim aEndPoint As Single ' amplitude
@@ -268,7 +268,7 @@ Partial Public Class ShowSimulations
                     'convert to pixel in y coordinate
                     aEndPoint = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
                     ' Need to scale the frequencty data
-                    yEndPoint = intO + intY - (Frequency(SimulationIndex, ISignature, Index, i) / FFTAmplitude(SimulationIndex, ISignature)) * intY
+                    yEndPoint = intO + intY - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * intY
                     gDisplayCV.DrawLine(pn, LastyEndPoint, LastaEndPoint, aEndPoint, yEndPoint)
 
                     ' The end point carries forward so consecutive segments join into one line.
