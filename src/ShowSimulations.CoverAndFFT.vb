@@ -206,8 +206,8 @@ Partial Public Class ShowSimulations
             Dim aEndPoint As Single ' amplitude
             Dim LastyEndPoint As Single
             Dim LastaEndPoint As Single
-            Dim intY As Object
-            Dim intO As Object
+            Dim PlotHeight As Object
+            Dim PlotTop As Object
             sf.Alignment = System.Drawing.StringAlignment.Center
 
             ' Use dots to differentiate
@@ -221,10 +221,10 @@ Partial Public Class ShowSimulations
                 gDisplayCV.Clear(Color.White)
 
                 ' The top margin is 20 px and the plot height is the bitmap height less 50. The
-                ' baseline at intO + intY therefore sits 30 px above the bottom, leaving room for
+                ' baseline at PlotTop + PlotHeight therefore sits 30 px above the bottom, leaving room for
                 ' tick labels and the axis title.
-                intO = 20
-                intY = bmp_DisplayCV.Height - 50
+                PlotTop = 20
+                PlotHeight = bmp_DisplayCV.Height - 50
                 Dim labelFont As New Font("Arial", 8, FontStyle.Regular)
                 If Index = 0 Then
                     pn = New Pen(My.Settings.ColorRadial)
@@ -247,28 +247,28 @@ Partial Public Class ShowSimulations
                 ' LastyEndPoint and aEndPoint hold x, while LastaEndPoint and yEndPoint hold y.
                 ' The first segment therefore starts at the bottom-left corner.
                 LastaEndPoint = bmp_DisplayCV.Height
-                yEndPoint = intY
+                yEndPoint = PlotHeight
                 gDisplayCV.DrawString("Frequency (Hz)", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, bmp_DisplayCV.Height - (gDisplayCV.MeasureString("F", labelFont).Height), sf)
-                gDisplayCV.DrawLine(pn, 0, intO + intY, bmp_DisplayCV.Width, intO + intY)
+                gDisplayCV.DrawLine(pn, 0, PlotTop + PlotHeight, bmp_DisplayCV.Width, PlotTop + PlotHeight)
                 ' The axis line above is solid. Only the grid lines are dotted, and solid is
                 ' restored before the curve.
                 pn.DashStyle = Drawing2D.DashStyle.Dot
                 ' There is a grid line and label every tenth of ABWFilterEnd. For example, 100 Hz
                 ' gives lines at 0, 10, … 100.
                 For i As Integer = 0 To My.Settings.ABWFilterEnd Step CInt(My.Settings.ABWFilterEnd / 10)
-                    gDisplayCV.DrawLine(pn, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO + intY, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), intO)
-                    gDisplayCV.DrawString(Format(i, "0.0"), labelFont, Brushes.Black, bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd, intO + intY, sf)
+                    gDisplayCV.DrawLine(pn, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), PlotTop + PlotHeight, CInt(bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd), PlotTop)
+                    gDisplayCV.DrawString(Format(i, "0.0"), labelFont, Brushes.Black, bmp_DisplayCV.Width * i / My.Settings.ABWFilterEnd, PlotTop + PlotHeight, sf)
                 Next
                 labelFont.Dispose()
                 pn.DashStyle = Drawing2D.DashStyle.Solid
                 ' The x axis spreads the bins from ABWFilterStart to ABWFilterEnd across the full
-                ' width. The y value divides the amplitude by FFTAmplitude and multiplies by intY,
-                ' so an amplitude equal to FFTAmplitude reaches the top margin intO.
+                ' width. The y value divides the amplitude by FFTAmplitude and multiplies by PlotHeight,
+                ' so an amplitude equal to FFTAmplitude reaches the top margin PlotTop.
                 For i As Integer = My.Settings.ABWFilterStart * e1 To My.Settings.ABWFilterEnd * e1
                     'convert to pixel in y coordinate
                     aEndPoint = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
                     ' Need to scale the frequencty data
-                    yEndPoint = intO + intY - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * intY
+                    yEndPoint = PlotTop + PlotHeight - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * PlotHeight
                     gDisplayCV.DrawLine(pn, LastyEndPoint, LastaEndPoint, aEndPoint, yEndPoint)
 
                     ' The end point carries forward so consecutive segments join into one line.
