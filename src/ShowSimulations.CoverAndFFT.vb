@@ -202,10 +202,10 @@ Partial Public Class ShowSimulations
         ' drawn and the dialog is not shown.
         If FFTAmplitude(SimulationIndex, DataPointIndex) > 0 Then
 
-            Dim yEndPoint As Single ' pixels
-            Dim aEndPoint As Single ' amplitude
-            Dim LastyEndPoint As Single
-            Dim LastaEndPoint As Single
+            Dim EndY As Single ' pixels
+            Dim EndX As Single ' amplitude
+            Dim LastX As Single
+            Dim LastY As Single
             Dim PlotHeight As Object
             Dim PlotTop As Object
             sf.Alignment = System.Drawing.StringAlignment.Center
@@ -242,12 +242,12 @@ Partial Public Class ShowSimulations
                 ' of 1000 with ABWFilterEnd 100 gives e1 = 10, so 25 Hz is bin 250.
                 e1 = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
 
-                LastyEndPoint = 0
-                aEndPoint = 0
-                ' LastyEndPoint and aEndPoint hold x, while LastaEndPoint and yEndPoint hold y.
+                LastX = 0
+                EndX = 0
+                ' LastX and EndX hold x, while LastY and EndY hold y.
                 ' The first segment therefore starts at the bottom-left corner.
-                LastaEndPoint = bmp_DisplayCV.Height
-                yEndPoint = PlotHeight
+                LastY = bmp_DisplayCV.Height
+                EndY = PlotHeight
                 gDisplayCV.DrawString("Frequency (Hz)", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, bmp_DisplayCV.Height - (gDisplayCV.MeasureString("F", labelFont).Height), sf)
                 gDisplayCV.DrawLine(pn, 0, PlotTop + PlotHeight, bmp_DisplayCV.Width, PlotTop + PlotHeight)
                 ' The axis line above is solid. Only the grid lines are dotted, and solid is
@@ -266,14 +266,14 @@ Partial Public Class ShowSimulations
                 ' so an amplitude equal to FFTAmplitude reaches the top margin PlotTop.
                 For i As Integer = My.Settings.ABWFilterStart * e1 To My.Settings.ABWFilterEnd * e1
                     'convert to pixel in y coordinate
-                    aEndPoint = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
+                    EndX = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
                     ' Need to scale the frequencty data
-                    yEndPoint = PlotTop + PlotHeight - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * PlotHeight
-                    gDisplayCV.DrawLine(pn, LastyEndPoint, LastaEndPoint, aEndPoint, yEndPoint)
+                    EndY = PlotTop + PlotHeight - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * PlotHeight
+                    gDisplayCV.DrawLine(pn, LastX, LastY, EndX, EndY)
 
                     ' The end point carries forward so consecutive segments join into one line.
-                    LastyEndPoint = aEndPoint
-                    LastaEndPoint = yEndPoint
+                    LastX = EndX
+                    LastY = EndY
                 Next
                 gDisplayCV.Dispose()
                 pn.Dispose()
