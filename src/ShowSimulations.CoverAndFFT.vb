@@ -237,10 +237,10 @@ Partial Public Class ShowSimulations
                     gDisplayCV.DrawString("Transverse", labelFont, Brushes.Black, bmp_DisplayCV.Width / 2, 0, sf)
                 End If
                 'Need to convert from pixels to amplitude.
-                Dim e1 As Single
+                Dim BinsPerHz As Single
                 ' Bins per Hz, taking the last bin to be ABWFilterEnd. For example, an upper bound
-                ' of 1000 with ABWFilterEnd 100 gives e1 = 10, so 25 Hz is bin 250.
-                e1 = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
+                ' of 1000 with ABWFilterEnd 100 gives BinsPerHz = 10, so 25 Hz is bin 250.
+                BinsPerHz = UBound(Frequency, 4) / My.Settings.ABWFilterEnd
 
                 LastX = 0
                 EndX = 0
@@ -264,9 +264,9 @@ Partial Public Class ShowSimulations
                 ' The x axis spreads the bins from ABWFilterStart to ABWFilterEnd across the full
                 ' width. The y value divides the amplitude by FFTAmplitude and multiplies by PlotHeight,
                 ' so an amplitude equal to FFTAmplitude reaches the top margin PlotTop.
-                For i As Integer = My.Settings.ABWFilterStart * e1 To My.Settings.ABWFilterEnd * e1
+                For i As Integer = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
                     'convert to pixel in y coordinate
-                    EndX = ((i - (My.Settings.ABWFilterStart * e1)) / ((My.Settings.ABWFilterEnd * e1) - (My.Settings.ABWFilterStart * e1))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
+                    EndX = ((i - (My.Settings.ABWFilterStart * BinsPerHz)) / ((My.Settings.ABWFilterEnd * BinsPerHz) - (My.Settings.ABWFilterStart * BinsPerHz))) * bmp_DisplayCV.Width ' range x coordinates 1 to X Height of Screen
                     ' Need to scale the frequencty data
                     EndY = PlotTop + PlotHeight - (Frequency(SimulationIndex, DataPointIndex, Index, i) / FFTAmplitude(SimulationIndex, DataPointIndex)) * PlotHeight
                     gDisplayCV.DrawLine(pn, LastX, LastY, EndX, EndY)
