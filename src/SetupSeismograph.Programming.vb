@@ -111,7 +111,7 @@ Partial Public Class SetupSeismograph
     ''' one run blocks for at least 12 s.
     ''' </summary>
     Sub DoProgram()
-        Dim Stemp As String
+        Dim SampleRateText As String
         Dim I As Integer
         Dim Box As Control
         Dim T As TextBox
@@ -171,42 +171,42 @@ Partial Public Class SetupSeismograph
         ' The rate code counts down from the type's highest rate, so the same rate gets a
         ' different code on each type. For example, 1024 is 2 on Mini-Seis but 1 on the others.
         If InstrumentType = "Mini-Seis" Then
-            Stemp = TextBoxSampleRate.Text
-            If Stemp = "2048" Then
+            SampleRateText = TextBoxSampleRate.Text
+            If SampleRateText = "2048" Then
                 Buffer &= "1 "
-            ElseIf Stemp = "1024" Then
+            ElseIf SampleRateText = "1024" Then
                 Buffer &= "2 "
-            ElseIf Stemp = "512" Then
+            ElseIf SampleRateText = "512" Then
                 Buffer &= "3 "
-            ElseIf Stemp = "256" Then
+            ElseIf SampleRateText = "256" Then
                 Buffer &= "4 "
-            ElseIf Stemp = "128" Then
+            ElseIf SampleRateText = "128" Then
                 Buffer &= "5 "
-            ElseIf Stemp = "64" Then
+            ElseIf SampleRateText = "64" Then
                 Buffer &= "6 "
-            ElseIf Stemp = "32" Then
+            ElseIf SampleRateText = "32" Then
                 Buffer &= "7 "
             End If
         ElseIf InstrumentType = "Mini-Seis II then" Then
-            Stemp = TextBoxSampleRate.Text
-            If Stemp = "1024" Then
+            SampleRateText = TextBoxSampleRate.Text
+            If SampleRateText = "1024" Then
                 Buffer &= "1 "
-            ElseIf Stemp = "512" Then
+            ElseIf SampleRateText = "512" Then
                 Buffer &= "2 "
             End If
         Else
-            Stemp = TextBoxSampleRate.Text
-            If Stemp = "1024" Then
+            SampleRateText = TextBoxSampleRate.Text
+            If SampleRateText = "1024" Then
                 Buffer &= "1 "
-            ElseIf Stemp = "512" Then
+            ElseIf SampleRateText = "512" Then
                 Buffer &= "2 "
-            ElseIf Stemp = "256" Then
+            ElseIf SampleRateText = "256" Then
                 Buffer &= "3 "
-            ElseIf Stemp = "128" Then
+            ElseIf SampleRateText = "128" Then
                 Buffer &= "4 "
-            ElseIf Stemp = "64" Then
+            ElseIf SampleRateText = "64" Then
                 Buffer &= "5 "
-            ElseIf Stemp = "32" Then
+            ElseIf SampleRateText = "32" Then
                 Buffer &= "6 "
             End If
         End If
