@@ -8,10 +8,10 @@ Partial Public Class SetupSeismograph
     ''' seconds each separate the groups, and the progress bar advances once per group.
     ''' </summary>
     Sub DoEncodeProgram()
-        Dim x As Integer
-        Dim y As Integer
-        Dim z As Integer
-        Dim aa As Integer
+        Dim MinuteNumber As Integer
+        Dim MonthNumber As Integer
+        Dim DayNumber As Integer
+        Dim HourNumber As Integer
         Dim i As Integer
 
         'Turn block mode off
@@ -233,8 +233,8 @@ Partial Public Class SetupSeismograph
         publicEvents.SendData(2) = Asc(vbCr)
         ' The date text is converted to a date before the month is taken. Single-digit months are
         ' padded, so 3 is sent as "03".
-        y = Month(TextBoxDate.Text)
-        If y < 10 Then
+        MonthNumber = Month(TextBoxDate.Text)
+        If MonthNumber < 10 Then
             publicEvents.SendData(0) = Asc("0")
             publicEvents.SendData(1) = (Asc(Month(TextBoxDate.Text)))
         Else
@@ -243,8 +243,8 @@ Partial Public Class SetupSeismograph
         End If
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
         'day
-        z = DateAndTime.Day(TextBoxDate.Text)
-        If z < 10 Then
+        DayNumber = DateAndTime.Day(TextBoxDate.Text)
+        If DayNumber < 10 Then
             publicEvents.SendData(0) = Asc("0")
             publicEvents.SendData(1) = Asc(DateAndTime.Day(TextBoxDate.Text))
         Else
@@ -257,8 +257,8 @@ Partial Public Class SetupSeismograph
         publicEvents.SendData(1) = Asc(Mid(Year(TextBoxDate.Text), 4, 1))
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
         'hour
-        aa = Hour(TextBoxTime.Text)
-        If aa < 10 Then
+        HourNumber = Hour(TextBoxTime.Text)
+        If HourNumber < 10 Then
             publicEvents.SendData(0) = Asc("0")
             publicEvents.SendData(1) = (Asc(Hour(TextBoxTime.Text)))
         Else
@@ -268,8 +268,8 @@ Partial Public Class SetupSeismograph
         publicEvents.streamform.stream.Write(publicEvents.SendData, 0, UBound(publicEvents.SendData) + 1)
 
         'minute
-        x = Minute(TextBoxTime.Text)
-        If x < 10 Then
+        MinuteNumber = Minute(TextBoxTime.Text)
+        If MinuteNumber < 10 Then
             publicEvents.SendData(0) = Asc("0")
             publicEvents.SendData(1) = (Asc(Minute(TextBoxTime.Text)))
         Else
