@@ -31,7 +31,6 @@ Partial Public Class ReviewRecords
         My.Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False
-        Dim SummaryText As String = ""
         Dim i As Integer
         Dim k As Integer
         Dim d3 As Integer
