@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Device routines that the callers use and that were missing: GetInstrument, GetGo,
 ''' GetMaintenanceMode, GetHexMode and GetLastEvent. They follow the Get* routines of
-''' PublicEvents.6.vb: write SendData, log it to CaptureBuffer, then poll dataflag() until the
+''' publicEvents.CommonGetCommands.vb: write SendData, log it to CaptureBuffer, then poll dataflag() until the
 ''' reply marker arrives or My.Settings.ResponseTimeout seconds pass without new data.
 ''' </summary>
 Partial Module publicEvents
