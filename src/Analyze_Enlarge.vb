@@ -616,15 +616,15 @@ Public Class Analyze_Enlarge
         Dim MyFormat As New StringFormat
         MyFormat.Alignment = StringAlignment.Center
         Dim TitleCenter As Integer = Center
-        ' Beetle is a running vertical position. It starts half a line down for the title and then
+        ' CurrentY is a running vertical position. It starts half a line down for the title and then
         ' moves 1.25 lines for the panels.
-        Dim Beetle As Integer = GraphTop + 0.5 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
+        Dim CurrentY As Integer = GraphTop + 0.5 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
         Dim MyPen As New Pen(Color.Black, 1)
         Dim ReportFont As Object
         ReportFont = New Font(My.Settings.ReportGraphFont.FontFamily, My.Settings.ReportGraphFont.Size / Fontscale, FontStyle.Bold)
-        g.DrawString(CurvesRow("Title"), ReportFont, mybrush, TitleCenter, Beetle, MyFormat)
+        g.DrawString(CurvesRow("Title"), ReportFont, mybrush, TitleCenter, CurrentY, MyFormat)
 
-        Beetle = Beetle + 1.25 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
+        CurrentY = CurrentY + 1.25 * g.MeasureString("I", My.Settings.ReportGraphFont).Height
 
         'count the number of channels.
         Dim NumberofWaves As Integer
@@ -653,10 +653,10 @@ Public Class Analyze_Enlarge
         ReportFont = New Font(My.Settings.ReportGraphFont.FontFamily, CSng(7 / Fontscale), My.Settings.ReportGraphFont.Style)
 
 
-        Dim TextTop As Integer = Beetle + g.MeasureString("I", ReportFont).Height
+        Dim TextTop As Integer = CurrentY + g.MeasureString("I", ReportFont).Height
         ' Leaves two "0.01" label widths per slot for the axis values.
         Dim TextWidth As Integer = SpaceBetweenReports - 2 * g.MeasureString("0.01", ReportFont).Width
-        Dim TextHeight As Integer = GraphBottom - Beetle - 2.1 * g.MeasureString("I", ReportFont).Height
+        Dim TextHeight As Integer = GraphBottom - CurrentY - 2.1 * g.MeasureString("I", ReportFont).Height
 
         Dim Current As Integer
 
