@@ -420,7 +420,7 @@ Public Class Analyze_Enlarge
         Dim mybrush As New SolidBrush(Color.Black)
         Dim MyFormat As New StringFormat
         MyFormat.Alignment = StringAlignment.Center
-        Dim BirdIn As Integer
+        Dim CurrentY As Integer
         Dim MyPen As New Pen(Color.Black, 1)
         Dim ReportFont As Font
         ReportFont = New Font(My.Settings.ReportGraphFont, FontStyle.Bold)
@@ -459,11 +459,11 @@ Public Class Analyze_Enlarge
         Dim GraphWidth As Integer
         Dim PrintAreaHeight As Integer
 
-        PrintTop = BirdIn + 1.5 * Text_h
+        PrintTop = CurrentY + 1.5 * Text_h
         ' Each panel is narrower than its slot by 1.75 two-digit widths, leaving room for the axis
         ' numbers of the next panel.
         GraphWidth = SpaceBetweenReports - 1.75 * Numberwidth
-        PrintAreaHeight = GraphBottom - BirdIn - 2.2 * Text_h
+        PrintAreaHeight = GraphBottom - CurrentY - 2.2 * Text_h
         Dim GraphLeft As Integer = 0
 
         Dim PrintArea As Rectangle
