@@ -766,7 +766,7 @@ Public Class Analyze_Enlarge
                 ' AirUnits 0–3 select dBL, Mb, PSI or Pa. Any other value writes only "Acoustic: "
                 ' with no line break, so the next channel continues on the same line.
                 Select Case My.Settings.AirUnits
-                    Case Is = 0
+                    Case Is = enumAir.dB
                         ' Zero is handled separately because Log10(0) is negative infinity.
                         ' Negative pressures use their magnitude.
                         If Math.Abs(Wave(0, locator)) > 0 Then
@@ -774,11 +774,11 @@ Public Class Analyze_Enlarge
                         Else
                             TextBoxLocator.Text = TextBoxLocator.Text & " 0 dBL" & vbCrLf
                         End If
-                    Case Is = 1
+                    Case Is = enumAir.mbar
                         TextBoxLocator.Text = TextBoxLocator.Text & Format(Wave(0, locator), "0.00 Mb") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
-                    Case Is = 2
+                    Case Is = enumAir.psi
                         TextBoxLocator.Text = TextBoxLocator.Text & Format(0.0145 * Wave(0, locator), "0.0000 PSI") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
-                    Case Is = 3
+                    Case Is = enumAir.Pa_z
                         TextBoxLocator.Text = TextBoxLocator.Text & Format(100 * Wave(0, locator), "0 Pa") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
                 End Select
             ElseIf My.Settings.ShowRadial = True And Strings.Left(Order(I), 1) = "R" Then
@@ -856,17 +856,17 @@ Public Class Analyze_Enlarge
                         If My.Settings.ShowAcoustic = True And Strings.Left(Order(I), 1) = "A" Then
                             TextBoxLocator.Text = TextBoxLocator.Text & "Acoustic: "
                             Select Case My.Settings.AirUnits
-                                Case Is = 0
+                                Case Is = enumAir.dB
                                     If Math.Abs(Analysis(0, locator)) > 0 Then
                                         TextBoxLocator.Text = TextBoxLocator.Text & Format(20 * Log10(Math.Abs(Analysis(0, locator)) / (2.0E-07)), "0 dBL") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
                                     Else
                                         TextBoxLocator.Text = TextBoxLocator.Text & " 0 dBL" & vbCrLf
                                     End If
-                                Case Is = 1
+                                Case Is = enumAir.mbar
                                     TextBoxLocator.Text = TextBoxLocator.Text & Format(Analysis(0, locator), "0.00 Mb") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
-                                Case Is = 2
+                                Case Is = enumAir.psi
                                     TextBoxLocator.Text = TextBoxLocator.Text & Format(0.0145 * Analysis(0, locator), "0.0000 PSI") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
-                                Case Is = 3
+                                Case Is = enumAir.Pa_z
                                     TextBoxLocator.Text = TextBoxLocator.Text & Format(100 * Analysis(0, locator), "0 Pa") & " @ " & Format(GetLocatorFrequency(0, locator), "0.0 Hz") & vbCrLf
                             End Select
                         ElseIf My.Settings.ShowRadial = True And Strings.Left(Order(I), 1) = "R" Then
