@@ -244,7 +244,7 @@ Public Class Analyze_Enlarge
         ' Only types 0, 1 and 2 draw the analysis panel. Any other value leaves PictureBoxAnalysis
         ' as it was.
         Select Case Process_Type
-            Case 0
+            Case DataType.Standard
                 Dim Image0 As Object
                 Image0 = New Bitmap(PictureBoxAnalysis.Width, PictureBoxAnalysis.Height)
                 g = Graphics.FromImage(Image0)
@@ -259,9 +259,9 @@ Public Class Analyze_Enlarge
                 PictureBoxAnalysis.Image = Image0
                 g.Dispose()
                 ReportFont.Dispose()
-            Case 1
+            Case DataType.FastFourier
                 DrawFFTAnalysis()
-            Case 2
+            Case DataType.ZeroCrossing
                 DrawCurvesAnalysis()
         End Select
         ' Runs last so the locator copies the finished waveform image.
