@@ -434,7 +434,7 @@ Public Class Analyze_Enlarge
         If My.Settings.ShowTransverse = True Then NumberofWaves = NumberofWaves + 1
         ' Types 31 and 41 add a second panel for each shown ground channel, and 61 also adds one
         ' for acoustic. For example, type 61 with all four shown gives 8 panels.
-        If Process_Type = 31 Or Process_Type = 41 Then
+        If Process_Type = DataType.DisplacementFastFourier Or Process_Type = DataType.AccelerationFastFourier Then
             If My.Settings.ShowRadial = True Then NumberofWaves = NumberofWaves + 1
             If My.Settings.ShowVertical = True Then NumberofWaves = NumberofWaves + 1
             If My.Settings.ShowTransverse = True Then NumberofWaves = NumberofWaves + 1
@@ -521,7 +521,7 @@ Public Class Analyze_Enlarge
         Next Current
         ' The second set is appended after the first in the same Order sequence. Spectrum indices
         ' 4–7 belong to this set and 0–3 to the first.
-        If Process_Type = 31 Or Process_Type = 41 Or Process_Type = 61 Then
+        If Process_Type = DataType.DisplacementFastFourier Or Process_Type = DataType.AccelerationFastFourier Or Process_Type = 61 Then
             For Current = 0 To 3
                 ' Acoustic gets a second panel only for type 61. Types 31 and 41 have no derived
                 ' acoustic set.
@@ -536,9 +536,9 @@ Public Class Analyze_Enlarge
                     GraphLeft = Spacing + Numberwidth
                     PrintArea = New Rectangle(GraphLeft, PrintTop, GraphWidth, PrintAreaHeight)
                     g.DrawRectangle(MyPen, PrintArea)
-                    If Process_Type = 31 Then
+                    If Process_Type = DataType.DisplacementFastFourier Then
                         DrawFFT(5, "Radial (Dis)", My.Settings.ColorRadial, PrintArea, g)
-                    ElseIf Process_Type = 41 Then
+                    ElseIf Process_Type = DataType.AccelerationFastFourier Then
                         DrawFFT(5, "Radial (Acc)", My.Settings.ColorRadial, PrintArea, g)
                     ElseIf Process_Type = 61 Then
                         DrawFFT(5, "Radial #2", My.Settings.ColorRadial, PrintArea, g)
@@ -549,9 +549,9 @@ Public Class Analyze_Enlarge
                     GraphLeft = Spacing + Numberwidth
                     PrintArea = New Rectangle(GraphLeft, PrintTop, GraphWidth, PrintAreaHeight)
                     g.DrawRectangle(MyPen, PrintArea)
-                    If Process_Type = 31 Then
+                    If Process_Type = DataType.DisplacementFastFourier Then
                         DrawFFT(6, "Vertical (Dis)", My.Settings.ColorVertical, PrintArea, g)
-                    ElseIf Process_Type = 41 Then
+                    ElseIf Process_Type = DataType.AccelerationFastFourier Then
                         DrawFFT(6, "Vertical (Acc)", My.Settings.ColorVertical, PrintArea, g)
                     ElseIf Process_Type = 61 Then
                         DrawFFT(6, "Vertical #2", My.Settings.ColorVertical, PrintArea, g)
@@ -562,9 +562,9 @@ Public Class Analyze_Enlarge
                     GraphLeft = Spacing + Numberwidth
                     PrintArea = New Rectangle(GraphLeft, PrintTop, GraphWidth, PrintAreaHeight)
                     g.DrawRectangle(MyPen, PrintArea)
-                    If Process_Type = 31 Then
+                    If Process_Type = DataType.DisplacementFastFourier Then
                         DrawFFT(7, "Transverse (Dis)", My.Settings.ColorTransverse, PrintArea, g)
-                    ElseIf Process_Type = 41 Then
+                    ElseIf Process_Type = DataType.AccelerationFastFourier Then
                         DrawFFT(7, "Transverse (Acc)", My.Settings.ColorTransverse, PrintArea, g)
                     ElseIf Process_Type = 61 Then
                         DrawFFT(7, "Transverse #2", My.Settings.ColorTransverse, PrintArea, g)
