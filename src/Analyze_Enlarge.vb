@@ -797,7 +797,7 @@ Public Class Analyze_Enlarge
         ' in velocity units, and 10/60/61/62 a second waveform. Analysis uses the same channel
         ' indices as Wave.
         Select Case Process_Type
-            Case Is = 3, 31
+            Case Is = 3, DataType.DisplacementFastFourier
                 TextBoxLocator.Text = TextBoxLocator.Text & vbCrLf
                 TextBoxLocator.Text = TextBoxLocator.Text & "Displacement" & vbCrLf
                 For I = 0 To 3
@@ -812,7 +812,7 @@ Public Class Analyze_Enlarge
                 If My.Settings.ShowVS = True Then
                     TextBoxLocator.Text = TextBoxLocator.Text & "Vector Sum: " & Format(Analysis(4, locator), My.Settings.DisplacementUnitsFormat) & " " & My.Settings.DisplacementUnitsLabel & vbCrLf
                 End If
-            Case Is = 4, 41
+            Case Is = DataType.Acceleration, DataType.AccelerationFastFourier
                 TextBoxLocator.Text = TextBoxLocator.Text & vbCrLf
                 TextBoxLocator.Text = TextBoxLocator.Text & "Acceleration" & vbCrLf
                 For I = 0 To 3
@@ -827,7 +827,7 @@ Public Class Analyze_Enlarge
                 If My.Settings.ShowVS = True Then
                     TextBoxLocator.Text = TextBoxLocator.Text & "Vector Sum: " & Format(Analysis(4, locator), My.Settings.AccelerationUnitsFormat) & " " & My.Settings.AccelerationUnitsLabel & vbCrLf
                 End If
-            Case Is = 51
+            Case Is = DataType.ResponseWaveform
                 TextBoxLocator.Text = TextBoxLocator.Text & vbCrLf
                 TextBoxLocator.Text = TextBoxLocator.Text & "Response" & vbCrLf
                 For I = 0 To 3
