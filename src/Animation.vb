@@ -571,8 +571,8 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
             MySimulationFFTHz(i, 1) = Hzmax(2)
             MySimulationFFTHz(i, 2) = Hzmax(3)
             For j = 0 To 2
-                Dim C11 As Single
-                Dim C22 As Single
+                Dim LowSum As Single
+                Dim HighSum As Single
                 For y = 0 To (My.Settings.ABWFilterEnd * MaxFFTDuration) / SampleRate
 
                     MySimulationFFT(i, j, y) = FFTAnalysis(j + 1, y)
@@ -580,18 +580,18 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                     ' 4 bins per Hz, bin 40 is 10 Hz. Bins at or below HLPivot go to the low sum
                     ' and the rest to the high sum.
                     If y / (MaxFFTDuration / SampleRate) <= HLPivot Then
-                        C11 = C11 + MySimulationFFT(i, j, y)
+                        LowSum = LowSum + MySimulationFFT(i, j, y)
                     Else
-                        C22 = C22 + MySimulationFFT(i, j, y)
+                        HighSum = HighSum + MySimulationFFT(i, j, y)
                     End If
                 Next
-                ' High sum over low sum. If nothing falls at or below the pivot, C11 is 0 and
+                ' High sum over low sum. If nothing falls at or below the pivot, LowSum is 0 and
                 ' Single division gives Infinity or NaN rather than an exception.
-                MySimulationHL(i, j) = C22 / C11
+                MySimulationHL(i, j) = HighSum / LowSum
                 ' In VB a Dim with no initialiser inside a loop keeps its value between passes, so
                 ' both sums are reset here for the next channel.
-                C11 = 0
-                C22 = 0
+                LowSum = 0
+                HighSum = 0
             Next
 
             ' Peak absolute value per channel. MySimulationMaximum then holds the largest of the
