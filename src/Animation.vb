@@ -133,7 +133,7 @@ Public Class Animation
         Dim MyPosition, Temp, Original As Point
         Dim MyY As Single
         Dim Y1, MyBorder As Integer
-        Dim MyGraphSetOutput As Single
+        Dim BinsPerHz As Single
         Dim drawFont As Font
 
         Dim MyBitmap As Image = New Bitmap(PictureBoxSignature.Width, PictureBoxSignature.Height)
@@ -257,11 +257,11 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 End If
                 ' Bins per Hz, so the loop covers the ABWFilterStart to ABWFilterEnd band. For
                 ' example, 400 bins up to 100 Hz gives 4 per Hz, so a 2 Hz start begins at bin 8.
-                MyGraphSetOutput = UBound(SignatureFFT, 3) / My.Settings.ABWFilterEnd
+                BinsPerHz = UBound(SignatureFFT, 3) / My.Settings.ABWFilterEnd
                 Original = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY)
                 Temp = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY)
-                For n = My.Settings.ABWFilterStart * MyGraphSetOutput To My.Settings.ABWFilterEnd * MyGraphSetOutput
-                    Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * MyGraphSetOutput) / (My.Settings.ABWFilterEnd * MyGraphSetOutput - My.Settings.ABWFilterStart * MyGraphSetOutput) * SpaceLength)
+                For n = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
+                    Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * BinsPerHz) / (My.Settings.ABWFilterEnd * BinsPerHz - My.Settings.ABWFilterStart * BinsPerHz) * SpaceLength)
                     ' The spectrum value is subtracted, so peaks rise above the band centre.
                     Temp.Y = LineHeight + MyShiftY - ((SignatureFFT(j, i, n) / SignatureFFTMaximum(j)) * Y1 / 2.8)
                     g.DrawLine(MyPen, Original.X, Original.Y, Temp.X, Temp.Y)
@@ -296,7 +296,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
         Dim MyPosition, Temp, Original As Point
         Dim MyY As Single
         Dim Y1, MyBorder As Integer
-        Dim MyGraphSetOutput As Single
+        Dim BinsPerHz As Single
         Dim drawFont As Font
 
         Dim MyBitmap As Image = New Bitmap(PictureBoxSimulation.Width, PictureBoxSimulation.Height)
@@ -406,11 +406,11 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 ElseIf i = 2 Then
                     g.DrawString("Transverse FFT - " & Format(MySimulationFFTHz(j, i), "0.00 Hz"), drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                 End If
-                MyGraphSetOutput = UBound(MySimulationFFT, 3) / My.Settings.ABWFilterEnd
+                BinsPerHz = UBound(MySimulationFFT, 3) / My.Settings.ABWFilterEnd
                 Original = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY)
                 Temp = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY)
-                For n = My.Settings.ABWFilterStart * MyGraphSetOutput To My.Settings.ABWFilterEnd * MyGraphSetOutput
-                    Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * MyGraphSetOutput) / (My.Settings.ABWFilterEnd * MyGraphSetOutput - My.Settings.ABWFilterStart * MyGraphSetOutput) * SpaceLength)
+                For n = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
+                    Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * BinsPerHz) / (My.Settings.ABWFilterEnd * BinsPerHz - My.Settings.ABWFilterStart * BinsPerHz) * SpaceLength)
                     Temp.Y = LineHeight + MyShiftY - ((MySimulationFFT(j, i, n) / MySimulationFFTAmplitude(j)) * Y1 / 2.8)
                     g.DrawLine(MyPen, Original.X, Original.Y, Temp.X, Temp.Y)
                     Original = Temp
