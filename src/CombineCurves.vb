@@ -96,7 +96,7 @@ Public Class CombineCurves
     Private Sub DoZeroCrossings(ByVal MyIndex As Integer)
         Dim i, ib, AmpSample(2) As Integer
         Dim looper1, loop2 As Integer
-        Dim CrossingWave(2, 2000) As Single, SmallestAmp As Single, Site() As Integer
+        Dim CrossingWave(2, 2000) As Single, LargestAmp As Single, Site() As Integer
         Dim MaxValue(2, 2000) As Single
 
 
@@ -121,15 +121,14 @@ Public Class CombineCurves
             ' All 1999 spans are always walked. Site entries past the last crossing are 0, so
             ' those spans scan no samples and are dropped by the 0.01 test.
             For ib = 1 To 1999
-                SmallestAmp = 0
-                ' Despite its name, SmallestAmp ends up holding the largest absolute sample in the
-                ' span.
+                LargestAmp = 0
+                ' LargestAmp ends up holding the largest absolute sample in the span.
                 For i = Site(ib) To Site(ib + 1)
-                    If Math.Abs(Wave(looper1 + 1, i)) > SmallestAmp Then SmallestAmp = Math.Abs(Wave(looper1 + 1, i))
+                    If Math.Abs(Wave(looper1 + 1, i)) > LargestAmp Then LargestAmp = Math.Abs(Wave(looper1 + 1, i))
                 Next
 
-                If SmallestAmp > 0.01 And SmallestAmp <= MaxAmp(looper1 + 1) Then  'only record amplitudes greater than .01 
-                    MaxValue(looper1, AmpSample(looper1)) = SmallestAmp
+                If LargestAmp > 0.01 And LargestAmp <= MaxAmp(looper1 + 1) Then  'only record amplitudes greater than .01 
+                    MaxValue(looper1, AmpSample(looper1)) = LargestAmp
                     ' MaxValue has already been written for this slot. When the span is only one
                     ' sample wide, AmpSample is not advanced, so the next accepted half cycle
                     ' overwrites that peak. This check also keeps the frequency division away from
