@@ -243,7 +243,7 @@ Public Class CombineCurves
     ''' scaled into PictureBox1. Otherwise it is drawn straight onto the printer graphics e.
     ''' </summary>
     Private Sub DoGraphs(ByVal p As System.Drawing.Printing.PrintPageEventArgs, ByVal e As Graphics, ByVal DoctoPrint As PrintDocument)
-        Dim slope, looper, i1, newhead, heightline, columnwidth As Integer
+        Dim Channel, looper, i1, newhead, heightline, columnwidth As Integer
         Dim znear As Single, CurveZero As Point, XCurve, YCurve As Single, RectangleHeight1 As Integer
         Dim XRange, XTicSep As Single
         Dim SolidBrush1 As SolidBrush, StringFormat1 As StringFormat
@@ -355,10 +355,10 @@ Public Class CombineCurves
         ' The page height left after the headings is split into three equal bands. For example,
         ' 1000 high with 100 used by headings gives 300 per graph.
         GraphHeight = CInt((newhead - textheight) / 3)
-        slope = 0
+        Channel = 0
         Do
             'Printing the Box
-            newRectangle = New Rectangle(0, textheight + slope * GraphHeight, RectangleWidth - e.MeasureString("00000", FontCurve).Width, GraphHeight - 3 * heightline)
+            newRectangle = New Rectangle(0, textheight + Channel * GraphHeight, RectangleWidth - e.MeasureString("00000", FontCurve).Width, GraphHeight - 3 * heightline)
             e.DrawRectangle(Pens.Black, newRectangle)
             YInterval = newRectangle.Height / 3
 
@@ -401,9 +401,9 @@ Public Class CombineCurves
 
             Next i1
 
-            If slope = 0 Then
+            If Channel = 0 Then
                 e.DrawString("Radial", FontCurve, SolidBrush1, newRectangle.Left + newRectangle.Width / 2, newRectangle.Top - heightline, StringFormat1)
-            ElseIf slope = 1 Then
+            ElseIf Channel = 1 Then
                 e.DrawString("Vertical", FontCurve, SolidBrush1, newRectangle.Left + newRectangle.Width / 2, newRectangle.Top - heightline, StringFormat1)
             Else
                 e.DrawString("Transverse", FontCurve, SolidBrush1, newRectangle.Left + newRectangle.Width / 2, newRectangle.Top - heightline, StringFormat1)
@@ -481,20 +481,20 @@ Public Class CombineCurves
 
             'Draw points
             StringFormat1.LineAlignment = StringAlignment.Center
-            ' Slope doubles as the channel index, so each band plots only its own channel for
+            ' The band number is the channel index, so each band plots only its own channel for
             ' every selected record.
             For looper = 0 To UBound(SelectedRecords)
                 For looper3 = 2 To UBound(CombinedAmp, 3)
                     ' The threshold at the lowest label keeps marks inside the box and skips
                     ' unused zero slots.
-                    If CombinedAmp(slope, looper, looper3) > CSng(YTicLabel(0)) Then
-                        If CombinedHz(slope, looper, looper3) > My.Settings.StartCurvesHz And CombinedHz(slope, looper, looper3) < My.Settings.EndCurvesHz Then
-                            CurveZero.X = newRectangle.Left + Math.Log10(CombinedHz(slope, looper, looper3)) / XTic * newRectangle.Width
-                            CurveZero.Y = newRectangle.Bottom - (Math.Log10(CombinedAmp(slope, looper, looper3)) - Math.Log10(CSng(YTicLabel(0)))) / YLog * newRectangle.Height
+                    If CombinedAmp(Channel, looper, looper3) > CSng(YTicLabel(0)) Then
+                        If CombinedHz(Channel, looper, looper3) > My.Settings.StartCurvesHz And CombinedHz(Channel, looper, looper3) < My.Settings.EndCurvesHz Then
+                            CurveZero.X = newRectangle.Left + Math.Log10(CombinedHz(Channel, looper, looper3)) / XTic * newRectangle.Width
+                            CurveZero.Y = newRectangle.Bottom - (Math.Log10(CombinedAmp(Channel, looper, looper3)) - Math.Log10(CSng(YTicLabel(0)))) / YLog * newRectangle.Height
 
-                            If slope = 0 Then
+                            If Channel = 0 Then
                                 e.DrawString("x", My.Settings.ReportGraphFont, Brushes.Black, CurveZero.X, CurveZero.Y - 0.5 * g.MeasureString("*", My.Settings.ReportGraphFont).Height, StringFormat1)
-                            ElseIf slope = 1 Then
+                            ElseIf Channel = 1 Then
                                 e.DrawString("x", My.Settings.ReportGraphFont, Brushes.Black, CurveZero.X, CurveZero.Y - 0.5 * e.MeasureString("*", My.Settings.ReportGraphFont).Height, StringFormat1)
 
                             Else
@@ -505,8 +505,8 @@ Public Class CombineCurves
                 Next looper3
             Next looper
 
-            slope = slope + 1
-        Loop Until slope = 3
+            Channel = Channel + 1
+        Loop Until Channel = 3
         ' The preview copy is offset by 3 pixels and scaled to the PictureBox size.
         If p Is Nothing Then
 
