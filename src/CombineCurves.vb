@@ -68,8 +68,7 @@ Public Class CombineCurves
         g.Clear(Color.White)
         ' Passing Nothing tells DoGraphs to draw into GlobalImage and show it in PictureBox1, not
         ' on a printer page.
-        Dim e1 As System.Drawing.Printing.PrintPageEventArgs = Nothing
-        DoGraphs(e1, g, docToPrint)
+        DoGraphs(Nothing, g, docToPrint)
     End Sub
 
     Private Sub GetRecords()
