@@ -321,10 +321,10 @@ Public Class CombineCurves
 
         'if mypage Is nothing then we are not printing, but saving to an image file
         If p Is Nothing Then
-            If GlobalImage IsNot Nothing Then CType(GlobalImage, Image).Dispose()
+            If GlobalImage IsNot Nothing Then GlobalImage.Dispose()
             GlobalImage = New Bitmap(RectangleWidth, RectangleHeight1)
             'create an image to save to disk
-            e = Graphics.FromImage(CType(GlobalImage, Image))
+            e = Graphics.FromImage(GlobalImage)
             e.Clear(Color.White)
         End If
 
