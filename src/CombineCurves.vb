@@ -269,7 +269,7 @@ Public Class CombineCurves
         If My.Settings.Units = CurvesUnits Then
             NewInterval = 1
         Else
-            If My.Settings.Units = 0 And CurvesUnits = 1 Then   'smallest to coarse
+            If My.Settings.Units = Unit.English And CurvesUnits = Unit.Metric Then   'smallest to coarse
                 NewInterval = 0.03937008
             Else
                 NewInterval = 25.4
@@ -280,17 +280,17 @@ Public Class CombineCurves
         ' The four labels mark three decades. Later code parses them with CSng, so they must stay
         ' numeric.
         ReDim YTicLabel(3)
-        If My.Settings.Units = 0 And SeisScale <= 10 Then
+        If My.Settings.Units = Unit.English And SeisScale <= 10 Then
             YTicLabel(0) = "0.01"
             YTicLabel(1) = "0.10"
             YTicLabel(2) = "1.0"
             YTicLabel(3) = "10"
-        ElseIf My.Settings.Units = 0 And SeisScale > 10 Then
+        ElseIf My.Settings.Units = Unit.English And SeisScale > 10 Then
             YTicLabel(0) = "0.10"
             YTicLabel(1) = "1.0"
             YTicLabel(2) = "10"
             YTicLabel(3) = "100"
-        ElseIf My.Settings.Units = 1 And SeisScale <= 100 Then
+        ElseIf My.Settings.Units = Unit.Metric And SeisScale <= 100 Then
             YTicLabel(0) = "0.10"
             YTicLabel(1) = "1.0"
             YTicLabel(2) = "10"
