@@ -357,8 +357,6 @@ Public Class Communication
             ' Fetching the event and showing the preview happen only when NeedMaintenanceMode is
             ' set.
             If NeedMaintenanceMode Then
-                Dim CheckWaveRead As Integer
-                CheckWaveRead = 0
                 Buffer = ""
                 GetEvent(FileNames, FindInstrument.Stream)
                 MainForm.Cursor = Cursors.WaitCursor
