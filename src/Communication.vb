@@ -106,7 +106,7 @@ Public Class Communication
                 ' 0.12, 0.30 and 0.05 give 0.30.
                 MaxPPV = Math.Max(CSng(Summary(I, 12)), CSng(Summary(I, 13)))
                 MaxPPV = Math.Max(MaxPPV, CSng(Summary(I, 14)))
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     PPV = Format(MaxPPV, My.Settings.UnitsFormat)
                 Else
                     ' Any Units value other than 0 scales by 25.4, the inch-to-millimetre factor.
@@ -117,7 +117,7 @@ Public Class Communication
                 ' Outside Wave mode the time column shows a range, with the start from columns 20
                 ' and 21 and the end from columns 18 and 19. Only column 12 is used for the peak.
                 RecordTime = Format(TimeSerial(CInt(Summary(I, 20)), CInt(Summary(I, 21)), 0), "HH:mm") & " - " & Format(TimeSerial(CInt(Summary(I, 18)), CInt(Summary(I, 19)), 0), "HH:mm")
-                If My.Settings.Units = 0 Then
+                If My.Settings.Units = Unit.English Then
                     PPV = Format(CDbl(Summary(I, 12)), My.Settings.UnitsFormat)       'PPV
                 Else
                     PPV = Format(25.4 * CDbl(Summary(I, 12)), My.Settings.UnitsFormat)
