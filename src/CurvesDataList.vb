@@ -52,13 +52,11 @@ Public Class CurvesDataList
     End Sub
 
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
-        Dim g As Graphics = Nothing
-        Dim bmpScreenCapture As Bitmap = Nothing
         Dim i, j, m As Integer
         Dim sizeF As SizeF
         Dim FontToUse As Font
 
-        Dim XToPrint, YToPrint, PageHight, PageWidth, _ScaledLineHeight, HalfPageWidth As Integer
+        Dim XToPrint, YToPrint, PageHight, PageWidth, HalfPageWidth As Integer
 
         With docToPrint.DefaultPageSettings
             If Not .Landscape Then
@@ -72,7 +70,6 @@ Public Class CurvesDataList
             End If
         End With
 
-        _ScaledLineHeight = 0
         ' Each component gets a third of the width. With a PageWidth of 650, 216.67 and 433.33
         ' round to offsets 217 and 433.
         Dim XOffsetV As Integer = PageWidth / 3
