@@ -55,7 +55,7 @@ Public Class DialModem
         ' This overwrites the whole file with the dataset's XML.
         Dim tw As New StreamWriter(My.Settings.RemotePath)
 
-        tw.Write(dsRemote.GetXml().ToString)
+        tw.Write(dsRemote.GetXml())
         tw.Flush()
         tw.Close()
     End Sub

@@ -25,7 +25,7 @@ Public Class Headings
             ' row makes Mono's sorted grid lose its current cell).
             If TypeOf sender Is ToolStripButton Then HeadingsDataGridView.EndEdit() : HeadingsBindingSource.EndEdit()
             Dim sw As New System.IO.StreamWriter(My.Settings.HeadingsPath)
-            sw.Write(dsHeadings.GetXml.ToString)
+            sw.Write(dsHeadings.GetXml)
             sw.Flush()
             sw.Close()
         Catch ex As Exception

@@ -30,7 +30,7 @@ Public Class StoreHeadings
             ' Saves any edits made in the grid before the chosen heading is taken.
             If Not headingsLoadFailed Then
                 Dim objWriter As New System.IO.StreamWriter(My.Settings.HeadingsPath)
-                objWriter.Write(dsHeadings.GetXml().ToString())
+                objWriter.Write(dsHeadings.GetXml())
                 objWriter.Flush()
                 objWriter.Close()
             End If

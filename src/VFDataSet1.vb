@@ -41,7 +41,7 @@ Public Class VFDataSet1
 
         ' GetXml writes the rows of every set, not just the filtered ones, without a schema.
         Using outXML As New StreamWriter("VFCurves.xml")
-            outXML.Write(Set1Curves.GetXml.ToString)
+            outXML.Write(Set1Curves.GetXml)
             outXML.Flush() : outXML.Close()
         End Using
 

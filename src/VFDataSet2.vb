@@ -36,7 +36,7 @@ Public Class VFDataSet2
 
 		Using s As New StreamWriter("VFCurves.xml")
 		' All records are written, not only the filtered rows.
-		s.Write(Set2Curves.GetXml().ToString)
+		s.Write(Set2Curves.GetXml())
 
 
 		s.Flush()

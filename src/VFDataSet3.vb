@@ -36,7 +36,7 @@ Public Class VFDataSet3
         End Try
 
         Using Set3Writer As New StreamWriter("VFCurves.xml")
-            Set3Writer.Write(Set3Curves.GetXml.ToString)
+            Set3Writer.Write(Set3Curves.GetXml)
             Set3Writer.Flush()
             Set3Writer.Close()
         End Using
