@@ -120,9 +120,9 @@ Public Class Dynamic_Simulation
     ''' not finite and throws when converted to an integer coordinate.
     ''' </summary>
     Private Sub DrawSimulations(ByVal e As Printing.PrintPageEventArgs, ByVal g As Graphics, ByVal PrintAreaHeight As Integer, ByVal PrintAreaWidth As Integer, ByVal marginLeft As Integer, ByVal marginTop As Integer, ByVal DoLogo As Boolean)
-        Dim i As Integer, dX As Integer, j As Integer, dY As Integer, YOrigin As Integer, dW As Integer, sPace As Integer
+        Dim i As Integer, dX As Integer, dY As Integer, YOrigin As Integer, dW As Integer, sPace As Integer
         Dim n As Integer, y As Integer, sFont As Font, MyPen As New Pen(Color.Black), k As Integer, m As Integer, MyPoint, MyPointPrevious As Point
-        Dim PrintPoint As Point, TracePoint As Point, sLabel As String, MyFlag As Boolean, sFormat As StringFormat, q As Integer, l As Single, AllSignals As String
+        Dim PrintPoint As Point, TracePoint As Point, sLabel As String, MyFlag As Boolean, sFormat As StringFormat, q As Integer, l As Single
         Me.Cursor = Cursors.WaitCursor
         ' Only preview output adds the printer hard margins. Printed output does not.
         If docToPrint.PrintController.IsPreview = True Then
