@@ -42,7 +42,7 @@ Public Class FindInstrument
                 If SerialPort1.IsOpen Then SerialPort1.Close()
                 ' The setting holds only the port number, so 3 becomes "COM3".
                 SerialPort1.PortName = "COM" & My.Settings.DefaultComPort
-                SerialPort1.BaudRate = CInt(My.Settings.DefaultBaudRate)
+                SerialPort1.BaudRate = My.Settings.DefaultBaudRate
                 SerialPort1.DtrEnable = My.Settings.EnableDTR
                 ' A threshold of 1 raises DataReceived for every byte that arrives.
                 SerialPort1.Open()
