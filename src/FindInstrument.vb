@@ -353,9 +353,9 @@ Public Class FindInstrument
                 Communication.MdiParent = MainForm
                 Communication.Location = New Point(0, 0)
                 ' Shows the command ribbon tab and selects it.
-                CType(MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabSimple"), Telerik.WinControls.RadElement).Visibility = Telerik.WinControls.ElementVisibility.Visible
+                MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabSimple").Visibility = Telerik.WinControls.ElementVisibility.Visible
                 MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.SelectedTab = _
-                    CType(MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabSimple"), Telerik.WinControls.RadElement)
+                    MainForm.RadRibbonBar1.RibbonBarElement.TabStripElement.Items("RadRibbonBarCommandTabSimple")
 
                 Communication.Show()
             End If
