@@ -185,7 +185,7 @@ Public Class FindRecords
         End If
         ' Index of the last stored match, -1 meaning none. It runs across all folders, so the
         ' record limit covers the whole search.
-        Dim iii As Integer = -1
+        Dim LastMatch As Integer = -1
         For Each StartDirectory As String In strDirectories
             Me.TextBox1.AppendText("Searching " & StartDirectory)
             ' The search runs on the UI thread. DoEvents lets a Cancel click set cancelFind before
@@ -317,11 +317,11 @@ Public Class FindRecords
                 End If
                 If msg.Length > 0 Then
                     count += 1
-                    iii += 1
-                    FilesFound(iii) = StartFile
+                    LastMatch += 1
+                    FilesFound(LastMatch) = StartFile
                     ' Stops reading this folder once the array is full. The prompt below then
                     ' decides what happens.
-                    If iii = My.Settings.MaxFindRecords - 1 Then Exit For
+                    If LastMatch = My.Settings.MaxFindRecords - 1 Then Exit For
                 End If
             Next
             UseStoredHeadings = UseStored
@@ -329,7 +329,7 @@ Public Class FindRecords
             Dim res As Integer
             ' Yes abandons the results so the criteria can be changed. No keeps what was found.
             ' Cancel closes the form.
-            If iii >= My.Settings.MaxFindRecords - 1 Then
+            If LastMatch >= My.Settings.MaxFindRecords - 1 Then
                 res = MsgBox("The search has returned the specified limit of passing files. Would you like to narrow the search criteria? Click Yes to cancel this search in order to change the criteria. Click No to process the 1,000 files that passed the current criteria. Click Cancel to stop searching and close the form.", _
                             vbQuestion + vbYesNoCancel)
                 Select Case res
@@ -349,7 +349,7 @@ Public Class FindRecords
 
             End If
         Next
-        If iii < 0 Then
+        If LastMatch < 0 Then
             MsgBox("No files passed the selection criteria.", vbInformation)
             Me.ButtonStart.Enabled = True
             Me.ButtonCancel.Enabled = False
@@ -357,7 +357,7 @@ Public Class FindRecords
             Exit Sub
         End If
         ' Trims the array to the matches actually stored.
-        ReDim Preserve FilesFound(iii)
+        ReDim Preserve FilesFound(LastMatch)
         ReDim FullPath(FilesFound.GetUpperBound(0))
         ' FullPath receives the match list before the form closes and ReviewRecords is shown.
         FullPath = FilesFound
