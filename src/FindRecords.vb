@@ -245,17 +245,17 @@ Public Class FindRecords
                     ' The acoustic range filter compares against this converted value, so the
                     ' From/To boxes must be in the units of My.Settings.AirUnits. Any other
                     ' setting leaves millibars unchanged.
-                    Case 0  ' convert mb to dB
+                    Case enumAir.dB  ' convert mb to dB
                         If Acoustic > 0 Then
                             ' Whole-dB value: 20·log10(p / 0.0000002), where 0.0000002 mb is 20
                             ' micropascals. For example, 0.002 mb gives 10,000 as the ratio, log10
                             ' of 4 and 80 dB. CInt rounds to a whole number.
                             Acoustic = CInt(20 * (Math.Log10(Acoustic / 0.0000002)))
                         End If
-                    Case 2  ' convert mb to psi
+                    Case enumAir.psi  ' convert mb to psi
                         ' 1 mb is about 0.0145 psi, so 10 mb becomes 0.145.
                         Acoustic = Acoustic * 0.0145
-                    Case 3  '  convert mb to mm of ground motion
+                    Case enumAir.Pa_z  '  convert mb to mm of ground motion
                         ' Example: 0.5 mb becomes 50.
                         Acoustic = Acoustic * 100
                 End Select
