@@ -93,7 +93,7 @@ Public Class ClientDataImages
             Request.ContentLength = fInfo.Length
             Dim fs As New FileStream(My.Application.Info.DirectoryPath & "\temp.jpeg", FileMode.Open)
             Dim FileContent(CInt(fInfo.Length) - 1) As Byte
-            Dim intLength As Integer = fs.Read(FileContent, 0, CInt(fInfo.Length))
+            fs.Read(FileContent, 0, CInt(fInfo.Length))
             Dim writeStream As Stream = Request.GetRequestStream
             writeStream.Write(FileContent, 0, FileContent.Length)
             writeStream.Close()
