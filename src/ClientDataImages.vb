@@ -38,14 +38,14 @@ Public Class ClientDataImages
 
         RecordHeadings = PrintRecords.RichTextBoxHeadings.Text
 
-        Process_Type = 0
+        Process_Type = DataType.Standard
 
         If PrintRecords.CheckBoxFFT.Checked = True Then
-            Process_Type = 1
+            Process_Type = DataType.FastFourier
         End If
 
         If PrintRecords.CheckBoxCurves.Checked = True Then
-            Process_Type = 2
+            Process_Type = DataType.ZeroCrossing
         End If
         Dim pageArgs As PrintPageEventArgs
         pageArgs = Nothing
