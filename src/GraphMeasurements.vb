@@ -72,28 +72,28 @@ Public Class GraphMeasurements
                 ElseIf ToolStripMenuItemAcoustic.Checked Then
                     Max = System.Math.Max(Max, GraphMeasurementsData(1, i))
                     ' AirUnits 0 and 3 show whole numbers, 1 two decimals and 2 four decimals.
-                    If My.Settings.AirUnits = 0 Then
+                    If My.Settings.AirUnits = enumAir.dB Then
                         sf.AddToolTip(d & " " & Format(GraphMeasurementsData(1, i), "0"))
                     End If
-                    If My.Settings.AirUnits = 1 Then
+                    If My.Settings.AirUnits = enumAir.mbar Then
                         sf.AddToolTip(d & " " & Format(GraphMeasurementsData(1, i), "0.00"))
                     End If
-                    If My.Settings.AirUnits = 2 Then
+                    If My.Settings.AirUnits = enumAir.psi Then
                         sf.AddToolTip(d & " " & Format(GraphMeasurementsData(1, i), "0.0000"))
                     End If
-                    If My.Settings.AirUnits = 3 Then
+                    If My.Settings.AirUnits = enumAir.Pa_z Then
                         sf.AddToolTip(d & " " & Format(GraphMeasurementsData(1, i), "0"))
                     End If
                     sf.AddValue(GraphMeasurementsData(1, i))
                     Super2d3dGraph1.YAxisTitle = "Acoustic"
 
-                    If My.Settings.AirUnits = 0 Then
+                    If My.Settings.AirUnits = enumAir.dB Then
                         Super2d3dGraph1.YAxisNumericFormat = "0"
                         Super2d3dGraph1.ValuesFormat = "0"
-                    ElseIf My.Settings.AirUnits = 1 Then
+                    ElseIf My.Settings.AirUnits = enumAir.mbar Then
                         Super2d3dGraph1.YAxisNumericFormat = "0.00"
                         Super2d3dGraph1.ValuesFormat = "0.00"
-                    ElseIf My.Settings.AirUnits = 2 Then
+                    ElseIf My.Settings.AirUnits = enumAir.psi Then
                         Super2d3dGraph1.YAxisNumericFormat = "0.0000"
                         Super2d3dGraph1.ValuesFormat = "0.0000"
                     Else
