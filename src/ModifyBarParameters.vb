@@ -61,20 +61,20 @@ Public Class ModifyBarParameters
         TextBoxAcoustic.Text = CStr(BarAirThreshold)
 
         ' Any Units value other than 0 shows mm/sec.
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             LabelIPS.Text = "in/sec"
         Else
             LabelIPS.Text = "mm/sec"
         End If
 
         ' AirUnits values outside 0 to 3 leave the designer's "dB" label.
-        If My.Settings.AirUnits = 0 Then
+        If My.Settings.AirUnits = enumAir.dB Then
             LabeldB.Text = "dB"
-        ElseIf My.Settings.AirUnits = 1 Then
+        ElseIf My.Settings.AirUnits = enumAir.mbar Then
             LabeldB.Text = "Mb"
-        ElseIf My.Settings.AirUnits = 2 Then
+        ElseIf My.Settings.AirUnits = enumAir.psi Then
             LabeldB.Text = "psi"
-        ElseIf My.Settings.AirUnits = 3 Then
+        ElseIf My.Settings.AirUnits = enumAir.Pa_z Then
             LabeldB.Text = "Pa"
         End If
 
