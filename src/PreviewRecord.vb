@@ -69,11 +69,11 @@ Public Class PreviewRecord
         UseStoredHeadings = False
         Dim e As System.Drawing.Printing.PrintPageEventArgs = Nothing
         If RadioButtonNone.Checked = True Then
-            Process_Type = 0
+            Process_Type = DataType.Standard
         ElseIf RadioButtonFFT.Checked = True Then
-            Process_Type = 1
+            Process_Type = DataType.FastFourier
         Else
-            Process_Type = 2
+            Process_Type = DataType.ZeroCrossing
         End If
         DisplayedWindowLeft = Window_Left
         DisplayedWindowRight = Window_Right
@@ -102,7 +102,7 @@ Public Class PreviewRecord
         PictureBoxPrintImage.Image = bmp
         If oldImage IsNot Nothing Then oldImage.Dispose()
         docToPrintSettings = Nothing
-        Process_Type = 0
+        Process_Type = DataType.Standard
     End Sub
 
     Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonCurves.CheckedChanged, RadioButtonFFT.CheckedChanged, RadioButtonNone.CheckedChanged
@@ -116,11 +116,11 @@ Public Class PreviewRecord
     Private Sub docToPrint_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
         UseStoredHeadings = False
         If RadioButtonNone.Checked = True Then
-            Process_Type = 0
+            Process_Type = DataType.Standard
         ElseIf RadioButtonFFT.Checked = True Then
-            Process_Type = 1
+            Process_Type = DataType.FastFourier
         Else
-            Process_Type = 2
+            Process_Type = DataType.ZeroCrossing
         End If
         DisplayedWindowLeft = Window_Left
         DisplayedWindowRight = Window_Right
@@ -134,7 +134,7 @@ Public Class PreviewRecord
         DrawLogo(e, e.Graphics, docToPrint)
         DoPrint(e, 0, docToPrint, Me)
         docToPrintSettings = Nothing
-        Process_Type = 0
+        Process_Type = DataType.Standard
     End Sub
     Private Sub ButtonSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSend.Click
         ' This function will display and send the data to eBlast if all settings are correct.
