@@ -375,22 +375,22 @@ Public Class PrintRecords
     End Sub
 
     Private Sub PageSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPageSetup.Click
-        Dim MarginsTextBD As PageSettings
+        Dim pgSettings As PageSettings
         PageSetupDialog1.Document = docToPrint
         ' The dialog edits the document's own page and printer settings.
         PageSetupDialog1.PageSettings = docToPrint.DefaultPageSettings
         PageSetupDialog1.PrinterSettings = docToPrint.PrinterSettings
         If PageSetupDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            MarginsTextBD = PageSetupDialog1.PageSettings
+            pgSettings = PageSetupDialog1.PageSettings
             docToPrint.DefaultPageSettings = PageSetupDialog1.PageSettings
 
             ' Margins and orientation are saved so Load restores them next time.
-            My.Settings.ReportMarginLeft = MarginsTextBD.Margins.Left
-            My.Settings.ReportMarginRight = MarginsTextBD.Margins.Right
-            My.Settings.ReportMarginBottom = MarginsTextBD.Margins.Bottom
-            My.Settings.ReportMarginTop = MarginsTextBD.Margins.Top
-            My.Settings.ReportLandscape = MarginsTextBD.Landscape
-            MarginsTextBD = Nothing
+            My.Settings.ReportMarginLeft = pgSettings.Margins.Left
+            My.Settings.ReportMarginRight = pgSettings.Margins.Right
+            My.Settings.ReportMarginBottom = pgSettings.Margins.Bottom
+            My.Settings.ReportMarginTop = pgSettings.Margins.Top
+            My.Settings.ReportLandscape = pgSettings.Landscape
+            pgSettings = Nothing
         End If
     End Sub
 
