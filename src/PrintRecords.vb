@@ -409,12 +409,12 @@ Public Class PrintRecords
         PrintSelectedRecords = SelectedRecords
 
         RecordHeadings = RichTextBoxHeadings.Text 'copy record headings here so they can be printed
-        Process_Type = 0 'default is waveform 
+        Process_Type = DataType.Standard 'default is waveform 
         RecordCounter = 0 'start at the first sample
-        If CheckBoxFFT.Checked Then Process_Type = 1 'if FFT output is selected
+        If CheckBoxFFT.Checked Then Process_Type = DataType.FastFourier 'if FFT output is selected
         ' Curves is tested last, so it wins if both boxes were checked. The CheckedChanged
         ' handlers keep them exclusive.
-        If CheckBoxCurves.Checked Then Process_Type = 2 'if velocity-frequency curves output selected
+        If CheckBoxCurves.Checked Then Process_Type = DataType.ZeroCrossing 'if velocity-frequency curves output selected
 
         'subtraction required because of new hard margin values in xp, seven, and vista
         With docToPrint.DefaultPageSettings.Margins
@@ -459,10 +459,10 @@ Public Class PrintRecords
 
         RecordHeadings = RichTextBoxHeadings.Text 'copy record headings here so they can be printed
 
-        Process_Type = 0 'default is waveform
+        Process_Type = DataType.Standard 'default is waveform
         RecordCounter = 0 'start at the first sample
-        If CheckBoxFFT.Checked Then Process_Type = 1 'if FFT output is selected
-        If CheckBoxCurves.Checked Then Process_Type = 2 'if velocity-frequency curves output selected
+        If CheckBoxFFT.Checked Then Process_Type = DataType.FastFourier 'if FFT output is selected
+        If CheckBoxCurves.Checked Then Process_Type = DataType.ZeroCrossing 'if velocity-frequency curves output selected
 
         ' Print raises PrintPage once per page until HasMorePages stays False.
         PrintDialog1.Document = docToPrint
@@ -488,10 +488,10 @@ Public Class PrintRecords
 
         RecordHeadings = RichTextBoxHeadings.Text 'copy record headings here so they can be printed
 
-        Process_Type = 0 'default is waveform
+        Process_Type = DataType.Standard 'default is waveform
 
-        If CheckBoxFFT.Checked Then Process_Type = 1 'if FFT output is selected
-        If CheckBoxCurves.Checked Then Process_Type = 2 'if velocity-frequency curves output selected
+        If CheckBoxFFT.Checked Then Process_Type = DataType.FastFourier 'if FFT output is selected
+        If CheckBoxCurves.Checked Then Process_Type = DataType.ZeroCrossing 'if velocity-frequency curves output selected
 
         Dim m As ToolStripMenuItem = sender
         Dim ext As String = ""
