@@ -149,7 +149,7 @@ Public Class PrintRecords
         ListBoxBarTimeMarks.SelectedIndex = publicEvents.BarTimeMarkIndex
 
         TextBoxSeisScale.Text = My.Settings.FixedSeismicScale 'set the units used as user preference
-        If My.Settings.Units = 0 Then
+        If My.Settings.Units = Unit.English Then
             LabelSeis.Text = "in/s"
         Else
             LabelSeis.Text = "mm/s"
@@ -157,19 +157,19 @@ Public Class PrintRecords
 
         Try 'Set the fixed acoustic units to the current selection
             Select Case My.Settings.AirUnits
-                Case 0
+                Case enumAir.dB
                     ' FixedAcousticScale is kept in the unit labelled Mb, and each case converts
                     ' it for display. dBL is 20·log10(value / 0.0000002), so 1 gives 20 × 6.699 ≈
                     ' 134. Pa is value × 100 and psi is value × 0.0145.
                     TextBoxAirScale.Text = Format(20 * Math.Log10(My.Settings.FixedAcousticScale / 0.0000002), "0")
                     LabelAir.Text = "dBL"
-                Case 1
+                Case enumAir.mbar
                     TextBoxAirScale.Text = Format(My.Settings.FixedAcousticScale, "0.00")
                     LabelAir.Text = "Mb"
-                Case 2
+                Case enumAir.psi
                     TextBoxAirScale.Text = Format(My.Settings.FixedAcousticScale * 0.0145, "0.0000")
                     LabelAir.Text = "psi"
-                Case 3
+                Case enumAir.Pa_z
                     TextBoxAirScale.Text = Format(My.Settings.FixedAcousticScale * 100, "0")
                     LabelAir.Text = "Pa"
             End Select
@@ -684,16 +684,16 @@ Public Class PrintRecords
         'such notification only possible after load event is finished
         Try
             Select Case My.Settings.AirUnits 'set the scale in terms of Pa
-                Case 0
+                Case enumAir.dB
                     ' This is the inverse of the display conversion in Load, so 134 dBL gives
                     ' 0.0000002 × 10^(134/20) ≈ 1.0. Text that does not convert throws and leaves
                     ' the stored value unchanged.
                     My.Settings.FixedAcousticScale = CType(0.0000002 * (10 ^ (CType(TextBoxAirScale.Text, Double) / 20)), Single)
-                Case 1
+                Case enumAir.mbar
                     My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text, Single)
-                Case 2
+                Case enumAir.psi
                     My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text / 0.0145, Single)
-                Case 3
+                Case enumAir.Pa_z
                     My.Settings.FixedAcousticScale = CType(TextBoxAirScale.Text / 100, Single)
             End Select
         Catch ex As Exception
