@@ -118,8 +118,7 @@ Public Class RemoteClientData
 
     Private Sub LoadDataFromDB()
         ' Pooling=False opens a new physical connection on every Open.
-        Dim mystring As String = "Data Source=" & My.Settings.RemoteDataSource & ";Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";Password=" & My.Settings.RemotePassword & ";Pooling=False;MultipleActiveResultSets=False"
-        conn.ConnectionString = mystring
+        conn.ConnectionString = "Data Source=" & My.Settings.RemoteDataSource & ";Initial Catalog=" & My.Settings.RemoteCatalog & ";User ID=" & My.Settings.RemoteUser & ";Password=" & My.Settings.RemotePassword & ";Pooling=False;MultipleActiveResultSets=False"
         Try
             conn.Open()
             daClients = New SqlDataAdapter("select * from Clients", conn)
