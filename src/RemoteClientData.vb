@@ -328,7 +328,7 @@ Public Class RemoteClientData
         Dim cmd As SqlClient.SqlCommand
         Dim cmdI As SqlClient.SqlCommand
         Dim strS As String
-        Dim MaximumTableSizeValue As Single
+        Dim AirMax As Single
         For i = 0 To SelectedRecords.GetUpperBound(0)
             Try
 
@@ -355,21 +355,21 @@ Public Class RemoteClientData
                         Case 0 ' dB
                             ' Worked example: 0.002 / 2.0E-07 = 10000, Log10 gives 4, times 20
                             ' gives 80.
-                            MaximumTableSizeValue = CInt(20 * Math.Log10(Math.Abs(MaxAmp(0)) / 2.0E-07))
+                            AirMax = CInt(20 * Math.Log10(Math.Abs(MaxAmp(0)) / 2.0E-07))
                         Case 1 ' Pascals
                             ' Format rounds to a string, which is then converted back into the
                             ' Single. For example, 1.2 becomes "1.20".
-                            MaximumTableSizeValue = Format(MaxAmp(0), "0.00")
+                            AirMax = Format(MaxAmp(0), "0.00")
                         Case 2 ' PSI
                             ' Worked example: 100 × 0.0145 = 1.45, formatted as "1.4500".
-                            MaximumTableSizeValue = Format((0.0145 * MaxAmp(0)), "0.0000")
+                            AirMax = Format((0.0145 * MaxAmp(0)), "0.0000")
                         Case 3 ' milliPSI
                             ' Worked example: 0.37 × 100 = 37. CInt rounds .5 to the even integer,
                             ' so 12.5 gives 12.
-                            MaximumTableSizeValue = CInt(100 * MaxAmp(0))
+                            AirMax = CInt(100 * MaxAmp(0))
                     End Select
                 Else
-                    MaximumTableSizeValue = 0.0
+                    AirMax = 0.0
                 End If
 
                 ' From here Current_Waveform holds the .jpeg name, e.g. "A.dat" becomes "A.jpeg".
@@ -396,7 +396,7 @@ Public Class RemoteClientData
                     cmd.Parameters.AddWithValue("@Hz2", Format(MaxHz(2), "0.0"))
                     cmd.Parameters.AddWithValue("@Amp3", Format(MaxAmp(3), My.Settings.UnitsFormat))
                     cmd.Parameters.AddWithValue("@Hz3", Format(MaxHz(3), "0.0"))
-                    cmd.Parameters.AddWithValue("@AirMax", MaximumTableSizeValue)
+                    cmd.Parameters.AddWithValue("@AirMax", AirMax)
                     cmd.Parameters.AddWithValue("@AirHz", Format(MaxHz(0), "0.0"))
                     If conn.State = ConnectionState.Closed Then conn.Open()
                     cmd.Connection = conn
