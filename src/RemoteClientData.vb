@@ -504,11 +504,11 @@ DoneSending:
         Dim ReportImage As Bitmap
         ' Any setting other than None or FFT maps to Process_Type 2.
         If My.Settings.RemoteImageAnalysis = "None" Then
-            Process_Type = 0
+            Process_Type = DataType.Standard
         ElseIf My.Settings.RemoteImageAnalysis = "FFT" Then
-            Process_Type = 1
+            Process_Type = DataType.FastFourier
         Else
-            Process_Type = 2
+            Process_Type = DataType.ZeroCrossing
         End If
 
         DisplayedWindowLeft = Window_Left
