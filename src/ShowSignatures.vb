@@ -241,13 +241,13 @@ Public Class ShowSignatures
 
         With docToPrint.DefaultPageSettings
             If .Landscape = False Then       'portrait
-                MyImage = New Bitmap(CInt(.PaperSize.Width), CInt(.PaperSize.Height))
+                MyImage = New Bitmap(.PaperSize.Width, .PaperSize.Height)
                 PrintAreaHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
                 PrintAreaWidth = .PaperSize.Width - .Margins.Left - .Margins.Right
                 Center = PrintAreaWidth / 2
                 Call DrawSignatures(e, e.Graphics, PrintAreaHeight, PrintAreaWidth, Center, 0, 0, True)
             Else       'landscape
-                MyImage = New Bitmap(CInt(.PaperSize.Height), CInt(.PaperSize.Width))
+                MyImage = New Bitmap(.PaperSize.Height, .PaperSize.Width)
                 PrintAreaWidth = .PaperSize.Height - .Margins.Left - .Margins.Right
                 PrintAreaHeight = .PaperSize.Width - .Margins.Top - .Margins.Bottom
                 Center = PrintAreaWidth / 2
