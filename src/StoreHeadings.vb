@@ -62,8 +62,8 @@ Public Class StoreHeadings
         For i As Integer = 0 To UBound(SelectedRecords)
             If StopProcess = True Then Exit For
             Dim FileName As String = SelectedRecords(i)
-            Dim bytes1 As Byte()
-            Dim encoding1 As String
+            Dim RecordBytes As Byte()
+            Dim RecordText As String
 
             ProgressDialog.Label1.Text = "Storing Headings to " & FileName
             ProgressDialog.ProgressBar1.PerformStep()
@@ -71,21 +71,21 @@ Public Class StoreHeadings
             My.Application.DoEvents()
 
             Try
-            bytes1 = My.Computer.FileSystem.ReadAllBytes(FileName)
+            RecordBytes = My.Computer.FileSystem.ReadAllBytes(FileName)
             ' Code page 28591 (ISO-8859-1) maps every byte to one character and back, so bytes
             ' outside the comment block are written back unchanged.
-            encoding1 = System.Text.Encoding.GetEncoding(28591).GetString(bytes1)
+            RecordText = System.Text.Encoding.GetEncoding(28591).GetString(RecordBytes)
             ' Everything from the first comment marker to the end of the file is dropped, so only
             ' one heading line remains after each run.
-            If InStr(encoding1, "#Comments") > 0 Then
-                encoding1 = Microsoft.VisualBasic.Left(encoding1, InStr(encoding1, "#Comments") - 1)
-            ElseIf InStr(encoding1, "#V10Comments") > 0 Then
-                encoding1 = Microsoft.VisualBasic.Left(encoding1, InStr(encoding1, "#V10Comments") - 1)
+            If InStr(RecordText, "#Comments") > 0 Then
+                RecordText = Microsoft.VisualBasic.Left(RecordText, InStr(RecordText, "#Comments") - 1)
+            ElseIf InStr(RecordText, "#V10Comments") > 0 Then
+                RecordText = Microsoft.VisualBasic.Left(RecordText, InStr(RecordText, "#V10Comments") - 1)
             End If
             ' The line ends with a carriage return only, not CR LF.
-            encoding1 = encoding1 & "#V10Comments" & RichTextBoxHeadings.Text & vbCr
-            bytes1 = System.Text.Encoding.GetEncoding(28591).GetBytes(encoding1)
-            My.Computer.FileSystem.WriteAllBytes(FileName, bytes1, False)
+            RecordText = RecordText & "#V10Comments" & RichTextBoxHeadings.Text & vbCr
+            RecordBytes = System.Text.Encoding.GetEncoding(28591).GetBytes(RecordText)
+            My.Computer.FileSystem.WriteAllBytes(FileName, RecordBytes, False)
             Catch ex As Exception
                 ProgressDialog.Close()
                 MsgBox("The heading could not be stored to " & FileName & ": " & ex.Message, MsgBoxStyle.Exclamation)
