@@ -2,10 +2,11 @@ Public Class SummaryReview
 
     Private WithEvents docToPrint As New Printing.PrintDocument
     ''' <summary>
-    ''' m is the page number last printed and l is the grid row the next page starts from; both go
-    ''' back to 0 after the last page so a later print or preview starts again at row 0.
+    ''' PageNumber is the page number last printed and CurrentRow is the grid row the next page
+    ''' starts from; both go back to 0 after the last page so a later print or preview starts again
+    ''' at row 0.
     ''' </summary>
-    Dim m, l As Integer
+    Dim PageNumber, CurrentRow As Integer
 
     Private Sub LoadGrid()
 
@@ -144,9 +145,9 @@ Public Class SummaryReview
         PrintFont = New System.Drawing.Font("Arial", 8, FontStyle.Regular)
         fmt.Alignment = StringAlignment.Far
 
-        ' Each page starts from row l, as left by the previous page. With an empty grid this loop
-        ' does not run and the single page still gets its number.
-        For i = l To DataGridView1.Rows.Count - 1
+        ' Each page starts from row CurrentRow, as left by the previous page. With an empty grid this
+        ' loop does not run and the single page still gets its number.
+        For i = CurrentRow To DataGridView1.Rows.Count - 1
             X = 0
             For j As Integer = 0 To DataGridView1.Columns.Count - 1
                 g.DrawString(DataGridView1.Rows(i).Cells(j).Value, PrintFont, Brushes.Black, X, Y)
@@ -157,10 +158,10 @@ Public Class SummaryReview
             If Y + (2 * DataGridView1.Rows(0).Height) < maxheight Then
                 Y += DataGridView1.Rows(0).Height
             Else
-                m += 1
+                PageNumber += 1
                 Y = CType(maxheight - g.MeasureString("A", PrintFont).Height, Int32)
                 X = maxwidth
-                g.DrawString("Page: " & m, PrintFont, Brushes.Black, X, Y, fmt)
+                g.DrawString("Page: " & PageNumber, PrintFont, Brushes.Black, X, Y, fmt)
                 e.HasMorePages = True
                 Exit For
             End If
@@ -169,21 +170,21 @@ Public Class SummaryReview
         ' The loop ran to the end without breaking, so every row is on this page; this page gets
         ' its number and the counters are reset for the next print job.
         If i > (DataGridView1.Rows.Count - 1) Then
-            m += 1
+            PageNumber += 1
             Y = CType(maxheight - g.MeasureString("A", PrintFont).Height, Int32)
             X = maxwidth
-            g.DrawString("Page: " & m, PrintFont, Brushes.Black, X, Y, fmt)
+            g.DrawString("Page: " & PageNumber, PrintFont, Brushes.Black, X, Y, fmt)
             e.HasMorePages = False
-            l = 0
-            m = 0
+            CurrentRow = 0
+            PageNumber = 0
         ElseIf i = (DataGridView1.Rows.Count - 1) Then
             e.HasMorePages = False
-            l = 0
-            m = 0
+            CurrentRow = 0
+            PageNumber = 0
         Else
             ' The row at i was drawn before the break, so the next page starts at the row after
             ' it.
-            l = i + 1
+            CurrentRow = i + 1
         End If
 
         e.Graphics.DrawImage(PrintSp, New Rectangle(0, 0, PrintSp.Width, PrintSp.Height))
