@@ -11,7 +11,7 @@ Public Class SummaryReview
     Private Sub LoadGrid()
 
         Dim OpMode, Monitoring As String
-        Dim Radi As Single
+        Dim PeakPPV As Single
 
         DataGridView1.Rows.Clear()
         Monitoring = ""
@@ -25,8 +25,8 @@ Public Class SummaryReview
             ElseIf publicEvents.OperatingMode = "Wave" Then                     'Row is Wave Format DataGrid does not contain all data values so check all entries for largest
                 ' The peak value is the largest of the three axis readings in columns 12, 13 and
                 ' 14.
-                Radi = Math.Max(CType(publicEvents.Summary(p, 12), Single), CType(publicEvents.Summary(p, 13), Single))
-                Radi = Math.Max(Radi, CType(publicEvents.Summary(p, 14), Single))
+                PeakPPV = Math.Max(CType(publicEvents.Summary(p, 12), Single), CType(publicEvents.Summary(p, 13), Single))
+                PeakPPV = Math.Max(PeakPPV, CType(publicEvents.Summary(p, 14), Single))
                 OpMode = Format(CType(publicEvents.Summary(p, 9), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 10), Single), "0")
                 Select Case My.Settings.AirUnits
                     Case 0
@@ -63,7 +63,7 @@ Public Class SummaryReview
                 DataGridView1.Rows.Add(Format(CType(publicEvents.Summary(p, 2), Integer), "000"), _
                 Format(DateSerial(CType(publicEvents.Summary(p, 5), Integer), CType(publicEvents.Summary(p, 3), Integer), CType(publicEvents.Summary(p, 4), Integer)), "short date"), _
                 Format(TimeSerial(CType(publicEvents.Summary(p, 20), Integer), CType(publicEvents.Summary(p, 21), Integer), 0), "HH:mm"), _
-                Format(Radi, My.Settings.UnitsFormat), _
+                Format(PeakPPV, My.Settings.UnitsFormat), _
                 Format(CType(publicEvents.Summary(p, 12), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 17), Single), "0.0"), _
                 Format(CType(publicEvents.Summary(p, 13), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 18), Single), "0.0"), _
                 Format(CType(publicEvents.Summary(p, 14), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 19), Single), "0.0"), _
