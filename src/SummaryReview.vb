@@ -10,12 +10,12 @@ Public Class SummaryReview
 
     Private Sub LoadGrid()
 
-        Dim OpMode, Monitoring As String
+        Dim Triggers, Acoustic As String
         Dim PeakPPV As Single
 
         DataGridView1.Rows.Clear()
-        Monitoring = ""
-        OpMode = ""
+        Acoustic = ""
+        Triggers = ""
         DataGridView1.Columns(1).DefaultCellStyle.Format = "short date"
 
         ' Counter is an inclusive upper index. Entries whose column 1 is zero get no row.
@@ -27,16 +27,16 @@ Public Class SummaryReview
                 ' 14.
                 PeakPPV = Math.Max(CType(publicEvents.Summary(p, 12), Single), CType(publicEvents.Summary(p, 13), Single))
                 PeakPPV = Math.Max(PeakPPV, CType(publicEvents.Summary(p, 14), Single))
-                OpMode = Format(CType(publicEvents.Summary(p, 9), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 10), Single), "0")
+                Triggers = Format(CType(publicEvents.Summary(p, 9), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 10), Single), "0")
                 Select Case My.Settings.AirUnits
                     Case 0
-                        Monitoring = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                        Acoustic = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                     Case 1
-                        Monitoring = Format(CType(publicEvents.Summary(p, 11), Single), "0.00") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                        Acoustic = Format(CType(publicEvents.Summary(p, 11), Single), "0.00") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                     Case 2
-                        Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                        Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                     Case 4
-                        Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                        Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                 End Select
                 ' Log10 of zero or a negative value gives no usable decibel figure, so
                 ' non-positive air readings are shown as "0 / 0".
@@ -45,16 +45,16 @@ Public Class SummaryReview
                         Case 0
                             ' The decibel value is 20·log10 of the reading divided by 0.0000002; a
                             ' reading of 0.002 gives 20·log10(10000) = 80.
-                            Monitoring = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                            Acoustic = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                         Case 1
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single), "0.00") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single), "0.00") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                         Case 2
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                         Case 4
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0") & " / " & Format(CType(publicEvents.Summary(p, 16), Single), "0.0")
                     End Select
                 Else
-                    Monitoring = "0 / 0"
+                    Acoustic = "0 / 0"
                 End If
                 ' The values must follow the designer's column order: Number, Date, Time, PPV,
                 ' Radial, Vertical, Transverse, VS, Acoustic, Triggers, Bat. The date is built as
@@ -67,23 +67,23 @@ Public Class SummaryReview
                 Format(CType(publicEvents.Summary(p, 12), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 17), Single), "0.0"), _
                 Format(CType(publicEvents.Summary(p, 13), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 18), Single), "0.0"), _
                 Format(CType(publicEvents.Summary(p, 14), Single), My.Settings.UnitsFormat) & " / " & Format(CType(publicEvents.Summary(p, 19), Single), "0.0"), _
-                Format(CType(publicEvents.Summary(p, 15), Single), My.Settings.UnitsFormat), Monitoring, OpMode, Format(CType(publicEvents.Summary(p, 6), Single), "0.0"))      'Add Rows to DataGrid
+                Format(CType(publicEvents.Summary(p, 15), Single), My.Settings.UnitsFormat), Acoustic, Triggers, Format(CType(publicEvents.Summary(p, 6), Single), "0.0"))      'Add Rows to DataGrid
             Else                                                                                'Add Rows to DataGrid for FFT Values (There is no Vector Storage)
                 ' Same air unit choices as the Wave branch, but no frequency is shown after the
                 ' value.
                 If CType(publicEvents.Summary(p, 11), Double) > 0 Then              'Air Overpressure Values
                     Select Case My.Settings.AirUnits
                         Case 0
-                            Monitoring = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0")
+                            Acoustic = Format(20 * Math.Log10(CType(publicEvents.Summary(p, 11), Single) / 0.0000002), "0")
                         Case 1
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single), "0.00")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single), "0.00")
                         Case 2
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 0.0145, "0.0000")
                         Case 4
-                            Monitoring = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0")
+                            Acoustic = Format(CType(publicEvents.Summary(p, 11), Single) * 100, "0")
                     End Select
                 Else
-                    Monitoring = "0"
+                    Acoustic = "0"
                 End If
                 ' Here column 12 goes under PPV and column 13 under VS. The three axis columns and
                 ' the trigger column are left empty.
@@ -91,7 +91,7 @@ Public Class SummaryReview
                 Format(DateSerial(CType(publicEvents.Summary(p, 5), Integer), CType(publicEvents.Summary(p, 3), Integer), CType(publicEvents.Summary(p, 4), Integer)), "short date"), _
                 Format(TimeSerial(CType(publicEvents.Summary(p, 20), Integer), CType(publicEvents.Summary(p, 21), Integer), 0), "HH:mm"), _
                 Format(CType(publicEvents.Summary(p, 12), Single), My.Settings.UnitsFormat), _
-                Nothing, Nothing, Nothing, Format(CType(publicEvents.Summary(p, 13), Single), My.Settings.UnitsFormat), Monitoring, Nothing, Format(CType(publicEvents.Summary(p, 6), Single), "0.0"))
+                Nothing, Nothing, Nothing, Format(CType(publicEvents.Summary(p, 13), Single), My.Settings.UnitsFormat), Acoustic, Nothing, Format(CType(publicEvents.Summary(p, 6), Single), "0.0"))
             End If
 
         Next
