@@ -21,25 +21,25 @@ Public Class TimeLogAnalysis
         Dim c As Integer = 0
         Dim bmp As System.Drawing.Bitmap = Nothing
         Dim vf As System.Drawing.Font
-        Dim vstw As Integer
-        Dim vsth As Integer
+        Dim PageHeight As Integer
+        Dim PageWidth As Integer
         Dim xp As Integer
-        Dim visleftm As Integer
+        Dim Center As Integer
         Dim yp As Integer
 
         ' Margins are in hundredths of an inch, and OriginAtMargins puts (0,0) at the top-left
         ' margin corner. On an 850 x 1100 portrait page this gives a usable height of 900, a width
         ' of 650 and a centre of 325.
         With docToPrint.DefaultPageSettings
-            'get the visible page height(vstw) and width (vsth) and horizontal center (visleftm)
+            'get the visible page height and width and the horizontal center
             If Not .Landscape Then
-                vstw = .PaperSize.Height - .Margins.Top - .Margins.Bottom
-                vsth = .PaperSize.Width - .Margins.Left - .Margins.Right
-                visleftm = vsth / 2
+                PageHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
+                PageWidth = .PaperSize.Width - .Margins.Left - .Margins.Right
+                Center = PageWidth / 2
             Else
-                vsth = .PaperSize.Height - .Margins.Left - .Margins.Right
-                vstw = .PaperSize.Width - .Margins.Top - .Margins.Bottom
-                visleftm = vsth / 2
+                PageWidth = .PaperSize.Height - .Margins.Left - .Margins.Right
+                PageHeight = .PaperSize.Width - .Margins.Top - .Margins.Bottom
+                Center = PageWidth / 2
             End If
         End With
 
@@ -48,7 +48,7 @@ Public Class TimeLogAnalysis
         stf.Alignment = StringAlignment.Center
         vf = New System.Drawing.Font("Arial", 12, FontStyle.Bold)
         yp = 0
-        xp = visleftm
+        xp = Center
         With e.Graphics
             ' With centre alignment, xp is the middle of the title, not its left edge.
             .DrawString("Time Log Analysis - Serial Number " & SerialNumber, vf, Brushes.Black, xp, yp, stf)
@@ -66,7 +66,7 @@ Public Class TimeLogAnalysis
         Next
         'Draw the rest of rows
         yp = yp + DataGridView1.ColumnHeadersHeight
-        ' Only the page number uses stf. Far alignment right-aligns it against xp = vsth, the
+        ' Only the page number uses stf. Far alignment right-aligns it against xp = PageWidth, the
         ' right edge of the usable width. Cells are drawn without stf.
         stf.Alignment = StringAlignment.Far
         ' startRow and n survive between PrintPage calls, so each page resumes at the first row
@@ -81,12 +81,12 @@ Public Class TimeLogAnalysis
                 Next
                 ' Every row is assumed to be as tall as row 0. The page breaks while one row
                 ' height is still free above the bottom, unless no visible row follows.
-                If yp + (2 * DataGridView1.Rows(0).Height) < vstw OrElse Not HasVisibleRowFrom(r + 1) Then
+                If yp + (2 * DataGridView1.Rows(0).Height) < PageHeight OrElse Not HasVisibleRowFrom(r + 1) Then
                     yp = yp + DataGridView1.Rows(0).Height
                 Else
                     n = n + 1
-                    yp = vstw
-                    xp = vsth
+                    yp = PageHeight
+                    xp = PageWidth
                     e.Graphics.DrawString("Page: " & n, vf, Brushes.Black, xp, yp, stf)
                     e.HasMorePages = True
                     ' Row r is already drawn on this page.
@@ -100,8 +100,8 @@ Public Class TimeLogAnalysis
         ' grid also lands here and prints one page holding just the title and headers.
         If r > DataGridView1.RowCount - 1 Then
             n = n + 1
-            yp = vstw
-            xp = vsth
+            yp = PageHeight
+            xp = PageWidth
             e.Graphics.DrawString("Page: " & n, vf, Brushes.Black, xp, yp, stf)
             e.HasMorePages = False
             ' Resetting here lets the next preview or print start again from page 1 and row 0.
