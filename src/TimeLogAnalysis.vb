@@ -1,6 +1,6 @@
 Public Class TimeLogAnalysis
     Dim WithEvents docToPrint As New System.Drawing.Printing.PrintDocument
-    Dim n As Integer
+    Dim PageNumber As Integer
     Dim startRow As Integer
 
     Private Sub TimeLogAnalysis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -69,8 +69,8 @@ Public Class TimeLogAnalysis
         ' Only the page number uses stf. Far alignment right-aligns it against xp = PageWidth, the
         ' right edge of the usable width. Cells are drawn without stf.
         stf.Alignment = StringAlignment.Far
-        ' startRow and n survive between PrintPage calls, so each page resumes at the first row
-        ' not yet printed.
+        ' startRow and PageNumber survive between PrintPage calls, so each page resumes at the first
+        ' row not yet printed.
         For r = startRow To DataGridView1.RowCount - 1
             ' Rows hidden by the date filter are skipped and take no vertical space.
             If DataGridView1.Rows(r).Visible = True Then
@@ -84,10 +84,10 @@ Public Class TimeLogAnalysis
                 If yp + (2 * DataGridView1.Rows(0).Height) < PageHeight OrElse Not HasVisibleRowFrom(r + 1) Then
                     yp = yp + DataGridView1.Rows(0).Height
                 Else
-                    n = n + 1
+                    PageNumber = PageNumber + 1
                     yp = PageHeight
                     xp = PageWidth
-                    e.Graphics.DrawString("Page: " & n, vf, Brushes.Black, xp, yp, stf)
+                    e.Graphics.DrawString("Page: " & PageNumber, vf, Brushes.Black, xp, yp, stf)
                     e.HasMorePages = True
                     ' Row r is already drawn on this page.
                     startRow = r + 1
@@ -99,13 +99,13 @@ Public Class TimeLogAnalysis
         ' The loop counter ends at RowCount only when the loop ran out without Exit For. An empty
         ' grid also lands here and prints one page holding just the title and headers.
         If r > DataGridView1.RowCount - 1 Then
-            n = n + 1
+            PageNumber = PageNumber + 1
             yp = PageHeight
             xp = PageWidth
-            e.Graphics.DrawString("Page: " & n, vf, Brushes.Black, xp, yp, stf)
+            e.Graphics.DrawString("Page: " & PageNumber, vf, Brushes.Black, xp, yp, stf)
             e.HasMorePages = False
             ' Resetting here lets the next preview or print start again from page 1 and row 0.
-            n = 0
+            PageNumber = 0
             startRow = 0
         End If
         stf.Dispose()
