@@ -69,7 +69,7 @@ Public Class SummaryReport
 
       ' One grid row per element of SelectedRecords.
       DataGridView1.RowCount = UBound(SelectedRecords) + 1
-      If My.Settings.Units = 0 Then
+      If My.Settings.Units = Unit.English Then
          Units = "ips"
          DispUnits = "in"
       Else
