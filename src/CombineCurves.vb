@@ -595,7 +595,7 @@ Public Class CombineCurves
             My.Application.DoEvents()
 
 
-            Dim p As System.Drawing.Printing.PrintPageEventArgs, bmGIF As Bitmap, g As Graphics
+            Dim p As System.Drawing.Printing.PrintPageEventArgs, PageBitmap As Bitmap, g As Graphics
             Try
 
             With docToPrint.DefaultPageSettings
@@ -604,14 +604,14 @@ Public Class CombineCurves
                 If Not .Landscape Then
                     ' Size is paper plus margins times the DPI setting. For example, 850 + 100 +
                     ' 100 at DPI 2 gives 2100 pixels, and landscape swaps the sides.
-                    bmGIF = New Bitmap(CInt(((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI)), CInt((((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI))))
+                    PageBitmap = New Bitmap(CInt(((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI)), CInt((((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI))))
 
                 Else
-                    bmGIF = New Bitmap(CInt(((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI)), CInt(((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI)))
+                    PageBitmap = New Bitmap(CInt(((.PaperSize.Height + .Margins.Top + .Margins.Bottom) * My.Settings.DPI)), CInt(((.PaperSize.Width + .Margins.Left + .Margins.Right) * My.Settings.DPI)))
                 End If
-                bmGIF.SetResolution(CSng(My.Settings.DPI * 96), CSng(My.Settings.DPI * 96))
+                PageBitmap.SetResolution(CSng(My.Settings.DPI * 96), CSng(My.Settings.DPI * 96))
 
-                g = Graphics.FromImage(bmGIF)
+                g = Graphics.FromImage(PageBitmap)
                 g.Clear(Color.White)
                 g.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 g.SmoothingMode = SmoothingMode.HighQuality
@@ -626,26 +626,26 @@ Public Class CombineCurves
 
                 Select Case imageType
                     Case "BMP"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
                     Case "EMF"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Emf)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Emf)
                     Case "EXIF"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Exif)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Exif)
                     Case "GIF"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Gif)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Gif)
                     Case "JPEG"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
                     Case "PNG"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Png)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Png)
                     Case "TIFF"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Tiff)
                     Case "WMF"
-                        bmGIF.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Wmf)
+                        PageBitmap.Save(SaveFileDialog1.FileName, System.Drawing.Imaging.ImageFormat.Wmf)
                 End Select
             End With
             Finally
                 If g IsNot Nothing Then g.Dispose()
-                If bmGIF IsNot Nothing Then bmGIF.Dispose()
+                If PageBitmap IsNot Nothing Then PageBitmap.Dispose()
                 ProgressDialog.Close()
             End Try
         End If
