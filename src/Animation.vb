@@ -132,7 +132,7 @@ Public Class Animation
         Dim MyShiftX, MyShiftY, LineHeight, LineLength, SpaceLength, j, i, n As Integer
         Dim MyPosition, Temp, Original As Point
         Dim MyY As Single
-        Dim Y1, MyBorder As Integer
+        Dim BandHeight, MyBorder As Integer
         Dim BinsPerHz As Single
         Dim drawFont As Font
 
@@ -163,7 +163,7 @@ Public Class Animation
         LineHeight = g.MeasureString("I", drawFont).Height
         ' Band height per signature file, splitting the space below the heading evenly. For
         ' example, 184 pixels for 2 files gives 92.
-        Y1 = (PictureBoxSignature.Height - g.MeasureString("I", My.Settings.ReportHeadingsFont).Height) / (UBound(SignaturePath) + 1)
+        BandHeight = (PictureBoxSignature.Height - g.MeasureString("I", My.Settings.ReportHeadingsFont).Height) / (UBound(SignaturePath) + 1)
 
 
         ' Six columns: three time traces followed by three spectra. Columns are Width/6 apart but
@@ -172,14 +172,14 @@ Public Class Animation
         SpaceLength = PictureBoxSignature.Width / 6.8
         MyShiftX = 0
         MyPen = New Pen(Color.Black)
-        MyShiftY = Y1 / 2
+        MyShiftY = BandHeight / 2
         For j = 0 To UBound(SignaturePath)
             With MyStr
                 .Alignment = StringAlignment.Center
             End With
             ProgressDialog.ProgressBar1.PerformStep()
-            g.DrawString(My.Computer.FileSystem.GetName(SignaturePath(j)), drawFont, Brushes.Black, PictureBoxSignature.Width / 2, LineHeight + j * Y1, MyStr)
-            MyGraphLoc.Y = LineHeight + j * Y1 + g.MeasureString("I", drawFont).Height
+            g.DrawString(My.Computer.FileSystem.GetName(SignaturePath(j)), drawFont, Brushes.Black, PictureBoxSignature.Width / 2, LineHeight + j * BandHeight, MyStr)
+            MyGraphLoc.Y = LineHeight + j * BandHeight + g.MeasureString("I", drawFont).Height
 
             With MyStr
                 .Alignment = StringAlignment.Far
@@ -197,7 +197,7 @@ Public Class Animation
                     g.DrawString("Transverse - " & Format(SignatureAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorTransverse)
                 End If
-                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + Signature(j, i, SignatureWindow_Left) / SignatureMaximum(j) * Y1 / 2.8)
+                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + Signature(j, i, SignatureWindow_Left) / SignatureMaximum(j) * BandHeight / 2.8)
                 FirstPass = True
                 MyY = 999
                 For n = SignatureWindow_Left To SignatureWindow_Right
@@ -211,8 +211,8 @@ Public Class Animation
                     If Signature(j, i, n) <> MyY Then
                         FirstPass = True
                         ' Normalised to the file's largest channel peak, so full scale swings
-                        ' ±Y1/2.8 about the band centre, with positive values plotted downward.
-                        Temp.Y = LineHeight + MyShiftY + ((Signature(j, i, n) / SignatureMaximum(j)) * Y1 / 2.8)
+                        ' ±BandHeight/2.8 about the band centre, with positive values plotted downward.
+                        Temp.Y = LineHeight + MyShiftY + ((Signature(j, i, n) / SignatureMaximum(j)) * BandHeight / 2.8)
                         MyY = Signature(j, i, n)
                     ElseIf Signature(j, i, n) = MyY Then
                         FirstPass = False
@@ -233,13 +233,13 @@ Public Class Animation
                         ElseIf Signature(j, i, n) < 0 Then
                             g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyPosition.Y)
                             MyPosition.X = Temp.X
-                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY + CInt(Y1 / 2.5))
-                            MyPosition.Y = LineHeight + MyShiftY + (Y1 / 2)
+                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY + CInt(BandHeight / 2.5))
+                            MyPosition.Y = LineHeight + MyShiftY + (BandHeight / 2)
                         Else
                             g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyPosition.Y)
                             MyPosition.X = Temp.X
-                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY - CInt(Y1 / 2.5))
-                            MyPosition.Y = LineHeight + MyShiftY - (Y1 / 2)
+                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY - CInt(BandHeight / 2.5))
+                            MyPosition.Y = LineHeight + MyShiftY - (BandHeight / 2)
                         End If
                     End If
                     g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, Temp.Y)
@@ -263,14 +263,14 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 For n = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
                     Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * BinsPerHz) / (My.Settings.ABWFilterEnd * BinsPerHz - My.Settings.ABWFilterStart * BinsPerHz) * SpaceLength)
                     ' The spectrum value is subtracted, so peaks rise above the band centre.
-                    Temp.Y = LineHeight + MyShiftY - ((SignatureFFT(j, i, n) / SignatureFFTMaximum(j)) * Y1 / 2.8)
+                    Temp.Y = LineHeight + MyShiftY - ((SignatureFFT(j, i, n) / SignatureFFTMaximum(j)) * BandHeight / 2.8)
                     g.DrawLine(MyPen, Original.X, Original.Y, Temp.X, Temp.Y)
                     Original = Temp
                 Next
                 MyShiftX = MyShiftX + LineLength
             Next
             MyShiftX = 0
-            MyShiftY = MyShiftY + Y1
+            MyShiftY = MyShiftY + BandHeight
         Next
         MyShiftY = PictureBoxSignature.Height - 2 * g.MeasureString("I", drawFont).Height
         With MyStr
@@ -295,7 +295,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
         Dim MyShiftX, MyShiftY, LineHeight, LineLength, SpaceLength, j, i, n As Integer
         Dim MyPosition, Temp, Original As Point
         Dim MyY As Single
-        Dim Y1, MyBorder As Integer
+        Dim BandHeight, MyBorder As Integer
         Dim BinsPerHz As Single
         Dim drawFont As Font
 
@@ -324,21 +324,21 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
         g.DrawString("Frequency in Hz", drawFont, Brushes.Black, (MyBorder + PictureBoxSimulation.Width / 2 + PictureBoxSimulation.Width) / 2, PictureBoxSimulation.Height - 1.5 * g.MeasureString("I", drawFont).Height, MyStr)
 
         LineHeight = g.MeasureString("I", drawFont).Height
-        Y1 = (PictureBoxSimulation.Height - g.MeasureString("I", My.Settings.ReportHeadingsFont).Height) / (UBound(SignaturePath) + 1)
+        BandHeight = (PictureBoxSimulation.Height - g.MeasureString("I", My.Settings.ReportHeadingsFont).Height) / (UBound(SignaturePath) + 1)
 
 
         LineLength = PictureBoxSimulation.Width / 6
         SpaceLength = PictureBoxSimulation.Width / 6.8
         MyShiftX = 0
         MyPen = New Pen(Color.Black)
-        MyShiftY = Y1 / 2
+        MyShiftY = BandHeight / 2
         For j = 0 To UBound(SignaturePath)
             With MyStr
                 .Alignment = StringAlignment.Center
             End With
             ProgressDialog.ProgressBar1.PerformStep()
-            g.DrawString(My.Computer.FileSystem.GetName(SignaturePath(j)), drawFont, Brushes.Black, PictureBoxSimulation.Width / 2, LineHeight + j * Y1, MyStr)
-            MyGraphLoc.Y = LineHeight + j * Y1 + g.MeasureString("I", drawFont).Height
+            g.DrawString(My.Computer.FileSystem.GetName(SignaturePath(j)), drawFont, Brushes.Black, PictureBoxSimulation.Width / 2, LineHeight + j * BandHeight, MyStr)
+            MyGraphLoc.Y = LineHeight + j * BandHeight + g.MeasureString("I", drawFont).Height
 
             With MyStr
                 .Alignment = StringAlignment.Far
@@ -356,7 +356,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                     g.DrawString("Transverse - " & Format(MySimulationAmplitude(j, i), My.Settings.UnitsFormat) & " " & My.Settings.UnitsLabel, drawFont, Brushes.Black, MyBorder + MyShiftX + SpaceLength, MyGraphLoc.Y, MyStr)
                     MyPen = New Pen(My.Settings.ColorTransverse)
                 End If
-                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + MySimulation(j, i, 0) / MySimulationMaximum(j) * Y1 / 2.8)
+                MyPosition = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY + MySimulation(j, i, 0) / MySimulationMaximum(j) * BandHeight / 2.8)
                 FirstPass = True
                 MyY = 999
                 ' Simulation traces span the whole window from 0 to SimulationWindow, whereas the
@@ -365,7 +365,7 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                     Temp.X = MyBorder + MyShiftX + ((n / UBound(MySimulation, 3)) * SpaceLength)
                     If MySimulation(j, i, n) <> MyY Then
                         FirstPass = True
-                        Temp.Y = LineHeight + MyShiftY + ((MySimulation(j, i, n) / MySimulationMaximum(j)) * Y1 / 2.8)
+                        Temp.Y = LineHeight + MyShiftY + ((MySimulation(j, i, n) / MySimulationMaximum(j)) * BandHeight / 2.8)
                         MyY = MySimulation(j, i, n)
                     ElseIf MySimulation(j, i, n) = MyY Then
                         FirstPass = False
@@ -384,13 +384,13 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                         ElseIf MySimulation(j, i, n) < 0 Then
                             g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyPosition.Y)
                             MyPosition.X = Temp.X
-                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY + CInt(Y1 / 2.5))
-                            MyPosition.Y = LineHeight + MyShiftY + (Y1 / 2)
+                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY + CInt(BandHeight / 2.5))
+                            MyPosition.Y = LineHeight + MyShiftY + (BandHeight / 2)
                         Else
                             g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyPosition.Y)
                             MyPosition.X = Temp.X
-                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY - CInt(Y1 / 2.5))
-                            MyPosition.Y = LineHeight + MyShiftY - (Y1 / 2)
+                            g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, MyShiftY - CInt(BandHeight / 2.5))
+                            MyPosition.Y = LineHeight + MyShiftY - (BandHeight / 2)
                         End If
                     End If
                     g.DrawLine(MyPen, MyPosition.X, MyPosition.Y, Temp.X, Temp.Y)
@@ -411,14 +411,14 @@ NextLoop_1:     MyShiftX = MyShiftX + LineLength
                 Temp = New Point(MyBorder + MyShiftX, LineHeight + MyShiftY)
                 For n = My.Settings.ABWFilterStart * BinsPerHz To My.Settings.ABWFilterEnd * BinsPerHz
                     Temp.X = MyBorder + MyShiftX + ((n - My.Settings.ABWFilterStart * BinsPerHz) / (My.Settings.ABWFilterEnd * BinsPerHz - My.Settings.ABWFilterStart * BinsPerHz) * SpaceLength)
-                    Temp.Y = LineHeight + MyShiftY - ((MySimulationFFT(j, i, n) / MySimulationFFTAmplitude(j)) * Y1 / 2.8)
+                    Temp.Y = LineHeight + MyShiftY - ((MySimulationFFT(j, i, n) / MySimulationFFTAmplitude(j)) * BandHeight / 2.8)
                     g.DrawLine(MyPen, Original.X, Original.Y, Temp.X, Temp.Y)
                     Original = Temp
                 Next
                 MyShiftX = MyShiftX + LineLength
             Next
             MyShiftX = 0
-            MyShiftY = MyShiftY + Y1
+            MyShiftY = MyShiftY + BandHeight
         Next
         MyShiftY = PictureBoxSimulation.Height - 2 * g.MeasureString("I", drawFont).Height
         With MyStr
