@@ -1,5 +1,5 @@
 ''' <summary>
-''' Advanced signature parameters for the imported timing simulation (publicEvents.32.vb): the
+''' Advanced signature parameters for the imported timing simulation (publicEvents.ProcessSimulations.vb): the
 ''' signature's charge load, confinement index, decay rate and propagation velocity, and for each
 ''' selected signature its coordinates and its distance from the blast. The timing itself comes
 ''' from an imported timing file (or ABW file); it can be imported from here. OK stores the values

@@ -1,19 +1,19 @@
 ''' <summary>
 ''' Analysis kinds held in publicEvents.Process_Type. The numbers are the ones the rest of the
 ''' code tests directly: 3/31 displacement, 4/41 acceleration, 51 response waveform and 10 the
-''' ponderation spectra (Analyze.12.vb, Analyze.13.vb, Analyze.6.vb).
+''' ponderation spectra (Analyze.Calibration.vb, Analyze.AnalysisSummary.vb, Analyze.WaveformApply.vb).
 ''' </summary>
 Public Enum DataType
     Standard = 0
     FastFourier = 1
     ZeroCrossing = 2
-    ' Its case in Analyze.3.vb runs Displacement(), which sets Process_Type to 3.
+    ' Its case in Analyze.GetRecord.vb runs Displacement(), which sets Process_Type to 3.
     Velocity = 3
     DisplacementFastFourier = 31
     Acceleration = 4
     AccelerationFastFourier = 41
     ResponseWaveform = 51
-    ' Its case in Analyze.3.vb is the ponderation computation of WaveformButtonApply Case 10.
+    ' Its case in Analyze.GetRecord.vb is the ponderation computation of WaveformButtonApply Case 10.
     ResponseSpectra = 10
 End Enum
 
