@@ -60,14 +60,14 @@ Partial Public Class Analyze
                         ' dB entries are converted before the check below. Example: 140 gives
                         ' 0.0000002 * 10^7 = 2.
                         NewScaleAcoustic = 0.0000002 * 10 ^ (CSng(WaveformTextBoxAcousticScale.Text) / 20)
-                    Case 1  'Screen Units are Pa
+                    Case 1  'Screen Units are mb
                         NewScaleAcoustic = WaveformTextBoxAcousticScale.Text
-                    Case 2  'Screen Units are Torr
+                    Case 2  'Screen Units are psi
                         ' Example: 0.0145 entered gives 1. The display below multiplies by 0.0145
                         ' to show it again.
                         NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) / 0.0145
-                    Case 3  'Screen Units are mb
-                        NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) * 10
+                    Case 3  'Screen Units are Pa
+                        NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) / 100
                 End Select
 
                 If NewScaleAcoustic <= 0 Then
@@ -183,12 +183,12 @@ Partial Public Class Analyze
                 Select Case My.Settings.AirUnits
                     Case 0  'Screen Units are db
                         NewScaleAcoustic = 0.0000002 * 10 ^ (CSng(WaveformTextBoxAcousticScale.Text) / 20)
-                    Case 1  'Screen Units are Pa
+                    Case 1  'Screen Units are mb
                         NewScaleAcoustic = WaveformTextBoxAcousticScale.Text
-                    Case 2  'Screen Units are Torr
+                    Case 2  'Screen Units are psi
                         NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) / 0.0145
-                    Case 3  'Screen Units are mb
-                        NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) * 10
+                    Case 3  'Screen Units are Pa
+                        NewScaleAcoustic = CSng(WaveformTextBoxAcousticScale.Text) / 100
                 End Select
 
                 If NewScaleAcoustic <= 0 Then
@@ -216,11 +216,11 @@ Partial Public Class Analyze
         If My.Settings.AirUnits = 0 Then                 '0 = dB
             ' This is the inverse of the dB conversion above. Example: AirScale 2 shows as 140.
             WaveformTextBoxAcousticScale.Text = Format((20 * Math.Log10(publicEvents.AirScale / 0.0000002)), "0")
-        ElseIf My.Settings.AirUnits = 1 Then            '1 = Pa
+        ElseIf My.Settings.AirUnits = 1 Then            '1 = mb
             WaveformTextBoxAcousticScale.Text = Format(publicEvents.AirScale, "0.00")
-        ElseIf My.Settings.AirUnits = 2 Then            '2 = Torr
+        ElseIf My.Settings.AirUnits = 2 Then            '2 = psi
             WaveformTextBoxAcousticScale.Text = Format((0.0145 * publicEvents.AirScale), "0.0000")
-        Else                                                    '3 = mb
+        Else                                                    '3 = Pa
             WaveformTextBoxAcousticScale.Text = Format((100 * publicEvents.AirScale), "0")
         End If
     End Sub

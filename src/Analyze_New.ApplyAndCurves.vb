@@ -70,7 +70,7 @@ Partial Public Class Analyze_New
                         Case enumAir.psi
                             AirScale = Values(0) / 0.0145
                         Case enumAir.Pa_z
-                            AirScale = Values(0) * 10
+                            AirScale = Values(0) / 100
                    End Select
                 Else
                     MsgBox("Please check the acoustic scale.", MsgBoxStyle.Exclamation, "Acoustic Scale")

@@ -192,6 +192,22 @@ Public Class AnalysisTests
         Assert.Equal(New Point(was.X + 20, was.Y + 15), box.Location)
     End Sub
 
+    <Fact>
+    Public Sub A2_AnAcousticScaleEnteredInPascalsIsKeptAndShownAsEntered()
+        Settings.AirUnits = 3
+        Try
+            MakeRecord("a.dtb", AddressOf Sine10)
+            OpenAnalyze("a.dtb")
+            Analyze.WaveformTextBoxAcousticScale.Text = "200"
+            Ui.Answering(Sub() Analyze.WaveformButtonApply.PerformClick())
+            ' 200 Pa is 2 mb, the unit the scale is kept in.
+            Assert.Equal(2.0F, publicEvents.AirScale, 4)
+            Assert.Equal("200", Analyze.WaveformTextBoxAcousticScale.Text)
+        Finally
+            Settings.AirUnits = 0
+        End Try
+    End Sub
+
     ''' <summary>Radial 0.50 in/s at 10 Hz for the first half second, then 0.20 in/s at 20 Hz.</summary>
     Private Shared Function TwoPart(ch As Integer, n As Integer) As Integer
         If ch <> 1 Or n <= 512 Or n > 1536 Then Return 0
