@@ -26,7 +26,7 @@ Partial Public Class Analyze_New
         Dim Thick As Single
         Dim Thick2 As Single
         Dim DrawFormatCenter As System.Drawing.StringFormat
-        Dim GraphTopOffset As Integer
+        Dim GraphTopOffset As Integer = GraphTop
 
         If FontScale = 0 Then FontScale = 1
         Thick = g.MeasureString("I", My.Settings.ReportGraphFont).Height
