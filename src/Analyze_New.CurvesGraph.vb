@@ -57,9 +57,9 @@ Partial Public Class Analyze_New
             If My.Settings.ShowTransverse Then NumberOfCurvePositions = NumberOfCurvePositions + 1              'count transverse
         End If
         ' Each slot gets an equal share of the width, e.g. 600 wide with three directions gives
-        ' 200, or 100 when doubled. With no direction selected the count is zero and CInt of the
-        ' infinite quotient throws OverflowException.
-        Dim   SpaceBetweenTitles As Integer = CInt(PrintAreaWidth / NumberOfCurvePositions)
+        ' 200, or 100 when doubled. With no direction selected the count is taken as one, so only
+        ' the title and the frequency label are drawn.
+        Dim   SpaceBetweenTitles As Integer = CInt(PrintAreaWidth / Math.Max(NumberOfCurvePositions, 1))
         '****************************************************************************************
         AxisPen = New Pen(Color.Black, 1)
 

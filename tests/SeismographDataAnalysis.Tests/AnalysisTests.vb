@@ -1055,4 +1055,17 @@ Public Class AnalysisTests
         Assert.True(Analyze.ToolStripCurves.Visible)
     End Sub
 
+    ' Analyze_New draws the curves with no ground channel shown: the title alone, and no crash.
+    <Fact>
+    Public Sub A24_AnalyzeNewCurvesWithNoGroundChannelShownDrawOnlyTheTitle()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        Settings.ShowRadial = False : Settings.ShowVertical = False : Settings.ShowTransverse = False
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
+        Assert.Equal(2, publicEvents.Process_Type)
+        Assert.Same(form.TabPageCurves, form.TabControlAnalysis.SelectedTab)
+    End Sub
+
 End Class
