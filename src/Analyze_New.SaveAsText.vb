@@ -256,7 +256,7 @@ Partial Public Class Analyze_New
                                 ' with any new exit from this branch.
                                 Process_Type = 2
                                 SaveCommonRecordData()
-                                If StopProcess Then Exit Select
+                                If StopProcess Then Process_Type = 62 : Exit Select
                                 TextFile &= "Frequency Range: " & My.Settings.StartCurvesHz & " to " & My.Settings.EndCurvesHz & " Hz" & vbCrLf & vbCrLf
                                 ' The waveform #1 header is written with append False, replacing
                                 ' any existing file. The waveform #2 header below uses append
@@ -265,6 +265,7 @@ Partial Public Class Analyze_New
                                 TextFile = ""
                                 For j = 0 To 3
                                     If StopProcess Then
+                                        Process_Type = 62
                                         Exit Select
                                     Else
                                         If Strings.Left(Order(j), 1) = "R" And My.Settings.ShowRadial Then
