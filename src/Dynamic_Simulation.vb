@@ -351,6 +351,7 @@ Public Class Dynamic_Simulation
 
     Private Sub NumericUpDownHoles_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownHoles.ValueChanged
         If Not FormLoaded Then Exit Sub
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
@@ -388,6 +389,7 @@ Public Class Dynamic_Simulation
 
     Private Sub NumericUpDownRows_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownRows.ValueChanged
         If Not FormLoaded Then Exit Sub
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
@@ -418,6 +420,7 @@ Public Class Dynamic_Simulation
 
     Private Sub NumericUpDownDecks_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDownDecks.ValueChanged
         If Not FormLoaded Then Exit Sub
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
@@ -449,6 +452,7 @@ Public Class Dynamic_Simulation
         ' Acts only on Enter or character 11. Grid validation runs before the rows value is
         ' checked.
         If e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Return) And e.KeyChar <> Microsoft.VisualBasic.ChrW(11) Then Exit Sub
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
@@ -495,6 +499,7 @@ Public Class Dynamic_Simulation
 
     Private Sub TextBoxDecks_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBoxDecks.KeyPress
         If e.KeyChar <> Microsoft.VisualBasic.ChrW(Keys.Return) Then Exit Sub
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If DataGridView1.RowCount = 0 Then
             MsgBox("There are no rows entered in the grid.", MsgBoxStyle.Exclamation)
@@ -767,6 +772,7 @@ Public Class Dynamic_Simulation
     End Sub
 
     Private Sub ButtonApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApply.Click
+        If BackgroundWorker1.IsBusy Then Exit Sub
 
         If TextBoxRows.TextLength = 0 Then
             MsgBox("A Number of Rows value must be entered.", MsgBoxStyle.OkOnly)

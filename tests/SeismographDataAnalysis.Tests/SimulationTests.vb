@@ -142,6 +142,8 @@ Public Class SimulationTests
             sim.ButtonApply.PerformClick()
             sim.DataGridView1.Rows(0).Cells(1).Value = 2
             sim.NumericUpDownHoles.Value = 50
+            ' A change made while that run is still busy starts no second run.
+            sim.NumericUpDownHoles.Value = 40
             WaitForSimulation()
             ' 50 ms is 51 samples: the copies add in phase, 2 |cos(pi 20 51 / 1024)| = 2.00.
             Assert.Equal({0, 0, 50}, Enumerable.Range(0, 3).Select(Function(i) Timing(1, i)))
