@@ -803,7 +803,7 @@ Public Class Dynamic_Simulation
             ReDim SignatureHolesperRow(DataGridView1.RowCount - 1)
             Dim c As Integer = 0
             For Each r As DataGridViewRow In DataGridView1.Rows
-                If r.Cells(1).Value < 2 Then
+                If Not IsNumeric(r.Cells(1).Value) OrElse r.Cells(1).Value < 2 Then
                     MsgBox("Each row must have at least 2 holes.", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If

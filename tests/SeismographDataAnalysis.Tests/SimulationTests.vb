@@ -140,6 +140,9 @@ Public Class SimulationTests
             Dim sim = Activated(Of Dynamic_Simulation)()
             sim.TextBoxRows.Text = "1"
             sim.ButtonApply.PerformClick()
+            ' Apply again before the rebuilt grid's hole count is entered.
+            Dim seen = Ui.Answering(Sub() sim.ButtonApply.PerformClick())
+            Assert.Contains(seen, Function(s) s.Contains("Each row must have at least 2 holes."))
             sim.DataGridView1.Rows(0).Cells(1).Value = 2
             sim.NumericUpDownHoles.Value = 50
             ' A change made while that run is still busy starts no second run.
