@@ -471,23 +471,21 @@ Partial Public Class ShowSimulations
         ' The grid is hidden while its cells are recoloured so it does not repaint after each
         ' cell.
         DataGridViewColors.Visible = False
-        For Hole As Integer = 0 To DataPoints
+        For row As Integer = 0 To ValuesBindingSource.Count - 1
             My.Application.DoEvents()
-            If FFTAmplitude(SimulationIndex, Hole) > 0 Then
-                Counter += 1
-                ' units
-                For index As Integer = 4 To 8
-                    DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
-                Next
-                ' Hz
-                For index As Integer = 9 To 15 Step 2
-                    DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHzColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
-                Next
-                ' Hz Limiting
-                For index As Integer = 10 To 16 Step 2
-                    DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHLColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
-                Next
-            End If
+            Counter += 1
+            ' units
+            For index As Integer = 4 To 8
+                DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
+            Next
+            ' Hz
+            For index As Integer = 9 To 15 Step 2
+                DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHzColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
+            Next
+            ' Hz Limiting
+            For index As Integer = 10 To 16 Step 2
+                DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHLColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
+            Next
         Next
         DataGridViewColors.Visible = True
     End Sub
