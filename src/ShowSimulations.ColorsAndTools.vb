@@ -475,15 +475,15 @@ Partial Public Class ShowSimulations
             My.Application.DoEvents()
             Counter += 1
             ' units
-            For index As Integer = 4 To 8
+            For index As Integer = 5 To 9
                 DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
             Next
             ' Hz
-            For index As Integer = 9 To 15 Step 2
+            For index As Integer = 10 To 16 Step 2
                 DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHzColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
             Next
             ' Hz Limiting
-            For index As Integer = 10 To 16 Step 2
+            For index As Integer = 11 To 17 Step 2
                 DataGridViewColors.Rows(Counter).Cells(index).Style.BackColor = GetHLColor(CSng(DataGridViewColors.Rows(Counter).Cells(index).Value))
             Next
         Next
