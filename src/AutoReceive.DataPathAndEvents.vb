@@ -38,12 +38,9 @@ Partial Public Class AutoReceive
                             TextBox1.Text = My.Settings.AutoReceiveDataPath
                             Try
                                 dsAutoReceive.Clear()
-                                ' A failure in either read, including a missing events file, lands
-                                ' in the catch. The catch then replaces AutoReceive.xml with a
-                                ' one-row file.
+                                ' Only a failure to read AutoReceive.xml lands in this catch, which
+                                ' replaces it with a one-row file.
                                 dsAutoReceive.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")            'Load the project records
-                                dsEvents.Clear()
-                                dsEvents.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")            'Load the project records
                             Catch ex As Exception
                                 dsAutoReceive.Clear()
                                 Dim filename = My.Settings.AutoReceiveDataPath & "AutoReceive.xml"
@@ -64,16 +61,19 @@ Partial Public Class AutoReceive
                                 sw.Close()
                                 dsAutoReceive.Clear()
                                 dsAutoReceive.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")            'Load the project records
+                            End Try
+                            Try
                                 dsEvents.Clear()
-                                ' The events file is left as an empty file, and dsEvents stays
-                                ' empty.
-                                filename = My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml"
-                                w1 = System.Xml.XmlWriter.Create(filename)      'a writer with no permissions to get the basic file open time down
-                                w1.Close()
+                                dsEvents.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")            'Load the project records
+                            Catch ex As Exception
+                                ' A missing or unreadable events file is written anew with no
+                                ' events, and dsEvents stays empty.
+                                dsEvents.Clear()
+                                File.WriteAllText(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml", dsEvents.GetXml)
                             End Try
 
                         ' No switches to the new folder without copying. Files already there are
-                        ' loaded, otherwise both are recreated as above.
+                        ' loaded, and each one missing or unreadable is recreated as above.
                         Case MsgBoxResult.No
                             Try
                                 My.Settings.AutoReceiveDataPath = .SelectedPath & "\"
@@ -81,8 +81,6 @@ Partial Public Class AutoReceive
                                 Try
                                     dsAutoReceive.Clear()
                                     dsAutoReceive.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")            'Load the project records
-                                    dsEvents.Clear()
-                                    dsEvents.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")            'Load the project records
                                 Catch ex As Exception
                                     dsAutoReceive.Clear()
                                     Dim filename = My.Settings.AutoReceiveDataPath & "AutoReceive.xml"
@@ -99,10 +97,13 @@ Partial Public Class AutoReceive
                                     sw.Close()
                                     dsAutoReceive.Clear()
                                     dsAutoReceive.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceive.xml")            'Load the project records
+                                End Try
+                                Try
                                     dsEvents.Clear()
-                                    filename = My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml"
-                                    w1 = System.Xml.XmlWriter.Create(filename)      'a writer with no permissions to get the basic file open time down
-                                    w1.Close()
+                                    dsEvents.ReadXml(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml")            'Load the project records
+                                Catch ex As Exception
+                                    dsEvents.Clear()
+                                    File.WriteAllText(My.Settings.AutoReceiveDataPath & "AutoReceiveEvents.xml", dsEvents.GetXml)
                                 End Try
                             Catch ex As Exception
                                 MsgBox("There was an error creating the new data set. Close the form and repopen.", MsgBoxStyle.Exclamation)

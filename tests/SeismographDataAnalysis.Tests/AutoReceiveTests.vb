@@ -301,6 +301,31 @@ Public Class AutoReceiveTests
         If logged Is Nothing Then Assert.DoesNotContain("Valid Data", form.TextBoxLog.Text) Else Assert.Contains(logged, form.TextBoxLog.Text)
     End Sub
 
+    ' AR1: a data folder chosen with the records copied to it but no events file (none to copy)
+    ' keeps the records, and gets an events file the form reads again (the events' Clear reads it).
+    <Fact>
+    Public Sub NewDataFolderKeepsTheRecordsAndGetsAnEventsFile()
+        IO.File.WriteAllText(Work & "data/AutoReceive.xml", "<AutoReceiveDataSet xmlns=""http://tempuri.org/DataSet2.xsd""><Records><SN>1234</SN><Description>Quarry</Description></Records></AutoReceiveDataSet>")
+        Dim form = Open()
+        IO.Directory.CreateDirectory(Work & "other")
+        form.TabControl1.SelectedTab = form.Communications
+        form.FolderBrowserDialog1.SelectedPath = Work & "other"
+        Ui.Answering(Sub() form.ButtonBrowse.PerformClick(), Function(f)
+                                                                If Not Ui.WindowText(f).StartsWith("You have changed") Then Return False
+                                                                f.DialogResult = DialogResult.Yes
+                                                                Return True
+                                                            End Function)
+        Dim saved As New AutoReceiveDataSet
+        saved.ReadXml(Work & "other/AutoReceive.xml")
+        Assert.Equal({"1234|Quarry"}, saved.Tables("Records").Rows.Cast(Of DataRow).Select(Function(r) r("SN") & "|" & r("Description")).ToArray())
+        form.TabControl1.SelectedTab = form.Setup
+        form.TabControl2.SelectedTab = form.TabPage1
+        form.ButtonClearData.PerformClick()
+        Dim events As New AutoReceiveData
+        events.ReadXml(Work & "other/AutoReceiveEvents.xml")
+        Assert.Empty(events.Tables(0).Rows)
+    End Sub
+
     ' AR1: units added and edited in the boxes are stored as typed.
     <Fact>
     Public Sub UnitsAddedAndEditedAreStoredAsTyped()
