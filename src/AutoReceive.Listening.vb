@@ -246,10 +246,10 @@ Partial Public Class AutoReceive
                             TextBoxLog.Clear()
                             DataGridView1.Rows.Clear()
                         End If
-                        ' Each worker calls AcceptTcpClient itself, so the pending connection is
-                        ' taken off the listener on the new thread, not here.
+                        ' The pending connection is taken off the listener here, before the worker
+                        ' starts, so the next pass does not see it pending again.
                         Dim incomingThread As New Thread(AddressOf Incoming)
-                        incomingThread.Start()
+                        incomingThread.Start(tcpListen.AcceptTcpClient())
                     End If
                 Catch ex As Exception
                 End Try
@@ -261,11 +261,11 @@ Partial Public Class AutoReceive
             If My.Settings.AutoSerialListen Then SerialPort1.Close()
         End If
     End Sub
-    Private Sub Incoming()
+    Private Sub Incoming(ByVal Client As Object)
 
         Try
             Dim DataBuffer As String
-            Dim networkStream As NetworkStream = tcpListen.AcceptTcpClient().GetStream
+            Dim networkStream As NetworkStream = CType(Client, TcpClient).GetStream
             DataBuffer = ""
             FromSerial = False
             ' VB array bounds are inclusive, so this buffer holds 2049 bytes.

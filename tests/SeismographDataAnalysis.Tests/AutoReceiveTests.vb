@@ -299,6 +299,9 @@ Public Class AutoReceiveTests
         Assert.Equal(answer, Report(form, sent & vbCr))
         Assert.Contains(sent, form.TextBoxLog.Text)
         If logged Is Nothing Then Assert.DoesNotContain("Valid Data", form.TextBoxLog.Text) Else Assert.Contains(logged, form.TextBoxLog.Text)
+        ' One worker took the call: none is left waiting for a connection, to fail when listening stops.
+        Ui.Pump(1000)
+        Assert.EndsWith(If(logged Is Nothing, sent & vbCr, logged.Replace("Valid Data Received Event:", "Getting events") & vbNewLine), form.TextBoxLog.Text)
     End Sub
 
     ' AR1: a data folder chosen with the records copied to it but no events file (none to copy)
