@@ -106,6 +106,10 @@ Partial Public Class AutoReceive
                 SerialPort2.DtrEnable = False
                 SerialPort2.Open()
             End If
+            SerialPort2.Write("AT+CMGF=1" & Chr(13))
+            publicEvents.Start = DateAndTime.Timer
+            Do
+            Loop Until DateAndTime.Timer - publicEvents.Start > 1
             ' TextBoxSMSString is written directly before the number, with nothing between them.
             SerialPort2.Write(TextBoxSMSString.Text & TextBoxTestSMSNumber.Text & Chr(13))
             ' Waits one second so the modem can take the number line before the body follows. This

@@ -329,6 +329,28 @@ Public Class AutoReceiveTests
         Assert.Empty(events.Tables(0).Rows)
     End Sub
 
+    ' The test SMS on a modem port of its own (not the receive port) first puts the modem in text mode.
+    <Fact>
+    Public Sub TestSMSPutsTheModemInTextModeFirst()
+        Dim link = Work & "modem"
+        Unit = Process.Start(New ProcessStartInfo("mono", """" & Root & "stubs/Seismograph/bin/Release/net48/SeismographStandIn.exe"" --records " & Root & "stubs/Seismograph/records/wave --pty " & link) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        While Not Unit.StandardOutput.ReadLine().StartsWith("pty") : End While
+        Dim form = Open()
+        form.TabControl1.SelectedTab = form.Communications
+        form.CheckBoxUseSerialSMS.Checked = True
+        form.ListBoxSerialSMSPort.Items.Add(link)
+        form.ListBoxSerialSMSPort.SelectedItem = link
+        form.TextBoxSMSBaud.Text = "9600"
+        form.TextBoxSMSString.Text = "AT+CMGS="
+        form.TextBoxTestSMSNumber.Text = "5551234"
+        form.TextBoxSMSText.Text = "Test"
+        Ui.Answering(Sub() form.ButtonTestSMS.PerformClick())
+        Ui.Pump(500)
+        Unit.Kill()
+        Dim heard = Unit.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.StartsWith("<< ")).ToArray()
+        Assert.Equal({"<< AT+CMGF=1", "<< AT+CMGS=5551234", "<< Test" & ChrW(26)}, heard)
+    End Sub
+
     ' AR1: units added and edited in the boxes are stored as typed.
     <Fact>
     Public Sub UnitsAddedAndEditedAreStoredAsTyped()
