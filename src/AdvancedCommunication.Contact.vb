@@ -421,6 +421,8 @@ Partial Public Class AdvancedCommunication
             SerialPort1.Close()
             SerialPort1.PortName = comPort
             SerialPort1.Open()
+            ' The stream of the newly opened port is the one the probes and DoContact go on using.
+            stream = SerialPort1.BaseStream
             For Divider As Integer = 0 To 5
                 My.Application.DoEvents()
                 If CancelDownload = True Then Exit Sub
