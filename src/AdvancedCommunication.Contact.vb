@@ -420,7 +420,12 @@ Partial Public Class AdvancedCommunication
             ' PortName cannot be changed while the port is open, so the port is closed first.
             SerialPort1.Close()
             SerialPort1.PortName = comPort
-            SerialPort1.Open()
+            ' A port that is in use or cannot be opened is skipped, and the scan goes on.
+            Try
+                SerialPort1.Open()
+            Catch ex As Exception
+                Continue For
+            End Try
             ' The stream of the newly opened port is the one the probes and DoContact go on using.
             stream = SerialPort1.BaseStream
             For Divider As Integer = 0 To 5
