@@ -279,6 +279,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  Remote Auto Call has not been activated." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 
@@ -317,6 +319,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  Direct Auto Call has not been activated." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 
@@ -353,6 +357,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  Auto Call has not been deactivated." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 
@@ -389,6 +395,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  The oldest event counter has not been incremented." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 
@@ -425,6 +433,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  The oldest event counter has not been reset." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 
@@ -469,6 +479,8 @@ Partial Public Class AdvancedCommunication
 
         If Found = False Then
             TextBox1.AppendText("The seismograph did not respond.  Setup cannot continue." & vbNewLine & vbNewLine)
+            ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub
         End If
 

@@ -32,15 +32,17 @@ Partial Public Class AdvancedCommunication
             DoContact()
             If Not publicEvents.Found Or publicEvents.CancelFind = True Then Exit Sub
         End If
-        ' The TCP timer stays off for the whole exchange and is turned back on only after the
-        ' dialog closes.
+        ' The TCP timer stays off for the whole exchange and is turned back on when the unit does
+        ' not wake and after the dialog closes.
         If publicEvents.UseTCP = True Then TCPTimer.Enabled = False
-        ' ReadPort is cleared here and set back to True on the retrieval failure exits and at the
-        ' end.
+        ' ReadPort is cleared here and set back to True when the unit does not wake, on the
+        ' retrieval failure exits and at the end.
         publicEvents.ReadPort = False
         publicEvents.ActivateSeismograph(Val(TextBoxSN.Text), stream)
         If Not publicEvents.Found Then
             TextBox1.AppendText("The seismograph did not respond." & vbNewLine & vbNewLine)
+            publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         publicEvents.StopProcess = False

@@ -35,6 +35,7 @@ Partial Public Class AdvancedCommunication
             Me.TextBox1.AppendText("Programming comments failed.  The seismograph did not respond." & vbCrLf & vbCrLf)
             Me.Cursor = Cursors.Default
             ReadPort = True
+            If UseTCP Then TCPTimer.Enabled = True
             Exit Sub 'we did not program seismo
         End If
         Me.TextBox1.AppendText("Programming comments - please wait" & vbCrLf & vbCrLf)

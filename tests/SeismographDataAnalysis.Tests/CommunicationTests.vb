@@ -671,6 +671,31 @@ Public Class CommunicationTests
     End Sub
 
     <Fact>
+    Public Sub AutoCallSetupThatStopsEarlyGivesTheTerminalBack()
+        StartUnit("wave")
+        Main.RRBAdvancedTerminal.PerformClick()
+        Ui.Pump(300)
+        Dim a = Forms.AdvancedCommunication
+        Ui.Answering(Sub()
+                         Main.RRBAdvancedRemote.PerformClick()
+                         Main.RRBAdvancedContact.PerformClick()
+                     End Sub, AddressOf PickStation)
+        Assert.Contains("Communication is established.", a.TextBox1.Text)
+        ' The serial number of another unit: this one does not wake.
+        a.TextBoxSN.Text = "999"
+        Main.RadMenuItemSetupDialUp.PerformClick()
+        Assert.EndsWith("The seismograph did not respond." & vbCrLf & vbCrLf, a.TextBox1.Text)
+        Assert.True(publicEvents.ReadPort)
+        ' The terminal shows the unit's answers again.
+        a.TextBox1.Clear()
+        For Each ch In "V#" & vbCr
+            Raise(a.TextBox1, "OnKeyPress", New KeyPressEventArgs(ch))
+        Next
+        WaitFor(Function() a.TextBox1.Text.Contains("OK"), 3000)
+        Assert.Equal("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, a.TextBox1.Text)
+    End Sub
+
+    <Fact>
     Public Sub UnverifiedChecksumAsksBeforeThePreview()
         StartUnit("wave")
         Dim g = RemoteContact().DataGridView1
