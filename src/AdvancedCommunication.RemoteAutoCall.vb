@@ -33,10 +33,9 @@ Partial Public Class AdvancedCommunication
             If Not publicEvents.Found Or publicEvents.CancelFind = True Then Exit Sub
         End If
         ' The TCP timer stays off for the whole exchange and is turned back on when the unit does
-        ' not wake and after the dialog closes.
+        ' not wake or enter programming mode, and after the dialog closes.
         If publicEvents.UseTCP = True Then TCPTimer.Enabled = False
-        ' ReadPort is cleared here and set back to True when the unit does not wake, on the
-        ' retrieval failure exits and at the end.
+        ' ReadPort is cleared here and set back to True on every exit below.
         publicEvents.ReadPort = False
         publicEvents.ActivateSeismograph(Val(TextBoxSN.Text), stream)
         If Not publicEvents.Found Then
@@ -54,6 +53,9 @@ Partial Public Class AdvancedCommunication
         If Not publicEvents.Found Then
             MsgBox("Could not enter programming mode")
             TextBox1.AppendText("Could not enter programming mode." & vbNewLine)
+            Me.Cursor = Cursors.Default
+            publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         number = ""

@@ -49,6 +49,7 @@ Partial Public Class AdvancedCommunication
                 TextBox1.AppendText("Could not activate programming mode - comments upload canceled." & vbCrLf & vbCrLf)
                 Cursor = Cursors.Default
                 ReadPort = True
+                If UseTCP Then TCPTimer.Enabled = True
                 Exit Sub
             End If
         End If

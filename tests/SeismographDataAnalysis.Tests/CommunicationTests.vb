@@ -95,6 +95,39 @@ Public Class CommunicationTests
         End Using
     End Function
 
+    ''' <summary>While set, the unit behind Relay does not hear "^" and so does not enter programming mode.</summary>
+    Private Deaf As Boolean
+
+    ''' <summary>
+    ''' A port that passes one link's bytes to the unit and back, except "^" while Deaf is set.
+    ''' </summary>
+    Private Function Relay() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim pass = Sub(from As IO.Stream, [to] As IO.Stream, drop As Boolean)
+                       Dim b(4095) As Byte, n = 1
+                       Try
+                           While n > 0
+                               n = from.Read(b, 0, b.Length)
+                               Dim d = b.Take(n).Where(Function(x) Not (drop And Deaf And x = &H5E)).ToArray()
+                               [to].Write(d, 0, d.Length)
+                           End While
+                       Catch ex As Exception
+                       End Try
+                   End Sub
+        Dim t As New Threading.Thread(Sub()
+                                          Dim program = l.AcceptTcpClient().GetStream()
+                                          Dim c As New Net.Sockets.TcpClient("127.0.0.1", Port)
+                                          l.Stop()
+                                          Dim back As New Threading.Thread(Sub() pass(c.GetStream(), program, False)) With {.IsBackground = True}
+                                          back.Start()
+                                          pass(program, c.GetStream(), True)
+                                      End Sub) With {.IsBackground = True}
+        Dim at = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        t.Start()
+        Return at
+    End Function
+
     ''' <summary>The unit's status lines: what it reports to a CR outside maintenance mode.</summary>
     Private Function Status() As String
         Return Tell("GO" & vbCr, vbCr)
@@ -673,6 +706,7 @@ Public Class CommunicationTests
     <Fact>
     Public Sub AutoCallSetupThatStopsEarlyGivesTheTerminalBack()
         StartUnit("wave")
+        Station("Stand-in", "127.0.0.1", Relay())
         Main.RRBAdvancedTerminal.PerformClick()
         Ui.Pump(300)
         Dim a = Forms.AdvancedCommunication
@@ -681,18 +715,29 @@ Public Class CommunicationTests
                          Main.RRBAdvancedContact.PerformClick()
                      End Sub, AddressOf PickStation)
         Assert.Contains("Communication is established.", a.TextBox1.Text)
+        ' What the terminal shows of the unit's answer to a command typed in it.
+        Dim typed = Function()
+                        a.TextBox1.Clear()
+                        For Each ch In "V#" & vbCr
+                            Raise(a.TextBox1, "OnKeyPress", New KeyPressEventArgs(ch))
+                        Next
+                        WaitFor(Function() a.TextBox1.Text.Contains("OK"), 3000)
+                        Return a.TextBox1.Text
+                    End Function
         ' The serial number of another unit: this one does not wake.
         a.TextBoxSN.Text = "999"
         Main.RadMenuItemSetupDialUp.PerformClick()
         Assert.EndsWith("The seismograph did not respond." & vbCrLf & vbCrLf, a.TextBox1.Text)
         Assert.True(publicEvents.ReadPort)
-        ' The terminal shows the unit's answers again.
-        a.TextBox1.Clear()
-        For Each ch In "V#" & vbCr
-            Raise(a.TextBox1, "OnKeyPress", New KeyPressEventArgs(ch))
-        Next
-        WaitFor(Function() a.TextBox1.Text.Contains("OK"), 3000)
-        Assert.Equal("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, a.TextBox1.Text)
+        Assert.Equal("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, typed())
+        ' This unit wakes, but does not enter programming mode.
+        a.TextBoxSN.Text = ""
+        Deaf = True
+        Dim seen = Ui.Answering(Sub() Main.RadMenuItemSetupDialUp.PerformClick())
+        Assert.Contains("Could not enter programming mode", seen.Last())
+        Assert.Equal(Cursors.Default, a.Cursor)
+        Assert.True(publicEvents.ReadPort)
+        Assert.Equal("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, typed())
     End Sub
 
     <Fact>
