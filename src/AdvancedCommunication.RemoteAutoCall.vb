@@ -32,8 +32,8 @@ Partial Public Class AdvancedCommunication
             DoContact()
             If Not publicEvents.Found Or publicEvents.CancelFind = True Then Exit Sub
         End If
-        ' The TCP timer stays off for the whole exchange and is turned back on when the unit does
-        ' not wake or enter programming mode, and after the dialog closes.
+        ' The TCP timer stays off for the whole exchange and is turned back on at every exit below,
+        ' the last after the dialog closes.
         If publicEvents.UseTCP = True Then TCPTimer.Enabled = False
         ' ReadPort is cleared here and set back to True on every exit below.
         publicEvents.ReadPort = False
@@ -138,13 +138,14 @@ Partial Public Class AdvancedCommunication
             ' The reply is added to the transcript whether or not it succeeded.
             publicEvents.CaptureBuffer = publicEvents.CaptureBuffer & publicEvents.Buffer
             ' A reply with no "OK" means a timeout or a rejected command. In that case the unit is
-            ' released from maintenance mode if it was entered, the cursor and ReadPort are
-            ' restored, and no further settings are read.
+            ' released from maintenance mode if it was entered, the cursor, ReadPort and the TCP
+            ' timer are restored, and no further settings are read.
             If InStr(publicEvents.Buffer, "OK") = 0 Then
                 TextBox1.AppendText("There was a problem retrieving the settings." & vbNewLine)
                 If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
                 Me.Cursor = Cursors.Default
                 publicEvents.ReadPort = True
+                If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
                 Exit Sub
             End If
             ProgressDialog.ProgressBar1.PerformStep()
@@ -194,6 +195,7 @@ Partial Public Class AdvancedCommunication
             If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
             Me.Cursor = Cursors.Default
             publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         ' The active number is matched against the raw retrieved texts. This has to run before the
@@ -250,6 +252,7 @@ Partial Public Class AdvancedCommunication
             If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
             Me.Cursor = Cursors.Default
             publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         ProgressDialog.ProgressBar1.PerformStep()
@@ -296,6 +299,7 @@ Partial Public Class AdvancedCommunication
             If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
             Me.Cursor = Cursors.Default
             publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         ProgressDialog.ProgressBar1.PerformStep()
@@ -342,6 +346,7 @@ Partial Public Class AdvancedCommunication
             If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
             Me.Cursor = Cursors.Default
             publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         SetupAutoCall.TextBoxReDialDelay.Text = ""
@@ -387,6 +392,7 @@ Partial Public Class AdvancedCommunication
             If publicEvents.NeedMaintenanceMode Then publicEvents.GetGo(stream)
             Me.Cursor = Cursors.Default
             publicEvents.ReadPort = True
+            If publicEvents.UseTCP = True Then TCPTimer.Enabled = True
             Exit Sub
         End If
         ' After the last read, the unit leaves maintenance mode before the dialog opens, so it is
