@@ -98,8 +98,11 @@ Public Class CommunicationTests
     ''' <summary>While set, the unit behind Relay does not hear "^" and so does not enter programming mode.</summary>
     Private Deaf As Boolean
 
+    ''' <summary>The byte the unit does not hear while Deaf is set: "^", or another command's first character.</summary>
+    Private DeafTo As Byte = &H5E
+
     ''' <summary>
-    ''' A port that passes one link's bytes to the unit and back, except "^" while Deaf is set.
+    ''' A port that passes one link's bytes to the unit and back, except DeafTo while Deaf is set.
     ''' </summary>
     Private Function Relay() As Integer
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -109,7 +112,7 @@ Public Class CommunicationTests
                        Try
                            While n > 0
                                n = from.Read(b, 0, b.Length)
-                               Dim d = b.Take(n).Where(Function(x) Not (drop And Deaf And x = &H5E)).ToArray()
+                               Dim d = b.Take(n).Where(Function(x) Not (drop And Deaf And x = DeafTo)).ToArray()
                                [to].Write(d, 0, d.Length)
                            End While
                        Catch ex As Exception
@@ -738,6 +741,11 @@ Public Class CommunicationTests
         Assert.Equal(Cursors.Default, a.Cursor)
         Assert.True(publicEvents.ReadPort)
         Assert.Equal("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, typed())
+        ' This unit enters programming mode, but does not hear the command for the first number.
+        DeafTo = &H54
+        Main.RadMenuItemSetupDialUp.PerformClick()
+        Assert.Contains("There was a problem retrieving the settings.", a.TextBox1.Text)
+        Assert.EndsWith("V#" & vbCr & "1.00" & vbCr & "OK" & vbCrLf, typed())
     End Sub
 
     <Fact>
