@@ -311,6 +311,7 @@ Public Class SummaryReport
             PageNumber += 1
             e.HasMorePages = True
             CurrentColumnIndex = LastColumn + 1
+            CurrentSummaryIndex = 0
          End If
       Else
          ' The page broke partway through the rows. The next page continues the same column band

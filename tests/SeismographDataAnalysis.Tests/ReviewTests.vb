@@ -10,7 +10,7 @@ Public Class ReviewTests
     Private ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "reviewtests" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
     Private ReadOnly StartFolder As String = Environment.CurrentDirectory
     ' The settings the tests change, put back afterwards since the settings are saved.
-    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SelectedCurve", "LoadGraphics", "SearchBar", "SearchWave"}.ToDictionary(Function(n) n, Function(n) Settings(n))
+    Private ReadOnly Saved As Dictionary(Of String, Object) = {"DataPath", "LastUsedHeading", "SummaryOptionalData", "SummaryLandscape", "SelectedCurve", "LoadGraphics", "SearchBar", "SearchWave"}.ToDictionary(Function(n) n, Function(n) Settings(n))
     Private Const Wave1 = "1234202406031435001.dtb", Wave2 = "1234202406040912002.dtb", Wave3 = "1234202406051648003.dtb"
     Private Const Bar1 = "1234202406100800001.bar", Bar2 = "1234202406110730002.bar"
 
@@ -298,6 +298,30 @@ Public Class ReviewTests
         End Using
         Assert.Equal(1, pdfs.Length)
         Assert.Equal(2, Pages(pdfs(0)))
+    End Sub
+
+    ' In portrait the sixteen optional items run over two column bands, and under a one-line
+    ' heading 90 records fill two printed pages of 45 exactly; the second band starts again at the
+    ' first record.
+    <Fact>
+    Public Sub R5_PortraitReportStartsEachColumnBandAtTheFirstRecord()
+        For i = 10 To 94
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Settings.SummaryOptionalData = &HFFFF
+        Settings.SummaryLandscape = False
+        Settings.LastUsedHeading = "Quarry North"
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Dim pdfs As String() = Nothing
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         pdfs = Printed(Sub() report.ToolStripButtonPrint.PerformClick())
+                                         report.Close()
+                                     End Sub))
+        ' A new report for the tests after: one left with more rows than their records fails to load.
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
+        Assert.Equal(4, Pages(pdfs.Single()))
     End Sub
 
     <Fact>
