@@ -557,6 +557,7 @@ Public Class SummaryReport
                      PageNumber += 1
                      SavingImage = True
                      CurrentColumnIndex = LastColumnIndex + 1
+                     CurrentSummaryIndex = 0
                   End If
                Else
                   CurrentSummaryIndex = r + 1

@@ -324,6 +324,29 @@ Public Class ReviewTests
         Assert.Equal(4, Pages(pdfs.Single()))
     End Sub
 
+    ' The same as an image, where a page holds 43 records under the heading, so 86 fill two pages
+    ' of a band.
+    <Fact>
+    Public Sub R5_PortraitImageStartsEachColumnBandAtTheFirstRecord()
+        For i = 10 To 90
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Settings.SummaryOptionalData = &HFFFF
+        Settings.SummaryLandscape = False
+        Settings.LastUsedHeading = "Quarry North"
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         report.ToolStripButtonImage.PerformClick()
+                                         report.Close()
+                                     End Sub, Choose(Folder & "summary.tiff")))
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
+        Using tiff = Image.FromFile(Folder & "summary.tiff")
+            Assert.Equal(4, tiff.GetFrameCount(Imaging.FrameDimension.Page))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub R6_ExcelReceivesTheValuesOfTheSelectedRecords()
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
