@@ -67,19 +67,18 @@ Public Class SendEMail
 
         End If
 
-        If publicEvents.msg = "Current" Then
-            ' Grid names are appended straight to DataPath, so DataPath must end with a path
-            ' separator.
-            myMail.Attachments.Add(New System.Net.Mail.Attachment(My.Settings.DataPath + ReviewRecords.DataGridView1.CurrentRow.Cells(1).Value))
-        Else
-            For Each row As DataGridViewRow In ReviewRecords.DataGridView1.Rows
-                If row.Cells(0).Value = 1 Then
-                    myMail.Attachments.Add(New System.Net.Mail.Attachment(My.Settings.DataPath + row.Cells(1).Value))
-                End If
-            Next
-        End If
-
         Try
+            If publicEvents.msg = "Current" Then
+                ' Grid names are appended straight to DataPath, so DataPath must end with a path
+                ' separator.
+                myMail.Attachments.Add(New System.Net.Mail.Attachment(My.Settings.DataPath + ReviewRecords.DataGridView1.CurrentRow.Cells(1).Value))
+            Else
+                For Each row As DataGridViewRow In ReviewRecords.DataGridView1.Rows
+                    If row.Cells(0).Value = 1 Then
+                        myMail.Attachments.Add(New System.Net.Mail.Attachment(My.Settings.DataPath + row.Cells(1).Value))
+                    End If
+                Next
+            End If
             mySmtpServer.Send(myMail)
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -435,6 +435,29 @@ Public Class ReviewTests
         Assert.Single(messages, Function(m) carries(m, Wave3) And Not carries(m, Wave1))
     End Sub
 
+    ' A send that cannot go, here for a record file taken away after the list was read, says why
+    ' and the dialog goes on.
+    <Fact>
+    Public Sub R9_EmailThatCannotGoSaysWhy()
+        Dim review = OpenReview()
+        Tick(review, Wave1, Bar2)
+        IO.File.Delete(Folder & Bar2)
+        Dim thrown As Exception = Nothing
+        Dim send = Answer(Of SendEMail)(Sub(mail)
+                                            mail.TextBoxEmailSender.Text = "review@example.org"
+                                            mail.TextBoxEmailRecipient.Text = "office@example.org"
+                                            Try
+                                                mail.ButtonSend.PerformClick()
+                                            Catch ex As Exception
+                                                thrown = ex
+                                            End Try
+                                            mail.Close()
+                                        End Sub)
+        Dim shown = Ui.Answering(Sub() Main.RRBEmailSelected.PerformClick(), send)
+        Assert.Null(thrown)
+        Assert.Contains(shown, Function(s) s.Contains(Bar2))
+    End Sub
+
     <Fact>
     Public Sub R10_StoredHeadingsAreWrittenIntoTheFilesAndReadBack()
         Dim review = OpenReview()
