@@ -47,27 +47,28 @@ Public Class SendEMail
         End If
 
         Dim myMail As New System.Net.Mail.MailMessage(Me.TextBoxEmailSender.Text, Me.TextBoxEmailRecipient.Text, Me.TextBoxEmailSubject.Text, Me.TextBoxEmailBody.Text)
-        ' Port text is converted to Integer implicitly, outside the Try, so it must hold a number.
-        Dim mySmtpServer As New System.Net.Mail.SmtpClient(Me.TextBoxSMTP.Text, Me.TextBoxEmailPort.Text)
-
-        If Me.CheckBoxUseAuthentication.Checked Then
-            If Me.TextBoxEmailUserName.TextLength = 0 Or Me.TextBoxEmailPassword.TextLength = 0 Then
-                MsgBox("When using authentication, both a user name and password must be supplied.")
-                Return
-            End If
-
-            If Me.TextBoxEmailUserName.TextLength = 0 Or Me.TextBoxEmailPassword.TextLength = 0 Then
-                MsgBox("Could not use authentication because both a user name and password must be supplied.")
-                Return
-            End If
-
-            Dim MyNetworkCredential As New System.Net.NetworkCredential(Me.TextBoxEmailUserName.Text, Me.TextBoxEmailPassword.Text)
-            mySmtpServer.UseDefaultCredentials = False
-            mySmtpServer.Credentials = MyNetworkCredential
-
-        End If
-
         Try
+            ' Port text is converted to Integer implicitly, so text that is not a number fails into
+            ' the Catch below.
+            Dim mySmtpServer As New System.Net.Mail.SmtpClient(Me.TextBoxSMTP.Text, Me.TextBoxEmailPort.Text)
+
+            If Me.CheckBoxUseAuthentication.Checked Then
+                If Me.TextBoxEmailUserName.TextLength = 0 Or Me.TextBoxEmailPassword.TextLength = 0 Then
+                    MsgBox("When using authentication, both a user name and password must be supplied.")
+                    Return
+                End If
+
+                If Me.TextBoxEmailUserName.TextLength = 0 Or Me.TextBoxEmailPassword.TextLength = 0 Then
+                    MsgBox("Could not use authentication because both a user name and password must be supplied.")
+                    Return
+                End If
+
+                Dim MyNetworkCredential As New System.Net.NetworkCredential(Me.TextBoxEmailUserName.Text, Me.TextBoxEmailPassword.Text)
+                mySmtpServer.UseDefaultCredentials = False
+                mySmtpServer.Credentials = MyNetworkCredential
+
+            End If
+
             If publicEvents.msg = "Current" Then
                 ' Grid names are appended straight to DataPath, so DataPath must end with a path
                 ' separator.
@@ -87,13 +88,14 @@ Public Class SendEMail
         'release resources
         myMail.Dispose()
 
-        ' Reached even after a failed send, so settings are saved whenever validation passed.
+        ' Reached even after a failed send, so settings are saved whenever validation passed; port
+        ' text that is not a number keeps the saved port.
         My.Settings.EmailSMTP = Me.TextBoxSMTP.Text
         My.Settings.EmailSender = Me.TextBoxEmailSender.Text
         My.Settings.EmailRecipient = Me.TextBoxEmailRecipient.Text
         My.Settings.EmailPassword = Me.TextBoxEmailPassword.Text
         My.Settings.EmailUserName = Me.TextBoxEmailUserName.Text
-        My.Settings.EmailPort = Me.TextBoxEmailPort.Text
+        If IsNumeric(Me.TextBoxEmailPort.Text) Then My.Settings.EmailPort = Me.TextBoxEmailPort.Text
         My.Settings.UseAuthentication = Me.CheckBoxUseAuthentication.Checked
         Me.Close()
 

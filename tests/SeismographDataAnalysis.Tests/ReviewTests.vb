@@ -435,17 +435,19 @@ Public Class ReviewTests
         Assert.Single(messages, Function(m) carries(m, Wave3) And Not carries(m, Wave1))
     End Sub
 
-    ' A send that cannot go, here for a record file taken away after the list was read, says why
-    ' and the dialog goes on.
+    ' A send that cannot go, for a record file taken away after the list was read or for an empty
+    ' port box, says why and the dialog goes on.
     <Fact>
     Public Sub R9_EmailThatCannotGoSaysWhy()
         Dim review = OpenReview()
         Tick(review, Wave1, Bar2)
         IO.File.Delete(Folder & Bar2)
         Dim thrown As Exception = Nothing
+        Dim port As String = Nothing
         Dim send = Answer(Of SendEMail)(Sub(mail)
                                             mail.TextBoxEmailSender.Text = "review@example.org"
                                             mail.TextBoxEmailRecipient.Text = "office@example.org"
+                                            If port IsNot Nothing Then mail.TextBoxEmailPort.Text = port
                                             Try
                                                 mail.ButtonSend.PerformClick()
                                             Catch ex As Exception
@@ -456,6 +458,12 @@ Public Class ReviewTests
         Dim shown = Ui.Answering(Sub() Main.RRBEmailSelected.PerformClick(), send)
         Assert.Null(thrown)
         Assert.Contains(shown, Function(s) s.Contains(Bar2))
+
+        port = ""
+        review.DataGridView1.CurrentCell = Row(review, Wave1).Cells(1)
+        shown = Ui.Answering(Sub() Main.RRBEmailCurrent.PerformClick(), send)
+        Assert.Null(thrown)
+        Assert.Contains(shown, Function(s) s.Contains("Integer"))
     End Sub
 
     <Fact>
