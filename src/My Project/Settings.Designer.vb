@@ -860,11 +860,19 @@ Namespace My
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public Property EmailPassword() As String
+            'The password is kept protected for the current user, so user.config holds no plain text;
+            'a value saved plain before is read as it stands.
             Get
-                Return CType(Me("EmailPassword"),String)
+                Dim Stored As String = CType(Me("EmailPassword"),String)
+                If Stored = "" Then Return Stored
+                Try
+                    Return Global.System.Text.Encoding.UTF8.GetString(Global.System.Security.Cryptography.ProtectedData.Unprotect(Global.System.Convert.FromBase64String(Stored), Nothing, Global.System.Security.Cryptography.DataProtectionScope.CurrentUser))
+                Catch ex As Global.System.Exception
+                    Return Stored
+                End Try
             End Get
             Set
-                Me("EmailPassword") = value
+                Me("EmailPassword") = If(value = "", value, Global.System.Convert.ToBase64String(Global.System.Security.Cryptography.ProtectedData.Protect(Global.System.Text.Encoding.UTF8.GetBytes(value), Nothing, Global.System.Security.Cryptography.DataProtectionScope.CurrentUser)))
             End Set
         End Property
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
