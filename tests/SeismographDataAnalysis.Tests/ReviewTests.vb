@@ -420,6 +420,9 @@ Public Class ReviewTests
                                             mail.TextBoxEmailSender.Text = "review@example.org"
                                             mail.TextBoxEmailRecipient.Text = "office@example.org"
                                             mail.TextBoxEmailSubject.Text = "records " & Folder
+                                            mail.CheckBoxUseAuthentication.Checked = True
+                                            mail.TextBoxEmailUserName.Text = "review"
+                                            mail.TextBoxEmailPassword.Text = "Quarry-pass-7"
                                             mail.ButtonSend.PerformClick()
                                         End Sub)
         Dim before = IO.Directory.GetFiles(box)
@@ -433,6 +436,12 @@ Public Class ReviewTests
         Assert.Equal(2, messages.Count)
         Assert.Single(messages, Function(m) carries(m, Wave1) And carries(m, Bar2) And Not carries(m, Wave3))
         Assert.Single(messages, Function(m) carries(m, Wave3) And Not carries(m, Wave1))
+        ' The password is kept for the next send, but not as plain text in the user's settings file.
+        Settings.Save()
+        Assert.Equal("Quarry-pass-7", Settings.EmailPassword)
+        Dim saved = IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories)
+        Assert.NotEmpty(saved)
+        Assert.DoesNotContain(saved, Function(f) IO.File.ReadAllText(f).Contains("Quarry-pass-7"))
     End Sub
 
     ' A send that cannot go, for a record file taken away after the list was read or for an empty
