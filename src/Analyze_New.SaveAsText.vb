@@ -210,7 +210,26 @@ Partial Public Class Analyze_New
                                 TextFile = "Response Spectra Data File" & vbCrLf & vbCrLf
                                 SaveCommonRecordData()
                                 If StopProcess Then Exit Select
-                                TextFile += "Frequency Range: 1 to 50 Hz"
+                                TextFile += "Frequency Range: 1 to 50 Hz" & vbCrLf & vbCrLf
+                                TextFile &= "The data values are in the following order:" & vbCrLf & "   Frequency (Hz)" & vbCrLf
+                                For j = 0 To 3
+                                    If Strings.Left(Order(j), 1) = "R" And My.Settings.ShowRadial Then TextFile &= "   Radial" & vbCrLf
+                                    If Strings.Left(Order(j), 1) = "V" And My.Settings.ShowVertical Then TextFile &= "   Vertical" & vbCrLf
+                                    If Strings.Left(Order(j), 1) = "T" And My.Settings.ShowTransverse Then TextFile &= "   Transverse" & vbCrLf
+                                Next
+                                ' ResponseSpectra leaves the spectra in Analysis(axis, Hz), axis 1 to 3
+                                ' for R, V and T: one row for each whole frequency from 1 to 50 Hz,
+                                ' with the shown axes in Order sequence.
+                                For i = 1 To 50
+                                    TextFile &= i
+                                    For j = 0 To 3
+                                        If Strings.Left(Order(j), 1) = "R" And My.Settings.ShowRadial Then TextFile &= ", " & Format(Analysis(1, i), My.Settings.UnitsFormat)
+                                        If Strings.Left(Order(j), 1) = "V" And My.Settings.ShowVertical Then TextFile &= ", " & Format(Analysis(2, i), My.Settings.UnitsFormat)
+                                        If Strings.Left(Order(j), 1) = "T" And My.Settings.ShowTransverse Then TextFile &= ", " & Format(Analysis(3, i), My.Settings.UnitsFormat)
+                                    Next
+                                    TextFile &= vbCrLf
+                                Next
+                                My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, TextFile, False)
 
                             Case 51
                                 .Label1.Text = "Saving Response Waveform Data"

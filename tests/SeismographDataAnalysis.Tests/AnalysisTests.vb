@@ -1068,4 +1068,22 @@ Public Class AnalysisTests
         Assert.Same(form.TabPageCurves, form.TabControlAnalysis.SelectedTab)
     End Sub
 
+    ' Analyze_New saves the response spectra it shows: one row for each whole hertz.
+    <Fact>
+    Public Sub A18_AnalyzeNewSavesTheResponseSpectraAsText()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Ui.Answering(Sub() form.ToolStripMenuItemResponseSpectra.PerformClick())
+        Assert.Equal(5, publicEvents.Process_Type)
+        Dim file = Folder & "a.txt"
+        Ui.Answering(Sub() Mouse(form.LabelPVRSText, "Click", 0, 0), FileThenNo(file))
+        Dim lines = IO.File.ReadAllLines(file)
+        ' 1 to 50 Hz; at 10 Hz the radial peak, the vertical and transverse still.
+        Assert.Equal(50, lines.Count(Function(l) l.Split(","c).Length = 4))
+        Dim zero = Format(0, Settings.UnitsFormat)
+        Assert.Contains("10, " & Format(publicEvents.Hzamp(1), Settings.UnitsFormat) & ", " & zero & ", " & zero, lines)
+    End Sub
+
 End Class
