@@ -118,7 +118,7 @@ Partial Public Class Analyze_New
                         SaveWaveformData(SaveFileDialog1.FileName)
                     Else
                         Select Case Process_Type
-                            Case 0
+                            Case 0, 100, 200
                                 .Label1.Text = "Saving Velocity Waveform Data - " & My.Computer.FileSystem.GetName(SaveFileDialog1.FileName)
                                 My.Application.DoEvents()
                                 TextFile = "Velocity Waveform Data File" & vbCrLf & vbCrLf
@@ -128,7 +128,7 @@ Partial Public Class Analyze_New
                                 If StopProcess Then Exit Select
                                 SaveWaveformData(SaveFileDialog1.FileName)
 
-                            Case 1
+                            Case 1, 101
                                 .Label1.Text = "Saving Waveform FFT Data - " & My.Computer.FileSystem.GetName(SaveFileDialog1.FileName)
                                 My.Application.DoEvents()
                                 TextFile = "Velocity FFT Data File" & vbCrLf & vbCrLf
@@ -139,7 +139,7 @@ Partial Public Class Analyze_New
                                 TextFile &= "Frequency Range: " & My.Settings.StartFFTHz & " to " & My.Settings.EndFFTHz & " Hz" & vbCrLf
                                 SaveFFTData()
 
-                            Case 2
+                            Case 2, 102
                                 .Label1.Text = "Saving Waveform Curves Data"
                                 My.Application.DoEvents()
                                 TextFile = "Velocity Curves Data File" & vbCrLf
@@ -170,7 +170,7 @@ Partial Public Class Analyze_New
                                     End If
                                 Next
 
-                            Case 3, 103
+                            Case 3, 103, 203
                                 .Label1.Text = "Saving Displacement Waveform Data"
                                 My.Application.DoEvents()
                                 TextFile = "Displacement Waveform Data File" & vbCrLf & vbCrLf
@@ -178,7 +178,7 @@ Partial Public Class Analyze_New
                                 If StopProcess Then Exit Select
                                 SaveWaveformData(SaveFileDialog1.FileName)
 
-                            Case 31
+                            Case 31, 131
                                 .Label1.Text = "Saving Displacement FFT Data"
                                 My.Application.DoEvents()
                                 TextFile = "Displacement FFT Data File" & vbCrLf & vbCrLf
@@ -195,7 +195,7 @@ Partial Public Class Analyze_New
                                 If StopProcess Then Exit Select
                                 SaveWaveformData(SaveFileDialog1.FileName)
 
-                            Case 41
+                            Case 41, 141
                                 .Label1.Text = "Saving Acceleration FFT Data"
                                 My.Application.DoEvents()
                                 TextFile = "Acceleration FFT Data File" & vbCrLf & vbCrLf
@@ -204,7 +204,7 @@ Partial Public Class Analyze_New
                                 TextFile &= "Frequency Range: " & My.Settings.StartFFTHz & " to " & My.Settings.EndFFTHz & " Hz" & vbCrLf
                                 SaveFFTData()
 
-                            Case 5
+                            Case 5, 105
                                 .Label1.Text = "Saving Response Spectra Data"
                                 My.Application.DoEvents()
                                 TextFile = "Response Spectra Data File" & vbCrLf & vbCrLf
@@ -231,7 +231,7 @@ Partial Public Class Analyze_New
                                 Next
                                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, TextFile, False)
 
-                            Case 51
+                            Case 51, 151
                                 .Label1.Text = "Saving Response Waveform Data"
                                 My.Application.DoEvents()
                                 TextFile = "Response Waveform Data File" & vbCrLf & vbCrLf
@@ -239,7 +239,7 @@ Partial Public Class Analyze_New
                                 If StopProcess Then Exit Select
                                 SaveWaveformData(SaveFileDialog1.FileName)
 
-                            Case 10
+                            Case 10, 110
                                 .Label1.Text = "Saving Ponderation Waveform Data"
                                 My.Application.DoEvents()
                                 TextFile = "Ponderation Waveform Data File" & vbCrLf & vbCrLf

@@ -1086,4 +1086,23 @@ Public Class AnalysisTests
         Assert.Contains("10, " & Format(publicEvents.Hzamp(1), Settings.UnitsFormat) & ", " & zero & ", " & zero, lines)
     End Sub
 
+    ' Analyze_New saves the waveform as text with a filter applied.
+    <Fact>
+    Public Sub A18_AnalyzeNewSavesAFilteredWaveformAsText()
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        form.ToolStripMenuItemFilter.PerformClick()
+        form.RadioButtonLowPass.Checked = True
+        form.TextBoxLowPassSeismic.Text = "30"
+        Ui.Answering(Sub() form.ButtonApplyFilter.PerformClick())
+        Assert.Equal(100, publicEvents.Process_Type)
+        Dim file = Folder & "a.txt"
+        Ui.Answering(Sub() Mouse(form.LabelSaveText, "Click", 0, 0), FileThenNo(file))
+        ' Every sample of the window, then the 50 calibration samples.
+        Dim rows = IO.File.ReadAllLines(file).Count(Function(l) l.Split(","c).Length = 5)
+        Assert.Equal(publicEvents.DisplayedWindowWidth + 1 + 50, rows)
+    End Sub
+
 End Class
