@@ -126,8 +126,8 @@ Partial Public Class AutoReceive
             e.SortResult = String.Compare(CStr(e.CellValue1), CStr(e.CellValue2))
         End If
         If e.SortResult = 0 Then
-            ' Sort on filename.
-            e.SortResult = String.Compare(DataGridView1.Rows(e.RowIndex1).Cells(3).Value, DataGridView1.Rows(e.RowIndex2).Cells(3).Value)
+            ' Ties are broken on column 3 (Radial) of this grid.
+            e.SortResult = String.Compare(DataGridViewEvents.Rows(e.RowIndex1).Cells(3).Value, DataGridViewEvents.Rows(e.RowIndex2).Cells(3).Value)
         End If
         ' Without Handled the grid ignores SortResult and uses its default comparison.
         e.Handled = True
