@@ -224,6 +224,9 @@ Partial Public Class AutoReceive
                 tcpListen = New TcpListener(IPAddress.Any, TextBoxTCPListenPort.Text)
                 tcpListen.Start()
             Catch ex As Exception
+                If My.Settings.AutoSerialListen Then SerialPort1.Close()
+                MsgBox(ex.Message())
+                Exit Sub
             End Try
             TextBoxLog.Clear()
             DataGridView1.Rows.Clear()

@@ -163,6 +163,28 @@ Public Class AutoReceiveTests
         Assert.True(Open().Visible)
     End Sub
 
+    ' AR1: a listen port another program holds is reported, and the form does not claim to listen.
+    ' Should it listen anyway, the loop is ended from outside after 3 s.
+    <Fact>
+    Public Sub ListenPortInUseIsReportedAndTheFormStaysInactive()
+        Dim holder As New Net.Sockets.TcpListener(Net.IPAddress.Any, Settings.TCPListenPort)
+        holder.Start()
+        Dim form = Open()
+        Dim timer As New Timer With {.Interval = 3000}
+        AddHandler timer.Tick, Sub()
+                                   timer.Stop()
+                                   form.ButtonActivate.PerformClick()
+                               End Sub
+        timer.Start()
+        form.TabControl1.SelectedTab = form.Communications
+        Dim said = Ui.Answering(Sub() form.ButtonActivate.PerformClick())
+        timer.Stop()
+        holder.Stop()
+        Assert.Single(said)
+        Assert.StartsWith("AutoReceive is Inactive", form.ButtonActivate.Text)
+        Assert.DoesNotContain("Waiting for Connections", form.TextBoxLog.Text)
+    End Sub
+
     ' AR2
     <Fact>
     Public Sub CallInSavesEachNewEventNamedFromItsOwnDateAndLogsIt()
