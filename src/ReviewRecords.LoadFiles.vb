@@ -354,21 +354,25 @@ Partial Public Class ReviewRecords
             DataGridView1.Columns(5).Visible = False
             If Channel1Mult > 0 Then
                 DataGridView1.Columns(6).HeaderText = Channel1Name
+                DataGridView1.Columns(6).Visible = True
             Else
                 DataGridView1.Columns(6).Visible = False
             End If
             If Channel2Mult > 0 Then
                 DataGridView1.Columns(7).HeaderText = Channel2Name
+                DataGridView1.Columns(7).Visible = True
             Else
                 DataGridView1.Columns(7).Visible = False
             End If
             If Channel3Mult > 0 Then
                 DataGridView1.Columns(8).HeaderText = Channel3Name
+                DataGridView1.Columns(8).Visible = True
             Else
                 DataGridView1.Columns(8).Visible = False
             End If
             If Channel4Mult > 0 Then
                 DataGridView1.Columns(9).HeaderText = Channel4Name
+                DataGridView1.Columns(9).Visible = True
             Else
                 DataGridView1.Columns(9).Visible = False
             End If

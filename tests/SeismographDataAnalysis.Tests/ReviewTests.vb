@@ -170,6 +170,38 @@ Public Class ReviewTests
         Assert.True(review.PictureBoxReview.Visible)
     End Sub
 
+    ' A sensor channel left unused in one load (multiplier 0, column hidden) is shown again once
+    ' Advanced.XML uses it and the records are loaded anew.
+    <Fact>
+    Public Sub R1_ChannelHiddenInOneLoadIsShownWhenALaterLoadUsesIt()
+        Dim sensors As New AdvancedDataSet
+        Dim sensor = sensors.Tables("Records").NewRow()
+        sensor("SN") = 1234
+        For c = 1 To 4
+            sensor("UseChannel" & c) = c <> 2
+            sensor("Name" & c) = "Sensor " & c
+            sensor("Range" & c) = 10
+            sensor("Units" & c) = "psi"
+        Next
+        sensors.Tables("Records").Rows.Add(sensor)
+        sensors.WriteXml(Folder & "Advanced.XML")
+        Try
+            Dim review = OpenReview()
+            Assert.False(review.DataGridView1.Columns(7).Visible)
+            sensor("UseChannel2") = True
+            sensors.WriteXml(Folder & "Advanced.XML")
+            ' Thumbnails on loads the records again.
+            Main.RRBThumbnails.IsChecked = True
+            Ui.Pump(300)
+            Main.RRBThumbnails.IsChecked = False
+            Assert.True(review.DataGridView1.Columns(7).Visible)
+            Assert.Equal("Sensor 2", review.DataGridView1.Columns(7).HeaderText)
+        Finally
+            ' Kept by the decoder while no Advanced.XML is found, so later tests start without it.
+            UseAdvancedSensors = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub R2_SelectionCommandsTickRecordsAndListTheirFiles()
         IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
