@@ -174,7 +174,15 @@ Public Class FindRecords
         'get the directory paths
         Dim strDirectories As String()
         If Me.CheckBoxSubdirectories.Checked = True Then
-            strDirectories = System.IO.Directory.GetDirectories(Me.TextBoxFolder.Text, "*", System.IO.SearchOption.AllDirectories)
+            ' A missing folder, or a subfolder that denies access, is reported and leaves the
+            ' search as Cancel does.
+            Try
+                strDirectories = System.IO.Directory.GetDirectories(Me.TextBoxFolder.Text, "*", System.IO.SearchOption.AllDirectories)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                ButtonCancel_Click(sender, e)
+                Exit Sub
+            End Try
             ' GetDirectories returns only the subfolders, so the root is appended and searched
             ' last. With no subfolders the empty array grows to one slot.
             ReDim Preserve strDirectories(strDirectories.GetUpperBound(0) + 1)
@@ -196,7 +204,14 @@ Public Class FindRecords
                 Exit Sub
             End If
             ' Top level only, because the folder list already holds every subfolder.
-            Dim ListOfWaveForms As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(StartDirectory, FileIO.SearchOption.SearchTopLevelOnly, strTypeFiles)
+            Dim ListOfWaveForms As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
+            Try
+                ListOfWaveForms = My.Computer.FileSystem.GetFiles(StartDirectory, FileIO.SearchOption.SearchTopLevelOnly, strTypeFiles)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+                ButtonCancel_Click(sender, e)
+                Exit Sub
+            End Try
             Me.TextBox1.AppendText(" - " & ListOfWaveForms.Count & " files found. ")
             Dim count As Integer = 0
             ' UseStoredHeadings is forced True while this folder's files are read and restored

@@ -291,6 +291,33 @@ Public Class ReviewTests
         Next
     End Sub
 
+    ' Find in a folder that no longer exists, with and without subfolders, says so and leaves the
+    ' search; the form stays open for another try.
+    <Fact>
+    Public Sub R4_FindInAFolderThatIsGoneSaysSo()
+        Dim subfolders = Settings.SearchSubdirectories
+        For Each search In {True, False}
+            Dim thrown As Exception = Nothing
+            Dim startable = False
+            Dim shown = Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+                Answer(Of FindRecords)(Sub(find)
+                                           find.TextBoxFolder.Text = Folder & "gone"
+                                           find.CheckBoxSubdirectories.Checked = search
+                                           Try
+                                               find.ButtonStart.PerformClick()
+                                           Catch ex As Exception
+                                               thrown = ex
+                                           End Try
+                                           startable = find.ButtonStart.Enabled
+                                           find.Close()
+                                       End Sub))
+            Settings.SearchSubdirectories = subfolders
+            Assert.Null(thrown)
+            Assert.True(startable)
+            Assert.Contains(shown, Function(m) m.Contains("gone"))
+        Next
+    End Sub
+
     <Fact>
     Public Sub R5_SummaryReportShowsPrintsAndExportsTheSelectedRecords()
         IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
