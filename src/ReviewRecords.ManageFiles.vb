@@ -138,12 +138,12 @@ Partial Public Class ReviewRecords
         ' from the grid.
         If Not sender.Equals(MainForm.RRBCopy) Then
             ' Rows cannot be removed while a For Each is still walking them, so each pass removes
-            ' one checked row and restarts the scan. The Do loop ends when a full pass finds no
-            ' checked row.
+            ' one checked row whose file is gone and restarts the scan. The Do loop ends when a
+            ' full pass finds no such row; a file not deleted or moved keeps its row.
             Do
                 Found = False
                 For Each selectedrow As DataGridViewRow In DataGridView1.Rows
-                    If selectedrow.Cells(0).Value = 1 Then
+                    If selectedrow.Cells(0).Value = 1 AndAlso Not My.Computer.FileSystem.FileExists(FullPath(selectedrow.Cells(12).Value)) Then
                         DataGridView1.Rows.Remove(selectedrow)
                         Found = True
                         Exit For

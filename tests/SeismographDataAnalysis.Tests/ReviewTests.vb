@@ -469,6 +469,20 @@ Public Class ReviewTests
         Assert.Equal({Wave2, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
+    ' A record already in the destination folder is left where it is, so its row stays listed.
+    <Fact>
+    Public Sub R8_MoveKeepsTheRowOfARecordLeftInPlace()
+        IO.Directory.CreateDirectory(Folder & "moved")
+        IO.File.Copy(Folder & Wave1, Folder & "moved/" & Wave1)
+        Dim review = OpenReview()
+
+        Tick(review, Wave1, Bar1)
+        Ui.Answering(Sub() Main.RRBMove.PerformClick(), Choose(Folder & "moved"))
+        Assert.True(IO.File.Exists(Folder & Wave1))
+        Assert.False(IO.File.Exists(Folder & Bar1))
+        Assert.Equal({Wave1, Wave2, Wave3, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
     <Fact>
     Public Sub R9_EmailSendsTheRecordsAsAttachments()
         Dim box = IO.Path.Combine(ServerFolder("MAIL_DIR", "/tmp/sda-run/mail"), "box/new")
