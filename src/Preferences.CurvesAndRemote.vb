@@ -456,7 +456,8 @@ Partial Public Class Preferences
 
         ' GetUpperBound(0) is 0 only when exactly one row matches, and -1 when none do. With a
         ' single row, one zero-amplitude point is added for each integer frequency from
-        ' Criteria_Start to Criteria_End, for example 100 rows for 1 to 100.
+        ' Criteria_Start to Criteria_End, for example 100 rows for 1 to 100, and the file is
+        ' saved so the set dialog, which reads VFCurves.xml, shows them.
         If (RawData.GetUpperBound(0)) = 0 Then
 
             For i As Integer = publicEvents.Criteria_Start To publicEvents.Criteria_End
@@ -469,6 +470,8 @@ Partial Public Class Preferences
                 TempDataSet.Set_1_Curves.Rows.Add(dr)
 
             Next
+
+            TempDataSet.WriteXml("VFCurves.xml")
 
         End If
 

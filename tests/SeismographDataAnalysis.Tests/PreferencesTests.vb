@@ -168,6 +168,31 @@ Public Class PreferencesTests
     End Sub
 
     <Fact>
+    Public Sub ACurveWithOnePointGetsAZeroPointPerHertzInItsSetDialog()
+        Dim curves As New Curves
+        curves.Tables("Titles").Rows.Add(7, "Test", "One point", 1, 4, 0)
+        curves.Tables("Set 1 Curves").Rows.Add(7, 3, 0.5)
+        IO.File.WriteAllText(Folder & "VFCurves.xml", curves.GetXml())
+        Dim shown As New List(Of String)
+        InPreferences(Main.RRBCurves,
+            Sub(p)
+                Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
+                    Function(f)
+                        Dim dialog = TryCast(f, VFDataSet1)
+                        If dialog Is Nothing Then Return False
+                        For Each r As DataGridViewRow In dialog.Set_1_CurvesDataGridView.Rows
+                            shown.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0}|{1}", r.Cells(1).Value, r.Cells(2).Value))
+                        Next
+                        dialog.ButtonSaveCurves.PerformClick()
+                        dialog.Close()
+                        Return True
+                    End Function)
+            End Sub)
+        Assert.Equal({"3|0.5", "1|0", "2|0", "3|0", "4|0"}, shown)
+        Assert.Equal({"7|3|0.5", "7|1|0", "7|2|0", "7|3|0", "7|4|0"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 1 Curves"))
+    End Sub
+
+    <Fact>
     Public Sub SettingsAreKeptAndShownOnTheNextOpen()
         S.EnableDTR = False
         S.FilterABW = False
