@@ -532,7 +532,8 @@ Partial Public Class Preferences
         Dim RawData() As DataRow = TempDataSet.Tables("Set 3 Curves").Select("Index = " & Criteria_Index, "Frequency ASC")
 
         ' GetUpperBound(0) is 0 only for exactly one matching row. In that case zero-amplitude
-        ' points are added for each integer frequency from Criteria_Start to Criteria_End.
+        ' points are added for each integer frequency from Criteria_Start to Criteria_End and
+        ' saved to VFCurves.xml, which the set dialog reads.
         If (RawData.GetUpperBound(0)) = 0 Then
 
             For i As Integer = publicEvents.Criteria_Start To publicEvents.Criteria_End
@@ -545,6 +546,8 @@ Partial Public Class Preferences
                 TempDataSet.Set_3_Curves.Rows.Add(dr)
 
             Next
+
+            TempDataSet.WriteXml("VFCurves.xml")
 
         End If
 
