@@ -100,6 +100,8 @@ Public Class ClientDataImages
             fs.Close()
 
             IO.File.Delete(My.Application.Info.DirectoryPath & "\temp.jpeg")
+            g.Dispose()
+            b.Dispose()
             ps = Nothing
             ProgressDialog.ProgressBar1.Value = intCount + 1
             intCount = intCount + 1
