@@ -440,7 +440,7 @@ Public Class SummaryReport
                Center = CInt(PrintAreaWidth / 2)
             End If
          End With
-         bitmap1.SetResolution(My.Settings.DPI, My.Settings.DPI)
+         bitmap1.SetResolution(My.Settings.DPI * 96, My.Settings.DPI * 96)
 
          ' One page per pass. The same bitmap is cleared and redrawn for each page, then saved
          ' before the next pass.
