@@ -308,7 +308,6 @@ Public Class SummaryReport
             CurrentSummaryIndex = 0
             CurrentColumnIndex = 0
          Else
-            PageNumber += 1
             e.HasMorePages = True
             CurrentColumnIndex = LastColumn + 1
             CurrentSummaryIndex = 0
@@ -554,7 +553,6 @@ Public Class SummaryReport
                      CurrentSummaryIndex = 0
                      CurrentColumnIndex = 0
                   Else
-                     PageNumber += 1
                      SavingImage = True
                      CurrentColumnIndex = LastColumnIndex + 1
                      CurrentSummaryIndex = 0

@@ -406,6 +406,70 @@ Public Class ReviewTests
         End Using
     End Sub
 
+    ''' <summary>The rows of pixels of an image page's bottom margin, where its page label stands.</summary>
+    Private Function LabelRows(file As String, page As Integer) As Integer()()
+        Using tiff = New Bitmap(file)
+            tiff.SelectActiveFrame(Imaging.FrameDimension.Page, page - 1)
+            Dim top = tiff.Height - CInt(Settings.SummaryMarginBottom * Settings.DPI)
+            Return Enumerable.Range(top, tiff.Height - top).Select(Function(y) Enumerable.Range(0, tiff.Width).Select(Function(x) tiff.GetPixel(x, y).ToArgb()).ToArray()).ToArray()
+        End Using
+    End Function
+
+    ' 43 records fill the first page of a band exactly, so the second band starts on page 2. Its
+    ' label is the one page 2 has where 44 records put the last one alone on page 2.
+    <Fact>
+    Public Sub R5_ImagePageAfterABandEndingOnAFullPageIsNumberedNext()
+        For i = 10 To 48
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Settings.SummaryOptionalData = &HFFFF
+        Settings.SummaryLandscape = False
+        Settings.LastUsedHeading = "Quarry North"
+        Dim review = OpenReview()
+        Dim export = Sub(file As String)
+                         Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+                             Answer(Of SummaryReport)(Sub(report)
+                                                          report.ToolStripButtonImage.PerformClick()
+                                                          report.Close()
+                                                      End Sub, Choose(Folder & file)))
+                         Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
+                     End Sub
+        Tick(review, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(n) n <> Bar2).ToArray())
+        export("full.tiff")
+        Main.RRBSelectAll.PerformClick()
+        export("over.tiff")
+        Using tiff = Image.FromFile(Folder & "full.tiff")
+            Assert.Equal(2, tiff.GetFrameCount(Imaging.FrameDimension.Page))
+        End Using
+        Assert.Equal(LabelRows(Folder & "over.tiff", 2), LabelRows(Folder & "full.tiff", 2))
+        Assert.NotEqual(LabelRows(Folder & "over.tiff", 3), LabelRows(Folder & "full.tiff", 2))
+    End Sub
+
+    ' Printed, 45 records fill the first page of a band exactly; the second band's page is
+    ' labelled 2. The label is the report's page count when a page is done.
+    <Fact>
+    Public Sub R5_PrintedPageAfterABandEndingOnAFullPageIsNumberedNext()
+        For i = 10 To 49
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Settings.SummaryOptionalData = &HFFFF
+        Settings.SummaryLandscape = False
+        Settings.LastUsedHeading = "Quarry North"
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Dim labels As New List(Of Integer)
+        Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         Dim document = CType(GetType(SummaryReport).GetProperty("docToPrint", hidden).GetValue(report), Drawing.Printing.PrintDocument)
+                                         AddHandler document.PrintPage, Sub() labels.Add(CInt(GetType(SummaryReport).GetField("PageNumber", hidden).GetValue(report)))
+                                         Printed(Sub() report.ToolStripButtonPrint.PerformClick())
+                                         report.Close()
+                                     End Sub))
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
+        Assert.Equal({1, 2}, labels)
+    End Sub
+
     <Fact>
     Public Sub R6_ExcelReceivesTheValuesOfTheSelectedRecords()
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
