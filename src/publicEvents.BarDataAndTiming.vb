@@ -287,13 +287,18 @@ Partial Module publicEvents
         ReDim SimulationDeckDelays(SimulationCount)
 
         y = 0
-        With ProgressDialog
-            StopProcess = False
-            .Label1.Text = "Generating timing scenarios."
-            .ProgressBar1.Style = ProgressBarStyle.Continuous
-            .ProgressBar1.Maximum = SimulationCount
-            .Show(EvaluateDelays)
-        End With
+        ' This runs on the worker thread, where ProgressDialog and EvaluateDelays name new
+        ' instances of that thread's own. The dialog the user sees and cancels is shown, stepped
+        ' and closed on the window thread.
+        My.Application.OpenForms(0).Invoke(Sub()
+                                               With ProgressDialog
+                                                   StopProcess = False
+                                                   .Label1.Text = "Generating timing scenarios."
+                                                   .ProgressBar1.Style = ProgressBarStyle.Continuous
+                                                   .ProgressBar1.Maximum = SimulationCount
+                                                   .Show(EvaluateDelays)
+                                               End With
+                                           End Sub)
 
         y = 0
         HoleDelay = 0
@@ -307,13 +312,13 @@ Partial Module publicEvents
                     SimulationRowDelays(y) = RowDelay
                     SimulationDeckDelays(y) = DeckDelay
 
-                    ProgressDialog.ProgressBar1.PerformStep()
+                    My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.ProgressBar1.PerformStep())
                     My.Application.DoEvents()
                     ' Cancelling throws away the partial Timing table and closes the dialog before
                     ' any simulation runs.
                     If worker.CancellationPending Then
                         Timing = Nothing
-                        ProgressDialog.Close()
+                        My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.Close())
                         e.Cancel = True
                         Return
                     End If
@@ -338,7 +343,7 @@ Partial Module publicEvents
         Next
 
         ProcessSimulations(MaxTime, worker, e)
-        ProgressDialog.Close()
+        My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.Close())
         My.Application.DoEvents()
     End Sub
 

@@ -86,6 +86,43 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
+    Public Sub EvaluateDelaysProgressDialogIsTheWindowThreadsAndItsCancelStopsTheRun()
+        ' Hole delays 1 to 400 ms in steps of 1 give 400 scenarios, a run long enough to cancel.
+        Try
+            SelectSignature()
+            Dim accepted = False, dialog As ProgressDialog = Nothing
+            Ui.Answering(Sub() Main.RRBEvaluateDelays.PerformClick(),
+                         Function(f)
+                             Dim d = TryCast(f, EvaluateDelays)
+                             If d Is Nothing Then Return False
+                             If Not accepted Then
+                                 accepted = True
+                                 d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
+                                 d.ButtonApply.PerformClick()
+                                 d.DataGridView1.Rows(0).Cells(1).Value = 2
+                                 d.TextBoxStartHoleDelay.Text = 1 : d.TextBoxEndHoleDelay.Text = 400 : d.TextBoxHoleResolution.Text = 1
+                                 d.RadioButtonValues.Checked = True
+                                 d.BeginInvoke(Sub() d.ButtonAccept.PerformClick())
+                             ElseIf Not d.BackgroundWorker1.IsBusy Then
+                                 d.ButtonCancel.PerformClick()   ' the user closes the tool window
+                             ElseIf dialog Is Nothing Then
+                                 ' The progress dialog the user sees, cancelled as the user would.
+                                 dialog = Application.OpenForms.OfType(Of ProgressDialog)().FirstOrDefault(Function(p) p.Visible)
+                                 If dialog IsNot Nothing AndAlso Not dialog.InvokeRequired Then dialog.ButtonCancel.PerformClick()
+                             End If
+                             Return True
+                         End Function)
+            Ui.Pump(300)
+            Assert.NotNull(dialog)
+            Assert.False(dialog.InvokeRequired)
+            Assert.Equal(400, dialog.ProgressBar1.Maximum)
+            Assert.Empty(Application.OpenForms.OfType(Of ShowSimulations)())
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SimulationViewsGraphsThreeDFftExcelAndPrint()
         Dim excel = Path.Combine(Folder, "excel")
         Dim before = Environment.GetEnvironmentVariable("EXCEL_STANDIN_DIR")
