@@ -73,9 +73,9 @@ Partial Module publicEvents
         ReDim HolesPerDelay(UBound(Timing))
         IsSimulation = True
         NT = My.Settings.HLPivot 'Correctly Gets NT
-        ProgressDialog.ProgressBar1.Value = 1
+        My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.ProgressBar1.Value = 1)
         ' One step per timing pattern for each signature.
-        ProgressDialog.ProgressBar1.Maximum = (UBound(SignaturePath) + 1) * UBound(Timing)
+        My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.ProgressBar1.Maximum = (UBound(SignaturePath) + 1) * UBound(Timing))
         TimingBase = CType(Timing.Clone(), Array)
 
         For SignatureIndex = 0 To UBound(SignaturePath) 'This is loop SignatureIndex
@@ -94,9 +94,9 @@ Partial Module publicEvents
             For SignatureStep = 1 To UBound(Timing, 2)
                 Timing(1, SignatureStep) = Transition(SignatureStep)
             Next
-            ProgressDialog.Label1.Text = "Processing Simulations Using " & My.Computer.FileSystem.GetName(SignaturePath(SignatureIndex))
+            My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.Label1.Text = "Processing Simulations Using " & My.Computer.FileSystem.GetName(SignaturePath(SignatureIndex)))
 
-            ProgressDialog.BringToFront()
+            My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.BringToFront())
             NyquistStep = 1.024
             UBB = 0
             ' Row 0 of Timing is not used; patterns and holes start at 1.
@@ -197,7 +197,7 @@ Partial Module publicEvents
                     Next HoleIndex
                 End If
 
-                ProgressDialog.ProgressBar1.PerformStep()
+                My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.ProgressBar1.PerformStep())
                 My.Application.DoEvents()
 
                 ' Cancellation is checked once per timing pattern, before its signatures are
@@ -302,7 +302,7 @@ Partial Module publicEvents
                     SimulationFFTHz = Nothing
                     SimulationHL = Nothing
                     IsSimulation = False
-                    ProgressDialog.Close()
+                    My.Application.OpenForms(0).Invoke(Sub() ProgressDialog.Close())
                     Exit Sub
                 End If
 
