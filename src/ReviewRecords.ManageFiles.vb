@@ -304,6 +304,9 @@ Partial Public Class ReviewRecords
             If Microsoft.VisualBasic.Right(destination, 1) <> "\" Then destination = destination & "\"
 
             StopProcess = False
+            ' The records are written as velocity waveforms, whatever analysis ran before (a
+            ' summary leaves the acceleration code behind).
+            Process_Type = 0
 
             With ProgressDialog
                 .TopMost = True

@@ -490,6 +490,10 @@ Public Class ReviewTests
         IO.File.WriteAllText(Folder & "text/1234202406031435001.txt", "kept")
         Dim review = OpenReview()
         Tick(review, Wave1, Wave2, Bar1)
+        ' A summary with the acceleration columns first: the text files still hold velocities.
+        Settings.SummaryOptionalData = &HFFFF
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(), Answer(Of SummaryReport)(Sub(report) report.Close()))
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
         ' The existing text file of the first record is left as it is; the others are written.
         Ui.Answering(Sub() Main.RRBSaveasText.PerformClick(),
                      Function(f)
