@@ -219,8 +219,8 @@ Partial Public Class AutoReceive
                 If NOT SerialPort1.IsOpen Then SerialPort1.Open()
                 SerialStream = SerialPort1.BaseStream
             End If
-            My.Settings.TCPListenPort = TextBoxTCPListenPort.Text
             Try
+                My.Settings.TCPListenPort = TextBoxTCPListenPort.Text
                 tcpListen = New TcpListener(IPAddress.Any, TextBoxTCPListenPort.Text)
                 tcpListen.Start()
             Catch ex As Exception

@@ -183,6 +183,13 @@ Public Class AutoReceiveTests
         Assert.Single(said)
         Assert.StartsWith("AutoReceive is Inactive", form.ButtonActivate.Text)
         Assert.DoesNotContain("Waiting for Connections", form.TextBoxLog.Text)
+        ' A port that is no number is told in the same way.
+        form.TextBoxTCPListenPort.Text = "abc"
+        timer.Start()
+        said = Ui.Answering(Sub() form.ButtonActivate.PerformClick())
+        timer.Stop()
+        Assert.Single(said)
+        Assert.StartsWith("AutoReceive is Inactive", form.ButtonActivate.Text)
     End Sub
 
     ' AR2
