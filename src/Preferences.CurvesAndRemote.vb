@@ -477,6 +477,13 @@ Partial Public Class Preferences
 
         VFDataSet1.ShowDialog()
 
+        ' The dialog saves VFCurves.xml itself, so its set 1 table is read back into dsCurves,
+        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
+        TempDataSet.Clear()
+        TempDataSet.ReadXml("VFCurves.xml")
+        dsCurves.Set_1_Curves.Clear()
+        dsCurves.Set_1_Curves.Merge(TempDataSet.Set_1_Curves)
+
         TempDataSet.Dispose()
 
     End Sub
@@ -515,6 +522,13 @@ Partial Public Class Preferences
 
         VFDataSet2.ShowDialog()
 
+        ' The dialog saves VFCurves.xml itself, so its set 2 table is read back into dsCurves,
+        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
+        TempDataSet.Clear()
+        TempDataSet.ReadXml("VFCurves.xml")
+        dsCurves.Set_2_Curves.Clear()
+        dsCurves.Set_2_Curves.Merge(TempDataSet.Set_2_Curves)
+
         TempDataSet.Dispose()
 
     End Sub
@@ -552,6 +566,13 @@ Partial Public Class Preferences
         End If
 
         VFDataSet3.ShowDialog()
+
+        ' The dialog saves VFCurves.xml itself, so its set 3 table is read back into dsCurves,
+        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
+        TempDataSet.Clear()
+        TempDataSet.ReadXml("VFCurves.xml")
+        dsCurves.Set_3_Curves.Clear()
+        dsCurves.Set_3_Curves.Merge(TempDataSet.Set_3_Curves)
 
         TempDataSet.Dispose()
 

@@ -193,6 +193,29 @@ Public Class PreferencesTests
     End Sub
 
     <Fact>
+    Public Sub APointSavedInTheSetDialogIsKeptWhenTheCurvesTabSaves()
+        Dim curves As New Curves
+        curves.Tables("Titles").Rows.Add(7, "Test", "Two points", 1, 4, 0)
+        curves.Tables("Set 1 Curves").Rows.Add(7, 1, 0.5)
+        curves.Tables("Set 1 Curves").Rows.Add(7, 4, 0.5)
+        IO.File.WriteAllText(Folder & "VFCurves.xml", curves.GetXml())
+        InPreferences(Main.RRBCurves,
+            Sub(p)
+                Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
+                    Function(f)
+                        Dim dialog = TryCast(f, VFDataSet1)
+                        If dialog Is Nothing Then Return False
+                        dialog.Set_1_CurvesDataGridView.Rows(1).Cells(2).Value = 0.25
+                        dialog.ButtonSaveCurves.PerformClick()
+                        dialog.Close()
+                        Return True
+                    End Function)
+                p.ButtonSaveCurves.PerformClick()
+            End Sub)
+        Assert.Equal({"7|1|0.5", "7|4|0.25"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 1 Curves"))
+    End Sub
+
+    <Fact>
     Public Sub SettingsAreKeptAndShownOnTheNextOpen()
         S.EnableDTR = False
         S.FilterABW = False
