@@ -232,7 +232,12 @@ Public Class FindRecords
                     Decompression(Current_Waveform, True)
                 Else
                     Decompresssum_Bar(Current_Waveform)
-                    If Bar_Samples = 0 Then Exit Sub
+                    ' A bar record with no samples (an empty or cut-off file) is skipped and the
+                    ' search goes on.
+                    If Bar_Samples = 0 Then
+                        JustInformation = False
+                        Continue For
+                    End If
                 End If
 
                 JustInformation = False
