@@ -318,6 +318,24 @@ Public Class ReviewTests
         Next
     End Sub
 
+    ' A bar record with no samples (an empty file) is passed over after its message, and the
+    ' search goes on to list the other bar records.
+    <Fact>
+    Public Sub R4_FindPassesOverABarRecordWithNoSamples()
+        Dim review = OpenReview()
+        IO.File.WriteAllBytes(Folder & "1234202406120800003.bar", {})
+        Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+            Answer(Of FindRecords)(Sub(find)
+                                       find.TextBoxFolder.Text = Folder
+                                       find.CheckBoxBargraph.Checked = True
+                                       find.CheckBoxWaveform.Checked = False
+                                       find.ButtonStart.PerformClick()
+                                       find.Close()   ' left open when the search stops
+                                   End Sub))
+        Ui.Pump(300)
+        Assert.Equal({Bar1, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
     <Fact>
     Public Sub R5_SummaryReportShowsPrintsAndExportsTheSelectedRecords()
         IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
