@@ -215,13 +215,14 @@ Public Class FindRecords
             Me.TextBox1.AppendText(" - " & ListOfWaveForms.Count & " files found. ")
             Dim count As Integer = 0
             ' UseStoredHeadings is forced True while this folder's files are read and restored
-            ' after the loop.
+            ' after the loop, or on a cancel.
             Dim UseStored As Boolean = UseStoredHeadings
             If UseStoredHeadings = False Then UseStoredHeadings = True
             For Each StartFile In ListOfWaveForms
                 My.Application.DoEvents()
                 If cancelFind = True Then
                     Me.TextBox1.AppendText("Process canceled by user." & vbCrLf)
+                    UseStoredHeadings = UseStored
                     Exit Sub
                 End If
                 JustInformation = True

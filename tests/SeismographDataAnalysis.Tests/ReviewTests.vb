@@ -336,6 +336,39 @@ Public Class ReviewTests
         Assert.Equal({Bar1, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
+    ' A search cancelled while it reads the records leaves the stored-headings choice as it was,
+    ' so Print Records still prints the headings shown.
+    <Fact>
+    Public Sub R4_FindCancelledAmongTheRecordsKeepsTheHeadingsChoice()
+        OpenReview()
+        ' Cancel is pressed as soon as the first empty record's message is gone; the search stops
+        ' at the record after it.
+        IO.File.WriteAllBytes(Folder & "1234202406120800003.bar", {})
+        IO.File.WriteAllBytes(Folder & "1234202406130800004.bar", {})
+        UseStoredHeadings = False
+        Dim search As FindRecords = Nothing
+        Ui.Answering(Sub() Main.RRBSearch.PerformClick(),
+            Answer(Of FindRecords)(Sub(find)
+                                       search = find
+                                       find.TextBoxFolder.Text = Folder
+                                       find.CheckBoxBargraph.Checked = True
+                                       find.CheckBoxWaveform.Checked = False
+                                       find.ButtonStart.PerformClick()
+                                       find.Close()
+                                   End Sub,
+                                   Function(f)
+                                       Dim press As New Timer With {.Interval = 1}
+                                       AddHandler press.Tick, Sub()
+                                                                  If Not search.ButtonCancel.Enabled Then Return
+                                                                  press.Dispose()
+                                                                  search.ButtonCancel.PerformClick()
+                                                              End Sub
+                                       press.Start()
+                                       Return False
+                                   End Function))
+        Assert.False(UseStoredHeadings)
+    End Sub
+
     <Fact>
     Public Sub R5_SummaryReportShowsPrintsAndExportsTheSelectedRecords()
         IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
