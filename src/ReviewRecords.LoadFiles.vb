@@ -341,13 +341,15 @@ Partial Public Class ReviewRecords
         ' This works by date only because column 3 was typed Date and filled with CDate values.
         DataGridView1.Sort(DataGridView1.Columns(3), System.ComponentModel.ListSortDirection.Ascending)
         DataGridView1.ClearSelection()
-        ' Assumes at least one row was added.
-        DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
-        DataGridView1.Rows(0).Selected = True
+        ' Skipped when no row was added, as for an empty folder.
+        If DataGridView1.Rows.Count > 0 Then
+            DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
+            DataGridView1.Rows(0).Selected = True
 
-        ' Row 0 after sorting need not be load index 0, so the graph is looked up through column
-        ' 12.
-        If RecordGraph(CInt(DataGridView1.CurrentRow.Cells(12).Value)) IsNot Nothing Then PictureBoxReview.Image = RecordGraph(CInt(DataGridView1.CurrentRow.Cells(12).Value))
+            ' Row 0 after sorting need not be load index 0, so the graph is looked up through
+            ' column 12.
+            If RecordGraph(CInt(DataGridView1.CurrentRow.Cells(12).Value)) IsNot Nothing Then PictureBoxReview.Image = RecordGraph(CInt(DataGridView1.CurrentRow.Cells(12).Value))
+        End If
         ' Column visibility persists between loads, so each branch sets every column explicitly. A
         ' channel with a multiplier of zero or less is hidden.
         If UseAdvancedSensors Then

@@ -202,6 +202,18 @@ Public Class ReviewTests
         End Try
     End Sub
 
+    ' With every record deleted, a reload (Thumbnails on) lists none and gives the window back.
+    <Fact>
+    Public Sub R1_ReloadOfAFolderLeftEmptyListsNoRecords()
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Ui.Answering(Sub() Main.RRBDelete.PerformClick())
+        Main.RRBThumbnails.IsChecked = True
+        Main.RRBThumbnails.IsChecked = False
+        Assert.True(review.Enabled)
+        Assert.Equal("Records Shown: 0", review.StatusStrip1.Items(0).Text)
+    End Sub
+
     <Fact>
     Public Sub R2_SelectionCommandsTickRecordsAndListTheirFiles()
         IO.File.Copy(Folder & Wave2, Folder & "1234202406041000004.dtb")
