@@ -153,7 +153,9 @@ Partial Public Class ReviewRecords
 
             DataGridView1.Refresh()
             StatusStrip1.Items.Item(0).Text = "Records Shown: " & DataGridView1.Rows.Count.ToString
-            StatusStrip1.Items.Item(1).Text = "Records Selected: 0"
+            ' A row kept because its file was not deleted or moved is unticked too, so none stays
+            ' selected.
+            ClearAll()
 
         Else
             ' If the folder listing is empty, the grid and the cached graphs and images are

@@ -612,6 +612,10 @@ Public Class ReviewTests
         Assert.True(IO.File.Exists(Folder & Wave1))
         Assert.False(IO.File.Exists(Folder & Bar1))
         Assert.Equal({Wave1, Wave2, Wave3, Bar2}, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+        ' As the count says, no record is left ticked or listed as selected.
+        Assert.Equal("Records Selected: 0", review.StatusStrip1.Items(1).Text)
+        Assert.Equal(0, CInt(Row(review, Wave1).Cells(0).Value))
+        Assert.Null(SelectedRecords)
     End Sub
 
     <Fact>
