@@ -501,9 +501,9 @@ Public Class SummaryReport
                   My.Application.DoEvents()
                   ' Cancel is checked once per row, so a stop takes effect between rows.
                   If StopProcess Then
-                     For i As Integer = PageNumber To 1 Step -1
-                        My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\image" & i & ".bmp")
-                     Next
+                     If Tiff IsNot Nothing Then
+                        Tiff.Close() : My.Computer.FileSystem.DeleteFile(MyPath)
+                     End If
                      Exit Try
                   End If
                   X = xpos
