@@ -636,9 +636,9 @@ Public Class SummaryReport
                XL_Row += 1
                ProgressDialog.ProgressBar1.PerformStep()
                My.Application.DoEvents()
-               ' Cancelling skips the autofit but still reaches the cleanup that shows the
-               ' workbook and releases COM.
-               If StopProcess Then GoTo CleanUp
+               ' Cancelling clears the flag, so the next export does not stop at once, and skips
+               ' the autofit but still reaches the cleanup that shows the workbook and releases COM.
+               If StopProcess Then StopProcess = False : GoTo CleanUp
                For c = 0 To NotesColumn()
                   .Cells(XL_Row, c + 1).value = DataGridView1.Rows(r).Cells(c).Value
                Next

@@ -533,6 +533,38 @@ Public Class ReviewTests
         Assert.Equal({1, 2}, labels)
     End Sub
 
+    ' An Excel export cancelled leaves the report's next export to run: the image made after it
+    ' holds both pages.
+    <Fact>
+    Public Sub R5_ImageAfterACancelledExcelExportHoldsEveryPage()
+        For i = 10 To 49
+            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
+        Next
+        Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
+        Settings.SummaryOptionalData = 2 ^ 5 + 2 ^ 7
+        Dim review = OpenReview()
+        Main.RRBSelectAll.PerformClick()
+        Dim cancel As New Timer With {.Interval = 1}
+        AddHandler cancel.Tick, Sub()
+                                    Dim progress = Application.OpenForms.OfType(Of ProgressDialog)().FirstOrDefault(Function(d) d.Visible)
+                                    If progress Is Nothing Then Return
+                                    cancel.Stop()
+                                    progress.ButtonCancel.PerformClick()
+                                End Sub
+        Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
+            Answer(Of SummaryReport)(Sub(report)
+                                         cancel.Start()
+                                         report.ToolStripButtonExcel.PerformClick()
+                                         cancel.Stop()
+                                         report.ToolStripButtonImage.PerformClick()
+                                         report.Close()
+                                     End Sub, Choose(Folder & "summary.tiff")))
+        Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
+        Using tiff = Image.FromFile(Folder & "summary.tiff")
+            Assert.Equal(2, tiff.GetFrameCount(Imaging.FrameDimension.Page))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub R6_ExcelReceivesTheValuesOfTheSelectedRecords()
         Environment.SetEnvironmentVariable("EXCEL_STANDIN_DIR", Folder & "excel")
