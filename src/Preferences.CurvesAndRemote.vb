@@ -477,12 +477,7 @@ Partial Public Class Preferences
 
         VFDataSet1.ShowDialog()
 
-        ' The dialog saves VFCurves.xml itself, so its set 1 table is read back into dsCurves,
-        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
-        TempDataSet.Clear()
-        TempDataSet.ReadXml("VFCurves.xml")
-        dsCurves.Set_1_Curves.Clear()
-        dsCurves.Set_1_Curves.Merge(TempDataSet.Set_1_Curves)
+        ReadSetBack(TempDataSet, "Set 1 Curves")
 
         TempDataSet.Dispose()
 
@@ -522,12 +517,7 @@ Partial Public Class Preferences
 
         VFDataSet2.ShowDialog()
 
-        ' The dialog saves VFCurves.xml itself, so its set 2 table is read back into dsCurves,
-        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
-        TempDataSet.Clear()
-        TempDataSet.ReadXml("VFCurves.xml")
-        dsCurves.Set_2_Curves.Clear()
-        dsCurves.Set_2_Curves.Merge(TempDataSet.Set_2_Curves)
+        ReadSetBack(TempDataSet, "Set 2 Curves")
 
         TempDataSet.Dispose()
 
@@ -567,15 +557,22 @@ Partial Public Class Preferences
 
         VFDataSet3.ShowDialog()
 
-        ' The dialog saves VFCurves.xml itself, so its set 3 table is read back into dsCurves,
-        ' which the chart and the Save button use. The Titles table keeps any unsaved edits.
-        TempDataSet.Clear()
-        TempDataSet.ReadXml("VFCurves.xml")
-        dsCurves.Set_3_Curves.Clear()
-        dsCurves.Set_3_Curves.Merge(TempDataSet.Set_3_Curves)
+        ReadSetBack(TempDataSet, "Set 3 Curves")
 
         TempDataSet.Dispose()
 
+    End Sub
+
+    ''' <summary>
+    ''' A set dialog saves VFCurves.xml itself, so the named set table is read back from the file
+    ''' into dsCurves, which the chart and the Save button use. The Titles table keeps any unsaved
+    ''' edits.
+    ''' </summary>
+    Private Sub ReadSetBack(ByVal TempDataSet As Curves, ByVal SetTable As String)
+        TempDataSet.Clear()
+        TempDataSet.ReadXml("VFCurves.xml")
+        dsCurves.Tables(SetTable).Clear()
+        dsCurves.Tables(SetTable).Merge(TempDataSet.Tables(SetTable))
     End Sub
 
     Private Sub ButtonRestoreCurves_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRestoreCurves.Click
