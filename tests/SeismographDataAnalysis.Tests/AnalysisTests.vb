@@ -98,6 +98,14 @@ Public Class AnalysisTests
         Ui.Pump(200)
     End Sub
 
+    ' A sine record a.dtb opened in the new analysis form.
+    Private Function OpenAnalyzeNew() As Seismograph_Data_Analysis.Analyze_New
+        MakeRecord("a.dtb", AddressOf Sine10)
+        Settings.AnalysisForm = "New"
+        OpenAnalyze("a.dtb")
+        Return Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         ' Closing Analyze shows the review list again, so the other windows are closed after it.
         Ui.Answering(Sub()
@@ -270,10 +278,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub A5_CurvesDataListOpenedTwiceListsEachRowOnce()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         Dim list = Global.Seismograph_Data_Analysis.My.MyProject.Forms.CurvesDataList
         form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
         Ui.Answering(Sub() Mouse(form.LabelCurvesListResults, "Click", 0, 0))
@@ -977,10 +982,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub A22_AnalyzeNewRefusesAnEmptyCurvesRangeWithItsMessage()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
         form.CurvesTextBoxTo.Text = ""
         Dim shown = String.Join(vbLf, Ui.Answering(Sub() form.ButtonCurvesApply.PerformClick()))
@@ -989,10 +991,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub A23_AnalyzeNewRefusesAnEmptyFFTRangeWithItsMessage()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         form.ToolStripMenuItemFFT.PerformClick()
         form.FFTTextBoxFrom.Text = ""
         Dim shown = String.Join(vbLf, Ui.Answering(Sub() form.ButtonFFTApply.PerformClick()))
@@ -1058,11 +1057,8 @@ Public Class AnalysisTests
     ' Analyze_New draws the curves with no ground channel shown: the title alone, and no crash.
     <Fact>
     Public Sub A24_AnalyzeNewCurvesWithNoGroundChannelShownDrawOnlyTheTitle()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
         Settings.ShowRadial = False : Settings.ShowVertical = False : Settings.ShowTransverse = False
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         form.ToolStripMenuItemCurves.DropDownItems(0).PerformClick()
         Assert.Equal(2, publicEvents.Process_Type)
         Assert.Same(form.TabPageCurves, form.TabControlAnalysis.SelectedTab)
@@ -1071,10 +1067,7 @@ Public Class AnalysisTests
     ' Analyze_New saves the response spectra it shows: one row for each whole hertz.
     <Fact>
     Public Sub A18_AnalyzeNewSavesTheResponseSpectraAsText()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         Ui.Answering(Sub() form.ToolStripMenuItemResponseSpectra.PerformClick())
         Assert.Equal(5, publicEvents.Process_Type)
         Dim file = Folder & "a.txt"
@@ -1089,10 +1082,7 @@ Public Class AnalysisTests
     ' Analyze_New saves the waveform as text with a filter applied.
     <Fact>
     Public Sub A18_AnalyzeNewSavesAFilteredWaveformAsText()
-        MakeRecord("a.dtb", AddressOf Sine10)
-        Settings.AnalysisForm = "New"
-        OpenAnalyze("a.dtb")
-        Dim form = Global.Seismograph_Data_Analysis.My.MyProject.Forms.Analyze_New
+        Dim form = OpenAnalyzeNew()
         form.ToolStripMenuItemFilter.PerformClick()
         form.RadioButtonLowPass.Checked = True
         form.TextBoxLowPassSeismic.Text = "30"

@@ -167,6 +167,19 @@ Public Class PreferencesTests
             End Sub)
     End Sub
 
+    ' The set 1 data button of the Curves tab: edit in its dialog, then save and close it.
+    Private Sub EditSet1(p As Preferences, edit As Action(Of VFDataSet1))
+        Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
+            Function(f)
+                Dim dialog = TryCast(f, VFDataSet1)
+                If dialog Is Nothing Then Return False
+                edit(dialog)
+                dialog.ButtonSaveCurves.PerformClick()
+                dialog.Close()
+                Return True
+            End Function)
+    End Sub
+
     <Fact>
     Public Sub ACurveWithOnePointGetsAZeroPointPerHertzInItsSetDialog()
         Dim curves As New Curves
@@ -176,17 +189,11 @@ Public Class PreferencesTests
         Dim shown As New List(Of String)
         InPreferences(Main.RRBCurves,
             Sub(p)
-                Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
-                    Function(f)
-                        Dim dialog = TryCast(f, VFDataSet1)
-                        If dialog Is Nothing Then Return False
-                        For Each r As DataGridViewRow In dialog.Set_1_CurvesDataGridView.Rows
-                            shown.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0}|{1}", r.Cells(1).Value, r.Cells(2).Value))
-                        Next
-                        dialog.ButtonSaveCurves.PerformClick()
-                        dialog.Close()
-                        Return True
-                    End Function)
+                EditSet1(p, Sub(dialog)
+                                For Each r As DataGridViewRow In dialog.Set_1_CurvesDataGridView.Rows
+                                    shown.Add(String.Format(Globalization.CultureInfo.InvariantCulture, "{0}|{1}", r.Cells(1).Value, r.Cells(2).Value))
+                                Next
+                            End Sub)
             End Sub)
         Assert.Equal({"3|0.5", "1|0", "2|0", "3|0", "4|0"}, shown)
         Assert.Equal({"7|3|0.5", "7|1|0", "7|2|0", "7|3|0", "7|4|0"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 1 Curves"))
@@ -201,15 +208,7 @@ Public Class PreferencesTests
         IO.File.WriteAllText(Folder & "VFCurves.xml", curves.GetXml())
         InPreferences(Main.RRBCurves,
             Sub(p)
-                Ui.Answering(AddressOf p.ButtonSet1Data.PerformClick,
-                    Function(f)
-                        Dim dialog = TryCast(f, VFDataSet1)
-                        If dialog Is Nothing Then Return False
-                        dialog.Set_1_CurvesDataGridView.Rows(1).Cells(2).Value = 0.25
-                        dialog.ButtonSaveCurves.PerformClick()
-                        dialog.Close()
-                        Return True
-                    End Function)
+                EditSet1(p, Sub(dialog) dialog.Set_1_CurvesDataGridView.Rows(1).Cells(2).Value = 0.25)
                 p.ButtonSaveCurves.PerformClick()
             End Sub)
         Assert.Equal({"7|1|0.5", "7|4|0.25"}, Rows(New Curves, Folder & "VFCurves.xml", "Set 1 Curves"))

@@ -427,13 +427,7 @@ Public Class ReviewTests
     ' first record.
     <Fact>
     Public Sub R5_PortraitReportStartsEachColumnBandAtTheFirstRecord()
-        For i = 10 To 94
-            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
-        Next
-        Settings.SummaryOptionalData = &HFFFF
-        Settings.SummaryLandscape = False
-        Settings.LastUsedHeading = "Quarry North"
-        Dim review = OpenReview()
+        Dim review = OpenPortraitReview(94)
         Main.RRBSelectAll.PerformClick()
         Dim pdfs As String() = Nothing
         Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
@@ -450,23 +444,35 @@ Public Class ReviewTests
     ' of a band.
     <Fact>
     Public Sub R5_PortraitImageStartsEachColumnBandAtTheFirstRecord()
-        For i = 10 To 90
+        Dim review = OpenPortraitReview(90)
+        Main.RRBSelectAll.PerformClick()
+        SaveSummaryImage("summary.tiff")
+        Using tiff = Image.FromFile(Folder & "summary.tiff")
+            Assert.Equal(4, tiff.GetFrameCount(Imaging.FrameDimension.Page))
+        End Using
+    End Sub
+
+    ' Review of the records with copies 10 to last of the third record added, for a portrait
+    ' summary of all sixteen optional items under a one-line heading.
+    Private Function OpenPortraitReview(last As Integer) As ReviewRecords
+        For i = 10 To last
             IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
         Next
         Settings.SummaryOptionalData = &HFFFF
         Settings.SummaryLandscape = False
         Settings.LastUsedHeading = "Quarry North"
-        Dim review = OpenReview()
-        Main.RRBSelectAll.PerformClick()
+        Return OpenReview()
+    End Function
+
+    ' Summarizes the ticked records and saves the report as an image in the data folder, then
+    ' drops the report, since one left with more rows than the next records fails to load.
+    Private Sub SaveSummaryImage(file As String)
         Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
             Answer(Of SummaryReport)(Sub(report)
                                          report.ToolStripButtonImage.PerformClick()
                                          report.Close()
-                                     End Sub, Choose(Folder & "summary.tiff")))
+                                     End Sub, Choose(Folder & file)))
         Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
-        Using tiff = Image.FromFile(Folder & "summary.tiff")
-            Assert.Equal(4, tiff.GetFrameCount(Imaging.FrameDimension.Page))
-        End Using
     End Sub
 
     ''' <summary>The rows of pixels of an image page's bottom margin, where its page label stands.</summary>
@@ -482,25 +488,11 @@ Public Class ReviewTests
     ' label is the one page 2 has where 44 records put the last one alone on page 2.
     <Fact>
     Public Sub R5_ImagePageAfterABandEndingOnAFullPageIsNumberedNext()
-        For i = 10 To 48
-            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
-        Next
-        Settings.SummaryOptionalData = &HFFFF
-        Settings.SummaryLandscape = False
-        Settings.LastUsedHeading = "Quarry North"
-        Dim review = OpenReview()
-        Dim export = Sub(file As String)
-                         Ui.Answering(Sub() Main.RRBSummarize.PerformClick(),
-                             Answer(Of SummaryReport)(Sub(report)
-                                                          report.ToolStripButtonImage.PerformClick()
-                                                          report.Close()
-                                                      End Sub, Choose(Folder & file)))
-                         Global.Seismograph_Data_Analysis.My.MyProject.Forms.SummaryReport = Nothing
-                     End Sub
+        Dim review = OpenPortraitReview(48)
         Tick(review, review.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(n) n <> Bar2).ToArray())
-        export("full.tiff")
+        SaveSummaryImage("full.tiff")
         Main.RRBSelectAll.PerformClick()
-        export("over.tiff")
+        SaveSummaryImage("over.tiff")
         Using tiff = Image.FromFile(Folder & "full.tiff")
             Assert.Equal(2, tiff.GetFrameCount(Imaging.FrameDimension.Page))
         End Using
@@ -512,13 +504,7 @@ Public Class ReviewTests
     ' labelled 2. The label is the report's page count when a page is done.
     <Fact>
     Public Sub R5_PrintedPageAfterABandEndingOnAFullPageIsNumberedNext()
-        For i = 10 To 49
-            IO.File.Copy(Folder & Wave3, Folder & "12342024060516480" & i & ".dtb")
-        Next
-        Settings.SummaryOptionalData = &HFFFF
-        Settings.SummaryLandscape = False
-        Settings.LastUsedHeading = "Quarry North"
-        Dim review = OpenReview()
+        Dim review = OpenPortraitReview(49)
         Main.RRBSelectAll.PerformClick()
         Dim labels As New List(Of Integer)
         Dim hidden = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance

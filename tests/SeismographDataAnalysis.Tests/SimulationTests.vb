@@ -97,12 +97,7 @@ Public Class SimulationTests
                              If d Is Nothing Then Return False
                              If Not accepted Then
                                  accepted = True
-                                 d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
-                                 d.ButtonApply.PerformClick()
-                                 d.DataGridView1.Rows(0).Cells(1).Value = 2
-                                 d.TextBoxStartHoleDelay.Text = 1 : d.TextBoxEndHoleDelay.Text = 400 : d.TextBoxHoleResolution.Text = 1
-                                 d.RadioButtonValues.Checked = True
-                                 d.BeginInvoke(Sub() d.ButtonAccept.PerformClick())
+                                 AcceptDelays(d, 1, 400, 1)
                              ElseIf Not d.BackgroundWorker1.IsBusy Then
                                  d.ButtonCancel.PerformClick()   ' the user closes the tool window
                              ElseIf dialog Is Nothing Then
@@ -296,6 +291,17 @@ Public Class SimulationTests
                      End Function)
     End Sub
 
+    ' Fills the Evaluate Delays window for one row of two holes, hole delays From To Step, and
+    ' presses Accept once the caller's dialog handler has returned.
+    Private Sub AcceptDelays(d As EvaluateDelays, From As Integer, [To] As Integer, [Step] As Integer)
+        d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
+        d.ButtonApply.PerformClick()
+        d.DataGridView1.Rows(0).Cells(1).Value = 2
+        d.TextBoxStartHoleDelay.Text = From : d.TextBoxEndHoleDelay.Text = [To] : d.TextBoxHoleResolution.Text = [Step]
+        d.RadioButtonValues.Checked = True
+        d.BeginInvoke(Sub() d.ButtonAccept.PerformClick())
+    End Sub
+
     ' One row of two holes, hole delays From To Step; returns the results window.
     Private Function EvaluateDelays(From As Integer, [To] As Integer, [Step] As Integer) As ShowSimulations
         Dim accepted = False
@@ -305,12 +311,7 @@ Public Class SimulationTests
                          If d Is Nothing Then Return False
                          If Not accepted Then
                              accepted = True
-                             d.TextBoxRows.Text = "1" : d.TextBoxDecks.Text = "0"
-                             d.ButtonApply.PerformClick()
-                             d.DataGridView1.Rows(0).Cells(1).Value = 2
-                             d.TextBoxStartHoleDelay.Text = From : d.TextBoxEndHoleDelay.Text = [To] : d.TextBoxHoleResolution.Text = [Step]
-                             d.RadioButtonValues.Checked = True
-                             d.BeginInvoke(Sub() d.ButtonAccept.PerformClick())
+                             AcceptDelays(d, From, [To], [Step])
                          ElseIf Application.OpenForms.OfType(Of ShowSimulations).Any() Then
                              d.ButtonCancel.PerformClick()   ' the user closes the tool window
                          End If
